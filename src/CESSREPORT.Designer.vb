@@ -1,0 +1,249 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Cessreport
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Cessreport))
+        Me.AlteaPanel2 = New BrideMex.AlteaPanel()
+        Me.AlteaPanel1 = New BrideMex.AlteaPanel()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.Label26 = New System.Windows.Forms.Label()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.BtnPrint = New System.Windows.Forms.Button()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.btnexit = New System.Windows.Forms.Button()
+        Me.CmbFirm = New System.Windows.Forms.ComboBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.DtpTo = New System.Windows.Forms.DateTimePicker()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.DtpFr = New System.Windows.Forms.DateTimePicker()
+        Me.AlteaPanel2.SuspendLayout()
+        Me.AlteaPanel1.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox1.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'AlteaPanel2
+        '
+        Me.AlteaPanel2.BackColor = System.Drawing.Color.White
+        Me.AlteaPanel2.BackColor2 = System.Drawing.Color.White
+        Me.AlteaPanel2.BorderBottom = System.Drawing.Color.Black
+        Me.AlteaPanel2.BorderLeft = System.Drawing.Color.Black
+        Me.AlteaPanel2.BorderRight = System.Drawing.Color.Gold
+        Me.AlteaPanel2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.AlteaPanel2.BorderTop = System.Drawing.Color.Black
+        Me.AlteaPanel2.Controls.Add(Me.AlteaPanel1)
+        Me.AlteaPanel2.Controls.Add(Me.GroupBox1)
+        Me.AlteaPanel2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.AlteaPanel2.LinearGradientMode = System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal
+        Me.AlteaPanel2.Location = New System.Drawing.Point(0, 0)
+        Me.AlteaPanel2.Name = "AlteaPanel2"
+        Me.AlteaPanel2.Size = New System.Drawing.Size(580, 362)
+        Me.AlteaPanel2.TabIndex = 6
+        '
+        'AlteaPanel1
+        '
+        Me.AlteaPanel1.BackColor = System.Drawing.Color.White
+        Me.AlteaPanel1.BackColor2 = System.Drawing.Color.SteelBlue
+        Me.AlteaPanel1.BorderBottom = System.Drawing.Color.Black
+        Me.AlteaPanel1.BorderLeft = System.Drawing.Color.Black
+        Me.AlteaPanel1.BorderRight = System.Drawing.Color.Gold
+        Me.AlteaPanel1.BorderTop = System.Drawing.Color.Black
+        Me.AlteaPanel1.Controls.Add(Me.PictureBox1)
+        Me.AlteaPanel1.Controls.Add(Me.Label26)
+        Me.AlteaPanel1.LinearGradientMode = System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal
+        Me.AlteaPanel1.Location = New System.Drawing.Point(-3, -2)
+        Me.AlteaPanel1.Name = "AlteaPanel1"
+        Me.AlteaPanel1.Size = New System.Drawing.Size(570, 57)
+        Me.AlteaPanel1.TabIndex = 44
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.BackgroundImage = CType(resources.GetObject("PictureBox1.BackgroundImage"), System.Drawing.Image)
+        Me.PictureBox1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.PictureBox1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.PictureBox1.Location = New System.Drawing.Point(515, 4)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(54, 49)
+        Me.PictureBox1.TabIndex = 5
+        Me.PictureBox1.TabStop = False
+        '
+        'Label26
+        '
+        Me.Label26.AutoSize = True
+        Me.Label26.BackColor = System.Drawing.Color.Transparent
+        Me.Label26.Font = New System.Drawing.Font("Arial Black", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label26.ForeColor = System.Drawing.Color.White
+        Me.Label26.Location = New System.Drawing.Point(7, 9)
+        Me.Label26.Name = "Label26"
+        Me.Label26.Size = New System.Drawing.Size(158, 33)
+        Me.Label26.TabIndex = 1
+        Me.Label26.Text = "CESS(KFC)"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.BackColor = System.Drawing.Color.Transparent
+        Me.GroupBox1.Controls.Add(Me.BtnPrint)
+        Me.GroupBox1.Controls.Add(Me.GroupBox2)
+        Me.GroupBox1.Location = New System.Drawing.Point(7, 59)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(559, 418)
+        Me.GroupBox1.TabIndex = 0
+        Me.GroupBox1.TabStop = False
+        '
+        'BtnPrint
+        '
+        Me.BtnPrint.BackColor = System.Drawing.Color.SteelBlue
+        Me.BtnPrint.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BtnPrint.ForeColor = System.Drawing.Color.White
+        Me.BtnPrint.Image = CType(resources.GetObject("BtnPrint.Image"), System.Drawing.Image)
+        Me.BtnPrint.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.BtnPrint.Location = New System.Drawing.Point(159, 234)
+        Me.BtnPrint.Name = "BtnPrint"
+        Me.BtnPrint.Size = New System.Drawing.Size(85, 56)
+        Me.BtnPrint.TabIndex = 5
+        Me.BtnPrint.Text = "Print"
+        Me.BtnPrint.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.BtnPrint.UseVisualStyleBackColor = False
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.btnexit)
+        Me.GroupBox2.Controls.Add(Me.CmbFirm)
+        Me.GroupBox2.Controls.Add(Me.Label1)
+        Me.GroupBox2.Controls.Add(Me.DtpTo)
+        Me.GroupBox2.Controls.Add(Me.Label10)
+        Me.GroupBox2.Controls.Add(Me.DtpFr)
+        Me.GroupBox2.Location = New System.Drawing.Point(5, 2)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(554, 294)
+        Me.GroupBox2.TabIndex = 127
+        Me.GroupBox2.TabStop = False
+        '
+        'btnexit
+        '
+        Me.btnexit.BackColor = System.Drawing.Color.SteelBlue
+        Me.btnexit.CausesValidation = False
+        Me.btnexit.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnexit.ForeColor = System.Drawing.Color.White
+        Me.btnexit.Image = CType(resources.GetObject("btnexit.Image"), System.Drawing.Image)
+        Me.btnexit.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnexit.Location = New System.Drawing.Point(255, 232)
+        Me.btnexit.Name = "btnexit"
+        Me.btnexit.Size = New System.Drawing.Size(85, 56)
+        Me.btnexit.TabIndex = 6
+        Me.btnexit.Text = "&Close"
+        Me.btnexit.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnexit.UseVisualStyleBackColor = False
+        '
+        'CmbFirm
+        '
+        Me.CmbFirm.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbFirm.Font = New System.Drawing.Font("Calibri", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CmbFirm.ForeColor = System.Drawing.Color.MidnightBlue
+        Me.CmbFirm.FormattingEnabled = True
+        Me.CmbFirm.Items.AddRange(New Object() {"G Floor", "Ist Floor", "2nd Floor", "3rd Floor", "4th Floor", "Vegitable"})
+        Me.CmbFirm.Location = New System.Drawing.Point(127, 19)
+        Me.CmbFirm.Name = "CmbFirm"
+        Me.CmbFirm.Size = New System.Drawing.Size(272, 23)
+        Me.CmbFirm.TabIndex = 301
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.DimGray
+        Me.Label1.Location = New System.Drawing.Point(144, 121)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(61, 19)
+        Me.Label1.TabIndex = 133
+        Me.Label1.Text = "Date To"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'DtpTo
+        '
+        Me.DtpTo.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DtpTo.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DtpTo.Location = New System.Drawing.Point(211, 116)
+        Me.DtpTo.Name = "DtpTo"
+        Me.DtpTo.Size = New System.Drawing.Size(110, 26)
+        Me.DtpTo.TabIndex = 2
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.BackColor = System.Drawing.Color.Transparent
+        Me.Label10.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label10.ForeColor = System.Drawing.Color.DimGray
+        Me.Label10.Location = New System.Drawing.Point(125, 74)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(80, 19)
+        Me.Label10.TabIndex = 131
+        Me.Label10.Text = "Date From"
+        Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'DtpFr
+        '
+        Me.DtpFr.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DtpFr.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DtpFr.Location = New System.Drawing.Point(211, 71)
+        Me.DtpFr.Name = "DtpFr"
+        Me.DtpFr.Size = New System.Drawing.Size(110, 26)
+        Me.DtpFr.TabIndex = 1
+        '
+        'Cessreport
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(580, 362)
+        Me.Controls.Add(Me.AlteaPanel2)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.KeyPreview = True
+        Me.Name = "Cessreport"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Sales Summary"
+        Me.AlteaPanel2.ResumeLayout(False)
+        Me.AlteaPanel1.ResumeLayout(False)
+        Me.AlteaPanel1.PerformLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents btnexit As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents DtpTo As System.Windows.Forms.DateTimePicker
+    Friend WithEvents BtnPrint As System.Windows.Forms.Button
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents DtpFr As System.Windows.Forms.DateTimePicker
+    Friend WithEvents AlteaPanel1 As BrideMex.AlteaPanel
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents AlteaPanel2 As BrideMex.AlteaPanel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents CmbFirm As System.Windows.Forms.ComboBox
+End Class

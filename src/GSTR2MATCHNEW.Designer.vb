@@ -1,0 +1,496 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class GSTR2MATCHNEW
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(GSTR2MATCHNEW))
+        Me.PanelMain = New System.Windows.Forms.Panel
+        Me.RptView = New System.Windows.Forms.DataGridView
+        Me.PanelBottom = New System.Windows.Forms.Panel
+        Me.CmdExcel = New System.Windows.Forms.Button
+        Me.BtnNextSrch = New System.Windows.Forms.Button
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.Txtsrch = New System.Windows.Forms.TextBox
+        Me.CmbRpt = New System.Windows.Forms.ComboBox
+        Me.btnexit = New System.Windows.Forms.Button
+        Me.BtnPrint = New System.Windows.Forms.Button
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.DtpTo = New System.Windows.Forms.DateTimePicker
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.DtpFr = New System.Windows.Forms.DateTimePicker
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox
+        Me.CmbFirm = New System.Windows.Forms.ComboBox
+        Me.BtnGenerate = New System.Windows.Forms.Button
+        Me.BtnMissingours = New System.Windows.Forms.Button
+        Me.BtnMissingTheirs = New System.Windows.Forms.Button
+        Me.BtnUnmatched = New System.Windows.Forms.Button
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.DtpFdtt = New System.Windows.Forms.DateTimePicker
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Dtpfdtf = New System.Windows.Forms.DateTimePicker
+        Me.ChkFdt = New System.Windows.Forms.CheckBox
+        Me.OptAll = New System.Windows.Forms.RadioButton
+        Me.OptMatched = New System.Windows.Forms.RadioButton
+        Me.Optmismatched = New System.Windows.Forms.RadioButton
+        Me.PanelMain.SuspendLayout()
+        CType(Me.RptView, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.PanelBottom.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'PanelMain
+        '
+        Me.PanelMain.Controls.Add(Me.RptView)
+        Me.PanelMain.Controls.Add(Me.PanelBottom)
+        Me.PanelMain.Location = New System.Drawing.Point(49, 171)
+        Me.PanelMain.Name = "PanelMain"
+        Me.PanelMain.Size = New System.Drawing.Size(1183, 246)
+        Me.PanelMain.TabIndex = 299
+        '
+        'RptView
+        '
+        Me.RptView.AllowDrop = True
+        DataGridViewCellStyle1.BackColor = System.Drawing.Color.WhiteSmoke
+        Me.RptView.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
+        Me.RptView.BackgroundColor = System.Drawing.Color.White
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle2.BackColor = System.Drawing.Color.SteelBlue
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Calibri", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle2.ForeColor = System.Drawing.Color.Transparent
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.RptView.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle2
+        Me.RptView.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+        Me.RptView.Location = New System.Drawing.Point(9, 17)
+        Me.RptView.Name = "RptView"
+        Me.RptView.ReadOnly = True
+        Me.RptView.RowHeadersVisible = False
+        Me.RptView.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RptView.RowTemplate.DefaultCellStyle.ForeColor = System.Drawing.Color.Black
+        Me.RptView.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
+        Me.RptView.Size = New System.Drawing.Size(888, 112)
+        Me.RptView.TabIndex = 293
+        Me.RptView.TabStop = False
+        '
+        'PanelBottom
+        '
+        Me.PanelBottom.Controls.Add(Me.CmdExcel)
+        Me.PanelBottom.Controls.Add(Me.BtnNextSrch)
+        Me.PanelBottom.Controls.Add(Me.Button1)
+        Me.PanelBottom.Controls.Add(Me.Txtsrch)
+        Me.PanelBottom.Controls.Add(Me.CmbRpt)
+        Me.PanelBottom.Controls.Add(Me.btnexit)
+        Me.PanelBottom.Controls.Add(Me.BtnPrint)
+        Me.PanelBottom.Location = New System.Drawing.Point(9, 185)
+        Me.PanelBottom.Name = "PanelBottom"
+        Me.PanelBottom.Size = New System.Drawing.Size(1164, 58)
+        Me.PanelBottom.TabIndex = 292
+        '
+        'CmdExcel
+        '
+        Me.CmdExcel.BackColor = System.Drawing.Color.SteelBlue
+        Me.CmdExcel.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.CmdExcel.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CmdExcel.ForeColor = System.Drawing.Color.White
+        Me.CmdExcel.Image = CType(resources.GetObject("CmdExcel.Image"), System.Drawing.Image)
+        Me.CmdExcel.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.CmdExcel.Location = New System.Drawing.Point(317, 5)
+        Me.CmdExcel.Name = "CmdExcel"
+        Me.CmdExcel.Size = New System.Drawing.Size(88, 45)
+        Me.CmdExcel.TabIndex = 300
+        Me.CmdExcel.Text = " Excel"
+        Me.CmdExcel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.CmdExcel.UseVisualStyleBackColor = False
+        '
+        'BtnNextSrch
+        '
+        Me.BtnNextSrch.BackColor = System.Drawing.Color.Transparent
+        Me.BtnNextSrch.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
+        Me.BtnNextSrch.CausesValidation = False
+        Me.BtnNextSrch.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.BtnNextSrch.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold)
+        Me.BtnNextSrch.ForeColor = System.Drawing.Color.DimGray
+        Me.BtnNextSrch.Image = My.Resources.Resources.zoom
+        Me.BtnNextSrch.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.BtnNextSrch.Location = New System.Drawing.Point(794, 16)
+        Me.BtnNextSrch.Name = "BtnNextSrch"
+        Me.BtnNextSrch.Size = New System.Drawing.Size(112, 24)
+        Me.BtnNextSrch.TabIndex = 299
+        Me.BtnNextSrch.TabStop = False
+        Me.BtnNextSrch.Text = "Find Next"
+        Me.BtnNextSrch.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnNextSrch.UseVisualStyleBackColor = False
+        '
+        'Button1
+        '
+        Me.Button1.BackColor = System.Drawing.Color.Transparent
+        Me.Button1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.Button1.CausesValidation = False
+        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Button1.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold)
+        Me.Button1.ForeColor = System.Drawing.Color.White
+        Me.Button1.Image = My.Resources.Resources.zoom
+        Me.Button1.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.Button1.Location = New System.Drawing.Point(739, 18)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(32, 24)
+        Me.Button1.TabIndex = 298
+        Me.Button1.TabStop = False
+        Me.Button1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Button1.UseVisualStyleBackColor = False
+        '
+        'Txtsrch
+        '
+        Me.Txtsrch.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Txtsrch.Font = New System.Drawing.Font("Calibri", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Txtsrch.Location = New System.Drawing.Point(599, 18)
+        Me.Txtsrch.MaxLength = 0
+        Me.Txtsrch.Name = "Txtsrch"
+        Me.Txtsrch.Size = New System.Drawing.Size(136, 23)
+        Me.Txtsrch.TabIndex = 297
+        Me.Txtsrch.TabStop = False
+        '
+        'CmbRpt
+        '
+        Me.CmbRpt.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbRpt.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CmbRpt.ForeColor = System.Drawing.Color.MidnightBlue
+        Me.CmbRpt.FormattingEnabled = True
+        Me.CmbRpt.Items.AddRange(New Object() {"Credit Card", "Cash", "Insurance", "Branch", "Credit Customer", "Performa"})
+        Me.CmbRpt.Location = New System.Drawing.Point(7, 8)
+        Me.CmbRpt.Name = "CmbRpt"
+        Me.CmbRpt.Size = New System.Drawing.Size(210, 27)
+        Me.CmbRpt.TabIndex = 296
+        Me.CmbRpt.Visible = False
+        '
+        'btnexit
+        '
+        Me.btnexit.BackColor = System.Drawing.Color.SteelBlue
+        Me.btnexit.CausesValidation = False
+        Me.btnexit.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnexit.ForeColor = System.Drawing.Color.White
+        Me.btnexit.Image = CType(resources.GetObject("btnexit.Image"), System.Drawing.Image)
+        Me.btnexit.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.btnexit.Location = New System.Drawing.Point(505, 8)
+        Me.btnexit.Name = "btnexit"
+        Me.btnexit.Size = New System.Drawing.Size(88, 45)
+        Me.btnexit.TabIndex = 292
+        Me.btnexit.Text = "&Close"
+        Me.btnexit.UseVisualStyleBackColor = False
+        '
+        'BtnPrint
+        '
+        Me.BtnPrint.BackColor = System.Drawing.Color.SteelBlue
+        Me.BtnPrint.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BtnPrint.ForeColor = System.Drawing.Color.White
+        Me.BtnPrint.Image = CType(resources.GetObject("BtnPrint.Image"), System.Drawing.Image)
+        Me.BtnPrint.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnPrint.Location = New System.Drawing.Point(411, 8)
+        Me.BtnPrint.Name = "BtnPrint"
+        Me.BtnPrint.Size = New System.Drawing.Size(88, 45)
+        Me.BtnPrint.TabIndex = 291
+        Me.BtnPrint.Text = "Print"
+        Me.BtnPrint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.BtnPrint.UseVisualStyleBackColor = False
+        Me.BtnPrint.Visible = False
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.BackColor = System.Drawing.Color.Transparent
+        Me.Label3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold)
+        Me.Label3.ForeColor = System.Drawing.Color.DimGray
+        Me.Label3.Location = New System.Drawing.Point(546, 26)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(56, 16)
+        Me.Label3.TabIndex = 298
+        Me.Label3.Text = "Date To"
+        '
+        'DtpTo
+        '
+        Me.DtpTo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.DtpTo.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DtpTo.Location = New System.Drawing.Point(608, 24)
+        Me.DtpTo.Name = "DtpTo"
+        Me.DtpTo.Size = New System.Drawing.Size(110, 20)
+        Me.DtpTo.TabIndex = 2
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.BackColor = System.Drawing.Color.Transparent
+        Me.Label10.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold)
+        Me.Label10.ForeColor = System.Drawing.Color.DimGray
+        Me.Label10.Location = New System.Drawing.Point(350, 26)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(74, 16)
+        Me.Label10.TabIndex = 296
+        Me.Label10.Text = "Date From"
+        Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'DtpFr
+        '
+        Me.DtpFr.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.DtpFr.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DtpFr.Location = New System.Drawing.Point(430, 23)
+        Me.DtpFr.Name = "DtpFr"
+        Me.DtpFr.Size = New System.Drawing.Size(110, 20)
+        Me.DtpFr.TabIndex = 1
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.BackgroundImage = My.Resources.Resources.KLUSLOGO
+        Me.PictureBox1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.PictureBox1.Location = New System.Drawing.Point(12, 12)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(54, 49)
+        Me.PictureBox1.TabIndex = 294
+        Me.PictureBox1.TabStop = False
+        '
+        'CmbFirm
+        '
+        Me.CmbFirm.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbFirm.Font = New System.Drawing.Font("Calibri", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CmbFirm.ForeColor = System.Drawing.Color.MidnightBlue
+        Me.CmbFirm.FormattingEnabled = True
+        Me.CmbFirm.Items.AddRange(New Object() {"G Floor", "Ist Floor", "2nd Floor", "3rd Floor", "4th Floor", "Vegitable"})
+        Me.CmbFirm.Location = New System.Drawing.Point(72, 12)
+        Me.CmbFirm.Name = "CmbFirm"
+        Me.CmbFirm.Size = New System.Drawing.Size(272, 23)
+        Me.CmbFirm.TabIndex = 0
+        Me.CmbFirm.TabStop = False
+        '
+        'BtnGenerate
+        '
+        Me.BtnGenerate.BackColor = System.Drawing.Color.SteelBlue
+        Me.BtnGenerate.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.BtnGenerate.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BtnGenerate.ForeColor = System.Drawing.Color.White
+        Me.BtnGenerate.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnGenerate.Location = New System.Drawing.Point(741, 13)
+        Me.BtnGenerate.Name = "BtnGenerate"
+        Me.BtnGenerate.Size = New System.Drawing.Size(88, 45)
+        Me.BtnGenerate.TabIndex = 301
+        Me.BtnGenerate.Text = "Check"
+        Me.BtnGenerate.UseVisualStyleBackColor = False
+        Me.BtnGenerate.Visible = False
+        '
+        'BtnMissingours
+        '
+        Me.BtnMissingours.BackColor = System.Drawing.Color.SteelBlue
+        Me.BtnMissingours.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.BtnMissingours.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BtnMissingours.ForeColor = System.Drawing.Color.White
+        Me.BtnMissingours.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnMissingours.Location = New System.Drawing.Point(835, 13)
+        Me.BtnMissingours.Name = "BtnMissingours"
+        Me.BtnMissingours.Size = New System.Drawing.Size(175, 45)
+        Me.BtnMissingours.TabIndex = 302
+        Me.BtnMissingours.Text = "Matching With  OURS"
+        Me.BtnMissingours.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnMissingours.UseVisualStyleBackColor = False
+        '
+        'BtnMissingTheirs
+        '
+        Me.BtnMissingTheirs.BackColor = System.Drawing.Color.SteelBlue
+        Me.BtnMissingTheirs.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.BtnMissingTheirs.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BtnMissingTheirs.ForeColor = System.Drawing.Color.White
+        Me.BtnMissingTheirs.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnMissingTheirs.Location = New System.Drawing.Point(1050, 13)
+        Me.BtnMissingTheirs.Name = "BtnMissingTheirs"
+        Me.BtnMissingTheirs.Size = New System.Drawing.Size(178, 45)
+        Me.BtnMissingTheirs.TabIndex = 303
+        Me.BtnMissingTheirs.Text = "Matching With THEIRS"
+        Me.BtnMissingTheirs.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnMissingTheirs.UseVisualStyleBackColor = False
+        '
+        'BtnUnmatched
+        '
+        Me.BtnUnmatched.BackColor = System.Drawing.Color.SteelBlue
+        Me.BtnUnmatched.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.BtnUnmatched.Font = New System.Drawing.Font("Calibri", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.BtnUnmatched.ForeColor = System.Drawing.Color.White
+        Me.BtnUnmatched.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnUnmatched.Location = New System.Drawing.Point(1079, 59)
+        Me.BtnUnmatched.Name = "BtnUnmatched"
+        Me.BtnUnmatched.Size = New System.Drawing.Size(149, 45)
+        Me.BtnUnmatched.TabIndex = 304
+        Me.BtnUnmatched.Text = "Unmatched Values"
+        Me.BtnUnmatched.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnUnmatched.UseVisualStyleBackColor = False
+        Me.BtnUnmatched.Visible = False
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold)
+        Me.Label1.ForeColor = System.Drawing.Color.DimGray
+        Me.Label1.Location = New System.Drawing.Point(546, 45)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(23, 16)
+        Me.Label1.TabIndex = 308
+        Me.Label1.Text = "To"
+        '
+        'DtpFdtt
+        '
+        Me.DtpFdtt.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.DtpFdtt.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DtpFdtt.Location = New System.Drawing.Point(608, 43)
+        Me.DtpFdtt.Name = "DtpFdtt"
+        Me.DtpFdtt.Size = New System.Drawing.Size(110, 20)
+        Me.DtpFdtt.TabIndex = 306
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.Color.Transparent
+        Me.Label2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold)
+        Me.Label2.ForeColor = System.Drawing.Color.DimGray
+        Me.Label2.Location = New System.Drawing.Point(379, 45)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(45, 16)
+        Me.Label2.TabIndex = 307
+        Me.Label2.Text = "From "
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Dtpfdtf
+        '
+        Me.Dtpfdtf.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.Dtpfdtf.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.Dtpfdtf.Location = New System.Drawing.Point(430, 42)
+        Me.Dtpfdtf.Name = "Dtpfdtf"
+        Me.Dtpfdtf.Size = New System.Drawing.Size(110, 20)
+        Me.Dtpfdtf.TabIndex = 305
+        '
+        'ChkFdt
+        '
+        Me.ChkFdt.AutoSize = True
+        Me.ChkFdt.Location = New System.Drawing.Point(297, 47)
+        Me.ChkFdt.Name = "ChkFdt"
+        Me.ChkFdt.Size = New System.Drawing.Size(76, 17)
+        Me.ChkFdt.TabIndex = 309
+        Me.ChkFdt.Text = "Filing Date"
+        Me.ChkFdt.UseVisualStyleBackColor = True
+        '
+        'OptAll
+        '
+        Me.OptAll.AutoSize = True
+        Me.OptAll.Checked = True
+        Me.OptAll.Location = New System.Drawing.Point(72, 46)
+        Me.OptAll.Name = "OptAll"
+        Me.OptAll.Size = New System.Drawing.Size(36, 17)
+        Me.OptAll.TabIndex = 310
+        Me.OptAll.Text = "All"
+        Me.OptAll.UseVisualStyleBackColor = True
+        '
+        'OptMatched
+        '
+        Me.OptMatched.AutoSize = True
+        Me.OptMatched.Location = New System.Drawing.Point(135, 47)
+        Me.OptMatched.Name = "OptMatched"
+        Me.OptMatched.Size = New System.Drawing.Size(67, 17)
+        Me.OptMatched.TabIndex = 311
+        Me.OptMatched.Text = "Matched"
+        Me.OptMatched.UseVisualStyleBackColor = True
+        '
+        'Optmismatched
+        '
+        Me.Optmismatched.AutoSize = True
+        Me.Optmismatched.Location = New System.Drawing.Point(208, 47)
+        Me.Optmismatched.Name = "Optmismatched"
+        Me.Optmismatched.Size = New System.Drawing.Size(86, 17)
+        Me.Optmismatched.TabIndex = 312
+        Me.Optmismatched.Text = "Mis Matched"
+        Me.Optmismatched.UseVisualStyleBackColor = True
+        '
+        'GSTR2MATCHNEW
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1283, 532)
+        Me.Controls.Add(Me.Optmismatched)
+        Me.Controls.Add(Me.OptMatched)
+        Me.Controls.Add(Me.OptAll)
+        Me.Controls.Add(Me.ChkFdt)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.DtpFdtt)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Dtpfdtf)
+        Me.Controls.Add(Me.BtnUnmatched)
+        Me.Controls.Add(Me.BtnMissingTheirs)
+        Me.Controls.Add(Me.BtnMissingours)
+        Me.Controls.Add(Me.BtnGenerate)
+        Me.Controls.Add(Me.CmbFirm)
+        Me.Controls.Add(Me.PanelMain)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.DtpTo)
+        Me.Controls.Add(Me.Label10)
+        Me.Controls.Add(Me.DtpFr)
+        Me.Controls.Add(Me.PictureBox1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.KeyPreview = True
+        Me.Name = "GSTR2MATCHNEW"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Purchase Register"
+        Me.PanelMain.ResumeLayout(False)
+        CType(Me.RptView, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.PanelBottom.ResumeLayout(False)
+        Me.PanelBottom.PerformLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents PanelMain As System.Windows.Forms.Panel
+    Friend WithEvents RptView As System.Windows.Forms.DataGridView
+    Friend WithEvents PanelBottom As System.Windows.Forms.Panel
+    Friend WithEvents BtnNextSrch As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Txtsrch As System.Windows.Forms.TextBox
+    Friend WithEvents CmbRpt As System.Windows.Forms.ComboBox
+    Friend WithEvents btnexit As System.Windows.Forms.Button
+    Friend WithEvents BtnPrint As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents DtpTo As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents DtpFr As System.Windows.Forms.DateTimePicker
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents CmbFirm As System.Windows.Forms.ComboBox
+    Friend WithEvents CmdExcel As System.Windows.Forms.Button
+    Friend WithEvents BtnGenerate As System.Windows.Forms.Button
+    Friend WithEvents BtnMissingours As System.Windows.Forms.Button
+    Friend WithEvents BtnMissingTheirs As System.Windows.Forms.Button
+    Friend WithEvents BtnUnmatched As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents DtpFdtt As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Dtpfdtf As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ChkFdt As System.Windows.Forms.CheckBox
+    Friend WithEvents OptAll As System.Windows.Forms.RadioButton
+    Friend WithEvents OptMatched As System.Windows.Forms.RadioButton
+    Friend WithEvents Optmismatched As System.Windows.Forms.RadioButton
+End Class

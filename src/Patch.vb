@@ -1,0 +1,14 @@
+Partial Public Class Patch
+    Inherits System.Windows.Forms.Form
+    Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+        a()
+    End Sub
+    Private Sub Patch_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        ' Fires on every activation, undoing any minimize or maximize.
+        Me.WindowState = FormWindowState.Normal
+    End Sub
+    Private Sub Patch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Takes the main window's icon once, when the form loads.
+        Me.Icon = Mainform.Icon
+    End Sub
+End Class

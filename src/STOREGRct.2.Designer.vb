@@ -1,0 +1,60 @@
+Partial Class STOREGRct
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ErrMsg As System.Windows.Forms.ErrorProvider
+    Friend WithEvents AlteaPanel1 As AlteaPanel
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents AlteaPanel2 As AlteaPanel
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents CmbRtyp As System.Windows.Forms.ComboBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents TxtCrp As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents TxtOrdno As System.Windows.Forms.TextBox
+    Friend WithEvents DtpBdt As System.Windows.Forms.DateTimePicker
+    Friend WithEvents lblSuplier As System.Windows.Forms.Label
+    Friend WithEvents txtSupCode As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents cmbType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtBillNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtVouNo As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblpc As System.Windows.Forms.Label
+    Friend WithEvents txtBranch As System.Windows.Forms.TextBox
+    Friend WithEvents LblBranchCap As System.Windows.Forms.Label
+    Friend WithEvents AlteaPanel5 As AlteaPanel
+    Friend WithEvents AlteaPanel6 As AlteaPanel
+    Friend WithEvents btnexit As System.Windows.Forms.Button
+    Friend WithEvents Btnsave As System.Windows.Forms.Button
+    Friend WithEvents BtnUpdate As System.Windows.Forms.Button
+    Friend WithEvents BtnList As System.Windows.Forms.Button
+    Friend WithEvents BtnReorder As System.Windows.Forms.Button
+    Friend WithEvents BtnSeRate As System.Windows.Forms.Button
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents TxtLess As System.Windows.Forms.TextBox
+    Friend WithEvents TxtAdd As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents LblNet As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents LblDis As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents LblTot As System.Windows.Forms.Label
+    Friend WithEvents LblError As System.Windows.Forms.Label
+    Friend WithEvents TxtPc As System.Windows.Forms.TextBox
+    Friend WithEvents TxtSlno As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPtax As System.Windows.Forms.TextBox
+    Friend WithEvents TxtTps As System.Windows.Forms.TextBox
+    Friend WithEvents TxtFrq As System.Windows.Forms.TextBox
+    Friend WithEvents TxtEqty As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPrt As System.Windows.Forms.TextBox
+    Friend WithEvents TxtSrt As System.Windows.Forms.TextBox
+    Friend WithEvents TxtRepl As System.Windows.Forms.TextBox
+    Friend WithEvents TxtAmt As System.Windows.Forms.TextBox
+    Friend WithEvents TxtMrp As System.Windows.Forms.TextBox
+
+End Class

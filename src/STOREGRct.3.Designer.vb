@@ -1,0 +1,57 @@
+Partial Class STOREGRct
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LblBranch As System.Windows.Forms.Label
+    Friend WithEvents TxtDis As System.Windows.Forms.TextBox
+    Friend WithEvents BtnAdd As System.Windows.Forms.Button
+    Friend WithEvents DgvPack As System.Windows.Forms.DataGridView
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents TxtDis2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtSho As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LblTax As System.Windows.Forms.Label
+    Friend WithEvents DgvItem As System.Windows.Forms.DataGridView
+    Friend WithEvents AlpnlStock As BrideMex.AlteaPanel
+    Friend WithEvents BtnSclose As System.Windows.Forms.Button
+    Friend WithEvents BtnSsave As System.Windows.Forms.Button
+    Friend WithEvents Btngensrch As System.Windows.Forms.Button
+    Friend WithEvents BtnCatSearch As System.Windows.Forms.Button
+    Friend WithEvents BtnComSearch As System.Windows.Forms.Button
+    Friend WithEvents txtname As System.Windows.Forms.TextBox
+    Friend WithEvents txtcategory As System.Windows.Forms.TextBox
+    Friend WithEvents txtgeneric As System.Windows.Forms.TextBox
+    Friend WithEvents txtcompany As System.Windows.Forms.TextBox
+    Friend WithEvents txtcode As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TxtStper As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents TxtGptax As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents CmbSpac1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents TxtSerate As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents TxtGmrp As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txtbyrate As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Txtweight As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txtbarcode As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents CmbDept As System.Windows.Forms.ComboBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents BtnAddGm As System.Windows.Forms.Button
+    Friend WithEvents Lblgeneric As System.Windows.Forms.TextBox
+    Friend WithEvents BtnAddcom As System.Windows.Forms.Button
+    Friend WithEvents BtnAddsg As System.Windows.Forms.Button
+    Friend WithEvents LblCompany As System.Windows.Forms.TextBox
+    Friend WithEvents Lblcategory As System.Windows.Forms.TextBox
+    Friend WithEvents Txtpac As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents FraAc As System.Windows.Forms.GroupBox
+End Class
