@@ -364,6 +364,12 @@ Partial Public Class ClassServer
 
 #Region "Connection"
 
+    Public Function fvOpenConn_Main(ByVal sCons As String) As SqlConnection
+        oConn_Main = New SqlConnection(sCons)
+        oConn_Main.Open()
+        Return oConn_Main
+    End Function
+
     Public Function fvCloseConn_Main() As SqlConnection
         Try
             oConn_Main.Close()

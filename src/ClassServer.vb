@@ -523,4 +523,29 @@ Partial Public Class ClassServer
 
 #End Region
 
+#Region "Settings"
+    Dim sXmlConstring As String
+
+    ''' <summary>
+    ''' Reads the settings file beside the program and returns its twelve fields joined by "|":
+    ''' server, database, user, password, decimal places, firm, firm address, accounts database,
+    ''' weighing-scale port, mail account, mail password, mail CC.
+    ''' </summary>
+    Public Function fsGetXMLData() As String
+        Dim sFile As String = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "BrideMex.xml")
+        Dim aFld() As String = {"Server", "Database", "User", "Password", "Decimal", "Firm", "FirmAddress", "AcDatabase", "WsPort", "MailAccount", "MailPassword", "MailCC"}
+        Dim aVal(11) As String
+        For i As Integer = 0 To 11
+            aVal(i) = SplitXml(sFile, "/BrideMex/" & aFld(i))
+        Next
+        sXmlConstring = "Server=" & aVal(0) & ";Initial Catalog=" & aVal(1) & ";User Id=" & aVal(2) & ";Pwd=" & aVal(3) & ""
+        Return Join(aVal, "|")
+    End Function
+
+    ''' <summary>The trading database's connection string from the last fsGetXMLData.</summary>
+    Public Function getxml() As String
+        Return sXmlConstring
+    End Function
+#End Region
+
 End Class

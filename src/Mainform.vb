@@ -2,12 +2,65 @@ Imports System.Data.SqlClient
 Imports System.IO
 Partial Public Class Mainform
     Inherits System.Windows.Forms.Form
+    Dim UserData As New ClassUser
+    Dim UserDataFn As New ClassUserFn
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Matches on the form's Name property, not its caption. Focuses the first match and returns
+    ''' True. Returns False when no child has that name, including when none are open.
+    ''' </summary>
+    Private Function ChkForm_Loaded(ByVal M_FormNm As String) As Boolean
+        Dim frm As Form
+        For Each frm In Me.MdiChildren
+            If frm.Name = M_FormNm Then
+                frm.Focus()
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' On the server machine: checks that the trading database answers, then lets Timer1 post the
+    ''' day's trading into the accounts.
+    ''' </summary>
+    Private Sub OpenServer()
+        Try
+            Using Cn As New SqlConnection(m_Constring)
+                Cn.Open()
+            End Using
+            Timer1.Enabled = True
+        Catch ex As Exception
+            Timer1.Enabled = False
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Posts today's cash and credit sales, sales-return payments and purchases into the accounts
+    ''' database, as A/c Posting does for a chosen range.
+    ''' </summary>
+    Private Sub UpdateTrn()
+        Dim Updata As New ClassAcPost
+        Dim UpdataFn As New ClassAcPostFn
+        Dim Dt As String = Format(Date.Today, "yyyy-MM-dd")
+        Updata.Pdt = Dt
+        Updata.CashSalespost = Replace(UpdataFn.GetCASHSALESCLOSING(Dt, Dt), "NewDataSet", "DocumentElement")
+        Updata.CreditsalePOst = Replace(UpdataFn.GetCREDITSALESCLOSING(Dt, Dt), "NewDataSet", "DocumentElement")
+        Updata.Srpaypost = Replace(UpdataFn.GetSRPAYCLOSING(Dt, Dt), "NewDataSet", "DocumentElement")
+        Updata.PurPost = Replace(UpdataFn.GetpurchaseCLOSING(Dt, Dt), "NewDataSet", "DocumentElement")
+        UpdataFn.InsertSalesPosting(Updata, "", Dt)
+    End Sub
 
     ''' <summary>
     ''' Sets the user's rights flags, tints the MDI area, builds the menus from the user's rights,
     ''' and opens the server connection when this is the server machine.
     ''' </summary>
-    Private Sub Mainform_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Mainform_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim tbl As DataTable = New DataTable
         ' All voucher and return rights start off on every load. Only the ADMIN login, compared
         ' case-insensitively, switches them all on.

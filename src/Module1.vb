@@ -65,6 +65,7 @@ Module Module1
     Public m_Outlet As String
     Public m_IQtypos As Integer
     Public m_WsPort As String
+    Public m_UsbPort As Boolean
     ''' <summary>
     ''' Supplies the label settings BarPrnTyp, WithoutHash, GrnInBcode and BARPROFONTSIZE, and the
     ''' ExpSel expiry mode.
@@ -166,7 +167,7 @@ L1:
         lsize = 128
         lpbuff = Space(lsize)
 
-        Call GetComputerName(lpbuff, lsize)
+        lpbuff = Environment.MachineName : lsize = Len(lpbuff)
         ComputerName = Left(lpbuff, lsize)
     End Function
     ''' <summary>
@@ -531,7 +532,7 @@ L1:
     ''' reads as 0. With a non-zero Dec, Ln must be at least Dec + 2, because StrDup rejects a
     ''' negative count.
     ''' </summary>
-    Public Function TransformN(ByVal Amt As Object, ByVal Ln As Integer, ByVal Dec As Integer, ByVal Zero As Boolean, Optional ByVal coma As String = "") As String
+    Public Function TransformN(ByVal Amt As Object, ByVal Ln As Integer, Optional ByVal Dec As Integer = 0, Optional ByVal Zero As Boolean = False, Optional ByVal coma As String = "") As String
         Dim Nm As Double
         Dim Wk, Res As String
         Nm = Val(rnull(Amt))
