@@ -1,0 +1,9 @@
+#!/usr/bin/env bash
+# Starts the program with all it needs: the services, then BrideMex under Mono, on $DISPLAY or
+# under Xvfb when there is no display.
+set -euo pipefail
+cd "$(dirname "$0")"
+bash services.sh
+dotnet build src/BrideMex.vbproj -nologo -v q -o /tmp/bridemex-run/app
+cd /tmp/bridemex-run/app
+if [ -n "${DISPLAY:-}" ]; then exec mono BrideMex.exe; else exec xvfb-run -a -s "-screen 0 1280x800x24" mono BrideMex.exe; fi
