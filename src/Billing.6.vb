@@ -22,7 +22,7 @@ Partial Public Class Billing
 
         ' The return credit is formatted to 10 places of width at the shop's decimal setting
         ' before it is shown.
-        LblRtn.Text = TransformN((GET_SALESRETURNFORADJUST(Trim(Grtbillno), m_BranchCode, 1)), 10, m_IDecpos)
+        LblRtn.Text = TransformN((BilldataFn.GET_SALESRETURNFORADJUST(Trim(Grtbillno), m_BranchCode, 1)), 10, m_IDecpos)
         ' In non-counter mode, cash paid is filled in as bill minus redeemed minus return, and
         ' focus goes straight to OK. For example, 500 - (50 + 100) = 350. A blank label counts as
         ' 0 through Val.
@@ -147,7 +147,7 @@ Partial Public Class Billing
         Dim Grtbillno As String
         Grtbillno = Mid(TxtSrpaycardno.Text, 5, 10)
 
-        TxtSrpaycardno.Tag = TransformN((GET_SALESRETURNFORADJUST(Trim(Grtbillno), m_BranchCode, 1)), 10, m_IDecpos)
+        TxtSrpaycardno.Tag = TransformN((BilldataFn.GET_SALESRETURNFORADJUST(Trim(Grtbillno), m_BranchCode, 1)), 10, m_IDecpos)
         ' With no credit the frame closes. With a credit it stays open so the slip can be printed.
         If Val(TxtSrpaycardno.Tag) = 0 Then
 
@@ -187,7 +187,7 @@ Partial Public Class Billing
             MsgBox("Not found")
             Exit Sub
         End If
-        Sno = AddPAYMENT(Billno, Val(TxtSrpaycardno.Tag), "SR", m_LogedinUser)
+        Sno = BilldataFn.AddPAYMENT(Billno, Val(TxtSrpaycardno.Tag), "SR", m_LogedinUser)
         ' The panels are enabled again before the payment result is checked, so the screen is
         ' usable either way.
         AltTop.Enabled = True
@@ -217,7 +217,7 @@ Partial Public Class Billing
         ' Skip the lookup when focus is moving to the close button, so the frame can be dismissed.
         If Me.ActiveControl.Name = "CmdCloseHd" Then Exit Sub
 
-        GetHdBalance(Trim(TxtHdBillno.Text), m_LogedinUser, Billdata)
+        BilldataFn.GetHdBalance(Trim(TxtHdBillno.Text), m_LogedinUser, Billdata)
         ' A missing bill and a zero balance are both treated as nothing pending, and both close
         ' the frame.
         If Not Billdata.BillExists Then
@@ -386,7 +386,7 @@ Partial Public Class Billing
         Billdata.CashPaid = Val(TxtCashPaidHd.Text)
         Billdata.Netamt = Val(LblHdAmount.Text)
         Billdata.Billno = Trim(TxtHdBillno.Text)
-        Msg = UpdateHD(Billdata)
+        Msg = BilldataFn.UpdateHD(Billdata)
         FraHd.Visible = False
 
         If Not Msg = "OK" Then
@@ -435,7 +435,7 @@ Partial Public Class Billing
     Private Sub TxtRedeem_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtRedeem.Validating
         Dim Grtbillno As String
         Grtbillno = Mid(TxtRedeem.Text, 5, 10)
-        Lblredeemed.Text = TransformN((GET_REDEEMEDFORADJUST(Trim(Grtbillno), m_BranchCode, 1)), 10, m_IDecpos)
+        Lblredeemed.Text = TransformN((BilldataFn.GET_REDEEMEDFORADJUST(Trim(Grtbillno), m_BranchCode, 1)), 10, m_IDecpos)
         ' Let the redeemed amount repaint before the totals are recalculated.
         Application.DoEvents()
         If m_Counter = "NO" Then

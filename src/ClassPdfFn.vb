@@ -12,14 +12,15 @@ Public Class ClassPdfFn
         Dim Dt As New DataTable
         Dt = Pddata.Dt
         Dim strAcrobatPath As String = Application.StartupPath & "\AcroRd32.exe"
-        Dim strPdfPath As String = Application.StartupPath & "\PDF\" & Pddata.PdfFilename
+        Dim strPdfPath As String = Application.StartupPath & "/PDF/" & Pddata.PdfFilename
+        IO.Directory.CreateDirectory(Application.StartupPath & "/PDF")
         Dim ms As New System.IO.MemoryStream()
         Dim docu As New Document
         ' Two writers attach to the same document, one to the memory stream and one to the file
         ' under PDF. The file copy is the one opened at the end.
         Dim writer As PdfWriter = PdfWriter.GetInstance(docu, ms)
         writer.ViewerPreferences = PdfWriter.PageModeUseOutlines
-        Dim bftab As PdfWriter = PdfWriter.GetInstance(docu, New System.IO.FileStream(Application.StartupPath & "\PDF\" & Pddata.PdfFilename, IO.FileMode.Create))
+        Dim bftab As PdfWriter = PdfWriter.GetInstance(docu, New System.IO.FileStream(Application.StartupPath & "/PDF/" & Pddata.PdfFilename, IO.FileMode.Create))
         Dim Fs As Font = New Font(Font.TIMES_ROMAN, 8, Font.BOLD) '8 is size
         Dim Fs1 As Font = New Font(Font.TIMES_ROMAN, 8, Font.NORMAL) '8 is size
         Dim Fs2 As Font = New Font(Font.COURIER, 10, Font.BOLD) '10 is size
@@ -82,6 +83,7 @@ Public Class ClassPdfFn
         End If
         docu.Close()
         ' Opens the written file with the program Windows associates with PDF files.
+        On Error Resume Next
         System.Diagnostics.Process.Start(strPdfPath)
 
     End Sub

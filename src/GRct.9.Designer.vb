@@ -1,4 +1,3 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class GRct
     Inherits System.Windows.Forms.Form
 
@@ -125,7 +124,6 @@ Partial Class GRct
         Me.AlteaPanel2 = New BrideMex.AlteaPanel()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.Label36 = New System.Windows.Forms.Label()
-        Me.TxtDt = New System.Windows.Forms.DateTimePicker()
         Me.ChkAfterdis = New System.Windows.Forms.CheckBox()
         Me.ChkBarcode = New System.Windows.Forms.CheckBox()
         Me.LblGrn = New System.Windows.Forms.Label()
@@ -2753,7 +2751,6 @@ Partial Class GRct
         CType(Me.DgvAcpost, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1.ResumeLayout(False)
         Me.ResumeLayout(False)
-
 
     End Sub
 End Class

@@ -1,0 +1,3 @@
+Public Class Rpt_Viewer
+
+End Class
