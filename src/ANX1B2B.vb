@@ -67,12 +67,12 @@ Public Class ANX1B2B
         Dim AllFiles() As String
         Dim SingleFile As String
         Dim S1, S2 As Integer
-        AllFiles = System.IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        AllFiles = System.IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each SingleFile In AllFiles
             If IO.File.Exists(SingleFile) = True Then
                 S1 = Len(SingleFile)
-                S2 = Len(Application.StartupPath & "\Reports" & "\")
+                S2 = Len(Application.StartupPath & "/Reports" & "\")
                 ' This strips the "StartupPath\Reports\" prefix and leaves only the file name. For
                 ' example, a prefix of 20 characters means the name starts at character 21.
                 Ctl.Items.Add(Mid(SingleFile, S2 + 1, S1 - S2))
@@ -394,4 +394,22 @@ J1:
 
 #End Region
 
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
+    End Sub
 End Class

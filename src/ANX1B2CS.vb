@@ -62,14 +62,14 @@ Public Class ANX1B2CS
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         Dim FilesInFolder As String()
         Dim File As String
-        FilesInFolder = System.IO.Directory.GetFiles(System.Windows.Forms.Application.StartupPath & "\Reports", Fl)
+        FilesInFolder = System.IO.Directory.GetFiles(System.Windows.Forms.Application.StartupPath & "/Reports", Fl)
 
         Ctl.Items.Clear()
         For Each File In FilesInFolder
             If System.IO.File.Exists(File) = True Then
                 Dim nLen, nI As Integer
                 nLen = Len(File)
-                nI = Len(System.Windows.Forms.Application.StartupPath & "\Reports\")
+                nI = Len(System.Windows.Forms.Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(File, nI + 1, nLen - nI))
             End If
         Next
@@ -306,5 +306,23 @@ Public Class ANX1B2CS
 
         ' With no current row, CurrentRow is Nothing and this throws.
         Call Search(Me.RptView.CurrentRow.Index + 1)
+    End Sub
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
     End Sub
 End Class

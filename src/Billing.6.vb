@@ -165,7 +165,7 @@ Partial Public Class Billing
     Private Sub View_srpay(ByVal Billno As String, ByVal Amt As Double, ByVal Crno As String, ByVal Dt As String)
         Dim crReportdoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument
         Dim frm As New Rpt_Viewer
-        crReportdoc.Load(Application.StartupPath & "\Reports\srpayment.rpt")
+        crReportdoc.Load(Application.StartupPath & "/Reports/srpayment.rpt")
         crReportdoc.SetParameterValue("No", Trim(Billno))
         crReportdoc.SetParameterValue("Amt", Trim(TransformN((Amt), 12, m_IDecpos)))
         crReportdoc.SetParameterValue("Crno", Trim(Crno))

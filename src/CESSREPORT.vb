@@ -56,7 +56,7 @@ Public Class Cessreport
 
 
         CompReportPath = ConfigurationManager.AppSettings("Reportfolder")
-        Report.Load(Application.StartupPath & "\Reports\cess.rpt")
+        Report.Load(Application.StartupPath & "/Reports/cess.rpt")
         Report.SetDataSource(dtsales)
 
         Report.SetParameterValue("Firm", Trim(Mid(CmbFirm.Text, 1, 50)))

@@ -112,7 +112,7 @@ Public Class CounterClose
         Dim Dt1, Dt2 As New DataTable
         Csrdatafn.GetSalesSummary(Trim(DtpFr.Text), Trim(DtpFr.Text), "", Dt2)
         Dim reportfolder As String = ConfigurationManager.AppSettings("Reportfolder")
-        rptDocSMR.Load(Application.StartupPath & "\Reports\SalesManWise.rpt")
+        rptDocSMR.Load(Application.StartupPath & "/Reports/SalesManWise.rpt")
 
         rptDocSMR.SetDataSource(Dt2)
         rptDocSMR.SetParameterValue("DateFrom", Trim(DtpFr.Text))

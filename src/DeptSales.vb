@@ -59,7 +59,7 @@ Public Class DeptSales
     ' was never clicked.
     Csrdatafn.Deptsales(CDate(Trim(DtpFr.Text)), CDate(Trim(DtpTo.Text)), dtReprt1)
     Dim sPath As String = System.Configuration.ConfigurationManager.AppSettings("Reportfolder")
-    Reports.Load(Application.StartupPath & "\Reports\deptsales.rpt")
+    Reports.Load(Application.StartupPath & "/Reports/deptsales.rpt")
     Reports.SetDataSource(dtReprt1)
     Reports.SetParameterValue("DateFrom", Trim(DtpFr.Text))
     Reports.SetParameterValue("Dateto", Trim(DtpTo.Text))

@@ -437,15 +437,15 @@ Public Class EINV
         ' in the format list.
         If Len(Trim(m_Dept0)) <> 0 Then
             If Dept = 0 Then
-                w_report.Load(Application.StartupPath & "\Reports\" & m_Dept0)
+                w_report.Load(Application.StartupPath & "/Reports/" & m_Dept0)
             Else
-                w_report.Load(Application.StartupPath & "\Reports\" & m_Dept1)
+                w_report.Load(Application.StartupPath & "/Reports/" & m_Dept1)
             End If
         Else
             If Len(Trim(RptForm)) <> 0 Then
-                w_report.Load(Application.StartupPath & "\Reports\" & RptForm)
+                w_report.Load(Application.StartupPath & "/Reports/" & RptForm)
             Else
-                w_report.Load(Application.StartupPath & "\Reports\" & CmbCopyFormat.Text)
+                w_report.Load(Application.StartupPath & "/Reports/" & CmbCopyFormat.Text)
             End If
         End If
         w_report.SetDatabaseLogon(m_sUser, m_sPwd, m_sServer, m_sDatabase)
@@ -597,7 +597,7 @@ Err1:
         ' These unqualified names are used for the subreport tables.
         s_plcode = "inv"
         s_plcode1 = "sal"
-        w_report.Load(Application.StartupPath & "\Reports\EINVRETAIL.RPT")
+        w_report.Load(Application.StartupPath & "/Reports/EINVRETAIL.RPT")
 
         w_report.SetDatabaseLogon(m_sUser, m_sPwd, m_sServer, m_sDatabase)
 
@@ -682,7 +682,7 @@ Err1:
         Resume Next
     End Sub
     Private Sub Get_Rpt(ByRef Ctl As System.Windows.Forms.ComboBox)
-        Dim sFolder As String = Application.StartupPath & "\Reports"
+        Dim sFolder As String = Application.StartupPath & "/Reports"
         ' Directory.GetFiles throws when the Reports folder is missing. Each item is the file name
         ' after the folder prefix: "...\Reports\INVOICE1.RPT" becomes "INVOICE1.RPT".
         Dim sFiles() As String = System.IO.Directory.GetFiles(sFolder, "INVOICE*.RPT")
@@ -692,7 +692,7 @@ Err1:
         For Each sFilename In sFiles
             If System.IO.File.Exists(sFilename) Then
                 J = Len(sFilename)
-                K = Len(Application.StartupPath & "\Reports\")
+                K = Len(Application.StartupPath & "/Reports/")
                  
                 Ctl.Items.Add(Mid(sFilename, K + 1, J - K))
             End If

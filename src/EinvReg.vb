@@ -49,7 +49,7 @@ Public Class EinvReg
         End Try
     End Sub
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
-        Dim txtfiles() As String = System.IO.Directory.GetFiles(Application.StartupPath + "\Reports", Fl)
+        Dim txtfiles() As String = System.IO.Directory.GetFiles(Application.StartupPath + "/Reports", Fl)
         Ctl.Items.Clear()
         For Each Foundfile As String In txtfiles
             If System.IO.File.Exists(Foundfile) Then
@@ -57,7 +57,7 @@ Public Class EinvReg
                 ' The prefix length is the startup path plus "\Reports\". Mid from S + 1 keeps
                 ' just the file name. For a startup path of 6 characters, S is 15 and the name
                 ' starts at character 16.
-                Dim S As Integer = Len(Application.StartupPath + "\Reports\")
+                Dim S As Integer = Len(Application.StartupPath + "/Reports/")
                 Ctl.Items.Add(Mid(Foundfile, S + 1, L - S))
             End If
         Next
@@ -408,5 +408,23 @@ NxtRw:
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Restarting one row below the current row lets repeated clicks step through the matches.
         Call Search(RptView.CurrentRow.Index + 1)
+    End Sub
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
     End Sub
 End Class

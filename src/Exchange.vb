@@ -378,7 +378,7 @@ Public Class Exchange
     Private Sub View_BARCODE()
         Dim objRpt = New Rpt_Viewer()
         Dim rptDoc As ReportDocument = New ReportDocument
-        rptDoc.Load(Application.StartupPath + "\Reports\EXCH.rpt")
+        rptDoc.Load(Application.StartupPath + "/Reports/EXCH.rpt")
         rptDoc.SetParameterValue("barcode", Trim(RctData.Barcode))
         rptDoc.SetParameterValue("Nm", Trim(Lblfrom.Text))
         rptDoc.SetParameterValue("mrp", "MRP " & Trim(TransformN(Val(LblMrp.Text), 12, m_IDecpos, False, "")))

@@ -77,7 +77,7 @@ Public Class GSTProdPurchase
     ''' folder prefix removed. For example, "&lt;startup&gt;\Reports\a.rpt" becomes "a.rpt".
     ''' </summary>
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
-        Dim filearray() As String = Directory.GetFiles(Application.StartupPath + "\Reports", Fl)
+        Dim filearray() As String = Directory.GetFiles(Application.StartupPath + "/Reports", Fl)
         Dim Strfile As String
         Dim i As Integer
         Dim j As Integer
@@ -85,7 +85,7 @@ Public Class GSTProdPurchase
         For Each Strfile In filearray
             If File.Exists(Strfile) Then
                 i = Len(Strfile)
-                j = Len(Application.StartupPath + "\Reports\")
+                j = Len(Application.StartupPath + "/Reports/")
                 Ctl.Items.Add(Mid(Strfile, j + 1, i - j))
             End If
         Next
@@ -336,5 +336,23 @@ Public Class GSTProdPurchase
         ' skipped.
         If RptView.CurrentRow Is Nothing Then Exit Sub
         Call Search(RptView.CurrentRow.Index + 1)
+    End Sub
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
     End Sub
 End Class

@@ -62,7 +62,7 @@ Public Class GSTProdSale
     ''' prefix removed. For example, "&lt;startup&gt;\Reports\a.rpt" becomes "a.rpt".
     ''' </summary>
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
-        Dim Dirs As String() = System.IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Dim Dirs As String() = System.IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Dim dirname As String
         Dim Index As Integer
         Dim Ln As Integer
@@ -71,7 +71,7 @@ Public Class GSTProdSale
         For Each dirname In Dirs
             If (System.IO.File.Exists(dirname)) Then
                 Ln = Len(dirname)
-                Index = Len(Application.StartupPath & "\Reports\")
+                Index = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(dirname, Index + 1, Ln - Index))
             End If
         Next
@@ -342,5 +342,23 @@ Public Class GSTProdSale
         ' The search resumes on the row after the current one, so a second match in the same row
         ' is skipped.
         Search(RptView.CurrentRow.Index + 1)
+    End Sub
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
     End Sub
 End Class

@@ -53,13 +53,13 @@ Public Class GSTR1B2B
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         ' Returns file names without the Reports folder prefix, e.g. "C:\App\Reports\a.rpt" gives
         ' "a.rpt".
-        Dim sFiles() As String = System.IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Dim sFiles() As String = System.IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         Dim F As String
         For Each F In sFiles
             If System.IO.File.Exists(F) Then
                 Dim Len_Renamed As Integer = Len(F)
-                Dim Len2 As Integer = Len(Application.StartupPath & "\Reports\")
+                Dim Len2 As Integer = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(F, Len2 + 1, Len_Renamed - Len2))
             End If
         Next
@@ -358,4 +358,22 @@ Public Class GSTR1B2B
         Search(RptView.CurrentRow.Index + 1)
     End Sub
 
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
+    End Sub
 End Class

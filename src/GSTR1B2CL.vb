@@ -52,14 +52,14 @@ Public Class GSTR1B2CL
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         ' Lists the Reports files matching pattern Fl and adds each name without the folder, so
         ' "...\Reports\a.rpt" becomes "a.rpt".
-        Dim TmpAddress() As String = Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Dim TmpAddress() As String = Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Dim strme As String
         Dim Lenn, Lenp As Integer
         Ctl.Items.Clear()
         For Each strme In (TmpAddress)
             If (File.Exists(strme)) Then
                 Lenn = Len(strme)
-                Lenp = Len(Application.StartupPath & "\Reports\")
+                Lenp = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(strme, Lenp + 1, Lenn - Lenp))
             End If
         Next
@@ -294,4 +294,22 @@ Public Class GSTR1B2CL
         Call Search(RptView.CurrentRow.Index + 1)
     End Sub
 
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
+    End Sub
    End Class

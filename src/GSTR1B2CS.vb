@@ -51,12 +51,12 @@ Public Class GSTR1B2CS
         Dim FileList() As String
         Dim Fln As String
         Dim P, L As Integer
-        FileList = IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        FileList = IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each Fln In FileList
             If IO.File.Exists(Fln) Then
                 L = Len(Fln)
-                P = Len(Application.StartupPath & "\Reports\")
+                P = Len(Application.StartupPath & "/Reports/")
                 ' Strips the Reports folder prefix: with StartupPath "C:\App" the prefix has 15
                 ' characters, so "C:\App\Reports\a.rpt" yields "a.rpt".
                 Ctl.Items.Add(Mid(Fln, P + 1, L - P))
@@ -272,5 +272,23 @@ Public Class GSTR1B2CS
         ' Starts at the row after the current one, so later columns of the current row are
         ' skipped.
         Search(RptView.CurrentRow.Index + 1)
+    End Sub
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
     End Sub
 End Class

@@ -50,14 +50,14 @@ Partial Public Class GSTR1CDNR
     ''' </summary>
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         'Fl = *.* , *.ssr..
-        Dim sFiles() As String = Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Dim sFiles() As String = Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Dim StFile As String
         Ctl.Items.Clear()
         For Each StFile In sFiles
             Dim F_Len, Rpt_Len As Integer
             If File.Exists(StFile) = True Then
                 F_Len = Len(StFile)
-                Rpt_Len = Len(Application.StartupPath & "\Reports\")
+                Rpt_Len = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(StFile, Rpt_Len + 1, F_Len - Rpt_Len))
             End If
 
@@ -335,5 +335,23 @@ Partial Public Class GSTR1CDNR
         ' Without a current cell there is no row to continue from, so Find Next does nothing.
         If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
+    End Sub
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
     End Sub
 End Class

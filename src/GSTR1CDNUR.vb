@@ -64,7 +64,7 @@ Public Class GSTR1CDNUR
         Dim File As String
         ' Lists the files in the Reports folder under the startup path that match the pattern Fl,
         ' and adds each name without that folder prefix.
-        Dim List() As String = Directory.GetFiles(System.Windows.Forms.Application.StartupPath + "\Reports", Fl)
+        Dim List() As String = Directory.GetFiles(System.Windows.Forms.Application.StartupPath + "/Reports", Fl)
         Dim CRpt As Integer
         Dim ORpt As Integer
         Ctl.Items.Clear()
@@ -73,7 +73,7 @@ Public Class GSTR1CDNUR
                 ' For a startup path C:\App the prefix C:\App\Reports\ has length 15, so
                 ' C:\App\Reports\a.rpt (length 20) becomes Mid(File, 16, 5) = a.rpt.
                 CRpt = Len(File)
-                ORpt = Len(System.Windows.Forms.Application.StartupPath + "\Reports\")
+                ORpt = Len(System.Windows.Forms.Application.StartupPath + "/Reports/")
                 Ctl.Items.Add(Mid(File, ORpt + 1, CRpt - ORpt))
             End If
         Next File
@@ -520,5 +520,23 @@ Public Class GSTR1CDNUR
         ' The next search starts one row below the current one, so further matches later in the
         ' same row are passed over.
         Call Search(Me.RptView.CurrentRow.Index + 1)
+    End Sub
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
     End Sub
 End Class

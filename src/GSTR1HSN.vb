@@ -66,12 +66,12 @@ Partial Public Class GSTR1HSN
         Dim Rptfile() As String
         Dim Rptdelemt As String
         Dim lenstr, lenstart As Integer
-        Rptfile = Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Rptfile = Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each Rptdelemt In Rptfile
             If File.Exists(Rptdelemt) = True Then
                 lenstr = Len(Rptdelemt)
-                lenstart = Len(Application.StartupPath & "\Reports" & "\")
+                lenstart = Len(Application.StartupPath & "/Reports" & "\")
                 Ctl.Items.Add(Mid(Rptdelemt, lenstart + 1, lenstr - lenstart))
             End If
         Next
@@ -371,4 +371,22 @@ Partial Public Class GSTR1HSN
 
     End Sub
 
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
+    End Sub
 End Class

@@ -43,7 +43,7 @@ Public Class GSTR1HSNNEW
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         'Loading Reports From Reports Folder for tagging with Tables
 
-        Dim strReportList() As String = IO.Directory.GetFiles(System.Windows.Forms.Application.StartupPath & "\Reports", Fl) 'Look for Reports in this Folder
+        Dim strReportList() As String = IO.Directory.GetFiles(System.Windows.Forms.Application.StartupPath & "/Reports", Fl) 'Look for Reports in this Folder
         Ctl.Items.Clear()
         Dim sFile, sFileTmp As String
         Dim iLen, iLenTmp As Integer
@@ -52,7 +52,7 @@ Public Class GSTR1HSNNEW
                 iLen = Len(sFile)
                 ' Strips the "StartupPath\Reports\" prefix so only the file name is listed. For
                 ' example, "C:\App\Reports\a.rpt" becomes "a.rpt".
-                iLenTmp = Len(System.Windows.Forms.Application.StartupPath & "\Reports\")
+                iLenTmp = Len(System.Windows.Forms.Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(sFile, iLenTmp + 1, iLen - iLenTmp)) 'Make .rpt files into the List
             End If
         Next sFile

@@ -59,14 +59,14 @@ Public Class GSTR1HSNyly
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         ' Only the file name is kept. For example, with a prefix "C:\App\Reports\" of 15
         ' characters, "C:\App\Reports\a.rpt" gives Mid(S, 16, 5) = "a.rpt".
-        Dim FL1() As String = System.IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Dim FL1() As String = System.IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Dim S As String
         Dim L, LFL As Integer
         Ctl.Items.Clear()
         For Each S In FL1
             If System.IO.File.Exists(S) = True Then
                 L = Len(S)
-                LFL = Len(Application.StartupPath & "\Reports\")
+                LFL = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(S, LFL + 1, L - LFL))
             End If
         Next
@@ -366,4 +366,22 @@ Public Class GSTR1HSNyly
     End Sub
 
 
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
+    End Sub
 End Class

@@ -27,12 +27,12 @@ Public Class GSTR2MATCH
         Dim Var As String
         Dim Fln, Ln, lx, i As Integer
         Dim filenames() As String
-        filenames = System.IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        filenames = System.IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each Str In filenames
             If System.IO.File.Exists(Str) Then
                 Ln = Len(Str)
-                lx = Len(Application.StartupPath & "\Reports\")
+                lx = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(Str, lx + 1, Ln - lx))
             End If
         Next
@@ -228,7 +228,7 @@ Public Class GSTR2MATCH
         Csrdatafn.CreateGstPurchase(CDate(Trim(DtpFr.Text)), CDate(Trim(DtpTo.Text)), Mid(CmbFirm.Text, 52, 1), m_mthbase, "")
         ' The data is read back for the same range and firm that were just created above.
         Csrdatafn.GetRptGstpurchase(CDate(Trim(DtpFr.Text)), CDate(Trim(DtpTo.Text)), Mid(CmbFirm.Text, 52, 1), Rdt, "")
-        Adoc.Load(Application.StartupPath & "\Reports\" & CmbRpt.Text)
+        Adoc.Load(Application.StartupPath & "/Reports/" & CmbRpt.Text)
         Adoc.SetDataSource(Rdt)
         Adoc.SetParameterValue("Firm", Trim(Mid(CmbFirm.Text, 1, 50)))
         Adoc.SetParameterValue("Hdg", Trim("Purchase Register from " & DtpFr.Text & " to " & DtpTo.Text))

@@ -23,13 +23,13 @@ Public Class GSTR2MATCHNEW
     End Sub
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         ' GetFiles throws if the Reports folder does not exist, and Load does not catch it.
-        Dim Ar As String() = IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Dim Ar As String() = IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Dim Fnm As String
         Ctl.Items.Clear()
         For Each Fnm In Ar
             If IO.File.Exists(Fnm) Then
                 Dim Nk As Integer = Len(Fnm)
-                Dim Lk As Integer = Len(Application.StartupPath & "\Reports\")
+                Dim Lk As Integer = Len(Application.StartupPath & "/Reports/")
                 ' Only the part after the Reports folder is kept. For example,
                 ' "C:\App\Reports\GSTPURCHASEREGBILL1.RPT" becomes "GSTPURCHASEREGBILL1.RPT", and
                 ' View_SalesManWise puts the folder back in front.
@@ -453,7 +453,7 @@ cont:
         Csrdatafn.GetRptGstpurchase(DtpFr.Text.Trim, DtpTo.Text.Trim, Mid(CmbFirm.Text, 52, 1), Dt1, "")
 
 
-        Rptd.Load(Application.StartupPath & "\Reports\" & CmbRpt.Text)
+        Rptd.Load(Application.StartupPath & "/Reports/" & CmbRpt.Text)
         Rptd.SetDataSource(Dt1)
 
         ' The loaded .rpt file must declare the Firm and Hdg parameters.

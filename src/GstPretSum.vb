@@ -46,7 +46,7 @@ Public Class GstPretSum
         Csrdatafn.CreateGstPret(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), m_mthbase, "")
         Csrdatafn.GetRptGstPretgrid(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), Dtb)
         rptfile = ConfigurationManager.AppSettings("Reportfolder")
-        Rptdoc.Load(Application.StartupPath & "\Reports\gstpretsum.rpt")
+        Rptdoc.Load(Application.StartupPath & "/Reports/gstpretsum.rpt")
         Rptdoc.SetDataSource(Dtb)
 
         ' "Firm" and "Hdg" must match parameter names defined in gstpretsum.rpt.

@@ -44,7 +44,7 @@ Public Class GstPurchaseSum
         Csrdatafn.GetRptGstPurchasegrid(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), dtrepgrid, IIf(ChkBdt.Checked = True, "B", "I"))
 
         myreportpath = System.Configuration.ConfigurationManager.AppSettings("Reportfolder")
-        rptD.Load(System.Windows.Forms.Application.StartupPath & "\Reports\gstpurchasesum.rpt")
+        rptD.Load(System.Windows.Forms.Application.StartupPath & "/Reports/gstpurchasesum.rpt")
         rptD.SetDataSource(dtrepgrid)
         rptD.SetParameterValue("Firm", Trim(Mid(CmbFirm.Text, 1, 50)))
         ' The dates appear as the pickers display them in Short format.

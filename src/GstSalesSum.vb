@@ -46,7 +46,7 @@ Public Class GstSalesSum
 
 
         strRptPath = (System.Configuration.ConfigurationManager.AppSettings("Reportfolder"))
-        Report.Load(Application.StartupPath & "\Reports\gstsalesum.rpt")
+        Report.Load(Application.StartupPath & "/Reports/gstsalesum.rpt")
         Report.SetDataSource(dsCustomers)
 
         ' Columns 1 to 50 hold the section name shown in the report heading.

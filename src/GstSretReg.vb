@@ -54,13 +54,13 @@ Public Class GstSretReg
         Dim Le As Integer
         Dim TempLst As Integer
         Dim filepath As String
-        FlesArr = System.IO.Directory.GetFiles(Application.StartupPath + "\Reports", Fl)
+        FlesArr = System.IO.Directory.GetFiles(Application.StartupPath + "/Reports", Fl)
         Ctl.Items.Clear()
         For Each fnm In FlesArr
             If File.Exists(fnm) Then
                 ' For example, with a prefix of "C:\App\Reports\" (15 characters) and a path of 35
                 ' characters, this keeps the last 20 characters.
-                Le = Len(fnm) : TempLst = Len(Application.StartupPath + "\Reports\")
+                Le = Len(fnm) : TempLst = Len(Application.StartupPath + "/Reports/")
                 Ctl.Items.Add(Mid(fnm, TempLst + 1, Le - TempLst))
             End If
         Next
@@ -431,7 +431,7 @@ Public Class GstSretReg
         ' first.
         Csrdatafn.CreateGstSRET(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), m_mthbase)
         Csrdatafn.GetRptGstsret(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), Dt)
-        rptdoc.Load(Application.StartupPath & "\Reports\" & CmbRpt.Text)
+        rptdoc.Load(Application.StartupPath & "/Reports/" & CmbRpt.Text)
         rptdoc.SetDataSource(Dt)
         rptdoc.SetParameterValue("Firm", Trim(Mid(CmbFirm.Text, 1, 50)))
         rptdoc.SetParameterValue("Hdg", Trim("Sales Return Register from " & DtpFr.Text & " to " & DtpTo.Text))

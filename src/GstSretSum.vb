@@ -49,7 +49,7 @@ Public Class GstSretSum
         Call Csrdatafn.GetRptGstSRETgrid(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), Dts_grid)
 
         rpth = System.Configuration.ConfigurationManager.AppSettings("Reportfolder")
-        ReportDocument.Load(Application.StartupPath & "\Reports\gstsalereturnsum.rpt")
+        ReportDocument.Load(Application.StartupPath & "/Reports/gstsalereturnsum.rpt")
         ReportDocument.SetDataSource(Dts_grid)
         ' Columns 1 to 50 of the combo text hold the section name shown on the report.
         ReportDocument.SetParameterValue("Firm", (Trim(Mid(CmbFirm.Text, 1, 50))))

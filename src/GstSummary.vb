@@ -55,7 +55,7 @@ Public Class GstSummary
 
         rptname = System.Configuration.ConfigurationManager.AppSettings("Reportfolder")
 
-        rptdocsalesreturn.Load(Application.StartupPath & "\Reports\" & "gstsum.rpt")
+        rptdocsalesreturn.Load(Application.StartupPath & "/Reports/" & "gstsum.rpt")
 
         rptdocsalesreturn.SetDataSource(dt1)
         ' Subreports are bound by position in gstsum.rpt: 0 takes purchase returns, 1 purchases, 2

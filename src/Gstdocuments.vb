@@ -42,7 +42,7 @@ Public Class Gstdocuments
         Csrdatafn.GetRptdocuments(CDate(Trim(DtpFr.Text)), CDate(Trim(DtpTo.Text)), Mid(CmbFirm.Text, 52, 1), DtMain)
         VStr = ConfigurationManager.AppSettings.Item("Reportfolder")
 
-        RptDocument.Load(Application.StartupPath & "\Reports\gstdocument.rpt")
+        RptDocument.Load(Application.StartupPath & "/Reports/gstdocument.rpt")
         RptDocument.SetDataSource(DtMain)
         RptDocument.SetParameterValue("Firm", Trim(Mid(Me.CmbFirm.Text, 1, 50)))
         RptDocument.SetParameterValue("Hdg", Trim("Document Summary from " & DtpFr.Text & " to " & DtpTo.Text))

@@ -53,7 +53,7 @@ Public Class HSNInward
     ''' throws if the folder does not exist.
     ''' </summary>
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
-        Dim ff As String = System.Windows.Forms.Application.StartupPath & "\Reports"
+        Dim ff As String = System.Windows.Forms.Application.StartupPath & "/Reports"
         Dim MyFile() As String
         MyFile = Directory.GetFiles(ff, Fl)
 
@@ -64,7 +64,7 @@ Public Class HSNInward
         For Each Filename In MyFile
             If File.Exists(Filename) = True Then
                 Length1 = Len(Filename)
-                Length2 = Len(System.Windows.Forms.Application.StartupPath & "\Reports\")
+                Length2 = Len(System.Windows.Forms.Application.StartupPath & "/Reports/")
                 Part = Mid(Filename, Length2 + 1, Length1 - Length2)
                 Ctl.Items.Add(Part)
             End If
@@ -356,4 +356,22 @@ Public Class HSNInward
     End Sub
 
 
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
+    End Sub
 End Class

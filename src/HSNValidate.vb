@@ -68,12 +68,12 @@ Public Class HSNValidate
         Dim Fles As String()
         Dim Fil As String
         Dim I As Integer, J As Integer
-        Fles = System.IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Fles = System.IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each Fil In Fles
             If IO.File.Exists(Fil) = True Then
                 J = Len(Fil)
-                I = Len(Application.StartupPath & "\Reports\")
+                I = Len(Application.StartupPath & "/Reports/")
                 ' This strips the folder prefix. With a 20-character path and a 15-character
                 ' prefix, Mid takes 5 characters from position 16, leaving only the file name.
                 Ctl.Items.Add(Mid(Fil, I + 1, J - I))
@@ -312,4 +312,22 @@ Public Class HSNValidate
         Search(RptView.CurrentRow.Index + 1)
     End Sub
 
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
+    End Sub
 End Class

@@ -47,13 +47,13 @@ Public Class PURCHASEB2B
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         ' The names of files in the Reports folder that match Fl are listed with the folder prefix
         ' removed. For example, "...\Reports\A.rpt" becomes "A.rpt".
-        Dim Files() As String = IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Dim Files() As String = IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each filename As String In Files
             Dim qsdfsdf = filename
             If System.IO.File.Exists(filename) Then
                 Dim i As Integer = Len(qsdfsdf)
-                Dim j As Integer = Len(Application.StartupPath & "\Reports\")
+                Dim j As Integer = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(qsdfsdf, j + 1, i - j))
             End If
         Next
@@ -285,5 +285,23 @@ Public Class PURCHASEB2B
         ' Find Next resumes on the row after the current one, so a second match in the same row is
         ' skipped.
         Search(RptView.CurrentRow.Index + 1)
+    End Sub
+    ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/<form name>.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
     End Sub
 End Class

@@ -25,13 +25,13 @@ Public Class PretGstReg
 
         ' Lists the report files that match Fl. The combo shows bare file names, and
         ' View_SalesManWise puts the folder back in front when it loads one.
-        FilName = Directory.GetFiles(Application.StartupPath & "\Reports", Filter)
+        FilName = Directory.GetFiles(Application.StartupPath & "/Reports", Filter)
         Ctl.Items.Clear()
 
         For Each Fil In FilName
             If IO.File.Exists(Fil) Then
                 Tmplen = Len(Fil)
-                Tmphpath = Len(Application.StartupPath & "\Reports\")
+                Tmphpath = Len(Application.StartupPath & "/Reports/")
                 ' Strips the folder prefix. For "C:\App\Reports\GSTPRETREGBILL1.RPT" the prefix is
                 ' 15 characters, so Mid from 16 leaves "GSTPRETREGBILL1.RPT".
                 Hpath = Mid(Fil, Tmphpath + 1, Tmplen - Tmphpath)
@@ -417,7 +417,7 @@ Public Class PretGstReg
         Csrdatafn.CreateGstPret(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), m_mthbase, "")
         Csrdatafn.GetRptGstpret(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), Tbl)
         ' The chosen .rpt must declare parameters named Firm and Hdg.
-        Rpt.Load(Application.StartupPath & "\Reports\" & CmbRpt.Text)
+        Rpt.Load(Application.StartupPath & "/Reports/" & CmbRpt.Text)
         Rpt.SetDataSource(Tbl)
 
         Rpt.SetParameterValue("Firm", Trim(Mid(CmbFirm.Text, 1, 50)))

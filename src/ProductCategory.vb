@@ -213,7 +213,7 @@ Public Class ProductCategory
 
 
         ' The report file is loaded from the Reports folder under the application's startup path.
-        Cryrpt.Load(Application.StartupPath & "\Reports\SUBGRP.RPT")
+        Cryrpt.Load(Application.StartupPath & "/Reports/SUBGRP.RPT")
         Cryrpt.SetDataSource(Dt)
         Cryrpt.SetParameterValue("Hdg", "Sub Group List On " & Format(Now, "dd/MM/yyyy"))
         Cryrpt.SetParameterValue("Firmnm", Trim(m_sFirm))

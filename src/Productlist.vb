@@ -81,7 +81,7 @@ Public Class Productlist
         Dim FList() As String
         Dim MyFile As String
         Dim iExt, Es As Integer
-        FList = Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        FList = Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each MyFile In FList
             If System.IO.File.Exists(MyFile) Then
@@ -89,7 +89,7 @@ Public Class Productlist
                 ' "C:\App\Reports\ItemList1.RPT" has 28 characters and the prefix has 15, so
                 ' Mid(file, 16, 13) gives "ItemList1.RPT".
                 iExt = Len(MyFile)
-                Es = Len(Application.StartupPath & "\Reports\")
+                Es = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(MyFile, Es + 1, iExt - Es))
             End If
         Next
@@ -233,7 +233,7 @@ Public Class Productlist
         Csrdatafn.GetProductlistCRY(Rptdt1, ListString, Opt)
 
         ' CmbRpt holds bare file names, so the Reports folder is joined back on.
-        Report.Load(Application.StartupPath & "\Reports\" & CmbRpt.Text)
+        Report.Load(Application.StartupPath & "/Reports/" & CmbRpt.Text)
         Report.SetDataSource(Rptdt1)
         ' Every ItemList report layout must declare the Hdg, Firmnm and Firmadd parameters.
         Report.SetParameterValue("Hdg", "Product List On " & Format(Now, "dd/MM/yyyy"))

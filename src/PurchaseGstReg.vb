@@ -24,14 +24,14 @@ Public Class PurchaseGstReg
     ''' </summary>
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         Dim Filenames As String()
-        Filenames = System.IO.Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Filenames = System.IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         Dim File1 As String
         Dim j, ln As Integer
         For Each File1 In Filenames
             If System.IO.File.Exists(File1) Then
                 ln = Len(File1)
-                j = Len(Application.StartupPath & "\Reports\")
+                j = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(File1, j + 1, ln - j))
             End If
         Next
@@ -411,7 +411,7 @@ Public Class PurchaseGstReg
         Call Csrdatafn.CreateGstPurchase(CDate(Trim(DtpFr.Text)), CDate(Trim(DtpTo.Text)), Mid(CmbFirm.Text, 52, 1), m_mthbase, IIf(ChkBdt.Checked, "B", "I"))
         Call Csrdatafn.GetRptGstpurchase(CDate(Trim(DtpFr.Text)), CDate(Trim(DtpTo.Text)), Mid(CmbFirm.Text, 52, 1), Tblbill, IIf(ChkBdt.Checked, "B", "I"))
         ' The chosen report file must define the Firm and Hdg parameters set below.
-        newrep.Load(Application.StartupPath & "\Reports\" & CmbRpt.Text)
+        newrep.Load(Application.StartupPath & "/Reports/" & CmbRpt.Text)
 
         newrep.SetDataSource(Tblbill)
         newrep.SetParameterValue("Firm", Trim(Mid(CmbFirm.Text, 1, 50)))

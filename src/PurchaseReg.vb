@@ -388,7 +388,7 @@ Public Class PurchaseReg
 
         ' The report file is looked up under Reports in the application folder. The parameter
         ' names below must match the ones defined in that file.
-        rptDoc.Load(Application.StartupPath & "\Reports\purchasereg.rpt")
+        rptDoc.Load(Application.StartupPath & "/Reports/purchasereg.rpt")
         rptDoc.SetDataSource(Dtstk)
         ' The picker's Text is its short-format display text, so the heading shows the date as the
         ' user sees it.

@@ -411,7 +411,7 @@ Public Class PurchaseRetReg
         Dim PR As New DataTable
         Csrdatafn.GetPurchaseRetreg(Format(DtpFr.Value, "yyyy-MM-dd"), Format(DtpTo.Value, "yyyy-MM-dd"), PR)
         ' The report file is read from a Reports folder beside the executable.
-        Report.Load(Application.StartupPath & "\Reports\purchaseretreg.rpt")
+        Report.Load(Application.StartupPath & "/Reports/purchaseretreg.rpt")
         Report.SetDataSource(PR)
         ' These four parameter names must match those defined in purchaseretreg.rpt. The dates go
         ' in as the pickers' displayed short-date text, not the yyyy-MM-dd form used for the

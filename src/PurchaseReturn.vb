@@ -999,7 +999,7 @@ Public Class PurchaseReturn
         Dim Dtitem As New DataTable
         Dt = RctdataFn.RPT_BILL(Billno, Brcod)
         ' The report file is loaded from the Reports folder beside the executable.
-        RPT.Load(Application.StartupPath & "\Reports\PRETDRNOTE.rpt")
+        RPT.Load(Application.StartupPath & "/Reports/PRETDRNOTE.rpt")
         RPT.SetDataSource(Dt)
         RptV.CrptV.ReportSource = RPT
         RptV.Show()

@@ -49,7 +49,7 @@ Public Class Redeem
 
         myDS = cusdatafn.RPT_Redeem(Billno, Brcod, Typ)
 
-        sales_bill.Load(Application.StartupPath & "\Reports\REDEEM.rpt")
+        sales_bill.Load(Application.StartupPath & "/Reports/REDEEM.rpt")
         sales_bill.SetDataSource(myDS)
         sales_bill.SetParameterValue("Firmadd", Trim(m_sFirmAdd))
         ' Prints one copy, pages 1 to 999, straight to the printer with no preview.

@@ -604,7 +604,7 @@ Public Class Reord
         Dim DtVt As New DataTable, Dtadj As New DataTable
         DtVt = RctdataFn.RPT_BILL(Billno, Brcod)
         ' The report file must exist in the Reports folder under the startup path.
-        rptDoc2.Load(Application.StartupPath & "\Reports\TRANSFER.rpt")
+        rptDoc2.Load(Application.StartupPath & "/Reports/TRANSFER.rpt")
         rptDoc2.SetDataSource(DtVt)
         FrmRptV.CrptV.ReportSource = rptDoc2
         ' Uses the same formula as TxtAdd_TextChanged, so a change to one should be made in both.

@@ -29,7 +29,7 @@ Public Class RepCommission
         ' The heading below uses a fixed dd-MM-yyyy format instead.
         Csrdatafn.Getcommission(Trim(DtpFr.Text), Trim(DtpTo.Text), Trim(txtUserID.Text), Dt1)
         Rptfolder = System.Configuration.ConfigurationManager.AppSettings("Reportfolder")
-        cryRpt.Load(Application.StartupPath & "\Reports\" & "COMMISSION.rpt")
+        cryRpt.Load(Application.StartupPath & "/Reports/" & "COMMISSION.rpt")
         cryRpt.SetDataSource(Dt1)
         cryRpt.SetParameterValue("Firmnm", Trim(m_sFirm))
         cryRpt.SetParameterValue("Firmadd", Trim(m_sFirmAdd))

@@ -283,7 +283,7 @@ Public Class SPAdj
         Dt = SpBilldataFn.RPT_SPAdj(Billno, Brcod)
         ' The report file is read from the Reports folder under the program's start-up path. It
         ' must define a Firmnm parameter.
-        Cr.Load(Application.StartupPath & "\Reports\spADJ.rpt")
+        Cr.Load(Application.StartupPath & "/Reports/spADJ.rpt")
         RptView.CrptV.ShowExportButton = False
         Cr.SetDataSource(Dt)
         Cr.SetParameterValue("Firmnm", m_sFirm)

@@ -589,7 +589,7 @@ Line1:
         ItTable = RctdataFn.RPT_BILL(Billno, Brcod)
 
         ' The report file is loaded from the Reports folder under the application's startup path.
-        Report.Load(Application.StartupPath & "\Reports\TRANSFER.rpt")
+        Report.Load(Application.StartupPath & "/Reports/TRANSFER.rpt")
 
         Report.SetDataSource(ItTable)
 

@@ -48,7 +48,7 @@ Public Class SalesCashReg
         End Try
     End Sub
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
-        Dim Directory1 As String = Application.StartupPath & "\Reports"
+        Dim Directory1 As String = Application.StartupPath & "/Reports"
         ' GetFiles throws if the Reports folder is missing. Each full path is cut down to its file
         ' name, so ...\Reports\GSTSALESREGBILL1.RPT becomes GSTSALESREGBILL1.RPT.
         Dim FJ1 = System.IO.Directory.GetFiles(Directory1, Fl)
@@ -57,7 +57,7 @@ Public Class SalesCashReg
             If IO.File.Exists(Lines) = True Then
                 Dim l, l2 As Integer
                 l = Len(Lines)
-                l2 = Len(Application.StartupPath & "\Reports\")
+                l2 = Len(Application.StartupPath & "/Reports/")
                 Ctl.Items.Add(Mid(Lines, l2 + 1, l - l2))
             End If
         Next
@@ -439,7 +439,7 @@ Public Class SalesCashReg
         dt_pr = New DataTable
         Csrdatafn.CreateGstSale(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), m_mthbase)
         Csrdatafn.GetRptGstsales(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid(CmbFirm.Text, 52, 1), dt_pr)
-        rptDocFil.Load(Application.StartupPath & "\Reports\" & CmbRpt.Text)
+        rptDocFil.Load(Application.StartupPath & "/Reports/" & CmbRpt.Text)
         rptDocFil.SetDataSource(dt_pr)
         rptDocFil.SetParameterValue("Firm", Trim(Mid(CmbFirm.Text, 1, 50)))
         rptDocFil.SetParameterValue("Hdg", Trim("Sales Register from " & DtpFr.Text & " to " & DtpTo.Text))

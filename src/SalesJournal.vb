@@ -143,7 +143,7 @@ Public Class SalesJournal
 
         ' The template path is built from the Reportfolder setting, so "D:\App" becomes
         ' "D:\App\Reports\SalesJournal.rpt".
-        rptdocument.Load(System.Configuration.ConfigurationManager.AppSettings("Reportfolder") & "\Reports\SalesJournal.rpt")
+        rptdocument.Load(System.Configuration.ConfigurationManager.AppSettings("Reportfolder") & "/Reports/SalesJournal.rpt")
 
         rptdocument.SetDataSource(Dtrprt)
 

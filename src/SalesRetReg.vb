@@ -307,7 +307,7 @@ Public Class SalesRetReg
         ' it does not need Generate first.
         ds = Cn.fvGetVatSalretregDetCRY(m_Constring, Format(DtpFr.Value, "yyyy-MM-dd"), Format(DtpTo.Value, "yyyy-MM-dd"), m_BranchCode)
         dt = ds.Tables(0)
-        doc.Load(Application.StartupPath & "\Reports\VATSALESREGBILL.rpt")
+        doc.Load(Application.StartupPath & "/Reports/VATSALESREGBILL.rpt")
         doc.SetDataSource(dt)
         doc.SetParameterValue("firm", Trim(m_sFirm))
         doc.SetParameterValue("Hdg", "Sales Return Register from " & Trim(DtpFr.Text) & " To " & Trim(DtpTo.Text))

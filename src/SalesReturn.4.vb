@@ -296,7 +296,7 @@ Line5:
         Itm = New DataTable
         Pay = New DataTable
         Itm = BilldataFn.RPT_SALESRETURN(Billno, Brcod, Typ)
-        rptDoc.Load(System.Windows.Forms.Application.StartupPath + "\Reports\creditnote.rpt")
+        rptDoc.Load(System.Windows.Forms.Application.StartupPath + "/Reports/creditnote.rpt")
         rptDoc.SetDataSource(Itm)
         ' The report must define the parameters "cpy" and "HD", or setting them fails.
         rptDoc.SetParameterValue("cpy", Trim(Opt))
@@ -317,7 +317,7 @@ Line5:
         Pay = New DataTable
         Itm = BilldataFn.RPT_BILL(Billno, Brcod, Typ)
         Pay = BilldataFn.RPT_BILLPAY(Billno, Brcod, Typ)
-        rptDoc.Load(System.Windows.Forms.Application.StartupPath + "\Reports\HDRCT.rpt")
+        rptDoc.Load(System.Windows.Forms.Application.StartupPath + "/Reports/HDRCT.rpt")
         rptDoc.SetDataSource(Itm)
         ' The first subreport takes the payment rows. This receipt is always printed, never
         ' previewed.
@@ -336,7 +336,7 @@ Line5:
         Fn = New ClassSalesReportfn
         ' Shows today's sales summary for the logged-in user only.
         Fn.GetSalesSummary(Format(Date.Today, "yyyy-MM-dd"), Trim(Format(Date.Today, "yyyy-MM-dd")), m_LogedinUser, Summa)
-        rptDoc.Load(System.Windows.Forms.Application.StartupPath + "\Reports\SalesManWise.rpt")
+        rptDoc.Load(System.Windows.Forms.Application.StartupPath + "/Reports/SalesManWise.rpt")
         rptDoc.SetDataSource(Summa)
         rptDoc.SetParameterValue("DateFrom", Trim(Date.Today))
         rptDoc.SetParameterValue("Dateto", Trim(Date.Today))
@@ -385,7 +385,7 @@ Line5:
         CmbCtype.Focus()
     End Sub
     Private Sub Get_Rpt(ByRef Ctl As ComboBox)
-        Dim FilePath As String = Application.StartupPath & "\Reports"
+        Dim FilePath As String = Application.StartupPath & "/Reports"
         Dim di As String() = Directory.GetFiles(FilePath, "BILL*.RPT")
         Dim fname As String
         Dim Hcnt As Integer, Fcnt As Integer
@@ -393,7 +393,7 @@ Line5:
         For Each fname In di
             If File.Exists(fname) Then
                 Fcnt = Len(fname)
-                Hcnt = Len(Application.StartupPath & "\Reports\")
+                Hcnt = Len(Application.StartupPath & "/Reports/")
                 ' Only the file name is kept. For example, "...\Reports\BILL1.RPT" becomes
                 ' "BILL1.RPT".
                 Ctl.Items.Add(Mid(fname, Hcnt + 1, Fcnt - Hcnt))

@@ -193,12 +193,12 @@ Public Class StockSum
         BtnPrint.Enabled = True
     End Sub
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
-        Dim StrFls As String() = Directory.GetFiles(Application.StartupPath & "\Reports", Fl)
+        Dim StrFls As String() = Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each StrFl As String In StrFls
             If File.Exists(StrFl) Then
                 Dim intEx As Integer = Len(StrFl)
-                Dim intCnt As Integer = Len(Application.StartupPath & "\Reports\")
+                Dim intCnt As Integer = Len(Application.StartupPath & "/Reports/")
 
                 ' Keeps the name after the folder prefix. For C:\App\Reports\STOCKSUMMARY1.RPT the
                 ' prefix is 15 characters, leaving STOCKSUMMARY1.RPT.
@@ -213,7 +213,7 @@ Public Class StockSum
         dtUrlParams = New DataTable()
         Dim m_FNm As String
         m_FNm = Application.StartupPath
-        Rpt.Load(Application.StartupPath & "\Reports\" & CmbRpt.Text)
+        Rpt.Load(Application.StartupPath & "/Reports/" & CmbRpt.Text)
         ' Queries again instead of reading the grid. Vtyp passes the valuation index so the
         ' template picks the rate column.
         Csrdatafn.GetStockSum(Trim(DtpFr.Text), Opt, ListString, dtUrlParams)

@@ -91,7 +91,7 @@ Public Class Tfrreport
         Dim lst As New DataTable
         Csrdatafn.GetTfrSummary(Trim(DtpFr.Text), Trim(DtpTo.Text), Trim(txtUserID.Text), lst)
         Dim rpath As String = System.Configuration.ConfigurationManager.AppSettings("Reportfolder")
-        slist.Load(Application.StartupPath & "\Reports\cussales.rpt")
+        slist.Load(Application.StartupPath & "/Reports/cussales.rpt")
         slist.SetDataSource(lst)
         ' These names must match the parameters defined in cussales.rpt.
         slist.SetParameterValue("firmnm", Trim(m_sFirm))

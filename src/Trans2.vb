@@ -39,12 +39,12 @@ Public Class Trans2
     Private Sub Get_Rpt(ByRef Ctl As System.Windows.Forms.ComboBox, ByVal Fl As String)
         Dim FName As String
         Dim flen, PathLen As Integer
-        Dim files() As String = Directory.GetFiles(Global.System.Windows.Forms.Application.StartupPath & "\Reports", Fl)
+        Dim files() As String = Directory.GetFiles(Global.System.Windows.Forms.Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each FName In files
             If File.Exists(FName) Then
                 flen = Len(FName)
-                PathLen = Len(Global.System.Windows.Forms.Application.StartupPath & "\Reports\")
+                PathLen = Len(Global.System.Windows.Forms.Application.StartupPath & "/Reports/")
                 ' This keeps only the file name, e.g. "C:\App\Reports\TRANS2A.RPT" with a
                 ' 15-character prefix gives "TRANS2A.RPT"; the print step rebuilds the full path
                 ' from it.
@@ -74,7 +74,7 @@ Public Class Trans2
 
         rootFolder = ConfigurationManager.AppSettings("Reportfolder")
 
-        fr.Load(Global.System.Windows.Forms.Application.StartupPath & "\Reports\" & Trim(CmbRpt.Text))
+        fr.Load(Global.System.Windows.Forms.Application.StartupPath & "/Reports/" & Trim(CmbRpt.Text))
         fr.SetDataSource(tbl)
         ' The first 50 characters of the combo text hold the firm name printed on the report.
         fr.SetParameterValue("Firm", Trim(Mid(CmbFirm.Text, 1, 50)))

@@ -497,7 +497,7 @@ Public Class VatPurchaseReg
         Dim Vfilpath As String = ConfigurationManager.AppSettings("Reportfolder")
         ' The report path comes from the Reportfolder app setting, whereas Button1 loads its
         ' report from the startup folder.
-        ReportDoc.Load(ConfigurationManager.AppSettings("Reportfolder") + "\Reports\SalesJournal.rpt")
+        ReportDoc.Load(ConfigurationManager.AppSettings("Reportfolder") + "/Reports/SalesJournal.rpt")
         ReportDoc.SetDataSource(dtpSearch)
         ReportDoc.SetParameterValue("DateFrom", Trim(DtpFr.Text))
         ReportDoc.SetParameterValue("Dateto", Trim(DtpTo.Text))
@@ -615,7 +615,7 @@ Public Class VatPurchaseReg
         dst = cs.fvGetVatPurregcry(m_Constring, Format(DtpFr.Value, "yyyy-MM-dd"), Format(DtpTo.Value, "yyyy-MM-dd"), m_BranchCode)
         ' Only the first table of the returned set is bound to the report.
         dts = dst.Tables(0)
-        ReportDoc.Load(Application.StartupPath & "\Reports\VATPURREGBILL.rpt")
+        ReportDoc.Load(Application.StartupPath & "/Reports/VATPURREGBILL.rpt")
         ReportDoc.SetDataSource(dts)
         ReportDoc.SetParameterValue("firm", Trim(m_sFirm))
         ReportDoc.SetParameterValue("Hdg", "Gst Purchase Register" & " from " & Trim(DtpFr.Text) & " To " & Trim(DtpTo.Text))

@@ -339,7 +339,7 @@ Public Class VatSalesReg
         ' Printing fetches its own data and does not use the grid, so it works without Generate.
         ds = Cserver.fvGetVatSaleregCry(m_Constring, Format(DtpFr.Value, "yyyy-MM-dd"), Format(DtpTo.Value, "yyyy-MM-dd"), m_BranchCode)
         dt = ds.Tables(0)
-        rptdoc.Load(Application.StartupPath & "\Reports\VATSALESREG.rpt")
+        rptdoc.Load(Application.StartupPath & "/Reports/VATSALESREG.rpt")
         rptdoc.SetDataSource(dt)
         rptdoc.SetParameterValue("firm", Trim(m_sFirm))
         rptdoc.SetParameterValue("Hdg", "Gst sales Register from " & Trim(DtpFr.Text) & " To " & Trim(DtpTo.Text))

@@ -340,7 +340,7 @@ Public Class VatSalesRegBillwise
         Dim Tptdt As New DataTable
         Dtprd = Cserver.fvGetVatSaleregDetCRY(m_Constring, Format(DtpFr.Value, "yyyy-MM-dd"), Format(DtpTo.Value, "yyyy-MM-dd"), m_BranchCode)
         Tptdt = Dtprd.Tables(0)
-        Rptdoc.Load(Application.StartupPath & "\Reports\VATSALESREGBILL.rpt")
+        Rptdoc.Load(Application.StartupPath & "/Reports/VATSALESREGBILL.rpt")
         Rptdoc.SetDataSource(Tptdt)
         Rptdoc.SetParameterValue("firm", Trim(m_sFirm))
         Rptdoc.SetParameterValue("Hdg", "Gst sales Register from" & " " & Trim(DtpFr.Text) & " " & "To" & " " & Trim(DtpTo.Text))

@@ -927,7 +927,7 @@ Public Class VegGRct
 
         myDS = RctdataFn.RPT_TVEGRCT(RctData.Trhvn)
         ' The report file is read from a Reports folder under the program's own folder.
-        CRpt1.Load(Application.StartupPath & "\Reports\TVEGRCT.rpt")
+        CRpt1.Load(Application.StartupPath & "/Reports/TVEGRCT.rpt")
         CRpt1.SetDataSource(myDS)
         MyAppS.CrptV.ReportSource = CRpt1
         MyAppS.Show()

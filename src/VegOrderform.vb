@@ -41,9 +41,9 @@ Public Class VegOrderform
 
 
         If ChkDet.Checked = True Then
-            crDoc.Load(Application.StartupPath & "\Reports\vegorderformTBL.rpt")
+            crDoc.Load(Application.StartupPath & "/Reports/vegorderformTBL.rpt")
         Else
-            crDoc.Load(Application.StartupPath & "\Reports\vegorderform.rpt")
+            crDoc.Load(Application.StartupPath & "/Reports/vegorderform.rpt")
         End If
 
         crDoc.SetDataSource(dstRcpt)

@@ -8,7 +8,7 @@ Namespace Global.CrystalDecisions.Windows.Forms
         Public Property ShowExportButton As Boolean = True
 
         Public Sub New()
-            Multiline = True : [ReadOnly] = True : WordWrap = False
+            Multiline = True : [ReadOnly] = True : WordWrap = False : TabStop = False
             ScrollBars = System.Windows.Forms.ScrollBars.Both
             Font = New System.Drawing.Font(System.Drawing.FontFamily.GenericMonospace, 9)
         End Sub
