@@ -395,9 +395,9 @@ J1:
 #End Region
 
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
-    ' StartupPath/CSV/<form name>.csv.
+    ' StartupPath/CSV/<form class>.csv.
     Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.Name & ".csv"
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.GetType().Name & ".csv"
         Dim Ln As String
         System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
         Using Sw As New System.IO.StreamWriter(Fl)

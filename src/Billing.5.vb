@@ -170,7 +170,7 @@ Partial Public Class Billing
                         ' The row number is the count before adding, so numbering starts at 0.
                         ' Quotes in the name become backticks, and "&" in the description becomes
                         ' " AND ".
-                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Serq, 10, m_IQtypos, False, ""), TransformN(Mrate, 10, m_IDecpos, False, ""), TransformN(rnull(r("ST_MRP")), 10, m_IDecpos, False, ""), TransformN(0, 10, m_IDecpos, False, ""), TransformN(rnull(ProData.Cpm_Tps), 6, 2, False, ""), TransformN(Mrate * Serq, 10, m_IDecpos, False, ""), ProData.CPM_UN, rnull(r("ST_ID")), ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, rnull(r("ST_NRT")), Trim(Replace(TxtDes.Text, "&", " AND ")))
+                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Serq, 10, m_IQtypos, False, ""), 0, TransformN(Mrate, 10, m_IDecpos, False, ""), TransformN(rnull(r("ST_MRP")), 10, m_IDecpos, False, ""), TransformN(0, 10, m_IDecpos, False, ""), TransformN(rnull(ProData.Cpm_Tps), 6, 2, False, ""), TransformN(Mrate * Serq, 10, m_IDecpos, False, ""), ProData.CPM_UN, rnull(r("ST_ID")), ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, rnull(r("ST_NRT")), Trim(Replace(TxtDes.Text, "&", " AND ")))
                         Amount = Mrate * Serq
                     Next
                 End If
@@ -188,10 +188,10 @@ Partial Public Class Billing
                             Mrate = rnull(ProData.CPM_SRT)
                         End If
                         If Not ChangedRate = 0 Then Mrate = ChangedRate
-                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Qty, 10, m_IQtypos, False, ""), TransformN(Mrate, 10, m_IDecpos, False, ""), TransformN(rnull(ProData.CPM_MRP), 10, m_IDecpos, False, ""), TransformN(0, 10, m_IDecpos, False, ""), TransformN(rnull(ProData.Cpm_Tps), 6, 2, False, ""), TransformN(rnull(Mrate) * Qty, 10, m_IDecpos, False, ""), ProData.CPM_UN, 0, ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, ProData.CPM_NRT, Trim(Replace(TxtDes.Text, "&", " AND ")))
+                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Qty, 10, m_IQtypos, False, ""), 0, TransformN(Mrate, 10, m_IDecpos, False, ""), TransformN(rnull(ProData.CPM_MRP), 10, m_IDecpos, False, ""), TransformN(0, 10, m_IDecpos, False, ""), TransformN(rnull(ProData.Cpm_Tps), 6, 2, False, ""), TransformN(rnull(Mrate) * Qty, 10, m_IDecpos, False, ""), ProData.CPM_UN, 0, ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, ProData.CPM_NRT, Trim(Replace(TxtDes.Text, "&", " AND ")))
                         Amount = Mrate * Qty
                     Else
-                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Qty, 10, m_IQtypos, False, ""), TransformN(rnull(TxtRate.Text), 10, m_IDecpos, False, ""), TransformN(rnull(ProData.CPM_MRP), 10, m_IDecpos, False, ""), TransformN(0, 10, m_IDecpos, False, ""), TransformN(rnull(ProData.Cpm_Tps), 6, 2, False, ""), TransformN(rnull(TxtRate.Text) * Qty, 10, m_IDecpos, False, ""), ProData.CPM_UN, 0, ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, ProData.CPM_NRT, Trim(Replace(TxtDes.Text, "&", " AND ")))
+                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Qty, 10, m_IQtypos, False, ""), 0, TransformN(rnull(TxtRate.Text), 10, m_IDecpos, False, ""), TransformN(rnull(ProData.CPM_MRP), 10, m_IDecpos, False, ""), TransformN(0, 10, m_IDecpos, False, ""), TransformN(rnull(ProData.Cpm_Tps), 6, 2, False, ""), TransformN(rnull(TxtRate.Text) * Qty, 10, m_IDecpos, False, ""), ProData.CPM_UN, 0, ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, ProData.CPM_NRT, Trim(Replace(TxtDes.Text, "&", " AND ")))
                         Amount = rnull(TxtRate.Text) * Qty
                     End If
                 End If

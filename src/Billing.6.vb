@@ -560,7 +560,7 @@ Partial Public Class Billing
                 doc = New XmlDocument()
                 ' With no resolver the file cannot pull in external DTDs or entities.
                 doc.XmlResolver = Nothing
-                doc.Load(Application.StartupPath & "\HOLD\" & Hfil)
+                doc.Load(Application.StartupPath & "/HOLD/" & Hfil)
                 ' The grid is cleared before reading, so a read that fails midway leaves only the
                 ' rows already added.
                 ClearFlex()
@@ -603,6 +603,10 @@ Partial Public Class Billing
                     End Try
 
                     Taxamt = rnull(XmlNd.SelectSingleNode("TRD_TAXAMT").InnerText)
+                    Try
+                        Net = rnull(XmlNd.SelectSingleNode("TRD_DIS").InnerText)
+                    Catch ex As Exception
+                    End Try
                     Mrp = 0
                     Try
                         Mrp = rnull(XmlNd.SelectSingleNode("TRD_MRP").InnerText)

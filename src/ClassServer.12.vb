@@ -55,7 +55,7 @@ Partial Public Class ClassServer
 
     Private Function fdGetVouno(ByVal sCons As String, ByVal sProc As String) As Double
         Dim oOut As SqlClient.SqlParameter = fpOut("@Vouno", SqlDbType.Float, 10)
-        If fbProcExec(sCons, sProc, oOut) Then fdGetVouno = Val(RnullS(oOut.Value))
+        If fbProcExec(sCons, sProc, oOut) Then fdGetVouno = rnull(oOut.Value)
     End Function
 #End Region
 
@@ -187,7 +187,7 @@ Partial Public Class ClassServer
     Public Function fDGetCurrencyAmt(ByVal sCons As String, ByVal Code As String, ByVal Baseamt As Double) As Double
         Dim oOut As SqlClient.SqlParameter = fpOut("@curamt", SqlDbType.Float, 15)
         If fbProcExec(sCons, "GET_CURRENCYAMT", fpPrm("@code", SqlDbType.VarChar, 15, Code), _
-            fpPrm("@baseamt", SqlDbType.Float, 15, Baseamt), oOut) Then fDGetCurrencyAmt = Val(RnullS(oOut.Value))
+            fpPrm("@baseamt", SqlDbType.Float, 15, Baseamt), oOut) Then fDGetCurrencyAmt = rnull(oOut.Value)
     End Function
 #End Region
 

@@ -570,7 +570,7 @@ Partial Class ProductMaster
         'OptNoninv
         '
         Me.OptNoninv.AutoSize = True
-        Me.OptNoninv.Location = New System.Drawing.Point(165, 174)
+        Me.OptNoninv.Location = New System.Drawing.Point(170, 174)
         Me.OptNoninv.Name = "OptNoninv"
         Me.OptNoninv.Size = New System.Drawing.Size(105, 19)
         Me.OptNoninv.TabIndex = 12
@@ -580,7 +580,7 @@ Partial Class ProductMaster
         'OptCombo
         '
         Me.OptCombo.AutoSize = True
-        Me.OptCombo.Location = New System.Drawing.Point(280, 174)
+        Me.OptCombo.Location = New System.Drawing.Point(310, 174)
         Me.OptCombo.Name = "OptCombo"
         Me.OptCombo.Size = New System.Drawing.Size(65, 19)
         Me.OptCombo.TabIndex = 13
@@ -590,7 +590,7 @@ Partial Class ProductMaster
         'ChkQty
         '
         Me.ChkQty.AutoSize = True
-        Me.ChkQty.Location = New System.Drawing.Point(370, 174)
+        Me.ChkQty.Location = New System.Drawing.Point(400, 174)
         Me.ChkQty.Name = "ChkQty"
         Me.ChkQty.Size = New System.Drawing.Size(90, 19)
         Me.ChkQty.TabIndex = 14

@@ -88,7 +88,7 @@ Partial Class PtaxMaster
         Me.AlteaPanel2.LinearGradientMode = System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal
         Me.AlteaPanel2.Location = New System.Drawing.Point(0, 0)
         Me.AlteaPanel2.Name = "AlteaPanel2"
-        Me.AlteaPanel2.Size = New System.Drawing.Size(640, 420)
+        Me.AlteaPanel2.Size = New System.Drawing.Size(640, 380)
         Me.AlteaPanel2.TabIndex = 6
         '
         'AlteaPanel1
@@ -173,7 +173,7 @@ Partial Class PtaxMaster
         Me.GroupBox1.Controls.Add(Me.btnexit)
         Me.GroupBox1.Location = New System.Drawing.Point(8, 61)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(624, 350)
+        Me.GroupBox1.Size = New System.Drawing.Size(624, 310)
         Me.GroupBox1.TabIndex = 0
         Me.GroupBox1.TabStop = False
         '
@@ -586,7 +586,7 @@ Partial Class PtaxMaster
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(640, 420)
+        Me.ClientSize = New System.Drawing.Size(640, 380)
         Me.Controls.Add(Me.AlteaPanel2)
         Me.KeyPreview = True
         Me.Name = "PtaxMaster"

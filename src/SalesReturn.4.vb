@@ -55,7 +55,7 @@ Line4:
                         ' first value is the row count before the add, so the serial is 0-based.
                         ' Quotes in the name become backticks and "&" in the description becomes "
                         ' AND ".
-                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(J, 10, m_IQtypos), TransformN(Rt, 10, m_IDecpos), TransformN(rnull(NewRow("ST_MRP")), 10, m_IDecpos), TransformN(0, 10, m_IDecpos), TransformN(rnull(ProData.Cpm_Tps), 6, 2), TransformN(Rt * J, 10, m_IDecpos), ProData.CPM_UN, rnull(NewRow("ST_ID")), ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, rnull(NewRow("ST_NRT")), Trim(Replace(TxtDes.Text, "&", " AND ")))
+                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(J, 10, m_IQtypos), 0, TransformN(Rt, 10, m_IDecpos), TransformN(rnull(NewRow("ST_MRP")), 10, m_IDecpos), TransformN(0, 10, m_IDecpos), TransformN(rnull(ProData.Cpm_Tps), 6, 2), TransformN(Rt * J, 10, m_IDecpos), ProData.CPM_UN, rnull(NewRow("ST_ID")), ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, rnull(NewRow("ST_NRT")), Trim(Replace(TxtDes.Text, "&", " AND ")))
                         Amt = Rt * J
 Line2:
                     Next
@@ -73,12 +73,12 @@ Line5:
                             Rt = rnull(ProData.CPM_SRT)
                         End If
                         If ChangedRate <> 0 Then Rt = ChangedRate
-                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Qty, 10, m_IQtypos), TransformN(Rt, 10, m_IDecpos), TransformN(rnull(ProData.CPM_MRP), 10, m_IDecpos), TransformN(0, 10, m_IDecpos), TransformN(rnull(ProData.Cpm_Tps), 6, 2), TransformN(rnull(Rt) * Qty, 10, m_IDecpos), ProData.CPM_UN, 0, ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, ProData.CPM_NRT, Trim(Replace(TxtDes.Text, "&", " AND ")))
+                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Qty, 10, m_IQtypos), 0, TransformN(Rt, 10, m_IDecpos), TransformN(rnull(ProData.CPM_MRP), 10, m_IDecpos), TransformN(0, 10, m_IDecpos), TransformN(rnull(ProData.Cpm_Tps), 6, 2), TransformN(rnull(Rt) * Qty, 10, m_IDecpos), ProData.CPM_UN, 0, ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, ProData.CPM_NRT, Trim(Replace(TxtDes.Text, "&", " AND ")))
                         Amt = Rt * Qty
                     Else
                         ' When the rate box is shown, its text is the rate. No prompt is made and
                         ' ChangedRate is ignored.
-                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Qty, 10, m_IQtypos), TransformN(rnull(TxtRate.Text), 10, m_IDecpos), TransformN(rnull(ProData.CPM_MRP), 10, m_IDecpos), TransformN(0, 10, m_IDecpos), TransformN(rnull(ProData.Cpm_Tps), 6, 2), TransformN(rnull(TxtRate.Text) * Qty, 10, m_IDecpos), ProData.CPM_UN, 0, ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, ProData.CPM_NRT, Trim(Replace(TxtDes.Text, "&", " AND ")))
+                        Dt.Rows.Add(Dt.Rows.Count, Trim(TxtPc.Text), Trim(Replace(lblpc.Text, "'", "`")), TransformN(Qty, 10, m_IQtypos), 0, TransformN(rnull(TxtRate.Text), 10, m_IDecpos), TransformN(rnull(ProData.CPM_MRP), 10, m_IDecpos), TransformN(0, 10, m_IDecpos), TransformN(rnull(ProData.Cpm_Tps), 6, 2), TransformN(rnull(TxtRate.Text) * Qty, 10, m_IDecpos), ProData.CPM_UN, 0, ProData.CPm_Inv, 0, 0, ProData.Cpm_Dept, ProData.CPM_NRT, Trim(Replace(TxtDes.Text, "&", " AND ")))
                         Amt = rnull(TxtRate.Text) * Qty
                     End If
                 End If
@@ -235,7 +235,7 @@ Line5:
             ' still goes ahead.
             If Len(Trim(Hfil)) <> 0 Then
                 Try
-                    Kill(System.Windows.Forms.Application.StartupPath + "\srethold\" + Hfil)
+                    Kill(System.Windows.Forms.Application.StartupPath + "/srethold/" + Hfil)
                 Catch ex As Exception
                 End Try
             End If
@@ -401,7 +401,7 @@ Line5:
         Next
     End Sub
     Private Sub Get_hold(ByRef Ctl As ListBox)
-        Dim FilePath As String = Application.StartupPath & "\srethold"
+        Dim FilePath As String = Application.StartupPath & "/srethold"
         ' The srethold folder must exist, or GetFiles throws.
         Dim di As String() = Directory.GetFiles(FilePath, "*.xml")
         Dim fname As String
@@ -410,7 +410,7 @@ Line5:
         For Each fname In di
             If File.Exists(fname) Then
                 Fcnt = Len(fname)
-                Hcnt = Len(Application.StartupPath & "\srethold\")
+                Hcnt = Len(Application.StartupPath & "/srethold/")
                 Ctl.Items.Add(Mid(fname, Hcnt + 1, Fcnt - Hcnt))
             End If
         Next

@@ -365,7 +365,7 @@ Partial Public Class SalesReturn
                 ' With no resolver, external references in the hold file are not fetched while it
                 ' loads.
                 doc.XmlResolver = Nothing
-                doc.Load(Application.StartupPath + "\SRETHOLD\" + Hfil)
+                doc.Load(Application.StartupPath + "/srethold/" + Hfil)
                 ClearFlex()
                 nodelist = doc.DocumentElement.SelectNodes("/DocumentElement/Table")
                 For Each Node In nodelist
@@ -434,6 +434,20 @@ Partial Public Class SalesReturn
             Catch ex As Exception
             End Try
         End If
+    End Sub
+
+    ' F4 Hold: the return's rows go to StartupPath/srethold, where Recall lists them.
+    Private Sub Btnsave_Click(sender As System.Object, e As System.EventArgs) Handles Btnsave.Click
+        If Val(LblNet.Text) = 0 Then Exit Sub
+        IO.Directory.CreateDirectory(Application.StartupPath & "/srethold")
+        If Len(Trim(Hfil)) = 0 Then Hfil = Format(Now, "yyyyMMddHHmmss") & ".xml"
+        SpDt = DgvItem.DataSource
+        SpDt.TableName = "Table"
+        SpDt.WriteXml(Application.StartupPath & "/srethold/" & Hfil)
+        ClearAll()
+        ClearFlex()
+        ClearItems()
+        TxtPc.Focus()
     End Sub
 
     Private Sub ListHold_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ListHold.SelectedIndexChanged

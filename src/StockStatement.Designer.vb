@@ -65,7 +65,7 @@ Partial Class StockStatement
         Me.AlteaPanel2.LinearGradientMode = System.Drawing.Drawing2D.LinearGradientMode.ForwardDiagonal
         Me.AlteaPanel2.Location = New System.Drawing.Point(0, 0)
         Me.AlteaPanel2.Name = "AlteaPanel2"
-        Me.AlteaPanel2.Size = New System.Drawing.Size(980, 560)
+        Me.AlteaPanel2.Size = New System.Drawing.Size(920, 560)
         Me.AlteaPanel2.TabIndex = 6
         '
         'AlteaPanel1
@@ -81,14 +81,14 @@ Partial Class StockStatement
         Me.AlteaPanel1.LinearGradientMode = System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal
         Me.AlteaPanel1.Location = New System.Drawing.Point(-2, -2)
         Me.AlteaPanel1.Name = "AlteaPanel1"
-        Me.AlteaPanel1.Size = New System.Drawing.Size(981, 57)
+        Me.AlteaPanel1.Size = New System.Drawing.Size(921, 57)
         Me.AlteaPanel1.TabIndex = 42
         '
         'PictureBox1
         '
         Me.PictureBox1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox1.Image = Global.BrideMex.My.Resources.Resources.KLUSLOGO
-        Me.PictureBox1.Location = New System.Drawing.Point(924, 0)
+        Me.PictureBox1.Location = New System.Drawing.Point(864, 0)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(54, 56)
         Me.PictureBox1.TabIndex = 2
@@ -125,7 +125,7 @@ Partial Class StockStatement
         Me.GroupBox1.Controls.Add(Me.btnexit)
         Me.GroupBox1.Location = New System.Drawing.Point(8, 61)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(964, 490)
+        Me.GroupBox1.Size = New System.Drawing.Size(904, 490)
         Me.GroupBox1.TabIndex = 0
         Me.GroupBox1.TabStop = False
         '
@@ -213,7 +213,7 @@ Partial Class StockStatement
         Me.DgOrd.Location = New System.Drawing.Point(10, 52)
         Me.DgOrd.Name = "DgOrd"
         Me.DgOrd.RowHeadersVisible = False
-        Me.DgOrd.Size = New System.Drawing.Size(300, 370)
+        Me.DgOrd.Size = New System.Drawing.Size(260, 370)
         Me.DgOrd.TabIndex = 8
         '
         'DgvRpt
@@ -222,11 +222,11 @@ Partial Class StockStatement
         Me.DgvRpt.AllowUserToDeleteRows = False
         Me.DgvRpt.BackgroundColor = System.Drawing.Color.White
         Me.DgvRpt.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.DgvRpt.Location = New System.Drawing.Point(320, 52)
+        Me.DgvRpt.Location = New System.Drawing.Point(280, 52)
         Me.DgvRpt.Name = "DgvRpt"
         Me.DgvRpt.ReadOnly = True
         Me.DgvRpt.RowHeadersVisible = False
-        Me.DgvRpt.Size = New System.Drawing.Size(630, 370)
+        Me.DgvRpt.Size = New System.Drawing.Size(610, 370)
         Me.DgvRpt.TabIndex = 9
         '
         'BtnGenerate
@@ -237,7 +237,7 @@ Partial Class StockStatement
         Me.BtnGenerate.ForeColor = System.Drawing.Color.White
         Me.BtnGenerate.Image = Global.BrideMex.My.Resources.Resources.check
         Me.BtnGenerate.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.BtnGenerate.Location = New System.Drawing.Point(150, 432)
+        Me.BtnGenerate.Location = New System.Drawing.Point(110, 432)
         Me.BtnGenerate.Name = "BtnGenerate"
         Me.BtnGenerate.Size = New System.Drawing.Size(120, 42)
         Me.BtnGenerate.TabIndex = 10
@@ -253,7 +253,7 @@ Partial Class StockStatement
         Me.BtnView.ForeColor = System.Drawing.Color.White
         Me.BtnView.Image = Global.BrideMex.My.Resources.Resources.zoom
         Me.BtnView.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.BtnView.Location = New System.Drawing.Point(285, 432)
+        Me.BtnView.Location = New System.Drawing.Point(245, 432)
         Me.BtnView.Name = "BtnView"
         Me.BtnView.Size = New System.Drawing.Size(120, 42)
         Me.BtnView.TabIndex = 11
@@ -269,7 +269,7 @@ Partial Class StockStatement
         Me.BtnPrint.ForeColor = System.Drawing.Color.White
         Me.BtnPrint.Image = Global.BrideMex.My.Resources.Resources.printer
         Me.BtnPrint.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.BtnPrint.Location = New System.Drawing.Point(420, 432)
+        Me.BtnPrint.Location = New System.Drawing.Point(380, 432)
         Me.BtnPrint.Name = "BtnPrint"
         Me.BtnPrint.Size = New System.Drawing.Size(120, 42)
         Me.BtnPrint.TabIndex = 12
@@ -285,7 +285,7 @@ Partial Class StockStatement
         Me.CmdExcel.ForeColor = System.Drawing.Color.White
         Me.CmdExcel.Image = Global.BrideMex.My.Resources.Resources.applications
         Me.CmdExcel.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.CmdExcel.Location = New System.Drawing.Point(555, 432)
+        Me.CmdExcel.Location = New System.Drawing.Point(515, 432)
         Me.CmdExcel.Name = "CmdExcel"
         Me.CmdExcel.Size = New System.Drawing.Size(120, 42)
         Me.CmdExcel.TabIndex = 13
@@ -302,7 +302,7 @@ Partial Class StockStatement
         Me.btnexit.ForeColor = System.Drawing.Color.White
         Me.btnexit.Image = Global.BrideMex.My.Resources.Resources.close
         Me.btnexit.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.btnexit.Location = New System.Drawing.Point(690, 432)
+        Me.btnexit.Location = New System.Drawing.Point(650, 432)
         Me.btnexit.Name = "btnexit"
         Me.btnexit.Size = New System.Drawing.Size(120, 42)
         Me.btnexit.TabIndex = 14
@@ -314,7 +314,7 @@ Partial Class StockStatement
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(980, 560)
+        Me.ClientSize = New System.Drawing.Size(920, 560)
         Me.Controls.Add(Me.AlteaPanel2)
         Me.KeyPreview = True
         Me.Name = "StockStatement"

@@ -42,19 +42,126 @@ Partial Public Class StoreBilling
             Showstock(1, Id)
             If TUstock < Iqty Then QtyEdit = False
         End If
+        If QtyEdit Then AddtoGrid()
     End Function
 
-    ' Store bill (type 1) from RPT_BILL, shown in the viewer.
+    ' Adds the product in ProData with quantity Qty at its selling rate.
+    Private Sub AddtoGrid()
+        SpDt = DgvItem.DataSource
+        SpDt.Rows.Add(SpDt.Rows.Count + 1, ProData.CPM_COD, ProData.CPM_NM, TransformN(Qty, 10, 3), TransformN(ProData.CPM_SRT, 10, m_IDecpos), _
+                      TransformN(ProData.CPM_MRP, 10, m_IDecpos), 0, TransformN(ProData.Cpm_Tps, 6, 2), 0, IIf(ProData.CPM_UN = 0, 1, ProData.CPM_UN), Stid, ProData.CPm_Inv, 0, 0)
+        Calc_Total()
+    End Sub
+
+    ' Store bill from RPT_BILL, shown in the viewer.
     Private Sub View_Bill(ByVal Billno As String, ByVal Brcod As String, ByVal Typ As Integer)
         Dim rptView As New Rpt_Viewer
         Dim rptDoc As New CrystalDecisions.CrystalReports.Engine.ReportDocument
-        rptDoc.Load(System.Windows.Forms.Application.StartupPath + "/Reports/BILL.RPT")
+        rptDoc.Load(System.Windows.Forms.Application.StartupPath + "/Reports/BILL1.RPT")
         rptDoc.SetDataSource(BilldataFn.RPT_BILL(Billno, Brcod, Typ))
         rptView.CrptV.ReportSource = rptDoc
         rptView.Show()
     End Sub
 
-    ' F4 Hold: no writer of held bills exists yet; it is written with the counter-billing work.
-    Private Sub Btnsave_Click(ByVal sender As Object, ByVal e As EventArgs)
+    ' F4 Hold: the rows go to <name>.XML, which F6 Recall reads back.
+    Private Sub Btnsave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btnsave.Click
+        Dim Filename As String
+        If Val(LblNet.Text) = 0 Then Exit Sub
+        Filename = InputBox("Filename")
+        If Len(Trim(Filename)) = 0 Then Exit Sub
+        SpDt = DgvItem.DataSource
+        SpDt.TableName = "Table"
+        SpDt.WriteXml(Filename & ".XML")
+        ClearAll()
+        ClearFlex()
+        ClearItems()
+        TxtPc.Focus()
+    End Sub
+
+    ' Item code or barcode: an unknown code keeps the focus and opens the product search; a
+    ' known one is added with the quantity in TxtQty (1 when empty).
+    Private Sub TxtPc_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPc.Validating
+        If Len(Trim(TxtPc.Text)) = 0 Or TypeOf Me.ActiveControl Is Button Or Me.ActiveControl Is DgvItem Then Exit Sub
+        TxtPc.Text = ProDataFn.GetBarcode(Trim(TxtPc.Text), Stid, "")
+        ProDataFn.GetProMas(TxtPc.Text, ProData)
+        If Not ProData.CPM_EXIST Then
+            e.Cancel = True
+            TxtPc.Tag = "Y"
+            m_srchpromas(TxtPc)
+            Exit Sub
+        End If
+        ScatterItemdetails()
+        If Not QtyEdit(Stid, IIf(Val(TxtQty.Text) = 0, 1, Val(TxtQty.Text)), ProData.CPm_Inv, DgvItem.Rows.Count) Then MsgBox("No Stock FOR ITEM " & lblpc.Text)
+        ClearItems()
+    End Sub
+
+    ' F1 Print: closes the items and moves to the bill type and customer; BtnFinal saves.
+    Private Sub BtnPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnPrint.Click
+        If Val(LblNet.Text) = 0 Then Exit Sub
+        Calc_Total()
+        AltTop.Enabled = False
+        AltGrid.Enabled = False
+        Altbot.Enabled = False
+        FraCredit.Visible = True
+        CmbBtyp.Focus()
+    End Sub
+
+    Private Sub BtnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCancel.Click
+        GrpCancel.Visible = True
+        CmbCtype.SelectedIndex = 0
+        TxtLno.Text = ""
+        LblCancelAmt.Text = ""
+        LblCancelBdate.Text = ""
+        Billdata.BillExists = False
+        txtPassword.Text = ""
+        txtUserID.Text = ""
+        CmbCtype.Focus()
+    End Sub
+
+    Private Sub BtnCancelClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCancelClose.Click
+        GrpCancel.Visible = False
+        TxtPc.Focus()
+    End Sub
+
+    Private Sub TxtLno_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtLno.Validating
+        If Me.ActiveControl.Name = "BtnCancelClose" Or Not GrpCancel.Visible Then Exit Sub
+        Billdata.Billno = Trim(TxtLno.Text)
+        Billdata.Billtype = CmbCtype.SelectedIndex + 1
+        BilldataFn.GetBillHead(Billdata)
+        If Billdata.BillExists Then
+            LblCancelAmt.Text = TransformN(Billdata.Netamt, 12, m_IDecpos)
+            LblCancelBdate.Text = Format(Billdata.BillDate, "dd/MM/yyyy")
+        Else
+            e.Cancel = True
+        End If
+    End Sub
+
+    ' The user and password were checked by their Validating handlers.
+    Private Sub BtnCancelOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCancelOk.Click
+        If Billdata.BillExists = False Then Exit Sub
+        If MsgBox("Do you want to Cancel this ", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+            Billdata.Billtype = CmbCtype.SelectedIndex + 1
+            MsgBox(BilldataFn.CancelBill(Billdata, Trim(txtUserID.Text)))
+        End If
+        GrpCancel.Visible = False
+        TxtPc.Focus()
+    End Sub
+
+    Private Sub BtnCopy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCopy.Click
+        GrpCopy.Visible = True
+        TxtCno.Text = ""
+        CmbCtyp.SelectedIndex = 0
+        LblCopyAmt.Text = ""
+        LblCopydate.Text = ""
+        Billdata.BillExists = False
+        TxtCno.Focus()
+    End Sub
+
+    Private Sub btnexit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnexit.Click
+        Me.Close()
+    End Sub
+
+    ' Calc_Total writes LblNet itself.
+    Private Sub LblDis_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles LblDis.TextChanged
     End Sub
 End Class

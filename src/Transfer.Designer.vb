@@ -241,7 +241,7 @@ Partial Class Transfer
         Me.Label4.AutoSize = True
         Me.Label4.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label4.ForeColor = System.Drawing.Color.DimGray
-        Me.Label4.Location = New System.Drawing.Point(560, 390)
+        Me.Label4.Location = New System.Drawing.Point(600, 392)
         Me.Label4.Name = "Label4"
         Me.Label4.TabIndex = 11
         Me.Label4.Text = "Total"
@@ -250,7 +250,7 @@ Partial Class Transfer
         '
         Me.LblNet.Font = New System.Drawing.Font("Calibri", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.LblNet.ForeColor = System.Drawing.Color.MidnightBlue
-        Me.LblNet.Location = New System.Drawing.Point(640, 388)
+        Me.LblNet.Location = New System.Drawing.Point(640, 390)
         Me.LblNet.Name = "LblNet"
         Me.LblNet.Size = New System.Drawing.Size(150, 20)
         Me.LblNet.TabIndex = 12
@@ -274,7 +274,7 @@ Partial Class Transfer
         Me.Btnsave.ForeColor = System.Drawing.Color.White
         Me.Btnsave.Image = Global.BrideMex.My.Resources.Resources.save
         Me.Btnsave.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.Btnsave.Location = New System.Drawing.Point(350, 390)
+        Me.Btnsave.Location = New System.Drawing.Point(130, 390)
         Me.Btnsave.Name = "Btnsave"
         Me.Btnsave.Size = New System.Drawing.Size(103, 42)
         Me.Btnsave.TabIndex = 14
@@ -291,7 +291,7 @@ Partial Class Transfer
         Me.BtnPrint.ForeColor = System.Drawing.Color.White
         Me.BtnPrint.Image = Global.BrideMex.My.Resources.Resources.printer
         Me.BtnPrint.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.BtnPrint.Location = New System.Drawing.Point(240, 390)
+        Me.BtnPrint.Location = New System.Drawing.Point(20, 390)
         Me.BtnPrint.Name = "BtnPrint"
         Me.BtnPrint.Size = New System.Drawing.Size(103, 42)
         Me.BtnPrint.TabIndex = 15
@@ -308,7 +308,7 @@ Partial Class Transfer
         Me.btnexit.ForeColor = System.Drawing.Color.White
         Me.btnexit.Image = Global.BrideMex.My.Resources.Resources.close
         Me.btnexit.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.btnexit.Location = New System.Drawing.Point(460, 390)
+        Me.btnexit.Location = New System.Drawing.Point(240, 390)
         Me.btnexit.Name = "btnexit"
         Me.btnexit.Size = New System.Drawing.Size(103, 42)
         Me.btnexit.TabIndex = 16

@@ -125,15 +125,18 @@ Public Class Transfer
         Dim Bcod As String = ProDataFn.GetBarcode(Trim(RnullS(e.FormattedValue)), Stid, "")
         ProDataFn.GetProMas(Bcod, ProData)
         If Not ProData.CPM_EXIST Then
+            ' The chosen code replaces the typed one; the cell stays open until it is confirmed.
             LblError.Text = RnullS(e.FormattedValue)
             m_srchpromas(LblError)
-            DgvItem.EditingControl.Text = LblError.Text
+            DgvItem(1, e.RowIndex).Value = LblError.Text
+            DgvItem.RefreshEdit()
             e.Cancel = True
             Exit Sub
         End If
         Dim Dupvn As Double = RctdataFn.checkduptfr(Val(txtVouNo.Text), Bcod)
         If Dupvn <> 0 Then MsgBox("Already transferred in Voucher No. " & Dupvn)
-        DgvItem.EditingControl.Text = Bcod
+        DgvItem(1, e.RowIndex).Value = Bcod
+        DgvItem.RefreshEdit()
         DgvItem(2, e.RowIndex).Value = ProData.CPM_NM
         DgvItem(4, e.RowIndex).Value = TransformN(ProData.CPM_PRT, 12, m_IDecpos, False)
     End Sub

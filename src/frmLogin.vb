@@ -14,7 +14,7 @@ Public Class frmLogin
         Me.AutoValidate = System.Windows.Forms.AutoValidate.EnablePreventFocusChange
     End Sub
     Private Sub frmLogin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-
+        e.Cancel = False
     End Sub
     Private Sub Form_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
         Me.AutoValidate = Windows.Forms.AutoValidate.Disable

@@ -2,14 +2,13 @@
 Public Class StartTests
     <Fact>
     Public Sub LoginReadsSettingsAndOpensMainform()
-        Dim Login As New frmLogin
-        Login.Show()
+        Dim Main As Mainform = Login()
         Assert.Equal("Server=127.0.0.1,1433;Initial Catalog=BRIDEMEX;User Id=sa;Pwd=bridemex", m_Constring)
         Assert.Equal("Server=127.0.0.1,1433;Initial Catalog=BRIDEMEXAC;User Id=sa;Pwd=bridemex", m_AcConstring)
-        Login.cmdLogin.PerformClick()
-        Dim Main As Mainform = Application.OpenForms.OfType(Of Mainform)().Single()
         Assert.Contains("User:ADMIN", Main.Text)
         Assert.True(Main.IsMdiContainer)
-        Main.Close()
+        Assert.False(Application.OpenForms.OfType(Of frmLogin)().Any())
+        MsgBox("probe")
+        Assert.Equal({"probe"}, Messages)
     End Sub
 End Class

@@ -1,0 +1,47 @@
+''' <summary>
+''' What the tests share. The program reads its settings file and Reports folder beside
+''' Application.StartupPath, which under vstest is the test host's folder, so the run files are
+''' copied there once. Login runs frmLogin as the program does, which sets Module1's connection
+''' strings and signs ADMIN in. While a test runs, a timer answers the program's message boxes
+''' with Answer and keeps their texts in Messages.
+''' </summary>
+Public Module TestSupport
+    Public Messages As New List(Of String)
+    Public Answer As DialogResult = DialogResult.Yes
+    Private WithEvents BoxTimer As Timer
+
+    Public Function Login() As Mainform
+        For Each Name As String In {"BrideMex.xml", "BrideMex.exe.config"}
+            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Name), IO.Path.Combine(Application.StartupPath, Name), True)
+        Next
+        Dim Reports As String = IO.Path.Combine(Application.StartupPath, "Reports")
+        IO.Directory.CreateDirectory(Reports)
+        For Each Rpt As String In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports"))
+            IO.File.Copy(Rpt, IO.Path.Combine(Reports, IO.Path.GetFileName(Rpt)), True)
+        Next
+        If BoxTimer Is Nothing Then
+            BoxTimer = New Timer With {.Interval = 200}
+            BoxTimer.Start()
+        End If
+        For Each F As Form In Application.OpenForms.OfType(Of Form).ToList()
+            F.Close()
+        Next
+        Messages.Clear()
+        Dim LoginForm As New frmLogin
+        LoginForm.Show()
+        LoginForm.cmdLogin.PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of Mainform)().Last()
+    End Function
+
+    ''' <summary>Closes each open message box with Answer, keeping its text.</summary>
+    Private Sub BoxTimer_Tick(sender As Object, e As EventArgs) Handles BoxTimer.Tick
+        For Each F As Form In Application.OpenForms.OfType(Of Form).ToList()
+            If F.GetType().Name = "MessageBoxForm" Then
+                Dim Txt = F.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(If(Txt Is Nothing, F.Text, CStr(Txt.GetValue(F))))
+                F.DialogResult = Answer
+            End If
+        Next
+    End Sub
+End Module
