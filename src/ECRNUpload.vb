@@ -25,7 +25,7 @@ Public Class ECRNUpload
         CmbMth.Items.Clear()
         CmbMth.Items.Add("Today")
         CmbMth.Items.Add("Current Month")
-        For Each r As DataRow In B.Get_months("gst_user", "YOUR_PASSWORD", m_Constring).Tables(0).Rows
+        For Each r As DataRow In B.Get_months("service_user", "YOUR_SERVICE_PASSWORD", m_Constring).Tables(0).Rows
             CmbMth.Items.Add(RnullS(r!m_nm))
         Next
         CmbMth.SelectedIndex = 0

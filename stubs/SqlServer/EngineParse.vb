@@ -391,8 +391,15 @@ Public Class Parser
                 If Cur.K = TK.Var AndAlso Not Cur.L.StartsWith("@@") Then
                     s.K = SK.SetVar : s.Name = Take().L
                     If Cur.K <> TK.Op OrElse Not Cur.T.EndsWith("=") Then Throw Syntax()
-                    s.Op = Take().T
+                    Dim op = Take()
                     s.Toks = ExprToks("expr")
+                    If op.T <> "=" Then
+                        Dim e = s.Toks.Last()
+                        s.Toks.RemoveAt(s.Toks.Count - 1)
+                        s.Toks.InsertRange(0, {New Tok With {.K = TK.Var, .T = s.Name, .L = s.Name}, New Tok With {.K = TK.Op, .T = op.T.Substring(0, 1), .L = op.T.Substring(0, 1)},
+                                               New Tok With {.K = TK.Op, .T = "(", .L = "("}})
+                        s.Toks.Add(New Tok With {.K = TK.Op, .T = ")", .L = ")"}) : s.Toks.Add(e)
+                    End If
                 Else
                     s.K = If(Cur.W("nocount"), SK.SetNocount, SK.NoOp)
                     Dim e = ScanEnd("set", i)

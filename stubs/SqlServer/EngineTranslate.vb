@@ -67,6 +67,14 @@ Public Class Tx
         Return r
     End Function
 
+    ''' <summary>SELECT of one expression (or of 1/0 for a condition).</summary>
+    Public Shared Function Expr(toks As List(Of Tok), s As Session, cond As Boolean) As Translation
+        Dim x As New Tx(toks, s, New Translation With {.Mode = TrMode.Rows})
+        Dim e = x.Ex(0, toks.Count - 1)
+        x.R.Sql = If(cond, $"select case when ({e}) then 1 else 0 end", "select " & e)
+        Return x.R
+    End Function
+
     ' ---------- helpers ----------
     Public Shared Function Id(s As String) As String
         Dim l = s.ToLowerInvariant()
