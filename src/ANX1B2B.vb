@@ -240,10 +240,10 @@ J1:
         RptView.Columns("GSTIN").Width = 110
         RptView.Columns("GSTIN").HeaderText = "GSTIN/UIN of Recipient"
         RptView.Columns("NAME").HeaderText = "Trade/Leagal Name"
-        RptView.Columns("billno").Width = 110
-        RptView.Columns("billno").HeaderText = "Document Number"
-        RptView.Columns("bdate").Width = 110
-        RptView.Columns("bdate").HeaderText = "Document date"
+        RptView.Columns("BILLNO").Width = 110
+        RptView.Columns("BILLNO").HeaderText = "Document Number"
+        RptView.Columns("BDATE").Width = 110
+        RptView.Columns("BDATE").HeaderText = "Document date"
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderText = "Document Value"
         RptView.Columns("NET").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
@@ -253,19 +253,19 @@ J1:
 
         RptView.Columns("DTYPE").Width = 110
         RptView.Columns("DTYPE").HeaderText = "Document Type"
-        RptView.Columns("place").Width = 110
-        RptView.Columns("place").HeaderText = "Place Of Supply"
-        RptView.Columns("dft").Width = 110
-        RptView.Columns("dft").HeaderText = "Differential % of Tax Rate"
+        RptView.Columns("PLACE").Width = 110
+        RptView.Columns("PLACE").HeaderText = "Place Of Supply"
+        RptView.Columns("DFT").Width = 110
+        RptView.Columns("DFT").HeaderText = "Differential % of Tax Rate"
         RptView.Columns("IACT").Width = 110
         RptView.Columns("IACT").HeaderText = "Supply Covered Under Sec 7 of IGST Act"
         RptView.Columns("HSN").Width = 110
         RptView.Columns("HSN").HeaderText = "HSN"
         RptView.Columns("RATE").Width = 110
         RptView.Columns("RATE").HeaderText = "Rate"
-        RptView.Columns("rate").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Format = "N2"
+        RptView.Columns("RATE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Format = "N2"
 
         RptView.Columns("IGST").Width = 110
         RptView.Columns("IGST").HeaderText = "Integrated Tax"
@@ -274,17 +274,17 @@ J1:
         RptView.Columns("SGST").Width = 110
         RptView.Columns("SGST").HeaderText = "Central Tax" & vbTab & "State/UT Tax"
 
-        RptView.Columns("txble").Width = 110
-        RptView.Columns("txble").HeaderText = "Taxable Value"
-        RptView.Columns("txble").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+        RptView.Columns("TXBLE").Width = 110
+        RptView.Columns("TXBLE").HeaderText = "Taxable Value"
+        RptView.Columns("TXBLE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
-        RptView.Columns("cess").Width = 110
-        RptView.Columns("cess").HeaderText = "Cess Amount"
-        RptView.Columns("cess").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+        RptView.Columns("CESS").Width = 110
+        RptView.Columns("CESS").HeaderText = "Cess Amount"
+        RptView.Columns("CESS").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
     End Sub
 
 

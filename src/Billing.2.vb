@@ -34,7 +34,7 @@ Partial Public Class Billing
             .Item("PAY_COD").Width = 70
             .Item("PAY_COD").HeaderText = "Code"
             .Item("PAY_COD").DisplayIndex = 0
-            .Item("PAY_cod").ReadOnly = True
+            .Item("PAY_COD").ReadOnly = True
             .Item("PAY_NM").Width = 150
             .Item("PAY_NM").HeaderText = "Description"
             .Item("PAY_NM").DisplayIndex = 1
@@ -99,7 +99,7 @@ Partial Public Class Billing
             .Item("PAY_COD").Width = 70
             .Item("PAY_COD").HeaderText = "Code"
             .Item("PAY_COD").DisplayIndex = 0
-            .Item("PAY_cod").ReadOnly = True
+            .Item("PAY_COD").ReadOnly = True
             .Item("PAY_NM").Width = 150
             .Item("PAY_NM").HeaderText = "Description"
             .Item("PAY_NM").DisplayIndex = 1

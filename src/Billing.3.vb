@@ -30,6 +30,8 @@ Partial Public Class Billing
         SpDt.Columns.Add(New DataColumn("TRD_OCOD", GetType(String)))
         SpDt.Columns.Add(New DataColumn("TRD_CESS", GetType(String)))
         SpDt.Columns.Add(New DataColumn("TRD_CESS2", GetType(String)))
+        ' Under Mono a bound grid that lets the user add rows leaves a row added in code blank.
+        DgvItem.AllowUserToAddRows = False
         DgvItem.DataSource = SpDt
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = System.Drawing.Color.SteelBlue

@@ -349,16 +349,16 @@ Scr:
             .Item("ST_EXP").HeaderText = "Ex.Dt"
             .Item("ST_EXP").DisplayIndex = 1
             .Item("ST_EXP").ReadOnly = True
-            .Item("ST_exp").Visible = False
+            .Item("ST_EXP").Visible = False
 
 
-            .Item("st_qty").Width = 100
-            .Item("st_qty").HeaderText = ".Qty"
-            .Item("st_qty").DisplayIndex = 2
-            .Item("st_qty").ReadOnly = True
-            .Item("st_qty").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("st_qty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("st_qty").DefaultCellStyle.Format = "N3"
+            .Item("ST_QTY").Width = 100
+            .Item("ST_QTY").HeaderText = ".Qty"
+            .Item("ST_QTY").DisplayIndex = 2
+            .Item("ST_QTY").ReadOnly = True
+            .Item("ST_QTY").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("ST_QTY").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("ST_QTY").DefaultCellStyle.Format = "N3"
 
             .Item("ST_SRT").Width = 100
             .Item("ST_SRT").HeaderText = "Se.Rate"

@@ -65,14 +65,14 @@ Partial Public Class Billing
                 Me.DgvSales.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
                 ' Columns are looked up by name, so the summary result must carry these field
                 ' names.
-                Me.DgvSales.Columns("cr_amt").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
+                Me.DgvSales.Columns("CR_AMT").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
                 With DgvSales.Columns
                     .Item("SH_USR").Visible = False
                     .Item("CR_COD").Visible = False
                     .Item("CU_NAME").HeaderText = "Particulars"
-                    .Item("Cr_amt").HeaderText = "Amount"
+                    .Item("CR_AMT").HeaderText = "Amount"
                     .Item("NOS").HeaderText = "Nos"
-                    .Item("CR_Rate").HeaderText = "Rate"
+                    .Item("CR_RATE").HeaderText = "Rate"
                 End With
             End If
         End If

@@ -135,9 +135,9 @@ Partial Public Class ClassServer
             fpPrm("@usr_cardno", SqlDbType.VarChar, 25, sCardno), fpPrm("@usr_cardpwd", SqlDbType.VarChar, 15, sPwd))
     End Function
 
-    ' Returns 1 when the procedure ran, 0 when it failed.
+    ' Returns 0 when the user was deleted, 1 when not (ClassUserFn.DeleteData reads 1 as "Cannot Delete").
     Public Function fbDeleteUser(ByVal sConnStr As String, ByVal sName As String) As Integer
-        Return IIf(fbProcExec(sConnStr, "DEL_USER", fpPrm("@usr_sUsername", SqlDbType.VarChar, 15, sName)), 1, 0)
+        Return IIf(fbProcExec(sConnStr, "DEL_USER", fpPrm("@usr_sUsername", SqlDbType.VarChar, 15, sName)), 0, 1)
     End Function
 
     ' Licence panel of frmLogin: stores the key the caller has already checked, with the number of

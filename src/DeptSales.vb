@@ -33,10 +33,10 @@ Public Class DeptSales
       .Item("department").Width = 400
       .Item("sales").Width = 120
       ' Lookup by column name ignores case, so "SALES" is the same column as "sales".
-      .Item("SALES").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+      .Item("sales").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
       ' Str puts a leading space before a positive number, so LTrim is needed; for example, 2
       ' decimals gives "N2".
-      .Item("SALES").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
+      .Item("sales").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
     End With
     Calc_Total()
   End Sub
@@ -44,8 +44,8 @@ Public Class DeptSales
     Dim s_Qty As Double = 0, d_amt As Double = 0
     For Each dgrow As DataGridViewRow In DgvSalesMan.Rows
       ' Blank cells are skipped, which also leaves out the empty new-row placeholder.
-      If Len(Trim(RnullS(dgrow.Cells("SALES").Value))) <> 0 Then
-        s_Qty = rnull(s_Qty) + rnull(dgrow.Cells("SALES").Value)
+      If Len(Trim(RnullS(dgrow.Cells("sales").Value))) <> 0 Then
+        s_Qty = rnull(s_Qty) + rnull(dgrow.Cells("sales").Value)
       End If
     Next
     LblTotal.Text = TransformN(s_Qty, 12, m_IDecpos)
@@ -107,10 +107,10 @@ Public Class DeptSales
       .Item("s_pmnm").HeaderText = "Item"
       .Item("s_pmnm").DisplayIndex = 0
       .Item("s_pmnm").ReadOnly = True
-      .Item("S_qty").HeaderText = "Qty"
-      .Item("S_qty").Width = 100
-      .Item("S_qty").DisplayIndex = 1
-      .Item("S_qty").Visible = True
+      .Item("s_qty").HeaderText = "Qty"
+      .Item("s_qty").Width = 100
+      .Item("s_qty").DisplayIndex = 1
+      .Item("s_qty").Visible = True
       .Item("s_qty").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
       .Item("s_qty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
 

@@ -205,7 +205,7 @@ Public Class EinvReg
                              TransformN(rnull(Rw.Item("s_am2")), 12, m_IDecpos, True, ""), TransformN((rnull(Rw.Item("s_tx2"))), 12, m_IDecpos, True, ""), _
                              TransformN(rnull(Rw.Item("s_am3")), 12, m_IDecpos, True, ""), TransformN((rnull(Rw.Item("s_tx3"))), 12, m_IDecpos, True, ""), _
                              TransformN(rnull(Rw.Item("s_am4")), 12, m_IDecpos, True, ""), TransformN((rnull(Rw.Item("s_tx4"))), 12, m_IDecpos, True, ""), _
-                             TransformN(rnull(Rw.Item("s_net")), 12, m_IDecpos, True, ""), RnullS(Rw.Item("ACKNO")), Format(rNullD(Rw.Item("ACKDATE")), "dd/MM/yyyy"), RnullS(Rw.Item("irn")), RnullS(Rw.Item("s_flg")), RnullS(Rw.Item("flg")))
+                             TransformN(rnull(Rw.Item("s_net")), 12, m_IDecpos, True, ""), RnullS(Rw.Item("ACKNO")), Format(rNullD(Rw.Item("ACKDATE")), "dd/MM/yyyy"), RnullS(Rw.Item("IRN")), RnullS(Rw.Item("s_flg")), RnullS(Rw.Item("FLG")))
             ' Despite the names, tx1..tx4 collect the taxable amounts (s_am*) and am1..am4 collect
             ' the tax (s_tx*). The Total row puts tx* under AM* and am* under TX*, so renaming one
             ' side means swapping the other too.
@@ -236,13 +236,13 @@ NxtRw:
         RptView.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         RptView.Columns("NT").HeaderText = "NT Sale"
         RptView.Columns("NAME").HeaderText = "Receiver Name"
-        RptView.Columns("billno").Width = 110
-        RptView.Columns("billno").HeaderText = "Invoice Number"
-        RptView.Columns("ackno").HeaderText = "Acknowledge No."
-        RptView.Columns("ackdt").HeaderText = "Acknowledge Date"
+        RptView.Columns("BILLNO").Width = 110
+        RptView.Columns("BILLNO").HeaderText = "Invoice Number"
+        RptView.Columns("ACKNO").HeaderText = "Acknowledge No."
+        RptView.Columns("ACKDT").HeaderText = "Acknowledge Date"
 
-        RptView.Columns("bdate").Width = 110
-        RptView.Columns("bdate").HeaderText = "Invoice date"
+        RptView.Columns("BDATE").Width = 110
+        RptView.Columns("BDATE").HeaderText = "Invoice date"
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderText = "Invoice Value"
         RptView.Columns("NET").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
@@ -250,8 +250,8 @@ NxtRw:
         ' Every column holds strings from TransformN. A grid format string only acts on
         ' formattable values, so this text is shown as given.
         RptView.Columns("NET").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
-        RptView.Columns("place").Width = 110
-        RptView.Columns("place").HeaderText = "Place Of Supply"
+        RptView.Columns("PLACE").Width = 110
+        RptView.Columns("PLACE").HeaderText = "Place Of Supply"
         RptView.Columns("AM1").HeaderText = "Taxable 5%"
 
         RptView.Columns("TX1").Width = 110
@@ -330,7 +330,7 @@ NxtRw:
     Private Sub Calc_Total()
 
         For Each row As DataGridViewRow In RptView.Rows
-            If RnullS(RptView.Rows(row.Index).Cells("sflg").Value) = "*" Or RnullS(RptView.Rows(row.Index).Cells("flg").Value) = "9" Then
+            If RnullS(RptView.Rows(row.Index).Cells("SFLG").Value) = "*" Or RnullS(RptView.Rows(row.Index).Cells("FLG").Value) = "9" Then
                 ' Only columns below Totcols are coloured, so the SFLG and FLG cells keep their
                 ' default style.
                 For J As Integer = 0 To Totcols - 1

@@ -49,7 +49,7 @@ Public Class Exchange
             .Item("SM_NM").Width = 310
             .Item("SM_NM").HeaderText = "Description"
             .Item("SM_NM").ReadOnly = True
-            .Item("SM_nm").DisplayIndex = 2
+            .Item("SM_NM").DisplayIndex = 2
             .Item("EI_QTY").Width = 58
             .Item("EI_QTY").HeaderText = "Qty"
             .Item("EI_QTY").DisplayIndex = 3

@@ -210,11 +210,11 @@ Public Class GSTR1B2B
 
         RptView.Columns("NAME").HeaderText = "Receiver Name"
 
-        RptView.Columns("billno").Width = 110
-        RptView.Columns("billno").HeaderText = "Invoice Number"
+        RptView.Columns("BILLNO").Width = 110
+        RptView.Columns("BILLNO").HeaderText = "Invoice Number"
 
-        RptView.Columns("bdate").Width = 110
-        RptView.Columns("bdate").HeaderText = "Invoice date"
+        RptView.Columns("BDATE").Width = 110
+        RptView.Columns("BDATE").HeaderText = "Invoice date"
 
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderText = "Invoice Value"
@@ -222,36 +222,36 @@ Public Class GSTR1B2B
         RptView.Columns("NET").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
         RptView.Columns("NET").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
-        RptView.Columns("place").Width = 110
-        RptView.Columns("place").HeaderText = "Place Of Supply"
-        RptView.Columns("rcm").Width = 110
-        RptView.Columns("rcm").HeaderText = "Reverse Charge"
+        RptView.Columns("PLACE").Width = 110
+        RptView.Columns("PLACE").HeaderText = "Place Of Supply"
+        RptView.Columns("RCM").Width = 110
+        RptView.Columns("RCM").HeaderText = "Reverse Charge"
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderText = "Invoice Value"
-        RptView.Columns("typ").Width = 110
-        RptView.Columns("typ").HeaderText = "Invoice Type"
-        RptView.Columns("egstn").Width = 110
-        RptView.Columns("egstn").HeaderText = "E-Commerce GSTIN"
+        RptView.Columns("TYP").Width = 110
+        RptView.Columns("TYP").HeaderText = "Invoice Type"
+        RptView.Columns("EGSTN").Width = 110
+        RptView.Columns("EGSTN").HeaderText = "E-Commerce GSTIN"
 
         RptView.Columns("RATE").Width = 110
         RptView.Columns("RATE").HeaderText = "Rate"
-        RptView.Columns("rate").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Format = "N2"
+        RptView.Columns("RATE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Format = "N2"
 
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderText = "Invoice Value"
-        RptView.Columns("txble").Width = 110
-        RptView.Columns("txble").HeaderText = "Taxable Value"
-        RptView.Columns("txble").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+        RptView.Columns("TXBLE").Width = 110
+        RptView.Columns("TXBLE").HeaderText = "Taxable Value"
+        RptView.Columns("TXBLE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
-        RptView.Columns("cess").Width = 110
-        RptView.Columns("cess").HeaderText = "Cess Amount"
-        RptView.Columns("cess").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+        RptView.Columns("CESS").Width = 110
+        RptView.Columns("CESS").HeaderText = "Cess Amount"
+        RptView.Columns("CESS").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
     End Sub
 

@@ -165,40 +165,40 @@ Public Class GSTR1B2CL
         RptView.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         RptView.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
 
-        RptView.Columns.Item("billno").Width = 110
-        RptView.Columns.Item("billno").HeaderText = "Invoice Number"
-        RptView.Columns.Item("bdate").Width = 110
-        RptView.Columns.Item("bdate").HeaderText = "Invoice date"
+        RptView.Columns.Item("BILLNO").Width = 110
+        RptView.Columns.Item("BILLNO").HeaderText = "Invoice Number"
+        RptView.Columns.Item("BDATE").Width = 110
+        RptView.Columns.Item("BDATE").HeaderText = "Invoice date"
         RptView.Columns.Item("NET").Width = 110
         RptView.Columns.Item("NET").HeaderText = "Invoice Value"
         RptView.Columns("NET").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
         RptView.Columns.Item("NET").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
         RptView.Columns.Item("NET").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
-        RptView.Columns.Item("place").Width = 110
-        RptView.Columns.Item("place").HeaderText = "Place Of Supply"
+        RptView.Columns.Item("PLACE").Width = 110
+        RptView.Columns.Item("PLACE").HeaderText = "Place Of Supply"
         RptView.Columns.Item("NET").Width = 110
         RptView.Columns.Item("NET").HeaderText = "Invoice Value"
-        RptView.Columns.Item("egstn").Width = 110
-        RptView.Columns.Item("egstn").HeaderText = "E-Commerce GSTIN"
+        RptView.Columns.Item("EGSTN").Width = 110
+        RptView.Columns.Item("EGSTN").HeaderText = "E-Commerce GSTIN"
         RptView.Columns.Item("RATE").Width = 110
         RptView.Columns.Item("RATE").HeaderText = "Rate"
-        RptView.Columns("rate").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns.Item("rate").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns.Item("rate").DefaultCellStyle.Format = "N2"
+        RptView.Columns("RATE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns.Item("RATE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns.Item("RATE").DefaultCellStyle.Format = "N2"
 
         RptView.Columns.Item("NET").Width = 110
         RptView.Columns.Item("NET").HeaderText = "Invoice Value"
-        RptView.Columns.Item("txble").Width = 110
-        RptView.Columns.Item("txble").HeaderText = "Taxable Value"
-        RptView.Columns("txble").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns.Item("txble").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns.Item("txble").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
-        RptView.Columns.Item("cess").Width = 110
-        RptView.Columns.Item("cess").HeaderText = "Cess Amount"
-        RptView.Columns("cess").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns.Item("cess").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns.Item("cess").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
+        RptView.Columns.Item("TXBLE").Width = 110
+        RptView.Columns.Item("TXBLE").HeaderText = "Taxable Value"
+        RptView.Columns("TXBLE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns.Item("TXBLE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns.Item("TXBLE").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
+        RptView.Columns.Item("CESS").Width = 110
+        RptView.Columns.Item("CESS").HeaderText = "Cess Amount"
+        RptView.Columns("CESS").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns.Item("CESS").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns.Item("CESS").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
     End Sub
 #End Region
 

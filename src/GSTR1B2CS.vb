@@ -148,31 +148,31 @@ Public Class GSTR1B2CS
             .EnableHeadersVisualStyles = False
             .ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             .ColumnHeadersDefaultCellStyle.ForeColor = Color.White
-            .Columns("place").Width = 110
-            .Columns("place").HeaderText = "Place Of Supply"
-            .Columns("typ").Width = 110
-            .Columns("typ").HeaderText = "Type"
-            .Columns("egstn").Width = 110
-            .Columns("egstn").HeaderText = "E-Commerce GSTIN"
+            .Columns("PLACE").Width = 110
+            .Columns("PLACE").HeaderText = "Place Of Supply"
+            .Columns("TYP").Width = 110
+            .Columns("TYP").HeaderText = "Type"
+            .Columns("EGSTN").Width = 110
+            .Columns("EGSTN").HeaderText = "E-Commerce GSTIN"
             .Columns("RATE").Width = 110
             .Columns("RATE").HeaderText = "Rate"
-            .Columns("rate").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Columns("rate").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-            .Columns("rate").DefaultCellStyle.Format = "N2"
+            .Columns("RATE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Columns("RATE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Columns("RATE").DefaultCellStyle.Format = "N2"
 
-            .Columns("txble").Width = 110
-            .Columns("txble").HeaderText = "Taxable Value"
-            .Columns("txble").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Columns("txble").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Columns("TXBLE").Width = 110
+            .Columns("TXBLE").HeaderText = "Taxable Value"
+            .Columns("TXBLE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Columns("TXBLE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             ' Str puts a leading space before a positive number, which Trim removes: m_IDecpos 2
             ' gives " 2", then "N2".
-            .Columns("txble").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+            .Columns("TXBLE").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
-            .Columns("cess").Width = 110
-            .Columns("cess").HeaderText = "Cess Amount"
-            .Columns("cess").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Columns("cess").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-            .Columns("cess").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+            .Columns("CESS").Width = 110
+            .Columns("CESS").HeaderText = "Cess Amount"
+            .Columns("CESS").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Columns("CESS").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Columns("CESS").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
         End With
     End Sub
 

@@ -182,42 +182,42 @@ Public Class GSTR1CDNUR
         RptView.Columns("GSTIN").Width = 110
         RptView.Columns("GSTIN").HeaderText = "UR Type"
         ' Column lookup by name ignores case, so "billno" finds "BILLNO".
-        RptView.Columns("billno").Width = 110
-        RptView.Columns("billno").HeaderText = "Note Number"
-        RptView.Columns("bdate").Width = 110
-        RptView.Columns("bdate").HeaderText = "Note Date"
-        RptView.Columns("typ").Width = 110
-        RptView.Columns("typ").HeaderText = "Note Type"
-        RptView.Columns("place").Width = 110
-        RptView.Columns("place").HeaderText = "Place Of Supply"
+        RptView.Columns("BILLNO").Width = 110
+        RptView.Columns("BILLNO").HeaderText = "Note Number"
+        RptView.Columns("BDATE").Width = 110
+        RptView.Columns("BDATE").HeaderText = "Note Date"
+        RptView.Columns("TYP").Width = 110
+        RptView.Columns("TYP").HeaderText = "Note Type"
+        RptView.Columns("PLACE").Width = 110
+        RptView.Columns("PLACE").HeaderText = "Place Of Supply"
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
         RptView.Columns("NET").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
         RptView.Columns("NET").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
         RptView.Columns("NET").HeaderText = "Note Value"
-        RptView.Columns("rcm").Width = 110
-        RptView.Columns("rcm").HeaderText = "Applicable % of Tax Rate"
+        RptView.Columns("RCM").Width = 110
+        RptView.Columns("RCM").HeaderText = "Applicable % of Tax Rate"
         'Set column width according to your need
         RptView.Columns("RATE").Width = 110
         RptView.Columns("RATE").HeaderText = "Rate"
         ' Right alignment code goes here
-        RptView.Columns("rate").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Format = "N2"
+        RptView.Columns("RATE").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Format = "N2"
 
-        RptView.Columns("txble").Width = 110
-        RptView.Columns("txble").HeaderText = "Taxable Value"
+        RptView.Columns("TXBLE").Width = 110
+        RptView.Columns("TXBLE").HeaderText = "Taxable Value"
         ' Right alignment code goes here
-        RptView.Columns("txble").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
+        RptView.Columns("TXBLE").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
-        RptView.Columns("cess").Width = 110
-        RptView.Columns("cess").HeaderText = "Cess Amount"
+        RptView.Columns("CESS").Width = 110
+        RptView.Columns("CESS").HeaderText = "Cess Amount"
         ' Right alignment code goes here
-        RptView.Columns("cess").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
+        RptView.Columns("CESS").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
     End Sub
     ''' <summary>
     ''' This thirteen-column layout also shows reference number and date, reason and the Pre GST
@@ -294,49 +294,49 @@ Public Class GSTR1CDNUR
         RptView.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         RptView.Columns("GSTIN").Width = 110
         RptView.Columns("GSTIN").HeaderText = "UR Type"
-        RptView.Columns("billno").Width = 110
-        RptView.Columns("billno").HeaderText = "Note/Refund Voucher Number"
-        RptView.Columns("bdate").Width = 110
-        RptView.Columns("bdate").HeaderText = "Note/Refund Voucher date"
-        RptView.Columns("refNO").Width = 110
-        RptView.Columns("refNO").HeaderText = "Invoice/Advance Receipt Number"
-        RptView.Columns("refdt").Width = 110
-        RptView.Columns("refdt").HeaderText = "Invoice/Advance Receipt date"
+        RptView.Columns("BILLNO").Width = 110
+        RptView.Columns("BILLNO").HeaderText = "Note/Refund Voucher Number"
+        RptView.Columns("BDATE").Width = 110
+        RptView.Columns("BDATE").HeaderText = "Note/Refund Voucher date"
+        RptView.Columns("REFNO").Width = 110
+        RptView.Columns("REFNO").HeaderText = "Invoice/Advance Receipt Number"
+        RptView.Columns("REFDT").Width = 110
+        RptView.Columns("REFDT").HeaderText = "Invoice/Advance Receipt date"
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
         RptView.Columns("NET").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
         RptView.Columns("NET").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
         RptView.Columns("NET").HeaderText = "Note/Refund Voucher Value"
-        RptView.Columns("place").Width = 110
-        RptView.Columns("place").HeaderText = "Place Of Supply"
-        RptView.Columns("rcm").Width = 110
-        RptView.Columns("rcm").HeaderText = "Reason For Issuing document"
-        RptView.Columns("typ").Width = 110
-        RptView.Columns("typ").HeaderText = "Document Type"
-        RptView.Columns("egstn").Width = 110
-        RptView.Columns("egstn").HeaderText = "Pre GST"
+        RptView.Columns("PLACE").Width = 110
+        RptView.Columns("PLACE").HeaderText = "Place Of Supply"
+        RptView.Columns("RCM").Width = 110
+        RptView.Columns("RCM").HeaderText = "Reason For Issuing document"
+        RptView.Columns("TYP").Width = 110
+        RptView.Columns("TYP").HeaderText = "Document Type"
+        RptView.Columns("EGSTN").Width = 110
+        RptView.Columns("EGSTN").HeaderText = "Pre GST"
         'Set column width according to your need
         RptView.Columns("RATE").Width = 110
         RptView.Columns("RATE").HeaderText = "Rate"
         ' Right alignment code goes here
-        RptView.Columns("rate").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Format = "N2"
+        RptView.Columns("RATE").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Format = "N2"
 
 
-        RptView.Columns("txble").Width = 110
-        RptView.Columns("txble").HeaderText = "Taxable Value"
+        RptView.Columns("TXBLE").Width = 110
+        RptView.Columns("TXBLE").HeaderText = "Taxable Value"
         ' Right alignment code goes here
-        RptView.Columns("txble").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
+        RptView.Columns("TXBLE").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
-        RptView.Columns("cess").Width = 110
-        RptView.Columns("cess").HeaderText = "Cess Amount"
+        RptView.Columns("CESS").Width = 110
+        RptView.Columns("CESS").HeaderText = "Cess Amount"
         ' Right alignment code goes here
-        RptView.Columns("cess").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
+        RptView.Columns("CESS").HeaderCell.Style.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Alignment = Windows.Forms.DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
 
     End Sub

@@ -211,7 +211,7 @@ Partial Public Class GSTR1HSN
         RptView.Columns("HSN").HeaderText = "HSN"
         RptView.Columns("DES").Width = 110
         RptView.Columns("DES").HeaderText = "Description"
-        RptView.Columns("uqc").Width = 110
+        RptView.Columns("UQC").Width = 110
         RptView.Columns("UQC").HeaderText = "UQC"
         RptView.Columns("QTY").Width = 110
         RptView.Columns("QTY").HeaderText = "Total Quantity"
@@ -221,26 +221,26 @@ Partial Public Class GSTR1HSN
         RptView.Columns("NET").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
         RptView.Columns("NET").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
-        RptView.Columns("txble").Width = 110
-        RptView.Columns("txble").HeaderText = "Taxable Value"
+        RptView.Columns("TXBLE").Width = 110
+        RptView.Columns("TXBLE").HeaderText = "Taxable Value"
 
-        RptView.Columns("txble").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
+        RptView.Columns("TXBLE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
-        RptView.Columns("Igst").Width = 110
-        RptView.Columns("igst").HeaderText = "Integrated Tax Amount"
-        RptView.Columns("cgst").Width = 110
-        RptView.Columns("cgst").HeaderText = "Central Tax Amount"
-        RptView.Columns("sgst").Width = 110
-        RptView.Columns("sgst").HeaderText = "State/UT Tax Amount"
-        RptView.Columns("cess").Width = 110
-        RptView.Columns("cess").HeaderText = "Cess Amount"
+        RptView.Columns("IGST").Width = 110
+        RptView.Columns("IGST").HeaderText = "Integrated Tax Amount"
+        RptView.Columns("CGST").Width = 110
+        RptView.Columns("CGST").HeaderText = "Central Tax Amount"
+        RptView.Columns("SGST").Width = 110
+        RptView.Columns("SGST").HeaderText = "State/UT Tax Amount"
+        RptView.Columns("CESS").Width = 110
+        RptView.Columns("CESS").HeaderText = "Cess Amount"
 
 
-        RptView.Columns("cess").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
+        RptView.Columns("CESS").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
 
     End Sub

@@ -198,37 +198,37 @@ Public Class GSTR1HSNNEW
         RptView.Columns("HSN").HeaderText = "HSN"
         RptView.Columns("DES").Width = 110
         RptView.Columns("DES").HeaderText = "Description"
-        RptView.Columns("uqc").Width = 110
+        RptView.Columns("UQC").Width = 110
         RptView.Columns("UQC").HeaderText = "UQC"
         RptView.Columns("QTY").Width = 110
         RptView.Columns("QTY").HeaderText = "Total Quantity"
-        RptView.Columns("taxper").Width = 110
-        RptView.Columns("taxper").HeaderText = "Rate"
-        RptView.Columns("taxper").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("taxper").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("taxper").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+        RptView.Columns("TAXPER").Width = 110
+        RptView.Columns("TAXPER").HeaderText = "Rate"
+        RptView.Columns("TAXPER").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TAXPER").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TAXPER").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
         RptView.Columns("TOTAL").HeaderText = "Total Value"
 
-        RptView.Columns("txble").Width = 110
-        RptView.Columns("txble").HeaderText = "Taxable Value"
-        RptView.Columns("txble").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
-        RptView.Columns("Igst").Width = 110
-        RptView.Columns("igst").HeaderText = "Integrated Tax Amount"
+        RptView.Columns("TXBLE").Width = 110
+        RptView.Columns("TXBLE").HeaderText = "Taxable Value"
+        RptView.Columns("TXBLE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+        RptView.Columns("IGST").Width = 110
+        RptView.Columns("IGST").HeaderText = "Integrated Tax Amount"
 
-        RptView.Columns("cgst").Width = 110
-        RptView.Columns("cgst").HeaderText = "Central Tax Amount"
+        RptView.Columns("CGST").Width = 110
+        RptView.Columns("CGST").HeaderText = "Central Tax Amount"
 
-        RptView.Columns("sgst").Width = 110
-        RptView.Columns("sgst").HeaderText = "State/UT Tax Amount"
+        RptView.Columns("SGST").Width = 110
+        RptView.Columns("SGST").HeaderText = "State/UT Tax Amount"
 
-        RptView.Columns("cess").Width = 110
-        RptView.Columns("cess").HeaderText = "Cess Amount"
-        RptView.Columns("cess").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+        RptView.Columns("CESS").Width = 110
+        RptView.Columns("CESS").HeaderText = "Cess Amount"
+        RptView.Columns("CESS").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
     End Sub
     Private Sub BtnGenerate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnGenerate.Click
         ' The button stays disabled while loading so a second click cannot start another load.
@@ -332,4 +332,22 @@ Public Class GSTR1HSNNEW
         Call Search(RptView.CurrentRow.Index + 1)
     End Sub
 
+    ' CSV of the HSN grid with the Excel export's columns (0 to Totcols - 1), written to
+    ' StartupPath/CSV/GSTR1HSNNEW.csv.
+    Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCsv.Click
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.GetType().Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To RptView.RowCount - 1
+                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Totcols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
+    End Sub
 End Class

@@ -133,7 +133,7 @@ Public Class GSTR2MATCH
         RptView.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         RptView.Columns("Slno").Width = 50
         RptView.Columns("Date").Width = 80
-        RptView.Columns("Gstin").Width = 115
+        RptView.Columns("GSTIN").Width = 115
         RptView.Columns("Supplier").Width = 215
     End Sub
     Private Sub MismatchedValues()
@@ -197,7 +197,7 @@ Public Class GSTR2MATCH
         RptView.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         RptView.Columns("Slno").Width = 50
         RptView.Columns("Date").Width = 80
-        RptView.Columns("Gstin").Width = 115
+        RptView.Columns("GSTIN").Width = 115
         RptView.Columns("Supplier").Width = 215
 
     End Sub

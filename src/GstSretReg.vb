@@ -388,7 +388,7 @@ Public Class GstSretReg
         RptView.Columns("s_flg").Visible = False
         RptView.Columns("Slno").Width = 50
         RptView.Columns("Date").Width = 80
-        RptView.Columns("Gst").Width = 115
+        RptView.Columns("GST").Width = 115
         With RptView.Columns
             ' Column 5 is GST. From there to the hidden s_flg column, cells are right-aligned and
             ' given a fixed width.

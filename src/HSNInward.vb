@@ -192,53 +192,53 @@ Public Class HSNInward
         RptView.Columns("DES").Width = 110
         RptView.Columns("DES").HeaderText = "Description"
 
-        RptView.Columns("uqc").Width = 110
+        RptView.Columns("UQC").Width = 110
         RptView.Columns("UQC").HeaderText = "UQC"
 
 
         RptView.Columns("QTY").Width = 110
         RptView.Columns("QTY").HeaderText = "Total Quantity"
 
-        RptView.Columns("txble").Width = 110
-        RptView.Columns("txble").HeaderText = "Taxable Value"
+        RptView.Columns("TXBLE").Width = 110
+        RptView.Columns("TXBLE").HeaderText = "Taxable Value"
 
-        RptView.Columns("txble").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
-
-
-        RptView.Columns("taxper").Width = 110
-        RptView.Columns("taxper").HeaderText = "Rate of Tax (%)*"
-        RptView.Columns("taxper").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("taxper").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("taxper").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+        RptView.Columns("TXBLE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
 
-        RptView.Columns("IStxble").HeaderText = "Is supply applicable for concessional rate of tax*"
+        RptView.Columns("TAXPER").Width = 110
+        RptView.Columns("TAXPER").HeaderText = "Rate of Tax (%)*"
+        RptView.Columns("TAXPER").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TAXPER").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TAXPER").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
 
-        RptView.Columns("Action").HeaderText = "Action*"
-
-        RptView.Columns("valid").HeaderText = "Sheet Validation errors"
-
-        RptView.Columns("pvalid").HeaderText = "GST portal Validation Errors"
-
-        RptView.Columns("Igst").Width = 110
-        RptView.Columns("igst").HeaderText = "Integrated Tax Amount"
+        RptView.Columns("ISTXBLE").HeaderText = "Is supply applicable for concessional rate of tax*"
 
 
-        RptView.Columns("cgst").Width = 110
-        RptView.Columns("cgst").HeaderText = "Central Tax Amount"
+        RptView.Columns("ACTION").HeaderText = "Action*"
+
+        RptView.Columns("VALID").HeaderText = "Sheet Validation errors"
+
+        RptView.Columns("PVALID").HeaderText = "GST portal Validation Errors"
+
+        RptView.Columns("IGST").Width = 110
+        RptView.Columns("IGST").HeaderText = "Integrated Tax Amount"
 
 
-        RptView.Columns("sgst").Width = 110
-        RptView.Columns("sgst").HeaderText = "State/UT Tax Amount"
+        RptView.Columns("CGST").Width = 110
+        RptView.Columns("CGST").HeaderText = "Central Tax Amount"
 
-        RptView.Columns("cess").Width = 110
-        RptView.Columns("cess").HeaderText = "Cess Amount"
-        RptView.Columns("cess").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("cess").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
+
+        RptView.Columns("SGST").Width = 110
+        RptView.Columns("SGST").HeaderText = "State/UT Tax Amount"
+
+        RptView.Columns("CESS").Width = 110
+        RptView.Columns("CESS").HeaderText = "Cess Amount"
+        RptView.Columns("CESS").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("CESS").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
     End Sub
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click

@@ -189,7 +189,7 @@ Public Class HSNValidate
 
         ' The column is hidden but keeps its values, so Calc_Total and the Excel export can still
         ' read the flag.
-        RptView.Columns("FLG").Visible = False
+        RptView.Columns("flg").Visible = False
         Calc_Total()
 
     End Sub

@@ -91,7 +91,7 @@ Public Class SaleEntry
             .Item("TD_SNO").DisplayIndex = 0
             .Item("TD_SNO").ReadOnly = True
 
-            CType(DgvItem.Columns("OD_pc"), DataGridViewTextBoxColumn).MaxInputLength = 15
+            CType(DgvItem.Columns("TD_PC"), DataGridViewTextBoxColumn).MaxInputLength = 15
             .Item("TD_PC").Width = 110
             .Item("TD_PC").HeaderText = "Code"
             .Item("TD_PC").DisplayIndex = 1
@@ -99,13 +99,13 @@ Public Class SaleEntry
             .Item("PM_NM").Width = 410
             .Item("PM_NM").HeaderText = "Description"
             .Item("PM_NM").ReadOnly = True
-            .Item("PM_nm").DisplayIndex = 2
+            .Item("PM_NM").DisplayIndex = 2
 
             .Item("TD_QTY").Width = 100
             .Item("TD_QTY").HeaderText = "Qty"
             .Item("TD_QTY").DisplayIndex = 3
-            .Item("TD_qty").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("TD_Qty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("TD_QTY").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("TD_QTY").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("TD_QTY").DefaultCellStyle.Format = "N" & LTrim(Str(m_IQtypos))
 
             .Item("TD_AMT").Width = 100

@@ -395,7 +395,7 @@ Public Class SalesCashReg
         RptView.Columns("s_flg").Visible = False
         RptView.Columns("Slno").Width = 50
         RptView.Columns("Date").Width = 80
-        RptView.Columns("Gst").Width = 115
+        RptView.Columns("GST").Width = 115
         With RptView.Columns
             For I = 5 To Totcols - 1
                 .Item(I).HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight

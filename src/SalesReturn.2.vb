@@ -26,6 +26,8 @@ Partial Public Class SalesReturn
         SpDt.Columns.Add(New DataColumn("TRD_NRT", GetType(String)))
         SpDt.Columns.Add(New DataColumn("TRD_DES", GetType(String)))
         SpDt.Columns.Add(New DataColumn("TRD_OCOD", GetType(String)))
+        ' Under Mono a bound grid that lets the user add rows leaves a row added in code blank.
+        DgvItem.AllowUserToAddRows = False
         DgvItem.DataSource = SpDt
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.Pink

@@ -42,7 +42,7 @@ Public Class VatSalesReg
 
         Dim SNI As Integer = 0
 
-
+        Csrdatafn.GetGstSalehead(Format(DtpFr.Value, "yyyy-MM-dd"), Format(DtpTo.Value, "yyyy-MM-dd"), "", Dt1)
         If Dt1.Rows.Count < 1 Then
             MsgBox("No records found")
             Exit Sub

@@ -60,6 +60,7 @@ Public Class VatSalesRegBillwise
         Trunval = ""
         m_Dt = New DataTable
         m_Dt.Clear()
+        Csrdatafn.GetGstSalehead(Format(DtpFr.Value, "yyyy-MM-dd"), Format(DtpTo.Value, "yyyy-MM-dd"), "", dtVat)
         If dtVat.Rows.Count < 1 Then
             MsgBox("No records found")
             Exit Sub

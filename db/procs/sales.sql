@@ -44,6 +44,15 @@ EXEC sp_xml_removedocument @handle
 COMMIT TRAN
 GO
 
+-- A customer's card, mobile or code scanned at the counter: the customer code (the text itself when
+-- no customer has it).
+CREATE PROCEDURE GET_CUSBARCODE @CODE VARCHAR(25),@RCODE VARCHAR(15) OUTPUT AS
+SET NOCOUNT ON
+SET @RCODE=@CODE
+SELECT TOP 1 @RCODE=CU_CODE FROM CUSMAS WITH (NOLOCK) WHERE CU_CODE=@CODE OR CU_IDNO=@CODE OR CU_MOBILE=@CODE
+ORDER BY CASE WHEN CU_CODE=@CODE THEN 0 ELSE 1 END
+GO
+
 -- Bills -------------------------------------------------------------------------------------------
 
 -- Saves a counter bill: head, items, payments, the stock taken, the return credit and redeemed
@@ -482,7 +491,7 @@ GO
 
 -- The bills of a day at a branch: all (A), not yet paid (N) or paid (P).
 CREATE PROCEDURE Get_Cashiertrn @Dt VARCHAR(10),@OPt VARCHAR(1),@Brcod VARCHAR(3) AS
-SELECT SH_NO billno,SH_CUCOD code,SH_NAME name,SH_NET Amount,SH_ID FROM SALHEAD WITH (NOLOCK)
+SELECT SH_NO billno,SH_CUCOD code,SH_NAME NAME,SH_NET Amount,SH_ID Sh_id FROM SALHEAD WITH (NOLOCK)
 WHERE SH_DT=CONVERT(DATETIME,@Dt) AND SH_BRCOD=@Brcod AND ISNULL(SH_FLG,'')<>'C'
 AND (@OPt='A' OR (@OPt='N' AND ISNULL(SH_BAL,0)>0) OR (@OPt='P' AND ISNULL(SH_BAL,0)<=0))
 ORDER BY SH_ID
@@ -527,4 +536,38 @@ GO
 CREATE PROCEDURE ADD_COUNTERS @USR VARCHAR(15),@DT VARCHAR(10),@AMT FLOAT,@DIF FLOAT AS
 SET NOCOUNT ON
 INSERT INTO COUNTERS(CN_USR,CN_DT,CN_TIME,CN_AMT,CN_DIF) VALUES(@USR,CONVERT(DATETIME,@DT),CONVERT(VARCHAR(8),GETDATE(),108),@AMT,@DIF)
+GO
+
+-- Vegetable orders: the order (Reord) and the sales entered against it (SaleEntry, TFRDET) ------
+
+CREATE PROCEDURE get_VORDhead @vouno FLOAT AS
+SELECT OH_VN,OH_DT,OH_BRCOD,OH_CUCOD,CU_NAME FROM ORDHEAD WITH (NOLOCK) LEFT JOIN CUSMAS WITH (NOLOCK) ON CU_CODE=OH_CUCOD
+WHERE OH_VN=@vouno
+GO
+-- The order's lines (OD_) with what was sold against each (TD_; the ordered quantity until then).
+CREATE PROCEDURE get_VORDdet @vouno FLOAT AS
+SELECT OD_SNO,OD_PC,PM_NM,OD_QTY,OD_PC OD_OCOD,ISNULL(OD_PRT,PM_PRT) PM_PRT,OD_SNO TD_SNO,OD_PC TD_PC,
+ISNULL(TD_QTY,OD_QTY) TD_QTY,ISNULL(TD_AMT,0) TD_AMT,OD_PC TD_OCOD
+FROM ORDDET WITH (NOLOCK) LEFT JOIN TFRDET WITH (NOLOCK) ON TD_VN=OD_VN AND TD_PC=OD_PC
+LEFT JOIN PROMAS WITH (NOLOCK) ON PM_COD=OD_PC WHERE OD_VN=@vouno ORDER BY OD_SNO
+GO
+-- Saves the sales against order @vn (a new order number when @editflag is 0).
+CREATE PROCEDURE Add_TVEGSAL @vn FLOAT,@cucod VARCHAR(15),@bc VARCHAR(3),@editflag INT,@nvn FLOAT OUTPUT,@RctXML XML,
+@TOT FLOAT AS
+SET NOCOUNT ON
+DECLARE @handle INT
+SET @nvn=@vn
+BEGIN TRAN
+IF @editflag=0
+BEGIN
+SELECT @nvn=ISNULL(MAX(OH_VN),0)+1 FROM ORDHEAD
+INSERT INTO ORDHEAD(OH_VN,OH_DT,OH_BRCOD,OH_CUCOD) VALUES(@nvn,CONVERT(DATETIME,CONVERT(VARCHAR(10),GETDATE(),120)),@bc,@cucod)
+END
+DELETE FROM TFRDET WHERE TD_VN=@nvn
+EXEC sp_xml_preparedocument @handle OUTPUT, @RctXML
+INSERT INTO TFRDET(TD_VN,TD_SNO,TD_PC,TD_QTY,TD_AMT)
+SELECT @nvn,TD_SNO,TD_PC,TD_QTY,TD_AMT FROM OPENXML (@handle,'DocumentElement/Table',2)
+WITH (TD_SNO INT,TD_PC VARCHAR(15),TD_QTY FLOAT,TD_AMT FLOAT) WHERE ISNULL(TD_PC,'')<>''
+EXEC sp_xml_removedocument @handle
+COMMIT TRAN
 GO

@@ -7,7 +7,7 @@ Public Enum SK
     Break
     [Continue]
     [Return]
-    Declare
+    [Declare]
     SetVar
     SetNocount
     NoOp
@@ -99,6 +99,7 @@ Public Class Parser
         If Not Accept(w) Then Throw Syntax()
     End Sub
     Private Function Syntax() As TSqlError
+        If Engine.Trace Then Console.Error.WriteLine($"syntax error at line {Cur.Line}: {Src.Substring(Math.Max(0, Cur.Pos - 80), Math.Min(80, Cur.Pos))}<<<")
         Return New TSqlError(102, If(Cur.K = TK.EOF, "Incorrect syntax near the end of the batch.", $"Incorrect syntax near '{Cur.T}'."), True)
     End Function
     ''' <summary>Tokens a..b-1 as a list ending with an EOF token.</summary>
@@ -120,22 +121,25 @@ Public Class Parser
 
     ''' <summary>End (exclusive) of a statement or expression that starts at j, found at the next statement keyword at depth 0.</summary>
     Private Function ScanEnd(kind As String, j As Integer) As Integer
-        Dim depth = 0, cs = 0, seenSel = False, seenSet = False
+        Dim depth = 0, cs = 0, seenSel = False, seenSet = False, i0 = j
         While T(j).K <> TK.EOF
-            Dim tk = T(j)
-            If tk.K = TK.Op Then
-                If tk.T = "(" Then
+            Dim x = T(j)
+            If x.K = TK.Op Then
+                If x.T = "(" Then
                     depth += 1
-                ElseIf tk.T = ")" Then
+                ElseIf x.T = ")" Then
                     depth -= 1
                     If depth < 0 Then Exit While
-                ElseIf depth = 0 AndAlso (tk.T = ";" OrElse (tk.T = "," AndAlso kind = "item")) Then
+                ElseIf depth = 0 AndAlso (x.T = ";" OrElse (x.T = "," AndAlso kind = "item")) Then
                     Exit While
                 End If
-            ElseIf tk.K = TK.Word AndAlso depth = 0 AndAlso Not T(j + 1).O(":") Then
+            ElseIf x.K = TK.Word AndAlso depth = 0 AndAlso T(j + 1).O(":") Then
+                Exit While
+            ElseIf x.K = TK.Word AndAlso depth = 0 Then
                 Dim p = If(j > 0, T(j - 1).L, "")
-                Select Case tk.L
+                Select Case x.L
                     Case "case" : cs += 1
+                    Case "values" : seenSel = True
                     Case "end" : If cs > 0 Then cs -= 1 Else Exit While
                     Case "else" : If cs = 0 Then Exit While
                     Case "select"
@@ -150,13 +154,14 @@ Public Class Parser
                     Case "insert", "delete", "update"
                         If p = "on" OrElse p = "for" Then
                         ElseIf kind = "with" AndAlso Not seenSel Then
-                            seenSel = True : If tk.L = "update" Then kind = "update"
+                            seenSel = True : If x.L = "update" Then kind = "update"
                         Else
                             Exit While
                         End If
                     Case "alter", "drop" : If Not (kind = "alter" AndAlso (T(j + 1).W("column") OrElse T(j + 1).W("constraint"))) Then Exit While
                     Case "with" : If T(j + 1).K = TK.Word AndAlso T(j + 2).W("as") Then Exit While
-                    Case Else : If StmtKw.Contains(tk.L) Then Exit While
+                    Case "if" : If Not (kind = "drop" AndAlso T(j + 1).W("exists") AndAlso j = i0 + 1) Then Exit While
+                    Case Else : If StmtKw.Contains(x.L) Then Exit While
                 End Select
             End If
             j += 1
@@ -172,7 +177,7 @@ Public Class Parser
     End Function
 
     Private Function StartsExpr() As Boolean
-        Return Cur.K <> TK.EOF AndAlso Not Cur.O(";") AndAlso Not (Cur.K = TK.Word AndAlso StmtKw.Contains(Cur.L))
+        Return Cur.K <> TK.EOF AndAlso Not Cur.O(";") AndAlso Not (Cur.K = TK.Word AndAlso (StmtKw.Contains(Cur.L) OrElse Peek(1).O(":")))
     End Function
 
     Private Function Required() As Stmt
@@ -315,13 +320,13 @@ Public Class Parser
     End Function
 
     Private Function ParseStmt(Optional first As Boolean = False) As Stmt
-        Dim t = Cur, s As New Stmt With {.Line = t.Line}
-        If t.O(";") Then Take() : Return Nothing
-        If t.K = TK.Word AndAlso Peek(1).O(":") AndAlso Not StmtKw.Contains(t.L) Then
-            Take() : Take() : s.K = SK.Label : s.Name = t.L : Return s
+        Dim t0 = Cur, s As New Stmt With {.Line = t0.Line}
+        If t0.O(";") Then Take() : Return Nothing
+        If t0.K = TK.Word AndAlso Peek(1).O(":") AndAlso Not StmtKw.Contains(t0.L) Then
+            Take() : Take() : s.K = SK.Label : s.Name = t0.L : Return s
         End If
-        If t.K <> TK.Word Then Throw Syntax()
-        Select Case t.L
+        If t0.K <> TK.Word Then Throw Syntax()
+        Select Case t0.L
             Case "begin"
                 Take()
                 If Accept("distributed") OrElse Cur.W("tran") OrElse Cur.W("transaction") Then
@@ -336,7 +341,7 @@ Public Class Parser
                 s.K = SK.Block : s.Body = UntilEnd(Nothing)
             Case "if", "while"
                 Take()
-                s.K = If(t.L = "if", SK.If, SK.While)
+                s.K = If(t0.L = "if", SK.If, SK.While)
                 s.Toks = ExprToks("expr")
                 s.Body = New List(Of Stmt) From {Required()}
                 If s.K = SK.If Then
@@ -345,7 +350,7 @@ Public Class Parser
                     If T(j).W("else") Then i = j + 1 : s.Alt = New List(Of Stmt) From {Required()}
                 End If
             Case "break", "continue"
-                Take() : s.K = If(t.L = "break", SK.Break, SK.Continue)
+                Take() : s.K = If(t0.L = "break", SK.Break, SK.Continue)
             Case "return"
                 Take() : s.K = SK.Return
                 If StartsExpr() Then s.Toks = ExprToks("expr")
@@ -364,7 +369,7 @@ Public Class Parser
                     s.Toks = Slice(a, i)
                     Return s
                 End If
-                s.K = SK.Declare : s.Decls = New List(Of VarDecl)
+                s.K = SK.[Declare] : s.Decls = New List(Of VarDecl)
                 Do
                     If Cur.K <> TK.Var Then Throw Syntax()
                     Dim d As New VarDecl With {.Name = Take().L}
@@ -401,21 +406,21 @@ Public Class Parser
                         s.Toks.Add(New Tok With {.K = TK.Op, .T = ")", .L = ")"}) : s.Toks.Add(e)
                     End If
                 Else
-                    s.K = If(Cur.W("nocount"), SK.SetNocount, SK.NoOp)
+                    s.K = If(Cur.W("nocount"), SK.SetNocount, SK.NoOp) : s.Text = Cur.L
                     Dim e = ScanEnd("set", i)
                     s.Name = T(e - 1).L : i = e
                 End If
             Case "select", "insert", "update", "delete", "truncate", "merge", "with"
                 Dim a = i
                 Take()
-                i = ScanEnd(t.L, i)
+                i = ScanEnd(t0.L, i)
                 s.K = SK.Sql : s.Toks = Slice(a, i)
             Case "exec", "execute"
                 Take() : Return ParseExec(s)
             Case "print"
                 Take() : s.K = SK.Print : s.Toks = ExprToks("expr")
             Case "raiserror", "throw"
-                Take() : s.K = If(t.L = "throw", SK.Throw, SK.RaiseError) : s.Args = New List(Of ExecArg)
+                Take() : s.K = If(t0.L = "throw", SK.Throw, SK.RaiseError) : s.Args = New List(Of ExecArg)
                 Dim paren = Cur.O("(")
                 If paren Then Take()
                 If paren OrElse StartsExpr() Then
@@ -434,7 +439,7 @@ Public Class Parser
                 End If
             Case "open", "close", "deallocate"
                 Take()
-                s.K = If(t.L = "open", SK.Open, If(t.L = "close", SK.Close, SK.Deallocate))
+                s.K = If(t0.L = "open", SK.Open, If(t0.L = "close", SK.Close, SK.Deallocate))
                 Accept("global")
                 s.Name = Take().L
             Case "fetch"
@@ -454,7 +459,7 @@ Public Class Parser
                 End If
             Case "commit", "rollback"
                 Take()
-                s.K = If(t.L = "commit", SK.Commit, SK.Rollback)
+                s.K = If(t0.L = "commit", SK.Commit, SK.Rollback)
                 If Accept("tran") OrElse Accept("transaction") OrElse Accept("work") Then
                 End If
                 If Cur.K = TK.Var OrElse (Cur.K = TK.Word AndAlso Not StmtKw.Contains(Cur.L) AndAlso Not Peek(1).O(":")) Then s.Name = Take().L
@@ -470,8 +475,8 @@ Public Class Parser
                 If T(j).W("or") AndAlso T(j + 1).W("alter") Then j += 2
                 Dim what = T(j).L
                 If what = "proc" OrElse what = "procedure" Then
-                    s.K = SK.CreateProc : s.Text = Src.Substring(t.Pos)
-                    s.Op = If(t.L = "create" AndAlso j = i + 3, "createoralter", t.L)
+                    s.K = SK.CreateProc : s.Text = Src.Substring(t0.Pos)
+                    s.Op = If(t0.L = "create" AndAlso j = i + 3, "createoralter", t0.L)
                     i = T.Count - 1
                 ElseIf what = "view" OrElse what = "function" OrElse what = "trigger" Then
                     s.K = If(what = "view", SK.Sql, SK.Unsupported) : s.Toks = Slice(i, T.Count - 1) : s.Name = what
@@ -479,13 +484,13 @@ Public Class Parser
                 Else
                     Dim a = i
                     Take()
-                    i = ScanEnd(t.L, i)
+                    i = ScanEnd(t0.L, i)
                     s.K = If(what = "schema" OrElse what = "statistics", SK.NoOp, SK.Sql) : s.Toks = Slice(a, i)
                 End If
             Case "drop"
                 If Peek(1).W("proc") OrElse Peek(1).W("procedure") Then
                     Take() : Take() : s.K = SK.DropProc : s.Names = New List(Of String)
-                    If Cur.W("if") AndAlso Peek(1).W("exists") Then Take() : Take()
+                    If Cur.W("if") AndAlso Peek(1).W("exists") Then Take() : Take() : s.Op = "ifexists"
                     Do
                         s.Names.Add(ParseName())
                     Loop While Cur.O(",") AndAlso Take() IsNot Nothing
@@ -493,15 +498,15 @@ Public Class Parser
                     Dim a = i
                     Take()
                     i = ScanEnd("drop", i)
-                    s.K = If(T(a + 1).W("function") OrElse T(a + 1).W("trigger") OrElse T(a + 1).W("database") OrElse T(a + 1).W("statistics"), SK.NoOp, SK.Sql)
+                    s.K = If(T(a + 1).W("function") OrElse T(a + 1).W("trigger") OrElse T(a + 1).W("statistics"), SK.NoOp, SK.Sql)
                     s.Toks = Slice(a, i)
                 End If
             Case "backup", "dbcc", "waitfor", "go", "restore"
                 Dim a = i
                 Take()
-                i = ScanEnd(t.L, i)
-                s.K = If(t.L = "backup", SK.Backup, If(t.L = "restore", SK.Unsupported, SK.NoOp))
-                s.Toks = Slice(a, i) : s.Name = t.L
+                i = ScanEnd(t0.L, i)
+                s.K = If(t0.L = "backup", SK.Backup, If(t0.L = "restore", SK.Unsupported, SK.NoOp))
+                s.Toks = Slice(a, i) : s.Name = t0.L
             Case Else
                 If first Then Return ParseExec(s)
                 Throw Syntax()

@@ -102,9 +102,9 @@ Public Class Session
             Case "error_state()" : Return int(If(ErrCtx?.State, 0))
             Case "error_line()" : Return int(0)
         End Select
-        Dim v = GetVar(nm)
-        If v.Type.C = TC.Table OrElse v.Type.C = TC.Cursor Then Throw New TSqlError(137, $"Must declare the scalar variable ""{nm}"".", True)
-        Return New NpgsqlParameter With {.NpgsqlDbType = v.Type.Npg(), .Value = v.Type.PgValue(v.Value)}
+        Dim slot = GetVar(nm)
+        If slot.Type.C = TC.Table OrElse slot.Type.C = TC.Cursor Then Throw New TSqlError(137, $"Must declare the scalar variable ""{nm}"".", True)
+        Return New NpgsqlParameter With {.NpgsqlDbType = slot.Type.Npg(), .Value = slot.Type.PgValue(slot.Value)}
     End Function
 
     ''' <summary>Runs one translated statement (inside a savepoint when a transaction is open).</summary>
@@ -119,7 +119,7 @@ Public Class Session
             Next
             b.BatchCommands.Add(c)
             If sp Then b.BatchCommands.Add(New NpgsqlBatchCommand("release savepoint _st"))
-            Dim cols As List(Of Integer) = Nothing, schema As IList(Of Schema.NpgsqlDbColumn) = Nothing
+            Dim schema As IList(Of Schema.NpgsqlDbColumn) = Nothing
             Try
                 Using rd = b.ExecuteReader()
                     Do
@@ -128,11 +128,9 @@ Public Class Session
                             For k = 0 To rd.FieldCount - 1
                                 Dim ft = rd.GetFieldType(k), nm = rd.GetName(k)
                                 If ft Is GetType(Single) Then ft = GetType(Double)
-                                If ft Is GetType(Int16) AndAlso client Then
-                                    If schema Is Nothing Then schema = rd.GetColumnSchema()
-                                    If cols Is Nothing Then cols = New List(Of Integer)
-                                    cols.Add(k)
-                                End If
+                                If ft Is GetType(DateOnly) Then ft = GetType(DateTime)
+                                If ft Is GetType(TimeOnly) Then ft = GetType(TimeSpan)
+                                If client AndAlso schema Is Nothing Then schema = rd.GetColumnSchema()
                                 If ft IsNot GetType(Integer) AndAlso ft IsNot GetType(Long) AndAlso ft IsNot GetType(Short) AndAlso ft IsNot GetType(Double) AndAlso
                                    ft IsNot GetType(Decimal) AndAlso ft IsNot GetType(Boolean) AndAlso ft IsNot GetType(DateTime) AndAlso ft IsNot GetType(Byte()) AndAlso
                                    ft IsNot GetType(Guid) AndAlso ft IsNot GetType(TimeSpan) Then ft = GetType(String)
@@ -148,6 +146,8 @@ Public Class Session
                                         row(k) = CDec(rd.GetFieldValue(Of Double)(k))
                                     End Try
                                     If TypeOf row(k) Is Single Then row(k) = CDbl(row(k))
+                                    If TypeOf row(k) Is DateOnly Then row(k) = DirectCast(row(k), DateOnly).ToDateTime(TimeOnly.MinValue)
+                                    If TypeOf row(k) Is TimeOnly Then row(k) = DirectCast(row(k), TimeOnly).ToTimeSpan()
                                     If rs.Columns(k).DataType Is GetType(String) AndAlso TypeOf row(k) IsNot String Then row(k) = Convert.ToString(row(k), Globalization.CultureInfo.InvariantCulture)
                                 Next
                                 rs.Rows.Add(row)
@@ -165,32 +165,37 @@ Public Class Session
             Else
                 RowCount = rs.Rows.Count
             End If
-            If cols IsNot Nothing Then FixDomains(rs, cols, schema)
+            If schema IsNot Nothing Then FixColumns(rs, schema)
         End Using
         Return rs
     End Function
 
-    ''' <summary>bit and tinyint columns are smallint domains in PostgreSQL; give them back as Boolean and Byte.</summary>
-    Private Sub FixDomains(rs As SqlResultSet, cols As List(Of Integer), schema As IList(Of Schema.NpgsqlDbColumn))
-        For Each k In cols
+    ''' <summary>Columns of tables: the name as the table declares it (kept as a column comment), and bit/tinyint
+    ''' (smallint domains in PostgreSQL) as Boolean/Byte.</summary>
+    Private Sub FixColumns(rs As SqlResultSet, schema As IList(Of Schema.NpgsqlDbColumn))
+        For k = 0 To rs.Columns.Count - 1
             Dim oid = schema(k).TableOID, att = schema(k).ColumnAttributeNumber
             If oid = 0 OrElse Not att.HasValue Then Continue For
-            Dim m As Dictionary(Of Short, String) = Nothing
-            If Not Engine.DomainCols.TryGetValue(oid, m) Then
-                m = New Dictionary(Of Short, String)
-                Using c As New NpgsqlCommand("select a.attnum, t.typname::text from pg_attribute a join pg_type t on t.oid = a.atttypid where a.attrelid = $1 and t.typname in ('tbit', 'ttinyint')", Conn)
+            Dim m As Dictionary(Of Short, String()) = Nothing
+            If Not Engine.ColInfo.TryGetValue(oid, m) Then
+                m = New Dictionary(Of Short, String())
+                Using c As New NpgsqlCommand("select a.attnum, t.typname::text, col_description(a.attrelid, a.attnum) from pg_attribute a join pg_type t on t.oid = a.atttypid " &
+                                             "where a.attrelid = $1 and a.attnum > 0 and (t.typname in ('tbit', 'ttinyint') or col_description(a.attrelid, a.attnum) is not null)", Conn)
                     c.Parameters.Add(New NpgsqlParameter With {.NpgsqlDbType = NpgsqlDbType.Oid, .Value = oid})
                     Using rd = c.ExecuteReader()
-                        While rd.Read() : m(rd.GetInt16(0)) = rd.GetString(1) : End While
+                        While rd.Read() : m(rd.GetInt16(0)) = {rd.GetString(1), If(rd.IsDBNull(2), Nothing, rd.GetString(2))} : End While
                     End Using
                 End Using
-                Engine.DomainCols(oid) = m
+                Engine.ColInfo(oid) = m
             End If
-            Dim dom As String = Nothing
-            If Not m.TryGetValue(att.Value, dom) Then Continue For
-            rs.Columns(k).DataType = If(dom = "tbit", GetType(Boolean), GetType(Byte))
+            Dim ci As String() = Nothing
+            If Not m.TryGetValue(att.Value, ci) Then Continue For
+            Dim col = rs.Columns(k)
+            If ci(1) IsNot Nothing AndAlso col.Name = ci(1).ToLowerInvariant() Then col.Name = ci(1)
+            If col.DataType IsNot GetType(Short) OrElse (ci(0) <> "tbit" AndAlso ci(0) <> "ttinyint") Then Continue For
+            col.DataType = If(ci(0) = "tbit", GetType(Boolean), GetType(Byte))
             For Each row In rs.Rows
-                If TypeOf row(k) IsNot DBNull Then row(k) = If(dom = "tbit", CObj(CShort(row(k)) <> 0), CObj(CByte(row(k))))
+                If TypeOf row(k) IsNot DBNull Then row(k) = If(ci(0) = "tbit", CObj(CShort(row(k)) <> 0), CObj(CByte(row(k))))
             Next
         Next
     End Sub
@@ -218,6 +223,8 @@ Public Class Session
             Case "40P01" : num = 1205
             Case "25P02" : num = 3930
         End Select
+        Dim m = Text.RegularExpressions.Regex.Match(ex.MessageText, "^(relation|column) ""(.+)"" (of relation ""\w+"" )?does not exist")
+        If m.Success Then Return New TSqlError(num, $"Invalid {If(num = 208, "object", "column")} name '{m.Groups(2).Value}'.", abort)
         Return New TSqlError(num, ex.MessageText, abort)
     End Function
 
@@ -369,11 +376,12 @@ Public Class Session
                 Return Flow.Return
             Case SK.Label
             Case SK.Goto : GotoLabel = s.Name : Return Flow.Goto
-            Case SK.Declare
+            Case SK.[Declare]
                 For Each d In s.Decls
-                    If Frame.Vars.ContainsKey(d.Name) Then Throw New TSqlError(134, $"The variable name '{d.Name}' has already been declared. Variable names must be unique within a query batch or stored procedure.", True)
-                    Frame.Vars(d.Name) = New VarSlot With {.Type = d.Type}
+                    Dim again = Frame.Vars.ContainsKey(d.Name)
+                    If Not again Then Frame.Vars(d.Name) = New VarSlot With {.Type = d.Type}
                     If d.TableDef IsNot Nothing Then
+                        If again Then Continue For
                         Dim toks = Lex("create table " & d.Name & " ")
                         toks.RemoveAt(toks.Count - 1)
                         toks.AddRange(d.TableDef)
@@ -392,6 +400,7 @@ Public Class Session
                 RowCount = 1
             Case SK.SetNocount : NoCount = s.Name = "on"
             Case SK.NoOp
+                If s.Text = "dateformat" AndAlso {"dmy", "mdy", "ymd"}.Contains(s.Name) Then Raw($"set datestyle to 'ISO, {s.Name.ToUpper()}'")
             Case SK.Sql : ExecSql(s)
             Case SK.Exec : ExecProc(s)
             Case SK.ExecDyn : Dynamic(Convert.ToString(Eval(s.Toks)))
@@ -485,7 +494,7 @@ Public Class Session
             Case SK.DropProc
                 For Each n In s.Names
                     Dim parts = n.Split("."c), nm = parts(parts.Length - 1).ToLowerInvariant()
-                    If Not Engine.DropProc(Conn, Schema, nm) Then Throw New TSqlError(3701, $"Cannot drop the procedure '{n}', because it does not exist or you do not have permission.")
+                    If Not Engine.DropProc(Conn, Schema, nm) AndAlso s.Op Is Nothing Then Throw New TSqlError(3701, $"Cannot drop the procedure '{n}', because it does not exist or you do not have permission.")
                 Next
             Case SK.Backup : Backup(s)
             Case SK.Unsupported
@@ -518,7 +527,7 @@ Public Class Session
             Dim saved = Outs
             Outs = New List(Of SqlOutput)
             Try
-                ExecProc(tr.InsertExec)
+                Exec1(tr.InsertExec)
             Finally
                 Dim got = Outs
                 Outs = saved
@@ -551,7 +560,8 @@ Public Class Session
         End If
         For Each x In tr.After : Raw(x) : Next
         If tr.TempTable IsNot Nothing Then Frame.Temps.Add(tr.TempTable) : TempUsed = True
-        If tr.Ddl Then Engine.DomainCols.Clear()
+        If tr.Ddl Then Engine.ColInfo.Clear()
+        If tr.DropDb Then Engine.ClearProcs()
     End Sub
 
     ' ---------- procedures ----------

@@ -16,7 +16,7 @@ Public Class Translation
     Public Assign As List(Of String)
     Public Pre As Translation               ' UPDATE ... SET @v = ...: computes the variables from the rows first
     Public Before As New List(Of String), After As New List(Of String)
-    Public Dml As Boolean, Ddl As Boolean, NoCache As Boolean
+    Public Dml As Boolean, Ddl As Boolean, NoCache As Boolean, DropDb As Boolean
     Public TempTable As String
     Public InsertExec As Stmt
 End Class
@@ -186,14 +186,14 @@ Public Class Tx
     Public Function Ex(a As Integer, b As Integer) As String
         Dim sb As New StringBuilder, i = a
         While i < b
-            Dim tk = T(i), s As String
-            Select Case tk.K
-                Case TK.Str : s = Lit(tk.T) : i += 1
+            Dim tt = T(i), s As String
+            Select Case tt.K
+                Case TK.Str : s = Lit(tt.T) & "::citext" : i += 1
                 Case TK.Num
-                    s = If(tk.L.StartsWith("0x"), "'\x" & tk.T.Substring(2) & "'::bytea", tk.T) : i += 1
-                Case TK.Var : s = VarRef(tk) : i += 1
+                    s = If(tt.L.StartsWith("0x"), "'\x" & tt.T.Substring(2) & "'::bytea", tt.T) : i += 1
+                Case TK.Var : s = VarRef(tt) : i += 1
                 Case TK.Op
-                    If tk.T = "(" Then
+                    If tt.T = "(" Then
                         Dim j = Match(i)
                         If IsHint(i) Then
                             s = ""
@@ -204,7 +204,7 @@ Public Class Tx
                         End If
                         i = j + 1
                     Else
-                        s = If(tk.T = "!=", "<>", If(tk.T = "!<", ">=", If(tk.T = "!>", "<=", tk.T)))
+                        s = If(tt.T = "!=", "<>", If(tt.T = "!<", ">=", If(tt.T = "!>", "<=", tt.T)))
                         i += 1
                     End If
                 Case TK.EOF : Exit While
@@ -216,29 +216,29 @@ Public Class Tx
         Return sb.ToString()
     End Function
 
-    Private Function VarRef(tk As Tok) As String
-        Select Case tk.L
+    Private Function VarRef(tt As Tok) As String
+        Select Case tt.L
             Case "@@identity" : Return "lastid()"
             Case "@@version" : Return "'Microsoft SQL Server stand-in on PostgreSQL'"
             Case "@@spid" : Return "pg_backend_pid()"
             Case "@@servername" : Return "'localhost'"
-            Case "@@rowcount", "@@error", "@@fetch_status", "@@trancount", "@@nestlevel" : Return Param(tk.L)
+            Case "@@rowcount", "@@error", "@@fetch_status", "@@trancount", "@@nestlevel" : Return Param(tt.L)
         End Select
-        If tk.L.StartsWith("@@") Then Return "null"
-        If S IsNot Nothing AndAlso S.IsTableVar(tk.L) Then Return Id(tk.L)
-        Return Param(tk.L)
+        If tt.L.StartsWith("@@") Then Return "null"
+        If S IsNot Nothing AndAlso S.IsTableVar(tt.L) Then Return Id(tt.L)
+        Return Param(tt.L)
     End Function
 
     Private Function WordAt(ByRef i As Integer) As String
-        Dim tk = T(i), l = tk.L
-        If tk.K = TK.Word Then
-            If T(i + 1).O("(") AndAlso Not NonFunc.Contains(l) Then Return Func(i)
+        Dim tt = T(i), l = tt.L
+        If tt.K = TK.Word Then
+            If T(i + 1).O("(") AndAlso Not NonFunc.Contains(l) AndAlso Not IsHint(i + 1) Then Return Func(i)
             If l = "with" AndAlso T(i + 1).O("(") AndAlso Hints.Contains(T(i + 2).L) Then i = Match(i + 1) + 1 : Return ""
             If l = "collate" Then i += 2 : Return ""
             If l = "current_timestamp" Then i += 1 : Return "getdate()"
             If SqlKw.Contains(l) AndAlso Not T(i + 1).O(".") Then i += 1 : Return l
         End If
-        If Aliases IsNot Nothing AndAlso Not T(i + 1).O(".") AndAlso Aliases.ContainsKey(tk.L) Then i += 1 : Return Quote(Aliases(tk.L))
+        If Aliases IsNot Nothing AndAlso Not T(i + 1).O(".") AndAlso Aliases.ContainsKey(tt.L) Then i += 1 : Return Quote(Aliases(tt.L))
         Dim nm = NameAt(i)
         If T(i).O(".") AndAlso T(i + 1).O("*") Then i += 2 : nm &= ".*"
         Return nm
@@ -279,7 +279,13 @@ Public Class Tx
         Dim all = String.Join(", ", args.Select(Function(r) Ex(r.Item1, r.Item2)))
         i = j + 1
         Select Case name
-            Case "isnull" : Return $"coalesce({all})"
+            Case "isnull"
+                ' A number as replacement takes the first argument's type, as ISNULL does (ISNULL(varchar_col, 0) gives '0').
+                Dim b = args(args.Count - 1), neg = T(b.Item1).O("-")
+                If args.Count = 2 AndAlso b.Item2 - b.Item1 = If(neg, 2, 1) AndAlso T(b.Item2 - 1).K = TK.Num AndAlso Not T(b.Item2 - 1).L.StartsWith("0x") Then
+                    Return $"coalesce({A(0)}, '{If(neg, "-", "")}{T(b.Item2 - 1).T}')"
+                End If
+                Return $"coalesce({all})"
             Case "getdate", "sysdatetime" : Return "getdate()"
             Case "getutcdate", "sysutcdatetime" : Return "(clock_timestamp() at time zone 'utc')::timestamp"
             Case "datalength" : Return $"octet_length({all})"
@@ -290,11 +296,11 @@ Public Class Tx
             Case "char", "nchar" : Return $"chr({all})"
             Case "unicode" : Return $"ascii({all})"
             Case "newid" : Return "gen_random_uuid()"
-            Case "count" : Return $"(count({all}))::int4"
+            Case "count" : Return If(T(i).W("over"), $"count({all})", $"(count({all}))::int4")
             Case "count_big" : Return $"count({all})"
             Case "scope_identity", "ident_current" : Return "lastid()"
             Case "db_name" : Return Param("db_name()")
-            Case "db_id" : Return "1"
+            Case "db_id" : Return $"(select oid::int4 from pg_namespace where nspname = {If(args.Count > 0, $"lower({all})", "current_schema()")})"
             Case "user_name", "suser_sname", "suser_name", "host_name", "app_name", "user_id" : Return "'dbo'"
             Case "error_message", "error_number", "error_severity", "error_state", "error_line", "error_procedure" : Return Param(name & "()")
             Case "iif" : Return $"(case when {A(0)} then {A(1)} else {A(2)} end)"
@@ -320,7 +326,11 @@ Public Class Tx
     Private Function OpenXml(args As List(Of (Integer, Integer)), ByRef i As Integer) As String
         R.NoCache = True
         If S Is Nothing Then Throw New TSqlError(50000, "OPENXML needs a session")
-        Dim ev = Function(k As Integer) S.Eval(T.GetRange(args(k).Item1, args(k).Item2 - args(k).Item1))
+        Dim ev = Function(k As Integer)
+                     Dim l = T.GetRange(args(k).Item1, args(k).Item2 - args(k).Item1)
+                     l.Add(New Tok With {.K = TK.EOF, .T = "", .L = ""})
+                     Return S.Eval(l)
+                 End Function
         Dim h = CInt(ev(0)), path = CStr(ev(1)), flags = If(args.Count > 2, CInt(ev(2)), 0)
         Dim cols As New List(Of (String, SqlType, String))
         If T(i).W("with") AndAlso T(i + 1).O("(") Then
@@ -359,6 +369,7 @@ Public Class Tx
                 Dim ty = c.Item2, v As Object = Nothing
                 If txt IsNot Nothing Then
                     If ty.C = TC.Bit AndAlso (txt = "true" OrElse txt = "false") Then txt = If(txt = "true", "1", "0")
+                    If ty.C = TC.Str Then txt = txt.TrimEnd(" "c)
                     v = ty.Conv(txt)
                 End If
                 vals.Add(Value(New NpgsqlParameter With {.NpgsqlDbType = ty.Npg(), .Value = ty.PgValue(v)}))
@@ -452,7 +463,7 @@ Public Class Tx
                         End Function
         Dim listEnd = If(bounds.Count > 0, bounds(0), b)
         Dim rows = top AndAlso Not seen.Contains("into")
-        Dim assign As New List(Of String), items As New List(Of String), aliasMap As New Dictionary(Of String, String)
+        Dim assign As New List(Of String), items As New List(Of String), aliasMap As New Dictionary(Of String, String), intoNames As New List(Of String)
         For Each it In SplitTop(k, listEnd)
             Dim s = it.Item1, e = it.Item2, aliasName As String = Nothing
             If T(s).K = TK.Var AndAlso Not T(s).L.StartsWith("@@") AndAlso T(s + 1).O("=") Then
@@ -472,7 +483,12 @@ Public Class Tx
                 End If
             End If
             Dim x = Ex(s, e)
-            If aliasName IsNot Nothing Then
+            Dim plain = Enumerable.Range(s, e - s).All(Function(m) T(m).K = TK.Word OrElse T(m).K = TK.QIdent OrElse T(m).O(".") OrElse T(m).O("*"))
+            Dim outName = If(aliasName, If(plain AndAlso Not T(e - 1).O("*"), T(e - 1).T, Nothing))
+            If outName IsNot Nothing AndAlso outName <> outName.ToLowerInvariant() Then intoNames.Add(outName)
+            If aliasName Is Nothing AndAlso rows AndAlso Not plain Then
+                x &= " as ""?column?"""
+            ElseIf aliasName IsNot Nothing Then
                 If rows Then
                     x &= " as " & Quote(aliasName) : aliasMap(aliasName.ToLowerInvariant()) = aliasName
                 Else
@@ -492,10 +508,13 @@ Public Class Tx
                     Dim nm = NameAt(m)
                     sb.Append(If(temp, " into temp table ", " into ") & nm)
                     If temp Then R.TempTable = nm
+                    For Each n In intoNames.Distinct()
+                        R.After.Add($"comment on column {nm}.{Id(n)} is {Lit(n)}")
+                    Next
                 Case "option", "for"
                 Case "order"
                     If rows Then Aliases = aliasMap
-                    sb.Append(" " & Ex(kv.Key, en))
+                    sb.Append(" order by " & String.Join(", ", SplitTop(kv.Key + 2, en).Select(Function(r) Ex(r.Item1, r.Item2) & If(T(r.Item2 - 1).W("desc"), " nulls last", " nulls first"))))
                     Aliases = Nothing
                 Case Else
                     sb.Append(" " & Ex(kv.Key, en))
@@ -538,14 +557,14 @@ Public Class Tx
     Public Function TokText(a As Integer, b As Integer) As String
         Dim sb As New StringBuilder
         For k = a To b - 1
-            Dim tk = T(k)
-            sb.Append(If(tk.K = TK.Str, "N" & Lit(tk.T), If(tk.K = TK.QIdent, "[" & tk.T.Replace("]", "]]") & "]", tk.T))).Append(" "c)
+            Dim tt = T(k)
+            sb.Append(If(tt.K = TK.Str, "N" & Lit(tt.T), If(tt.K = TK.QIdent, "[" & tt.T.Replace("]", "]]") & "]", tt.T))).Append(" "c)
         Next
         Return sb.ToString()
     End Function
 
     Private Class Src
-        Public A, E, OnA, OnE As Integer, Name, Alias, Join As String
+        Public A, E, OnA, OnE As Integer, Name, Ali, Join As String
     End Class
 
     Private Function Sources(a As Integer, b As Integer) As List(Of Src)
@@ -560,7 +579,7 @@ Public Class Tx
             End If
             SkipHints(k)
             If T(k).W("as") Then k += 1
-            If (T(k).K = TK.Word AndAlso Not JoinKw.Contains(T(k).L) AndAlso Not SqlKw.Contains(T(k).L)) OrElse T(k).K = TK.QIdent Then s.Alias = T(k).L : k += 1
+            If (T(k).K = TK.Word AndAlso Not JoinKw.Contains(T(k).L) AndAlso Not SqlKw.Contains(T(k).L)) OrElse T(k).K = TK.QIdent Then s.Ali = T(k).L : k += 1
             SkipHints(k)
             s.E = k
             If T(k).W("on") Then
@@ -597,7 +616,7 @@ Public Class Tx
     Private Sub FromParts(tgtWord As String, tgtName As String, fromA As Integer, fromB As Integer, ByRef target As String, ByRef fromSql As String, ByRef conds As List(Of String))
         conds = New List(Of String)
         Dim srcs = Sources(fromA, fromB), tl = tgtWord.ToLowerInvariant()
-        Dim idx = srcs.FindIndex(Function(x) x.Alias = tl OrElse (x.Alias Is Nothing AndAlso x.Name = tl))
+        Dim idx = srcs.FindIndex(Function(x) x.Ali = tl OrElse (x.Ali Is Nothing AndAlso x.Name = tl))
         If idx < 0 Then idx = srcs.FindIndex(Function(x) x.Name = tl)
         If idx < 0 Then target = tgtName : fromSql = Ex(fromA, fromB) : Return
         Dim ref = Function(x As Src) Ex(x.A, x.E)
@@ -614,7 +633,7 @@ Public Class Tx
         Dim kk = s0.A
         target = NameAt(kk) & " as _u"
         fromSql = Ex(fromA, fromB)
-        conds.Add("_u.ctid = " & Id(If(s0.Alias, s0.Name)) & ".ctid")
+        conds.Add("_u.ctid = " & Id(If(s0.Ali, s0.Name)) & ".ctid")
     End Sub
 
     Private Sub Update(n As Integer)
@@ -682,13 +701,13 @@ Public Class Tx
     Private Function DdlEx(a As Integer, b As Integer) As String
         Dim keep As New List(Of Tok), k = a
         While k < b
-            Dim tk = T(k)
-            If tk.W("clustered") OrElse tk.W("nonclustered") OrElse tk.W("asc") OrElse tk.W("desc") OrElse tk.W("rowguidcol") OrElse tk.W("sparse") Then k += 1 : Continue While
-            If tk.W("with") AndAlso T(k + 1).O("(") Then k = Match(k + 1) + 1 : Continue While
-            If (tk.W("on") AndAlso (T(k + 1).K = TK.QIdent OrElse T(k + 1).W("primary")) AndAlso Not T(k + 2).O(".")) OrElse tk.W("textimage_on") Then k += 2 : Continue While
-            If tk.W("collate") Then k += 2 : Continue While
-            If tk.W("not") AndAlso T(k + 1).W("for") AndAlso T(k + 2).W("replication") Then k += 3 : Continue While
-            keep.Add(tk) : k += 1
+            Dim tt = T(k)
+            If tt.W("clustered") OrElse tt.W("nonclustered") OrElse tt.W("asc") OrElse tt.W("desc") OrElse tt.W("rowguidcol") OrElse tt.W("sparse") Then k += 1 : Continue While
+            If tt.W("with") AndAlso T(k + 1).O("(") Then k = Match(k + 1) + 1 : Continue While
+            If (tt.W("on") AndAlso (T(k + 1).K = TK.QIdent OrElse T(k + 1).W("primary")) AndAlso Not T(k + 2).O(".")) OrElse tt.W("textimage_on") Then k += 2 : Continue While
+            If tt.W("collate") Then k += 2 : Continue While
+            If tt.W("not") AndAlso T(k + 1).W("for") AndAlso T(k + 2).W("replication") Then k += 3 : Continue While
+            keep.Add(tt) : k += 1
         End While
         Return SubEx(keep)
     End Function
@@ -698,6 +717,7 @@ Public Class Tx
         If T(k).W("as") Then Return Nothing
         Dim ty = TypeAt(k)
         Dim sb As New StringBuilder(Id(col) & " " & ty.PgName())
+        If col <> col.ToLowerInvariant() Then R.After.Add($"comment on column {tbl}.{Id(col)} is {Lit(col)}")
         If T(k).W("identity") Then
             k += 1
             Dim seed = "1", inc = "1"
@@ -788,7 +808,9 @@ Public Class Tx
                 Dim asPos = FindTop(k, n, "as")
                 R.Sql = If(verb = "create", "create view ", "create or replace view ") & nm & " as " & Query(asPos + 1, n, False)
             Case "database"
-                R.Sql = If(verb = "create", "create schema if not exists " & Id(T(k).T), Nothing)
+                R.Sql = If(verb = "create", "create schema if not exists ", If(verb = "drop", "drop schema if exists ", "select ")) & Id(T(k).T) & If(verb = "drop", " cascade", "")
+                If verb = "drop" Then R.After.Add("delete from _sys.procs where db = " & Lit(T(k).T.ToLowerInvariant())) : R.DropDb = True
+                If verb = "alter" Then R.Sql = Nothing
             Case "index", "unique", "clustered", "nonclustered"
                 Dim uniq = what = "unique"
                 While Not T(k - 1).W("index") : k += 1 : End While

@@ -1,0 +1,508 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+
+''' <summary>
+''' The master screens, each opened from its Mainform menu item: two records typed and saved, found
+''' again by code and through Search_Frm, one edited, one deleted where the screen deletes, and the
+''' mistake the screen's code refuses. Rows are read back from the databases.
+''' </summary>
+Public Class MastersTests
+    Private Shared ReadOnly Rnd As New Random()
+    Private U As String = Format(Now, "HHmmss") & Rnd.Next(10, 99)
+    Private M As Mainform
+
+    Public Sub New()
+        M = Login()
+        Answer = DialogResult.OK
+    End Sub
+
+    ' A code of N letters that is new to this run.
+    Private Function NewCode(N As Integer) As String
+        Dim S As String = ""
+        For I As Integer = 1 To N
+            S &= ChrW(AscW("A"c) + Rnd.Next(26))
+        Next
+        Return S
+    End Function
+
+    Private Function Open(Item As ToolStripItem) As Form
+        Item.PerformClick()
+        Return M.MdiChildren.Last()
+    End Function
+
+    Private Function T(F As Form, Name As String) As Control
+        Return F.Controls.Find(Name, True).First()
+    End Function
+
+    Private Sub Click(F As Form, Name As String)
+        DirectCast(T(F, Name), Button).PerformClick()
+    End Sub
+
+    ' Raises the control's Validating as leaving it does; False when the screen refused it.
+    Private Function Valid(C As Control) As Boolean
+        Dim E As New ComponentModel.CancelEventArgs
+        GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {E})
+        Return Not E.Cancel
+    End Function
+
+    Private Sub Key(C As Control, K As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
+    End Sub
+
+    ' Runs Act, which opens Search_Frm; the dialog is filtered with Txt and its first row chosen.
+    Private Sub Search(Txt As String, Act As Action)
+        Dim Tm As New Timer With {.Interval = 100}
+        AddHandler Tm.Tick, Sub()
+                                For Each S As Search_Frm In Application.OpenForms.OfType(Of Search_Frm)().ToList()
+                                    Tm.Stop()
+                                    S.TxtSearch.Text = Txt
+                                    GetType(Search_Frm).GetMethod("ReturnRow", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(S, Nothing)
+                                Next
+                            End Sub
+        Tm.Start()
+        Act()
+        Tm.Stop()
+    End Sub
+
+    Private Function Db(Sql As String, Optional Ac As Boolean = False) As String
+        Using Cn As New SqlConnection(If(Ac, m_AcConstring, m_Constring))
+            Cn.Open()
+            Return Convert.ToString(New SqlCommand(Sql, Cn).ExecuteScalar(), Globalization.CultureInfo.InvariantCulture)
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The job of a screen with txtcode, txtname, BtnSearch and Btnsave: Codes gives the two codes,
+    ''' or Nothing for the codes the screen hands out.
+    ''' </summary>
+    Private Sub CodeNameJob(Item As ToolStripItem, Tbl As String, Cod As String, Nm As String, Codes As String(), CanDelete As Boolean)
+        Dim F As Form = Open(Item)
+        Dim Code = T(F, "txtcode"), Name = T(F, "txtname")
+        Dim Saved As New List(Of String)
+        For I As Integer = 0 To 1
+            If Codes IsNot Nothing Then Code.Text = Codes(I)
+            Saved.Add(Code.Text)
+            Valid(Code)
+            Name.Text = "NM" & I & U
+            Click(F, "Btnsave")
+        Next
+        Assert.NotEqual(Saved(0), Saved(1))
+        Assert.Equal("NM0" & U, Db("SELECT " & Nm & " FROM " & Tbl & " WHERE " & Cod & "='" & Saved(0) & "'"))
+        Code.Text = Saved(0)
+        Assert.True(Valid(Code))
+        Assert.Equal("NM0" & U, Name.Text)
+        Search("NM1" & U, Sub() Click(F, "BtnSearch"))
+        Assert.Equal(Saved(1), Code.Text)
+        Valid(Code)
+        Assert.Equal("NM1" & U, Name.Text)
+        Name.Text = "ED" & U
+        Click(F, "Btnsave")
+        Assert.Equal("ED" & U, Db("SELECT " & Nm & " FROM " & Tbl & " WHERE " & Cod & "='" & Saved(1) & "'"))
+        If CanDelete Then
+            Code.Text = Saved(0)
+            Valid(Code)
+            Click(F, "btndelete")
+            Assert.Equal("0", Db("SELECT COUNT(*) FROM " & Tbl & " WHERE " & Cod & "='" & Saved(0) & "'"))
+        End If
+        Code.Text = If(Codes Is Nothing, Code.Text, Codes(0) & "X")
+        Dim Blank As String = Code.Text
+        Valid(Code)
+        Name.Text = ""
+        Click(F, "Btnsave")
+        Assert.Contains("Name Cannot be blank", Messages)
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM " & Tbl & " WHERE " & Cod & "='" & Blank & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub CompanyMaster_Job()
+        CodeNameJob(M.Company_Details, "COMMAS", "CM_COD", "CM_NM", Nothing, True)
+    End Sub
+
+    <Fact>
+    Public Sub GenericMaster_Job()
+        CodeNameJob(M.Group_Master, "GENMAS", "GE_COD", "GE_NM", Nothing, True)
+    End Sub
+
+    <Fact>
+    Public Sub ProductCategory_Job()
+        CodeNameJob(M.Product_Sub_Group, "SGROUP", "SG_COD", "SG_NM", Nothing, True)
+    End Sub
+
+    <Fact>
+    Public Sub CustomerMaster_Job()
+        CodeNameJob(M.Customer_Master, "CUSMAS", "CU_CODE", "CU_NAME", Nothing, True)
+    End Sub
+
+    <Fact>
+    Public Sub SalesManMaster_Job()
+        CodeNameJob(M.Sales_Man_Master, "REPMAS", "RM_COD", "RM_NM", {"R1" & U, "R2" & U}, True)
+    End Sub
+
+    <Fact>
+    Public Sub ScrapMaster_Job()
+        CodeNameJob(M.Scrap_Master, "SCRAPMAS", "SM_COD", "SM_NM", {"X1" & U, "X2" & U}, False)
+    End Sub
+
+    <Fact>
+    Public Sub PtaxMaster_Job()
+        Dim C1 = NewCode(2), C2 = NewCode(2), Per = 50 + Rnd.Next(1, 400) / 100
+        Dim F As Form = Open(M.Tax_File)
+        T(F, "txtcode").Text = C1 : Valid(T(F, "txtcode"))
+        T(F, "txtname").Text = "TX" & U : T(F, "txtper").Text = CStr(Per) : T(F, "TxtSac").Text = "SA" & U
+        Click(F, "Btnsave")
+        T(F, "txtcode").Text = C2 : Valid(T(F, "txtcode"))
+        T(F, "txtname").Text = "TY" & U : T(F, "txtper").Text = CStr(Per + 1)
+        Click(F, "Btnsave")
+        Assert.Equal("SA" & U, Db("SELECT TX_SAC FROM TXMAS WHERE TX_PER=" & Per))
+        T(F, "txtcode").Text = C1 : Valid(T(F, "txtcode"))
+        Assert.Equal("TX" & U, T(F, "txtname").Text)
+        Assert.Equal("SA" & U, T(F, "TxtSac").Text)
+        Search("TY" & U, Sub() Click(F, "BtnSearch"))
+        Assert.Equal(C2, T(F, "txtcode").Text)
+        Valid(T(F, "txtcode"))
+        T(F, "txtname").Text = "TZ" & U
+        Click(F, "Btnsave")
+        Assert.Equal("TZ" & U, Db("SELECT PT_DES FROM PTXMAS WHERE PT_COD='" & C2 & "'"))
+        T(F, "txtcode").Text = C1 : Valid(T(F, "txtcode"))
+        Click(F, "btndelete")
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM PTXMAS WHERE PT_COD='" & C1 & "'"))
+        T(F, "txtcode").Text = C1 : Valid(T(F, "txtcode"))
+        T(F, "txtname").Text = ""
+        Click(F, "Btnsave")
+        Assert.Contains("Name Cannot be blank", Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ProductMaster_Job()
+        Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('PC" & U & "','PCO" & U & "');INSERT INTO GENMAS(GE_COD,GE_NM) VALUES('PG','PG');INSERT INTO SGROUP(SG_COD,SG_NM) VALUES('PS','PS')")
+        Dim F As ProductMaster = Open(M.Product_Details)
+        Dim Codes As New List(Of String)
+        For I As Integer = 0 To 1
+            Codes.Add(F.txtcode.Text)
+            Valid(F.txtcode)
+            F.txtname.Text = "PR" & I & U : F.txtcompany.Text = "PC" & U : F.txtgeneric.Text = "PG" : F.txtcategory.Text = "PS"
+            F.TxtSrt.Text = "12.50" : F.txtmrp.Text = "15"
+            F.Btnsave.PerformClick()
+        Next
+        Assert.Equal("2", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_CC='PC" & U & "' AND PM_SRT=12.5"))
+        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        Assert.Equal("PR0" & U, F.txtname.Text)
+        Assert.Equal("PCO" & U, F.lblcompany.Text)
+        Search("PR1" & U, Sub() F.BtnSearch.PerformClick())
+        Assert.Equal(Codes(1), F.txtcode.Text)
+        Valid(F.txtcode)
+        F.TxtSrt.Text = "13"
+        F.Btnsave.PerformClick()
+        Assert.Equal("13", Db("SELECT PM_SRT FROM PROMAS WHERE PM_COD='" & Codes(1) & "'"))
+        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        F.btndelete.PerformClick()
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_COD='" & Codes(0) & "'"))
+        Valid(F.txtcode)
+        F.txtname.Text = "PR3" & U
+        F.Btnsave.PerformClick()
+        Assert.Contains("Invalid Company Code", Messages)
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_NM='PR3" & U & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub ProductMaster_RefusesToDeleteProductWithStock()
+        Db("INSERT INTO PROMAS(PM_COD,PM_NM) VALUES('SK" & U & "','SK');INSERT INTO STOMAS(ST_COD,ST_QTY) VALUES('SK" & U & "',4)")
+        Dim F As ProductMaster = Open(M.Product_Details)
+        F.txtcode.Text = "SK" & U : Valid(F.txtcode)
+        F.btndelete.PerformClick()
+        Assert.Contains("Transaction Exists ! Cannot Delete", Messages)
+        Assert.Equal("1", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_COD='SK" & U & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub SupplierMaster_Job()
+        Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('SC" & U & "','SCO')")
+        Dim F As SupplierMaster = Open(M.Supplier_Details)
+        Dim Codes As New List(Of String)
+        For I As Integer = 0 To 1
+            Codes.Add(F.txtcode.Text)
+            Valid(F.txtcode)
+            F.txtname.Text = "SU" & I & U : F.txtplace.Text = "PL"
+            DirectCast(F.dgvcompany.DataSource, DataTable).Rows.Add("SC" & U)
+            F.Btnsave.PerformClick()
+        Next
+        Assert.Equal("SU0" & U, Db("SELECT SU_NM FROM SUPMAS WHERE SU_COD='" & Codes(0) & "'"))
+        Assert.Equal("2", Db("SELECT COUNT(*) FROM COMSUP WHERE CS_CCOD='SC" & U & "'"))
+        Assert.Equal("SC", Db("SELECT AC_UNTYP FROM ACMAS WHERE AC_COD='" & Codes(1) & "'", True))
+        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        Assert.Equal("SU0" & U, F.txtname.Text)
+        Assert.Equal(1, F.dgvcompany.Rows.Cast(Of DataGridViewRow).Count(Function(R) CStr(R.Cells(0).Value) = "SC" & U))
+        Search("SU1" & U, Sub() F.BtnSearch.PerformClick())
+        Assert.Equal(Codes(1), F.txtcode.Text)
+        Valid(F.txtcode)
+        F.txtname.Text = "SE" & U
+        F.Btnsave.PerformClick()
+        Assert.Equal("SE" & U, Db("SELECT SU_NM FROM SUPMAS WHERE SU_COD='" & Codes(1) & "'"))
+        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        F.btndelete.PerformClick()
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM SUPMAS WHERE SU_COD='" & Codes(0) & "'"))
+        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        F.Btnsave.PerformClick()
+        Assert.Contains("Name Cannot be blank", Messages)
+    End Sub
+
+    <Fact>
+    Public Sub UserMas_Job()
+        Dim F As UserMas = Open(M.User_Admin)
+        For I As Integer = 0 To 1
+            F.txtName.Text = "U" & I & U : Valid(F.txtName)
+            F.txtPswd.Text = "P" & I : F.txtRetypePswd.Text = "P" & I
+            F.lstRights.SetItemChecked(0, True)
+            F.cmdSave.PerformClick()
+        Next
+        Assert.Equal("P0", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='U0" & U & "'"))
+        Assert.Equal("1", Db("SELECT COUNT(*) FROM USERRIGHTS WHERE UR_NM='U1" & U & "'"))
+        F.txtName.Text = "U0" & U : Valid(F.txtName)
+        Assert.Equal("P0", F.txtPswd.Text)
+        Search("U1" & U, Sub() Key(F.txtName, Keys.F3))
+        Assert.Equal("U1" & U, F.txtName.Text)
+        Valid(F.txtName)
+        F.txtPswd.Text = "Q1" : F.txtRetypePswd.Text = "Q1"
+        F.cmdSave.PerformClick()
+        Assert.Equal("Q1", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='U1" & U & "'"))
+        F.txtName.Text = "U0" & U : Valid(F.txtName)
+        F.cmdDelete.PerformClick()
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM TBLUSER WHERE usr_sUsername='U0" & U & "'"))
+        Assert.DoesNotContain("Cannot Delete", Messages)
+        F.txtName.Text = "U2" & U : Valid(F.txtName)
+        F.txtPswd.Text = "A" : F.txtRetypePswd.Text = "B"
+        F.cmdSave.PerformClick()
+        Assert.Contains("Password Mismatch", Messages)
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM TBLUSER WHERE usr_sUsername='U2" & U & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub ChangePswd_Job()
+        Db("INSERT INTO TBLUSER(usr_sUsername,usr_sPassword,usr_typ) VALUES('CP" & U & "','OLD',0)")
+        m_LogedinUser = "CP" & U
+        Dim F As ChangePswd = Open(M.Change_Password)
+        F.txtOld.Text = "BAD" : F.txtNew.Text = "NEW" : F.txtRetype.Text = "NEW"
+        F.Btnsave.PerformClick()
+        Assert.Contains("Invalid Password", Messages)
+        F.txtOld.Text = "OLD"
+        F.Btnsave.PerformClick()
+        Assert.Equal("NEW", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='CP" & U & "'"))
+        m_LogedinUser = "ADMIN"
+    End Sub
+
+    <Fact>
+    Public Sub TRANSPORT_Job()
+        Dim F As TRANSPORT = Open(M.TransporterMasterToolStripMenuItem)
+        For I As Integer = 0 To 1
+            F.txtname.Text = "TR" & I & U : Valid(F.txtname)
+            F.txtgstn.Text = "G" & I & U
+            F.Btnsave.PerformClick()
+        Next
+        F.txtname.Text = "TR0" & U : Valid(F.txtname)
+        Assert.Equal("G0" & U, F.txtgstn.Text)
+        Search("TR1" & U, Sub() F.BtnSearch.PerformClick())
+        Assert.Equal("TR1" & U, F.txtname.Text)
+        Valid(F.txtname)
+        F.txtgstn.Text = "GE" & U
+        F.Btnsave.PerformClick()
+        Assert.Equal("GE" & U, Db("SELECT TR_GSTN FROM TRANSPORT WHERE TR_NM='TR1" & U & "'"))
+        F.Btnsave.PerformClick()
+        Assert.Contains("Name Cannot be blank", Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Firmmas_Job()
+        Dim F As Firmmas = Open(M.Firm_Details)
+        Assert.Equal("1", F.txtcode.Text)
+        For Each C In {"8", "9"}
+            F.txtcode.Text = C : F.txtname.Text = "FM" & C & U
+            F.Btnsave.PerformClick()
+        Next
+        F.txtname.Text = "FE" & U
+        F.Btnsave.PerformClick()
+        Assert.Equal("FM8" & U, Db("SELECT FM_NM FROM FIRM WHERE FM_COD='8'"))
+        Assert.Equal("FE" & U, Db("SELECT FM_NM FROM FIRM WHERE FM_COD='9'"))
+        F.txtname.Text = ""
+        F.Btnsave.PerformClick()
+        Assert.Contains("Name Cannot be blank", Messages)
+        Db("DELETE FROM FIRM WHERE FM_COD IN ('8','9')")
+    End Sub
+
+    <Fact>
+    Public Sub Combopack_Job()
+        Db("INSERT INTO PROMAS(PM_COD,PM_NM,PM_SRT) VALUES('K0" & U & "','KP0',10),('K1" & U & "','KP1',10),('K2" & U & "','KP2',10)")
+        Dim F As Combopack = Open(M.Combo_Pack)
+        For Each P In {"K0", "K1"}
+            F.TxtFrom.Text = P & U : Assert.True(Valid(F.TxtFrom))
+            DirectCast(F.DgvItem.DataSource, DataTable).Rows.Add(1, "K2" & U, "KP2", 8, 10, 12, 3)
+            F.TxtSrt.Text = "25"
+            F.Btnsave.PerformClick()
+        Next
+        Assert.Equal("2", Db("SELECT COUNT(*) FROM COMBODET WHERE CD_PMCOD='K2" & U & "'"))
+        F.TxtFrom.Text = "K0" & U : Valid(F.TxtFrom)
+        Assert.Equal("KP0", F.Lblfrom.Text)
+        Assert.Equal(1, DirectCast(F.DgvItem.DataSource, DataTable).Rows.Count)
+        Search("KP1", Sub() Key(F.TxtFrom, Keys.F3))
+        Assert.Equal("K1" & U, F.TxtFrom.Text)
+        Valid(F.TxtFrom)
+        F.TxtSrt.Text = "27"
+        F.Btnsave.PerformClick()
+        Assert.Equal("27", Db("SELECT CO_SRT FROM COMBOHEAD WHERE CO_PMCOD='K1" & U & "'"))
+        F.TxtFrom.Text = "NO" & U
+        Assert.False(Valid(F.TxtFrom))
+    End Sub
+
+    <Fact>
+    Public Sub Productlist_OpensProductMasterOnARow()
+        Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('LC" & U & "','LCO" & U & "');INSERT INTO PROMAS(PM_COD,PM_NM,PM_CC) VALUES('L1" & U & "','LA','LC" & U & "'),('L2" & U & "','LB','LC" & U & "')")
+        Dim F As Productlist = Open(M.Item_List)
+        For Each R As DataRow In DirectCast(F.DgOrd.DataSource, DataTable).Rows
+            R("Sel") = (CStr(R("code")) = "LC" & U)
+        Next
+        F.BtnGenerate.PerformClick()
+        Assert.Equal(2, DirectCast(F.RptView.DataSource, DataTable).Rows.Count)
+        F.RptView.CurrentCell = F.RptView.Rows(1).Cells("PM_NM")
+        Key(F.RptView, Keys.Enter)
+        Assert.Equal("L2" & U, m_Globalcode)
+        Assert.True(Application.OpenForms.OfType(Of ProductMaster)().Any())
+    End Sub
+
+    <Fact>
+    Public Sub AccountMaster_Job()
+        Dim G = NewCode(3)
+        Db("INSERT INTO GROUPMAS(GR_COD,GR_NM,GR_UND) VALUES('" & G & "','GRP','" & G & "')", True)
+        Dim F As AccountMaster = Open(M.Account_Master)
+        For I As Integer = 0 To 1
+            F.txtcode.Text = "AC" & I & U : Valid(F.txtcode)
+            F.txtname.Text = "AN" & I & U : F.txtgroup.Text = G
+            F.CmdSave.PerformClick()
+        Next
+        Assert.Equal(G, Db("SELECT AC_GC FROM ACMAS WHERE AC_COD='AC1" & U & "'", True))
+        F.txtcode.Text = "AC0" & U : Valid(F.txtcode)
+        Assert.Equal("AN0" & U, F.txtname.Text)
+        Search("AN1" & U, Sub() Key(F.txtcode, Keys.F3))
+        Assert.Equal("AC1" & U, F.txtcode.Text)
+        Valid(F.txtcode)
+        F.txtname.Text = "AE" & U
+        F.CmdSave.PerformClick()
+        Assert.Equal("AE" & U, Db("SELECT AC_NM FROM ACMAS WHERE AC_COD='AC1" & U & "'", True))
+        F.txtcode.Text = "AC2" & U : Valid(F.txtcode)
+        F.txtgroup.Text = G
+        F.CmdSave.PerformClick()
+        Assert.Contains("Name cannot be blank", Messages)
+    End Sub
+
+    ' The screen's delete button calls ClassGrmasFn.DeleteGrmas, which deletes nothing.
+    <Fact>
+    Public Sub Groupmaster_Job()
+        Dim C1 = NewCode(3), C2 = NewCode(3)
+        Dim F As Groupmaster = Open(M.Account_Groups)
+        For Each C In {C1, C2}
+            F.txtCode.Text = C : Valid(F.txtCode)
+            F.txtName.Text = "GN" & C & U : F.Txtunder.Text = C1 : F.Cmbtyp.SelectedIndex = 0
+            F.CmdSave.PerformClick()
+        Next
+        Assert.Equal(C1, Db("SELECT GR_UND FROM GROUPMAS WHERE GR_COD='" & C2 & "'", True))
+        F.txtCode.Text = C1 : Valid(F.txtCode)
+        Assert.Equal("GN" & C1 & U, F.txtName.Text)
+        Search("GN" & C2 & U, Sub() Key(F.txtCode, Keys.F3))
+        Assert.Equal(C2, F.txtCode.Text)
+        Valid(F.txtCode)
+        F.txtName.Text = "GE" & U
+        F.CmdSave.PerformClick()
+        Assert.Equal("GE" & U, Db("SELECT GR_NM FROM GROUPMAS WHERE GR_COD='" & C2 & "'", True))
+        F.Txtunder.Text = "##"
+        Assert.False(Valid(F.Txtunder))
+    End Sub
+
+    <Fact>
+    Public Sub ProfitCentre_Job()
+        Dim C1 = NewCode(3), C2 = NewCode(3)
+        Dim F As ProfitCentre = Open(M.Profit_Centre)
+        For Each C In {C1, C2}
+            F.Txtcod.Text = C : Valid(F.Txtcod)
+            F.txtName.Text = "PN" & C & U
+            F.CmdSave.PerformClick()
+        Next
+        F.Txtcod.Text = C1 : Valid(F.Txtcod)
+        Assert.Equal("PN" & C1 & U, F.txtName.Text)
+        Search("PN" & C2 & U, Sub() Key(F.Txtcod, Keys.F3))
+        Assert.Equal(C2, F.Txtcod.Text)
+        Valid(F.Txtcod)
+        F.txtName.Text = "PE" & U
+        F.CmdSave.PerformClick()
+        Assert.Equal("PE" & U, Db("SELECT PR_NM FROM PROFIT WHERE PR_COD='" & C2 & "'", True))
+        F.Txtcod.Text = C1 : Valid(F.Txtcod)
+        F.cmdDelete.PerformClick()
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM PROFIT WHERE PR_COD='" & C1 & "'", True))
+        F.Txtcod.Text = ""
+        Assert.False(Valid(F.Txtcod))
+    End Sub
+
+    <Fact>
+    Public Sub BranchMaster_Job()
+        Dim C1 = NewCode(3), C2 = NewCode(3)
+        Dim F As BranchMaster = Open(M.Branch_Master)
+        For Each C In {C1, C2}
+            F.txtCode.Text = C : Valid(F.txtCode)
+            F.txtName.Text = "BN" & C & U : F.txtAdd3.Text = "PL"
+            F.CmdSave.PerformClick()
+        Next
+        F.txtCode.Text = C1 : Valid(F.txtCode)
+        Assert.Equal("BN" & C1 & U, F.txtName.Text)
+        Search("BN" & C2 & U, Sub() Key(F.txtCode, Keys.F3))
+        Assert.Equal(C2, F.txtCode.Text)
+        Valid(F.txtCode)
+        F.txtName.Text = "BE" & U
+        F.CmdSave.PerformClick()
+        Assert.Equal("BE" & U, Db("SELECT BR_NM FROM BRMAS WHERE BR_COD='" & C2 & "'", True))
+        F.txtCode.Text = C1 : Valid(F.txtCode)
+        F.cmdDelete.PerformClick()
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM BRMAS WHERE BR_COD='" & C1 & "'", True))
+        F.txtCode.Text = ""
+        Assert.False(Valid(F.txtCode))
+    End Sub
+
+    ' Nothing in Mainform opens Brmas, so the test opens it.
+    <Fact>
+    Public Sub Brmas_Job()
+        Dim C1 = NewCode(3), C2 = NewCode(3)
+        Dim F As New Brmas With {.MdiParent = M}
+        F.Show()
+        For Each C In {C1, C2}
+            F.txtcode.Text = C : Valid(F.txtcode)
+            F.txtname.Text = "BM" & C & U : F.txtprefix.Text = "B"
+            F.Btnsave.PerformClick()
+        Next
+        F.txtcode.Text = C1 : Valid(F.txtcode)
+        Assert.Equal("BM" & C1 & U, F.txtname.Text)
+        Search("BM" & C2 & U, Sub() F.BtnSearch.PerformClick())
+        Assert.Equal(C2, F.txtcode.Text)
+        Valid(F.txtcode)
+        F.txtname.Text = "BX" & U
+        F.Btnsave.PerformClick()
+        Assert.Equal("BX" & U, Db("SELECT BR_NM FROM BRMAS WHERE BR_COD='" & C2 & "'"))
+        F.Btnsave.PerformClick()
+        Assert.Contains("Name Cannot be blank", Messages)
+    End Sub
+
+    <Fact>
+    Public Sub CustomerMaster_RefusesToDeleteCustomerOnABill()
+        Db("INSERT INTO CUSMAS(CU_CODE,CU_NAME) VALUES('CB" & U & "','CB');INSERT INTO SALHEAD(SH_NO,SH_CUCOD) VALUES('1','CB" & U & "')")
+        Dim F As CustomerMaster = Open(M.Customer_Master)
+        F.txtcode.Text = "CB" & U : Valid(F.txtcode)
+        F.btndelete.PerformClick()
+        Assert.Contains("Transaction Exists ! Cannot Delete", Messages)
+        Assert.Equal("1", Db("SELECT COUNT(*) FROM CUSMAS WHERE CU_CODE='CB" & U & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub CompanyCodeSavedTwiceAsNewIsRefused()
+        Dim Fn As New ClassCompanyFn
+        Dim Cd = Fn.GETNEWCODE()
+        Fn.Insertdata(New ClassCompany With {.CCM_COD = Cd, .CCM_NM = "ONE", .CCM_EDIT = 0})
+        Fn.Insertdata(New ClassCompany With {.CCM_COD = Cd, .CCM_NM = "TWO", .CCM_EDIT = 0})
+        Assert.Contains("not added", Messages)
+        Assert.Equal("ONE", Db("SELECT CM_NM FROM COMMAS WHERE CM_COD='" & Cd & "'"))
+    End Sub
+End Class

@@ -1,0 +1,215 @@
+Imports System.ComponentModel
+Imports System.Data.SqlClient
+
+''' <summary>
+''' The sales screens from Mainform (Transaction is hidden: its items are clicked with PerformClick).
+''' Items are entered as a cashier does: the code in TxtPc, the quantity in TxtQty, then leaving
+''' TxtFrq adds the line; leaving a box is its Validating event, raised here. Each test makes its own
+''' products (one batch of 100 in stock) and reads what the procedures wrote.
+''' </summary>
+Public Class SalesTests
+    Private Shared Seq As Integer
+
+    Private Shared Function Sql(Text As String) As Object
+        Using Cn As New SqlConnection(m_Constring)
+            Cn.Open()
+            Return New SqlCommand(Text, Cn).ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function NewProduct(Rate As Double) As String
+        Seq += 1
+        Dim Code As String = "T" & Format(Now, "HHmmssfff") & Seq
+        Sql("INSERT INTO PROMAS(PM_COD,PM_NM,PM_UN,PM_SRT,PM_CRT,PM_WRT,PM_MRP,PM_NRT,PM_TPS,PM_INV) VALUES('" & Code & "','ITEM " & Code & "',1," & Rate & "," & Rate & "," & Rate & "," & Rate & "," & Rate & ",0,0)")
+        Sql("INSERT INTO STOMAS(ST_COD,ST_BRCOD,ST_DT,ST_QTY,ST_SRT,ST_MRP,ST_NRT,ST_PRT) VALUES('" & Code & "','001',GETDATE(),100," & Rate & "," & Rate & "," & Rate & "," & Rate & ")")
+        Return Code
+    End Function
+
+    Private Shared Function Stock(Code As String) As Double
+        Return CDbl(Sql("SELECT SUM(ST_QTY) FROM STOMAS WHERE ST_COD='" & Code & "'"))
+    End Function
+
+    ' Raises a control's event as Windows does (OnValidating, OnKeyDown, OnCellEndEdit...).
+    Private Shared Sub Raise(Ctl As Object, EventName As String, Arg As EventArgs)
+        Ctl.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Arg.GetType()}, Nothing).Invoke(Ctl, {Arg})
+    End Sub
+
+    Private Shared Sub AddItem(F As Billing, Code As String, Qty As Double)
+        F.ActiveControl = F.TxtQty
+        F.TxtPc.Text = Code
+        Raise(F.TxtPc, "Validating", New CancelEventArgs)
+        F.TxtQty.Text = Qty.ToString()
+        Raise(F.TxtFrq, "Validating", New CancelEventArgs)
+    End Sub
+
+    Private Shared Sub AddItem(F As SalesReturn, Code As String, Qty As Double)
+        F.ActiveControl = F.TxtQty
+        F.TxtPc.Text = Code
+        Raise(F.TxtPc, "Validating", New CancelEventArgs)
+        F.TxtQty.Text = Qty.ToString()
+        Raise(F.TxtFrq, "Validating", New CancelEventArgs)
+    End Sub
+
+    Private Shared Function OpenBilling(Main As Mainform) As Billing
+        Main.Billing.PerformClick()
+        Dim F As Billing = Application.OpenForms.OfType(Of Billing)().Last()
+        F.ChkPrint.Checked = True
+        Return F
+    End Function
+
+    ' F1 Tender, the whole net in cash, F2 Print; gives the number of the bill saved with Code.
+    Private Shared Function Tender(F As Billing, Code As String) As String
+        F.BtnPrint.PerformClick()
+        F.TxtCashPaid.Text = F.LblNet.Text
+        F.BtnCashOk.PerformClick()
+        Return CStr(Sql("SELECT TOP 1 SD_NO FROM SALDET WHERE SD_PC='" & Code & "' ORDER BY SD_SHID DESC"))
+    End Function
+
+    Private Shared Function Printed(Pattern As String, Text As String) As Boolean
+        Dim Folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print")
+        Return IO.Directory.Exists(Folder) AndAlso IO.Directory.GetFiles(Folder, Pattern).Any(Function(P) IO.File.ReadAllText(P).Contains(Text))
+    End Function
+
+    <Fact>
+    Public Sub BillOfTwoItemsWithCashIsSavedAndPrinted()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(50), B As String = NewProduct(20)
+        Dim F As Billing = OpenBilling(Main)
+        AddItem(F, A, 2)
+        AddItem(F, B, 1)
+        Assert.Equal(120, Val(F.LblNet.Text))
+        Dim No As String = Tender(F, A)
+        Dim Id As Object = Sql("SELECT SH_ID FROM SALHEAD WHERE SH_NO='" & No & "' AND SH_TYP='1' AND SH_NET=120")
+        Assert.NotNull(Id)
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM SALDET WHERE SD_SHID=" & Id.ToString() & " AND SD_PC IN ('" & A & "','" & B & "')")))
+        Assert.Equal(120.0, CDbl(Sql("SELECT CR_AMT FROM CREDIT WHERE CR_SHID=" & Id.ToString() & " AND CR_COD='CASH'")))
+        Assert.Equal(98.0, Stock(A))
+        Assert.Equal(99.0, Stock(B))
+        Assert.True(Printed("BILL1*", A))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DiscountedBillIsHeldRecalledAndSaved()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(100)
+        Dim F As Billing = OpenBilling(Main)
+        AddItem(F, A, 1)
+        ' A 10% discount on the line, entered in the grid.
+        F.DgvItem.Rows(0).Cells("TRD_DIS").Value = "10"
+        Raise(F.DgvItem, "CellEndEdit", New DataGridViewCellEventArgs(F.DgvItem.Columns("TRD_DIS").Index, 0))
+        Assert.Equal(90, Val(F.LblNet.Text))
+        F.Btnsave.PerformClick()
+        Assert.Equal(0, F.DgvItem.Rows.Cast(Of DataGridViewRow).Count(Function(R) Not R.IsNewRow))
+        F.BtnUpdate.PerformClick()
+        F.ListHold.SelectedIndex = F.ListHold.Items.Count - 1
+        Raise(F.ListHold, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal(90, Val(F.LblNet.Text))
+        Dim No As String = Tender(F, A)
+        Assert.Equal(10.0, CDbl(Sql("SELECT SH_DISAMT FROM SALHEAD WHERE SH_NO='" & No & "' AND SH_TYP='1'")))
+        Assert.Equal(99.0, Stock(A))
+        Assert.Empty(IO.Directory.GetFiles(IO.Path.Combine(Application.StartupPath, "HOLD")))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub BillIsCancelled()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(30)
+        Dim F As Billing = OpenBilling(Main)
+        AddItem(F, A, 3)
+        Dim No As String = Tender(F, A)
+        Assert.Equal(97.0, Stock(A))
+        F.BtnCancel.PerformClick()
+        F.TxtLno.Text = No
+        Raise(F.TxtLno, "Validating", New CancelEventArgs)
+        Assert.Equal(90, Val(F.LblCancelAmt.Text))
+        F.BtnCancelOk.PerformClick()
+        Assert.Equal("C", Sql("SELECT SH_FLG FROM SALHEAD WHERE SH_NO='" & No & "' AND SH_TYP='1'"))
+        Assert.Equal(100.0, Stock(A))
+        Assert.Contains("Bill " & No & " Cancelled", Messages)
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ReturnIsSavedAndItsCreditSlipTakenOnANewBill()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(40), B As String = NewProduct(100)
+        Sql("INSERT INTO CUSMAS(CU_CODE,CU_NAME,CU_BTYP) VALUES('" & A & "','CUSTOMER " & A & "','0')")
+        Dim F As Billing = OpenBilling(Main)
+        AddItem(F, A, 2)
+        Dim First As String = Tender(F, A)
+        ' The return of one item against the first bill, with its credit note.
+        Main.Sales_Return.PerformClick()
+        Dim R As SalesReturn = Application.OpenForms.OfType(Of SalesReturn)().Last()
+        R.ChkPrint.Checked = True
+        AddItem(R, A, 1)
+        R.TxtCrCode.Text = A
+        R.TxtBillno.Text = First
+        R.BtnPrint.PerformClick()
+        Dim Ret As String = CStr(Sql("SELECT SH_NO FROM SRETHEAD WHERE SH_REF='" & First & "' AND SH_CUCOD='" & A & "'"))
+        Assert.NotNull(Ret)
+        Assert.Equal(99.0, Stock(A))
+        Assert.True(Printed("creditnote*", "001" & "1" & Ret))
+        ' Its slip (branch, type, number) taken on a new bill of 100: 60 left in cash.
+        AddItem(F, B, 1)
+        F.BtnPrint.PerformClick()
+        F.CmdSr.PerformClick()
+        F.TxtCrno.Text = "0011" & Ret
+        Raise(F.TxtCrno, "Validating", New CancelEventArgs)
+        Assert.Equal(40, Val(F.LblRtn.Text))
+        F.TxtCashPaid.Text = "60"
+        F.BtnCashOk.PerformClick()
+        Dim Bill As Object = Sql("SELECT SH_SRNO FROM SRETHEAD WHERE SH_NO='" & Ret & "'")
+        Assert.Equal(40.0, CDbl(Sql("SELECT CR_AMT FROM CREDIT JOIN SALHEAD ON CR_SHID=SH_ID WHERE CR_COD='SR' AND CR_CARDNO='" & Ret & "' AND SH_NO='" & Bill.ToString() & "'")))
+        ' The same slip is not taken twice.
+        AddItem(F, B, 1)
+        F.BtnPrint.PerformClick()
+        F.TxtCrno.Text = "0011" & Ret
+        Raise(F.TxtCrno, "Validating", New CancelEventArgs)
+        Assert.Equal(0, Val(F.LblRtn.Text))
+        R.Dispose()
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UnknownCodeIsRefused()
+        Dim Main As Mainform = Login()
+        Dim F As Billing = OpenBilling(Main)
+        Dim Searched As Boolean
+        Dim T As New Timer With {.Interval = 300}
+        AddHandler T.Tick, Sub()
+                               For Each S As Search_Frm In Application.OpenForms.OfType(Of Search_Frm)().ToList()
+                                   Searched = True
+                                   S.Close()
+                               Next
+                           End Sub
+        T.Start()
+        F.ActiveControl = F.TxtQty
+        F.TxtPc.Text = "NOSUCHCODE"
+        Dim E As New CancelEventArgs
+        Raise(F.TxtPc, "Validating", E)
+        T.Stop()
+        Assert.True(E.Cancel)
+        Assert.True(Searched)
+        Assert.Equal(0, Val(F.LblNet.Text))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub StoreBillingSavesABill()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(25)
+        Dim F As New StoreBilling With {.MdiParent = Main}
+        F.Show()
+        F.TxtPc.Text = A
+        F.TxtQty.Text = "4"
+        Raise(F.TxtPc, "Validating", New CancelEventArgs)
+        Assert.Equal(100, Val(F.LblNet.Text))
+        F.BtnPrint.PerformClick()
+        F.BtnFinal.PerformClick()
+        Assert.Equal(100.0, CDbl(Sql("SELECT SH_BAL FROM SALHEAD JOIN SALDET ON SD_SHID=SH_ID WHERE SD_PC='" & A & "'")))
+        Assert.Equal(96.0, Stock(A))
+        F.Dispose()
+    End Sub
+End Class
