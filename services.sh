@@ -26,7 +26,7 @@ fi
 # db/ is loaded into a new database the first time, and again on `services.sh --fresh`.
 if [ "${1:-}" = --fresh ] || ! as_pg "psql -lqt" | cut -d'|' -f1 | grep -qw bridemex; then
   as_pg "dropdb --if-exists bridemex && createdb -O bridemex bridemex"
-  SQLSERVER="dotnet $run/sqlserver/SqlServer.dll --settings stubs/SqlServer/sqlserver.settings" bash db/load.sh
+  SQLSERVER_LOAD="dotnet $run/sqlserver/SqlServer.dll --settings stubs/SqlServer/sqlserver.settings" bash db/load.sh
 fi
 nohup dotnet "$run/sqlserver/SqlServer.dll" --settings stubs/SqlServer/sqlserver.settings serve >"$run/sqlserver.log" 2>&1 &
 echo $! >"$run/sqlserver.pid"
