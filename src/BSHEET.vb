@@ -117,7 +117,7 @@ Public Class Bsheet
             .Item("aamt").Width = 140
             .Item("aamt").HeaderText = "Amount"
 
-            .Item("S_flg").Visible = False
+            .Item("s_flg").Visible = False
             .Item("lgc").Visible = False
             .Item("agc").Visible = False
         End With
@@ -283,18 +283,18 @@ Public Class Bsheet
 
     Private Sub RptView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RptView.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If rnull(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("debit").Value) + rnull(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("CREDIT").Value) <> 0 Then
+            If rnull(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("lamt").Value) + rnull(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("aamt").Value) <> 0 Then
                 ' Columns before index 3 belong to the left side and the rest to the right.
                 If Me.RptView.CurrentCell.ColumnIndex < 3 Then
-                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Expenditure").Value))) <> 0 Then
+                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("ldes").Value))) <> 0 Then
 
                         ' Dates and branch are copied into Ledger before Create_Ledger, so the
                         ' ledger matches this report's filter.
                         Ledger.MskDtf.Text = Me.MskDtf.Text
                         Ledger.MskDtt.Text = Me.MskDtt.Text
                         Ledger.txtBc.Text = Me.txtBc.Text
-                        Ledger.TxtCode.Text = RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("E_code").Value)
-                        Ledger.LblAcnm.Text = Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Expenditure").Value))
+                        Ledger.TxtCode.Text = RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("lCode").Value)
+                        Ledger.LblAcnm.Text = Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("ldes").Value))
                         ' Saved so the next key press here reruns the report and returns to this
                         ' row.
                         Zflg = Me.RptView.CurrentRow.Index
@@ -303,13 +303,13 @@ Public Class Bsheet
                         Ledger.RptView.Focus()
                     End If
                 Else
-                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Income").Value))) <> 0 Then
+                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("ades").Value))) <> 0 Then
 
                         Ledger.MskDtf.Text = Me.MskDtf.Text
                         Ledger.MskDtt.Text = Me.MskDtt.Text
                         Ledger.txtBc.Text = Me.txtBc.Text
-                        Ledger.TxtCode.Text = RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("I_code").Value)
-                        Ledger.LblAcnm.Text = Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Income").Value))
+                        Ledger.TxtCode.Text = RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("aCode").Value)
+                        Ledger.LblAcnm.Text = Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("ades").Value))
                         Zflg = Me.RptView.CurrentRow.Index
                         Ledger.Show()
                         Ledger.Create_Ledger()

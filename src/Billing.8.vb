@@ -129,7 +129,7 @@ L1:
     Private Sub Btnsave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btnsave.Click
         If Val(LblNet.Text) = 0 Then Exit Sub
         System.IO.Directory.CreateDirectory(Application.StartupPath & "/HOLD")
-        If Len(Trim(Hfil)) = 0 Then Hfil = Format(Now, "yyyyMMddHHmmss") & ".xml"
+        If Len(Trim(Hfil)) = 0 Then Hfil = Format(Now, "yyyyMMddHHmmssfff") & ".xml"
         SpDt = DgvItem.DataSource
         SpDt.TableName = "Table"
         SpDt.WriteXml(Application.StartupPath & "/HOLD/" & Hfil)
@@ -309,9 +309,6 @@ L1:
     End Sub
 
     ' Calc_Total writes LblDis and LblNet itself; these events need nothing more.
-    Private Sub Billing_NoAction(ByVal sender As Object, ByVal e As EventArgs) Handles LblDis.TextChanged, TxtCno.TextChanged, TxtCrno.TextChanged, TxtPc.TextChanged, DgvItem.LostFocus, FraKey.Enter
-    End Sub
-
-    Private Sub DgvItem_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DgvItem.CellContentClick
+    Private Sub Billing_NoAction(ByVal sender As Object, ByVal e As EventArgs) Handles LblDis.TextChanged, TxtCno.TextChanged, TxtCrno.TextChanged, TxtPc.TextChanged, DgvItem.LostFocus, FraKey.Enter, DgvItem.CellContentClick
     End Sub
 End Class

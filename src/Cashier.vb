@@ -186,8 +186,8 @@ Public Class Cashier
         Csrdatafn.GetCashier(Format(dtfr, "yyyy-MM-dd"), oldate, dt)
         DgvSalesjournal.DataSource = dt
         DgvSalesjournal.EnableHeadersVisualStyles = False
-        DgvSalesjournal.AlternatingRowsDefaultCellStyle = Nothing
-        DgvSalesjournal.DefaultCellStyle = Nothing
+        DgvSalesjournal.AlternatingRowsDefaultCellStyle = New DataGridViewCellStyle
+        DgvSalesjournal.DefaultCellStyle = New DataGridViewCellStyle
         With DgvSalesjournal
             .ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             .ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -279,9 +279,8 @@ Public Class Cashier
     Private Sub DgvSalesjournal_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvSalesjournal.CellDoubleClick
         If DgvSalesjournal.CurrentRow Is Nothing Then Exit Sub
         CmbType.SelectedIndex = 0
-        ' The list is locked so CurrentRow, which is read again when the type is validated and
-        ' when posting, stays on the chosen bill.
-        DgvSalesjournal.Enabled = False
+        ' The list is not locked (Enabled = False) as Enter's path does not lock it either: Mono
+        ' drops CurrentRow, which posting reads again, from a disabled grid.
         TxtCashPaid.Text = ""
         LblColtot.Text = ""
         ClearPayFlex()

@@ -73,7 +73,7 @@ Public Class Combopack
             .Item("PM_NM").Width = 310
             .Item("PM_NM").HeaderText = "Description"
             .Item("PM_NM").ReadOnly = True
-            .Item("PM_nm").DisplayIndex = 2
+            .Item("PM_NM").DisplayIndex = 2
             .Item("CD_NRT").Width = 100
             .Item("CD_NRT").HeaderText = "Net.Rate"
             .Item("CD_NRT").DisplayIndex = 3

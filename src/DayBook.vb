@@ -113,7 +113,7 @@ Dim DbService1 As New ClassServer
             .Item("s_pay").Width = 100
             .Item("s_pay").HeaderText = "Payment"
             .Item("s_pay").DisplayIndex = 5
-            .Item("S_pay").ReadOnly = True
+            .Item("s_pay").ReadOnly = True
             .Item("s_pay").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("s_pay").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("s_pay").DefaultCellStyle.Format = "N" + LTrim(Str(m_IDecpos))
@@ -127,16 +127,16 @@ Dim DbService1 As New ClassServer
             .Item("s_cr").Width = 100
             .Item("s_cr").HeaderText = "Credit"
             .Item("s_cr").DisplayIndex = 7
-            .Item("S_cr").ReadOnly = True
+            .Item("s_cr").ReadOnly = True
             .Item("s_cr").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("s_cr").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("s_cr").DefaultCellStyle.Format = "N" + LTrim(Str(m_IDecpos))
             .Item("s_flg").DisplayIndex = 8
-            .Item("S_flg").Visible = False
+            .Item("s_flg").Visible = False
             .Item("s_VOU").DisplayIndex = 9
-            .Item("S_VOU").Visible = False
+            .Item("s_VOU").Visible = False
             .Item("s_VTYP").DisplayIndex = 10
-            .Item("S_VTYP").Visible = False
+            .Item("s_VTYP").Visible = False
         End With
         Calc_Total()
         RptView.Focus()

@@ -303,7 +303,7 @@ Public Class GSTR2MATCHNEW
 ' Removing a row ends the For Each over RptView.Rows, so every removal jumps back here and rescans
 ' from the first row. If a removal throws, the row stays and the scan moves to the next row.
 cont:
-            For Each row In RptView.Rows
+            For Each row In RptView.Rows.Cast(Of DataGridViewRow).ToList()
                 If OptMatched.Checked = True Then
 
                     ' Columns 5 to 11 are compared with columns 12 to 18, each pair being seven

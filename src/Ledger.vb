@@ -117,9 +117,9 @@ Public Class Ledger
             .Item("balance").Width = 140
 
             .Item("s_flg").DisplayIndex = 7
-            .Item("S_flg").Visible = False
+            .Item("s_flg").Visible = False
             .Item("s_vtyp").DisplayIndex = 8
-            .Item("S_vtyp").Visible = False
+            .Item("s_vtyp").Visible = False
             .Item("s_vou").DisplayIndex = 9
             .Item("s_vou").Visible = False
             .Item("s_slno").DisplayIndex = 10

@@ -81,6 +81,7 @@ Partial Public Class Mainform
             m_PrRight = True
             m_SrRight = True
         End If
+        m_SyscFn.GET_SETTINGS(m_Sysc)
         ' Only the MdiClient child takes the form's back colour. Casting any other control throws
         ' InvalidCastException, which is caught and ignored so the loop goes on.
         For Each ctl As Control In Me.Controls

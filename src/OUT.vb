@@ -145,7 +145,7 @@ Public Class OUT
         RptView.ReadOnly = True
 
         With RptView.Columns
-            .Item("code").Width = 100
+            .Item("Code").Width = 100
             .Item("Code").HeaderText = "Code"
             .Item("Code").DisplayIndex = 0
 
@@ -180,9 +180,9 @@ Public Class OUT
             .Item("Balance").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             .Item("Balance").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
             .Item("s_flg").DisplayIndex = 6
-            .Item("S_flg").Visible = False
+            .Item("s_flg").Visible = False
             .Item("s_vtyp").DisplayIndex = 7
-            .Item("S_vtyp").Visible = False
+            .Item("s_vtyp").Visible = False
             .Item("s_vou").DisplayIndex = 8
             .Item("s_vou").Visible = False
 

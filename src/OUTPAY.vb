@@ -128,7 +128,7 @@ Public Class OUTPAY
         RptView.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         RptView.ReadOnly = True
         With RptView.Columns
-            .Item("code").Width = 100
+            .Item("Code").Width = 100
             .Item("Code").HeaderText = "Code"
             .Item("Code").DisplayIndex = 0
 
@@ -162,9 +162,9 @@ Public Class OUTPAY
             .Item("Balance").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
 
             .Item("s_flg").DisplayIndex = 6
-            .Item("S_flg").Visible = False
+            .Item("s_flg").Visible = False
             .Item("s_vtyp").DisplayIndex = 7
-            .Item("S_vtyp").Visible = False
+            .Item("s_vtyp").Visible = False
             .Item("s_vou").DisplayIndex = 8
             .Item("s_vou").Visible = False
         End With

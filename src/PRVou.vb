@@ -445,6 +445,19 @@ Br1:
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Deletes the voucher on screen: its save is sent with editdata 2, which removes the voucher.
+    ''' </summary>
+    Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
+        If Not RctData.VouExists Then Exit Sub
+        If MsgBox("Delete this voucher ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
+        RctData.Vouno = Val(TxtVou.Text)
+        RctData.editdata = 2
+        RctDataFn.AddPRVou(RctData, "", DbService1)
+        Call ClearAll()
+        TxtVou.Focus()
+    End Sub
+
     Private Sub cmdExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExit.Click
         Me.Close()
     End Sub

@@ -83,7 +83,7 @@ Public Class Pnl
             .Item("Income").Width = 300
             .Item("Credit").Width = 140
             .Item("Credit").HeaderText = "Amount"
-            .Item("S_flg").Visible = False
+            .Item("s_flg").Visible = False
         End With
         Call Calc_Total()
 

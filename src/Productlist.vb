@@ -279,7 +279,7 @@ Public Class Productlist
         FraInput.Height = 397
     End Sub
 
-    Private Sub cmbList_TextChanged(sender As Object, e As EventArgs) Handles cmbList.TextChanged
+    Private Sub cmbList_TextChanged(sender As Object, e As EventArgs) Handles cmbList.SelectedIndexChanged
         Call DisplayList()
     End Sub
 

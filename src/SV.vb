@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class SV
 
-    Private DbService1 As ClassServer
+    Private DbService1 As New ClassServer
     Private LastCol As Integer
     Private Billrow As Integer
     Private Crow As Integer
@@ -10,14 +10,14 @@ Public Class SV
     Private Esc As Boolean
     Private sSrchFlg As String
     Private Editing As Boolean
-    Dim Acdata As ClassAcmas
-    Dim Brdata As ClassBrmas
-    Dim BrdataFn As ClassBrmasFn
-    Dim AcdataFn As ClassAcmasFn
-    Dim RctData As ClassSV
-    Dim RctDataFn As ClassSVFn
-    Dim Profitdata As ClassPrmas
-    Dim ProfitDataFn As ClassPrmasFn
+    Dim Acdata As New ClassAcmas
+    Dim Brdata As New ClassBrmas
+    Dim BrdataFn As New ClassBrmasFn
+    Dim AcdataFn As New ClassAcmasFn
+    Dim RctData As New ClassSV
+    Dim RctDataFn As New ClassSVFn
+    Dim Profitdata As New ClassPrmas
+    Dim ProfitDataFn As New ClassPrmasFn
     Dim SpDt As New DataTable
     Dim ColDt As New DataTable
     Dim Pbilldt As New DataTable
@@ -323,6 +323,19 @@ Public Class SV
             MessageBox.Show(Err.Description)
         End Try
     End Sub
+    ''' <summary>
+    ''' Deletes the voucher on screen: its save is sent with editdata 2, which removes the voucher.
+    ''' </summary>
+    Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
+        If Not RctData.VouExists Then Exit Sub
+        If MsgBox("Delete this voucher ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
+        RctData.Vouno = Val(TxtVou.Text)
+        RctData.editdata = 2
+        RctDataFn.AddSv(RctData, "", DbService1)
+        Call ClearAll()
+        TxtVou.Focus()
+    End Sub
+
     Private Sub cmdExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExit.Click
         Me.Close()
     End Sub

@@ -440,7 +440,7 @@ Partial Public Class SalesReturn
     Private Sub Btnsave_Click(sender As System.Object, e As System.EventArgs) Handles Btnsave.Click
         If Val(LblNet.Text) = 0 Then Exit Sub
         IO.Directory.CreateDirectory(Application.StartupPath & "/srethold")
-        If Len(Trim(Hfil)) = 0 Then Hfil = Format(Now, "yyyyMMddHHmmss") & ".xml"
+        If Len(Trim(Hfil)) = 0 Then Hfil = Format(Now, "yyyyMMddHHmmssfff") & ".xml"
         SpDt = DgvItem.DataSource
         SpDt.TableName = "Table"
         SpDt.WriteXml(Application.StartupPath & "/srethold/" & Hfil)

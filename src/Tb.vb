@@ -91,11 +91,11 @@ Public Class Tb
         With RptView.Columns
             .Item("Code").Width = 120
             .Item("Ac_Head").Width = 400
-            .Item("debit").Width = 140
-            .Item("credit").Width = 140
+            .Item("Debit").Width = 140
+            .Item("Credit").Width = 140
             ' S_flg stays in the grid although hidden, because Calc_Total and the Excel export
             ' read it. The export reads it by index 4.
-            .Item("S_flg").Visible = False
+            .Item("s_flg").Visible = False
         End With
         Calc_Total()
     End Sub

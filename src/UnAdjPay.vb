@@ -139,7 +139,7 @@ Public Class UnAdjPay
         Me.RptView.Columns("s_no").HeaderText = "Ref.No."
         RptView.Columns("s_no").DisplayIndex = 2
 
-        Me.RptView.Columns("s_Des").Width = 400
+        Me.RptView.Columns("s_des").Width = 400
         Me.RptView.Columns("s_des").HeaderText = "Party"
         RptView.Columns("s_des").DisplayIndex = 3
         RptView.Columns("s_des").ReadOnly = True
@@ -155,10 +155,10 @@ Public Class UnAdjPay
         RptView.Columns("s_dr").DefaultCellStyle.Format = "N" + (LTrim(Str(m_IDecpos)))
 
         Me.RptView.Columns("s_flg").DisplayIndex = 5
-        Me.RptView.Columns("S_flg").Visible = False
+        Me.RptView.Columns("s_flg").Visible = False
 
         Me.RptView.Columns("s_vtyp").DisplayIndex = 6
-        Me.RptView.Columns("S_vtyp").Visible = False
+        Me.RptView.Columns("s_vtyp").Visible = False
 
         Me.RptView.Columns("s_vou").DisplayIndex = 7
         Me.RptView.Columns("s_vou").Visible = False

@@ -133,7 +133,7 @@ Public Class UnAdjRct
             .Item("s_no").Width = 100
             .Item("s_no").HeaderText = "Ref.No."
             .Item("s_no").DisplayIndex = 2
-            .Item("s_Des").Width = 400
+            .Item("s_des").Width = 400
             .Item("s_des").HeaderText = "Party"
             .Item("s_des").DisplayIndex = 3
             .Item("s_des").ReadOnly = True
@@ -147,9 +147,9 @@ Public Class UnAdjRct
             .Item("s_dr").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
 
             .Item("s_flg").DisplayIndex = 5
-            .Item("S_flg").Visible = False
+            .Item("s_flg").Visible = False
             .Item("s_vtyp").DisplayIndex = 6
-            .Item("S_vtyp").Visible = False
+            .Item("s_vtyp").Visible = False
 
             .Item("s_vou").DisplayIndex = 7
             .Item("s_vou").Visible = False

@@ -56,8 +56,8 @@ GO
 -- Bills -------------------------------------------------------------------------------------------
 
 -- Saves a counter bill: head, items, payments, the stock taken, the return credit and redeemed
--- points it uses, and its sales voucher in the accounts database through @acpupro (next voucher
--- number) and @acbasepro (one ledger line).
+-- points it uses, and for a sale (not an estimate) its sales voucher (type 02) in the accounts
+-- database through @acpupro (next voucher number) and @acbasepro (one ledger line).
 CREATE PROCEDURE UPD_BILLING @DT VARCHAR(10),@BRCOD VARCHAR(3),@BILLTYPE INT,@TDISAMT FLOAT,@TAXAMT FLOAT,@Netamt FLOAT,
 @TOT FLOAT,@CASHPAID FLOAT,@BALTOPAY FLOAT,@CRAMT FLOAT,@CRCODE VARCHAR(15),@SRNO VARCHAR(15),@SRAMT FLOAT,
 @REDEEMNO VARCHAR(10),@REDEEM FLOAT,@CUNM VARCHAR(50),@ORDDET XML,@Decpos INT,@ratetyp INT,@paydet XML,@Usr VARCHAR(15),
@@ -155,27 +155,27 @@ CLOSE CurBill
 DEALLOCATE CurBill
 -- Sales voucher: cash account debited with what the other payment codes leave, each paying
 -- account with its amount, the sales account credited with the bill.
-IF ISNULL(@acpupro,'')<>''
+IF ISNULL(@acpupro,'')<>'' AND @TYP='1'
 BEGIN
 SELECT @CA=ISNULL(SY_CA,''),@SA=ISNULL(SY_SA,'') FROM SYSC
 EXEC @acpupro @VN OUTPUT
 SELECT @AMT=ISNULL(SUM(PAY_AMT),0) FROM #TempPay
 SET @AMT=@Netamt-@AMT
-EXEC @acbasepro 'SV',@VN,1,@BDT,@BRCOD,@TYP,@CA,@AMT,'CASH SALES',@Billno
+EXEC @acbasepro '02',@VN,1,@BDT,@BRCOD,'1',@CA,@AMT,'CASH SALES',@Billno
 SET @SN=2
 DECLARE CurPay CURSOR FOR SELECT PAY_COD,PAY_AMT FROM #TempPay
 OPEN CurPay
 FETCH NEXT FROM CurPay INTO @COD,@AMT
 WHILE @@FETCH_STATUS=0
 BEGIN
-EXEC @acbasepro 'SV',@VN,@SN,@BDT,@BRCOD,@TYP,@COD,@AMT,'SALES',@Billno
+EXEC @acbasepro '02',@VN,@SN,@BDT,@BRCOD,'1',@COD,@AMT,'SALES',@Billno
 SET @SN=@SN+1
 FETCH NEXT FROM CurPay INTO @COD,@AMT
 END
 CLOSE CurPay
 DEALLOCATE CurPay
 SET @AMT=-@Netamt
-EXEC @acbasepro 'SV',@VN,@SN,@BDT,@BRCOD,@TYP,@SA,@AMT,'SALES',@Billno
+EXEC @acbasepro '02',@VN,@SN,@BDT,@BRCOD,'2',@SA,@AMT,'SALES',@Billno
 END
 COMMIT TRAN
 SET @ErrMsg=@Billno
@@ -189,12 +189,13 @@ DROP TABLE #TempBill
 DROP TABLE #TempPay
 GO
 -- Cancels a bill: its stock comes back, its return credit and redeemed points are free again and
--- its sales voucher is taken out of the accounts database named by @acbase ("<db>.dbo.").
+-- its sales voucher (type 02, bill number, branch and date) is taken out of the accounts database
+-- named by @acbase ("<db>.dbo.").
 CREATE PROCEDURE CANCEL_BILL @BILLNO VARCHAR(15),@TYP VARCHAR(1),@SALID FLOAT,@USER VARCHAR(15),@acbase VARCHAR(1000),
 @ERRMSG VARCHAR(1000) OUTPUT WITH ENCRYPTION AS
 SET NOCOUNT ON
-DECLARE @FLG VARCHAR(1),@STID FLOAT,@QTY FLOAT,@SQL VARCHAR(2000)
-SELECT @FLG=ISNULL(SH_FLG,'') FROM SALHEAD WHERE SH_ID=@SALID AND SH_NO=@BILLNO AND SH_TYP=@TYP
+DECLARE @FLG VARCHAR(1),@STID FLOAT,@QTY FLOAT,@SQL VARCHAR(2000),@BC VARCHAR(3),@BDT DATETIME
+SELECT @FLG=ISNULL(SH_FLG,''),@BC=SH_BRCOD,@BDT=SH_DT FROM SALHEAD WHERE SH_ID=@SALID AND SH_NO=@BILLNO AND SH_TYP=@TYP
 IF @FLG IS NULL
 BEGIN
 SET @ERRMSG='Bill Not Found'
@@ -222,9 +223,10 @@ UPDATE SALHEAD SET SH_FLG='C',SH_REA='CANCELLED BY '+@USER WHERE SH_ID=@SALID
 UPDATE SRETHEAD SET SH_SRNO=NULL,SH_SRAMT=NULL WHERE SH_SRNO=@BILLNO AND SH_NO IN (SELECT CR_CARDNO FROM CREDIT
 WHERE CR_SHID=@SALID AND CR_COD='SR')
 UPDATE POINTREDEEM SET PR_FLG=0,PR_BILLNO=NULL,PR_BDT=NULL,PR_SHID=NULL WHERE PR_SHID=@SALID
-IF ISNULL(@acbase,'')<>''
+IF ISNULL(@acbase,'')<>'' AND @TYP<>'3'
 BEGIN
-SET @SQL='DELETE FROM '+@acbase+'LEDGER WHERE LE_VTYP=''SV'' AND LE_RN='''+@BILLNO+''' AND LE_TC='''+@TYP+''''
+SET @SQL='DELETE FROM '+@acbase+'LEDGER WHERE LE_VTYP=''02'' AND LE_RN='''+@BILLNO+''' AND LE_BC='''+@BC+
+''' AND LE_DT='''+CONVERT(VARCHAR(10),@BDT,120)+''''
 EXEC (@SQL)
 END
 COMMIT TRAN
@@ -465,16 +467,16 @@ END
 CLOSE CurStb
 DEALLOCATE CurStb
 -- Sales voucher in the accounts database @acbase: the customer (or cash) debited, sales credited.
-IF ISNULL(@acbase,'')<>''
+IF ISNULL(@acbase,'')<>'' AND @TYP<>'3'
 BEGIN
 SELECT @CA=ISNULL(SY_CA,''),@SA=ISNULL(SY_SA,'') FROM SYSC
 IF @TYP='2' SET @CA=@CRCODE
 SET @P=@acbase+'.dbo.get_svvou'
 EXEC @P @VN OUTPUT
 SET @P=@acbase+'.dbo.add_ledger'
-EXEC @P 'SV',@VN,1,@BDT,@BRCOD,@TYP,@CA,@Netamt,'STORE SALES',@BNO
+EXEC @P '02',@VN,1,@BDT,@BRCOD,'1',@CA,@Netamt,'STORE SALES',@BNO
 SET @AMT=-@Netamt
-EXEC @P 'SV',@VN,2,@BDT,@BRCOD,@TYP,@SA,@AMT,'STORE SALES',@BNO
+EXEC @P '02',@VN,2,@BDT,@BRCOD,'2',@SA,@AMT,'STORE SALES',@BNO
 END
 COMMIT TRAN
 SET @ErrMsg=@BNO

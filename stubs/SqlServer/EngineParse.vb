@@ -152,7 +152,7 @@ Public Class Parser
                     Case "exec", "execute" : If kind = "insert" AndAlso Not seenSel Then seenSel = True Else Exit While
                     Case "set" : If kind = "update" AndAlso Not seenSet Then seenSet = True Else Exit While
                     Case "insert", "delete", "update"
-                        If p = "on" OrElse p = "for" Then
+                        If (p = "on" OrElse p = "for") AndAlso (kind = "create" OrElse kind = "alter") Then
                         ElseIf kind = "with" AndAlso Not seenSel Then
                             seenSel = True : If x.L = "update" Then kind = "update"
                         Else

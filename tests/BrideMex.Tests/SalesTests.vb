@@ -10,8 +10,8 @@ Imports System.Data.SqlClient
 Public Class SalesTests
     Private Shared Seq As Integer
 
-    Private Shared Function Sql(Text As String) As Object
-        Using Cn As New SqlConnection(m_Constring)
+    Private Shared Function Sql(Text As String, Optional Cons As String = Nothing) As Object
+        Using Cn As New SqlConnection(If(Cons, m_Constring))
             Cn.Open()
             Return New SqlCommand(Text, Cn).ExecuteScalar()
         End Using
@@ -65,9 +65,10 @@ Public Class SalesTests
         Return CStr(Sql("SELECT TOP 1 SD_NO FROM SALDET WHERE SD_PC='" & Code & "' ORDER BY SD_SHID DESC"))
     End Function
 
-    Private Shared Function Printed(Pattern As String, Text As String) As Boolean
+    ' A report printed through the report stand-in (a text file in Print) with all of Texts.
+    Private Shared Function Printed(Pattern As String, ParamArray Texts As String()) As Boolean
         Dim Folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print")
-        Return IO.Directory.Exists(Folder) AndAlso IO.Directory.GetFiles(Folder, Pattern).Any(Function(P) IO.File.ReadAllText(P).Contains(Text))
+        Return IO.Directory.Exists(Folder) AndAlso IO.Directory.GetFiles(Folder, Pattern).Any(Function(P) Texts.All(Function(T) IO.File.ReadAllText(P).Contains(T)))
     End Function
 
     <Fact>
@@ -86,6 +87,8 @@ Public Class SalesTests
         Assert.Equal(98.0, Stock(A))
         Assert.Equal(99.0, Stock(B))
         Assert.True(Printed("BILL1*", A))
+        ' Its sales voucher in the accounts database: cash debited, sales credited.
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No & "' AND LE_BC='001' AND ABS(LE_AMT)=120", m_AcConstring)))
         F.Dispose()
     End Sub
 
@@ -100,15 +103,16 @@ Public Class SalesTests
         Raise(F.DgvItem, "CellEndEdit", New DataGridViewCellEventArgs(F.DgvItem.Columns("TRD_DIS").Index, 0))
         Assert.Equal(90, Val(F.LblNet.Text))
         F.Btnsave.PerformClick()
-        Assert.Equal(0, F.DgvItem.Rows.Cast(Of DataGridViewRow).Count(Function(R) Not R.IsNewRow))
+        Assert.Equal(0, F.DgvItem.Rows.Count)
+        Dim Held As String = New IO.DirectoryInfo(IO.Path.Combine(Application.StartupPath, "HOLD")).GetFiles().OrderBy(Function(H) H.LastWriteTime).Last().FullName
         F.BtnUpdate.PerformClick()
-        F.ListHold.SelectedIndex = F.ListHold.Items.Count - 1
+        F.ListHold.SelectedItem = IO.Path.GetFileName(Held)
         Raise(F.ListHold, "KeyDown", New KeyEventArgs(Keys.Enter))
         Assert.Equal(90, Val(F.LblNet.Text))
         Dim No As String = Tender(F, A)
         Assert.Equal(10.0, CDbl(Sql("SELECT SH_DISAMT FROM SALHEAD WHERE SH_NO='" & No & "' AND SH_TYP='1'")))
         Assert.Equal(99.0, Stock(A))
-        Assert.Empty(IO.Directory.GetFiles(IO.Path.Combine(Application.StartupPath, "HOLD")))
+        Assert.False(IO.File.Exists(Held))
         F.Dispose()
     End Sub
 
@@ -128,6 +132,7 @@ Public Class SalesTests
         Assert.Equal("C", Sql("SELECT SH_FLG FROM SALHEAD WHERE SH_NO='" & No & "' AND SH_TYP='1'"))
         Assert.Equal(100.0, Stock(A))
         Assert.Contains("Bill " & No & " Cancelled", Messages)
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No & "' AND LE_BC='001'", m_AcConstring)))
         F.Dispose()
     End Sub
 
@@ -150,7 +155,7 @@ Public Class SalesTests
         Dim Ret As String = CStr(Sql("SELECT SH_NO FROM SRETHEAD WHERE SH_REF='" & First & "' AND SH_CUCOD='" & A & "'"))
         Assert.NotNull(Ret)
         Assert.Equal(99.0, Stock(A))
-        Assert.True(Printed("creditnote*", "001" & "1" & Ret))
+        Assert.True(Printed("creditnote*", A, "0011" & Ret))
         ' Its slip (branch, type, number) taken on a new bill of 100: 60 left in cash.
         AddItem(F, B, 1)
         F.BtnPrint.PerformClick()
@@ -196,20 +201,45 @@ Public Class SalesTests
         F.Dispose()
     End Sub
 
+    ' A store bill of Qty of Code, saved with F1 and Final as a cash bill; it is paid at the cashier.
+    Private Shared Function StoreBill(Main As Mainform, Code As String, Qty As Double) As StoreBilling
+        Dim F As New StoreBilling With {.MdiParent = Main}
+        F.Show()
+        F.TxtPc.Text = Code
+        F.TxtQty.Text = Qty.ToString()
+        Raise(F.TxtPc, "Validating", New CancelEventArgs)
+        F.BtnPrint.PerformClick()
+        F.BtnFinal.PerformClick()
+        Return F
+    End Function
+
     <Fact>
     Public Sub StoreBillingSavesABill()
         Dim Main As Mainform = Login()
         Dim A As String = NewProduct(25)
-        Dim F As New StoreBilling With {.MdiParent = Main}
-        F.Show()
-        F.TxtPc.Text = A
-        F.TxtQty.Text = "4"
-        Raise(F.TxtPc, "Validating", New CancelEventArgs)
-        Assert.Equal(100, Val(F.LblNet.Text))
-        F.BtnPrint.PerformClick()
-        F.BtnFinal.PerformClick()
+        Dim F As StoreBilling = StoreBill(Main, A, 4)
         Assert.Equal(100.0, CDbl(Sql("SELECT SH_BAL FROM SALHEAD JOIN SALDET ON SD_SHID=SH_ID WHERE SD_PC='" & A & "'")))
         Assert.Equal(96.0, Stock(A))
         F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CashierCollectsAStoreBill()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        StoreBill(Main, A, 3).Dispose()
+        Dim Id As Object = Sql("SELECT SD_SHID FROM SALDET WHERE SD_PC='" & A & "'")
+        Main.Cashier.PerformClick()
+        Dim C As Cashier = Application.OpenForms.OfType(Of Cashier)().Last()
+        C.OptNot.Checked = True
+        C.BtnGenerate.PerformClick()
+        Dim R As DataGridViewRow = C.DgvSalesjournal.Rows.Cast(Of DataGridViewRow).Single(Function(X) X.Cells("Sh_id").Value.ToString() = Id.ToString())
+        C.DgvSalesjournal.CurrentCell = R.Cells("NAME")
+        Raise(C.DgvSalesjournal, "CellDoubleClick", New DataGridViewCellEventArgs(0, R.Index))
+        C.TxtCashPaid.Text = "30"
+        C.BtnCashOk.PerformClick()
+        Assert.Equal(0.0, CDbl(Sql("SELECT SH_BAL FROM SALHEAD WHERE SH_ID=" & Id.ToString())))
+        Assert.Equal(30.0, CDbl(Sql("SELECT CR_AMT FROM CREDIT WHERE CR_COD='CASH' AND CR_SHID=" & Id.ToString())))
+        C.Dispose()
     End Sub
 End Class

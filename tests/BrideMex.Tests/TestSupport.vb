@@ -1,3 +1,5 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' What the tests share. The program reads its settings file and Reports folder beside
 ''' Application.StartupPath, which under vstest is the test host's folder, so the run files are

@@ -1,0 +1,173 @@
+Imports System.ComponentModel
+Imports System.Data.SqlClient
+
+''' <summary>
+''' The accounts screens from Mainform (Accounts and Accounts Reports are hidden: their items are
+''' clicked with PerformClick). Each test works in a branch of its own, so the books it reads hold
+''' only its vouchers. Voucher lines are typed into the grid's rows; leaving a row is its
+''' RowValidating event, raised here.
+''' </summary>
+Public Class AccountsTests
+    Private Shared Seq As Integer
+
+    Private Shared Function Sql(Text As String, Optional Cons As String = Nothing) As Object
+        Using Cn As New SqlConnection(If(Cons, m_AcConstring))
+            Cn.Open()
+            Return New SqlCommand(Text, Cn).ExecuteScalar()
+        End Using
+    End Function
+
+    ' Raises a control's event as Windows does (OnValidating, OnRowValidating...).
+    Private Shared Sub Raise(Ctl As Object, EventName As String, Arg As EventArgs)
+        Ctl.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Arg.GetType()}, Nothing).Invoke(Ctl, {Arg})
+    End Sub
+
+    Private Shared Function Unique() As String
+        Seq += 1
+        Return Format(Now, "HHmmss") & Seq
+    End Function
+
+    ' A branch of the accounts database for one test (codes are 3 characters).
+    Private Shared Function NewBranch() As String
+        Dim Code As String
+        Do
+            Code = Chr(65 + Int(Rnd() * 26)) & Chr(65 + Int(Rnd() * 26)) & Chr(65 + Int(Rnd() * 26))
+        Loop Until CInt(Sql("SELECT COUNT(*) FROM BRMAS WHERE BR_COD='" & Code & "'")) = 0
+        Sql("INSERT INTO BRMAS(BR_COD,BR_NM) VALUES('" & Code & "','BRANCH " & Code & "')")
+        Return Code
+    End Function
+
+    Private Shared Function Open(Of T As Form)(Item As ToolStripItem) As T
+        Item.PerformClick()
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
+    ' An account made on the Account Master: code, name, group and type (list index).
+    Private Shared Function NewAccount(Main As Mainform, Name As String, Group As String, TypeIndex As Integer) As String
+        Dim Code As String = "A" & Unique()
+        Dim F As AccountMaster = Open(Of AccountMaster)(Main.Account_Master)
+        F.ActiveControl = F.txtname
+        F.txtcode.Text = Code
+        Raise(F.txtcode, "Validating", New CancelEventArgs)
+        F.txtname.Text = Name
+        F.txtgroup.Text = Group
+        F.cmbtype.SelectedIndex = TypeIndex
+        F.CmdSave.PerformClick()
+        F.Close()
+        Return Code
+    End Function
+
+    ' Enters the voucher box as the user does: the next number comes up, leaving the box loads
+    ' it (a saved voucher when Number is given).
+    Private Shared Sub LoadVoucher(F As Form, Box As TextBox, Optional Number As Double = 0)
+        F.ActiveControl = Box
+        If Number <> 0 Then Box.Text = Number.ToString()
+        Raise(Box, "Validating", New CancelEventArgs)
+    End Sub
+
+    Private Shared Function Lines(Grid As DataGridView) As DataTable
+        Return CType(Grid.DataSource, DataTable)
+    End Function
+
+    ' One line typed into a voucher grid and left: the account in le_cod, the amounts by column.
+    Private Shared Sub AddLine(Grid As DataGridView, Code As String, ParamArray Amounts As Object())
+        Dim R As DataRow = Lines(Grid).NewRow()
+        R("le_cod") = Code
+        For I As Integer = 0 To Amounts.Length - 1 Step 2
+            R(CStr(Amounts(I))) = Amounts(I + 1)
+        Next
+        Lines(Grid).Rows.Add(R)
+        Raise(Grid, "RowValidating", New DataGridViewCellCancelEventArgs(0, Grid.Rows.Count - 1))
+    End Sub
+
+    Private Shared Function SaveReceipt(Main As Mainform, Br As String, Party As String, Amt As Double) As Double
+        Dim F As RctVou = Open(Of RctVou)(Main.Receipt_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        AddLine(F.DgvVehicle, Party, "le_amt", Amt.ToString())
+        F.TxtNar.Text = "RECEIPT " & Br
+        F.CmdSave.PerformClick()
+        F.Close()
+        Return No
+    End Function
+
+    Private Shared Function SavePayment(Main As Mainform, Br As String, Party As String, Amt As Double) As Double
+        Dim F As PayVou = Open(Of PayVou)(Main.Payment_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        AddLine(F.DgvVehicle, Party, "le_amt", Amt.ToString())
+        F.CmdSave.PerformClick()
+        F.Close()
+        Return No
+    End Function
+
+    Private Shared Function SaveJournal(F As JV, Br As String, DrCode As String, DrAmt As Double, CrCode As String, CrAmt As Double) As Double
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        AddLine(F.DgvVehicle, DrCode, "le_DRamt", DrAmt.ToString())
+        AddLine(F.DgvVehicle, CrCode, "le_CRamt", CrAmt.ToString())
+        F.TxtNar.Text = "JOURNAL " & Br
+        F.CmdSave.PerformClick()
+        Return No
+    End Function
+
+    ' The signed total of a voucher's lines on one account (debit above 0).
+    Private Shared Function Posted(Vtyp As String, No As Double, Code As String) As Double
+        Return CDbl(Sql("SELECT ISNULL(SUM(LE_AMT),0) FROM LEDGER WHERE LE_VTYP='" & Vtyp & "' AND LE_VN=" & No & " AND LE_COD='" & Code & "'"))
+    End Function
+
+    <Fact>
+    Public Sub ReceiptPaymentAndJournalAreSavedEditedAndDeleted()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Cust As String = NewAccount(Main, "CUSTOMER " & Br, "005", 0)
+        Dim Rent As String = NewAccount(Main, "RENT " & Br, "009", 2)
+        Assert.Equal("SD", Sql("SELECT AC_UNTYP FROM ACMAS WHERE AC_COD='" & Cust & "'"))
+        Assert.Equal("3", Sql("SELECT AC_TYP FROM ACMAS WHERE AC_COD='" & Rent & "' AND AC_GC='009'"))
+
+        Dim Rv As Double = SaveReceipt(Main, Br, Cust, 1000)
+        Assert.Equal(1000.0, Posted("01", Rv, "CASH"))
+        Assert.Equal(-1000.0, Posted("01", Rv, Cust))
+        Dim Pv As Double = SavePayment(Main, Br, Rent, 300)
+        Assert.Equal(-300.0, Posted("03", Pv, "CASH"))
+        Assert.Equal(300.0, Posted("03", Pv, Rent))
+        Dim J As JV = Open(Of JV)(Main.Journal_Voucher)
+        Dim Jv As Double = SaveJournal(J, Br, Rent, 50, Cust, 50)
+        Assert.Equal(50.0, Posted("05", Jv, Rent))
+        Assert.Equal("JOURNAL " & Br, Sql("SELECT NA_NAR FROM NARRATION WHERE NA_VTYP='05' AND NA_VN=" & Jv))
+
+        ' The receipt loaded again by its number, its amount changed and saved over.
+        Dim F As RctVou = Open(Of RctVou)(Main.Receipt_Voucher)
+        LoadVoucher(F, F.TxtVou, Rv)
+        Assert.Equal(Cust, F.DgvVehicle.Rows(0).Cells("le_cod").Value)
+        Assert.Equal("RECEIPT " & Br, F.TxtNar.Text)
+        F.DgvVehicle.Rows(0).Cells("le_amt").Value = "1200"
+        F.CmdSave.PerformClick()
+        Assert.Equal(1200.0, Posted("01", Rv, "CASH"))
+        Assert.Equal(-1200.0, Posted("01", Rv, Cust))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='01' AND LE_VN=" & Rv)))
+        F.Close()
+
+        ' The journal loaded and deleted.
+        LoadVoucher(J, J.TxtVou, Jv)
+        J.cmdDelete.PerformClick()
+        Assert.Contains("Delete this voucher ?", Messages)
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='05' AND LE_VN=" & Jv)))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM NARRATION WHERE NA_VTYP='05' AND NA_VN=" & Jv)))
+        J.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UntalliedJournalIsRefused()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim J As JV = Open(Of JV)(Main.Journal_Voucher)
+        Dim No As Double = SaveJournal(J, Br, "CASH", 100, "SAL", 90)
+        Assert.Contains("Debit/Credit Not tallied ! Cannot Save", Messages)
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='05' AND LE_VN=" & No)))
+        J.Close()
+    End Sub
+End Class
