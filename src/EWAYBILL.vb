@@ -19,9 +19,13 @@ Public Class EWAYBILL
         CmbMth.Items.Clear()
         CmbMth.Items.Add("Today")
         CmbMth.Items.Add("Current Month")
-        For Each r As DataRow In B.Get_months("service_user", "YOUR_SERVICE_PASSWORD", m_Constring).Tables(0).Rows
-            CmbMth.Items.Add(RnullS(r!m_nm))
-        Next
+        ' Get_months answers Nothing when it refuses these service credentials.
+        Dim Months As DataSet = B.Get_months("gst_user", "YOUR_PASSWORD", m_Constring)
+        If Months IsNot Nothing Then
+            For Each r As DataRow In Months.Tables(0).Rows
+                CmbMth.Items.Add(RnullS(r!m_nm))
+            Next
+        End If
         CmbMth.SelectedIndex = 0
     End Sub
     Private Sub EWAYBILL_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -303,7 +303,7 @@ Public Class GSTR2MATCHNEW
 ' Removing a row ends the For Each over RptView.Rows, so every removal jumps back here and rescans
 ' from the first row. If a removal throws, the row stays and the scan moves to the next row.
 cont:
-            For Each row In RptView.Rows.Cast(Of DataGridViewRow).ToList()
+            For Each row In RptView.Rows
                 If OptMatched.Checked = True Then
 
                     ' Columns 5 to 11 are compared with columns 12 to 18, each pair being seven
@@ -316,7 +316,7 @@ cont:
                         If TransformN(rnull(RptView.Item(5, row.Index).Value), 13, 0, False, "") <> _
                             TransformN(rnull(RptView.Item(12, row.Index).Value), 13, 0, False, "") Then
                             Try
-                                RptView.Rows.Remove(row)
+                                CType(row.DataBoundItem, DataRowView).Delete()
                                 GoTo cont
                             Catch ex As Exception
 
@@ -326,7 +326,7 @@ cont:
 
                     If Math.Abs(rnull(RptView.Item(7, row.Index).Value) - rnull(RptView.Item(14, row.Index).Value)) > 1 Then
                         Try
-                            RptView.Rows.Remove(row)
+                            CType(row.DataBoundItem, DataRowView).Delete()
                             GoTo cont
                         Catch ex As Exception
 
@@ -337,7 +337,7 @@ cont:
                     ' 0.02 and passes. Column 11 against 18 is not rounded.
                     If Math.Abs(Math.Round(rnull(RptView.Item(8, row.Index).Value) - rnull(RptView.Item(15, row.Index).Value), 2)) > 0.02 Then
                         Try
-                            RptView.Rows.Remove(row)
+                            CType(row.DataBoundItem, DataRowView).Delete()
                             GoTo cont
                         Catch ex As Exception
 
@@ -346,7 +346,7 @@ cont:
 
                     If Math.Abs(Math.Round(rnull(RptView.Item(9, row.Index).Value) - rnull(RptView.Item(16, row.Index).Value), 2)) > 0.02 Then
                         Try
-                            RptView.Rows.Remove(row)
+                            CType(row.DataBoundItem, DataRowView).Delete()
                             GoTo cont
                         Catch ex As Exception
 
@@ -354,7 +354,7 @@ cont:
                     End If
                     If Math.Abs(Math.Round(rnull(RptView.Item(10, row.Index).Value) - rnull(RptView.Item(17, row.Index).Value), 2)) > 0.02 Then
                         Try
-                            RptView.Rows.Remove(row)
+                            CType(row.DataBoundItem, DataRowView).Delete()
                             GoTo cont
                         Catch ex As Exception
 
@@ -363,7 +363,7 @@ cont:
 
                     If Math.Abs(rnull(RptView.Item(11, row.Index).Value) - rnull(RptView.Item(18, row.Index).Value)) > 0.02 Then
                         Try
-                            RptView.Rows.Remove(row)
+                            CType(row.DataBoundItem, DataRowView).Delete()
                             GoTo cont
                         Catch ex As Exception
 
@@ -383,7 +383,7 @@ cont:
                                     If Math.Abs(Math.Round(rnull(RptView.Item(10, row.Index).Value) - rnull(RptView.Item(17, row.Index).Value), 2)) <= 0.02 Then
                                         If Math.Abs(rnull(RptView.Item(11, row.Index).Value) - rnull(RptView.Item(18, row.Index).Value)) <= 0.02 Then
                                             Try
-                                                RptView.Rows.Remove(row)
+                                                CType(row.DataBoundItem, DataRowView).Delete()
                                                 GoTo cont
                                             Catch ex As Exception
 

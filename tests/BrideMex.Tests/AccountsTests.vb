@@ -70,13 +70,18 @@ Public Class AccountsTests
     End Function
 
     ' One line typed into a voucher grid and left: the account in le_cod, the amounts by column.
+    ' Mono's grid does not show rows added to a table that was empty when bound, so the grid is
+    ' bound to its table again.
     Private Shared Sub AddLine(Grid As DataGridView, Code As String, ParamArray Amounts As Object())
-        Dim R As DataRow = Lines(Grid).NewRow()
+        Dim T As DataTable = Lines(Grid)
+        Dim R As DataRow = T.NewRow()
         R("le_cod") = Code
         For I As Integer = 0 To Amounts.Length - 1 Step 2
             R(CStr(Amounts(I))) = Amounts(I + 1)
         Next
-        Lines(Grid).Rows.Add(R)
+        T.Rows.Add(R)
+        Grid.DataSource = Nothing
+        Grid.DataSource = T
         Raise(Grid, "RowValidating", New DataGridViewCellCancelEventArgs(0, Grid.Rows.Count - 1))
     End Sub
 

@@ -34,8 +34,14 @@ Public Class MastersTests
         Return F.Controls.Find(Name, True).First()
     End Function
 
+    ' A click: the button takes the focus, then clicks.
+    Private Sub Press(B As Button)
+        B.Focus()
+        B.PerformClick()
+    End Sub
+
     Private Sub Click(F As Form, Name As String)
-        DirectCast(T(F, Name), Button).PerformClick()
+        Press(DirectCast(T(F, Name), Button))
     End Sub
 
     ' Raises the control's Validating as leaving it does; False when the screen refused it.
@@ -182,24 +188,24 @@ Public Class MastersTests
             Valid(F.txtcode)
             F.txtname.Text = "PR" & I & U : F.txtcompany.Text = "PC" & U : F.txtgeneric.Text = "PG" : F.txtcategory.Text = "PS"
             F.TxtSrt.Text = "12.50" : F.txtmrp.Text = "15"
-            F.Btnsave.PerformClick()
+            Press(F.Btnsave)
         Next
         Assert.Equal("2", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_CC='PC" & U & "' AND PM_SRT=12.5"))
         F.txtcode.Text = Codes(0) : Valid(F.txtcode)
         Assert.Equal("PR0" & U, F.txtname.Text)
         Assert.Equal("PCO" & U, F.lblcompany.Text)
-        Search("PR1" & U, Sub() F.BtnSearch.PerformClick())
+        Search("PR1" & U, Sub() Press(F.BtnSearch))
         Assert.Equal(Codes(1), F.txtcode.Text)
         Valid(F.txtcode)
         F.TxtSrt.Text = "13"
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Equal("13", Db("SELECT PM_SRT FROM PROMAS WHERE PM_COD='" & Codes(1) & "'"))
         F.txtcode.Text = Codes(0) : Valid(F.txtcode)
-        F.btndelete.PerformClick()
+        Press(F.btndelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_COD='" & Codes(0) & "'"))
         Valid(F.txtcode)
         F.txtname.Text = "PR3" & U
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Contains("Invalid Company Code", Messages)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_NM='PR3" & U & "'"))
     End Sub
@@ -209,7 +215,7 @@ Public Class MastersTests
         Db("INSERT INTO PROMAS(PM_COD,PM_NM) VALUES('SK" & U & "','SK');INSERT INTO STOMAS(ST_COD,ST_QTY) VALUES('SK" & U & "',4)")
         Dim F As ProductMaster = Open(M.Product_Details)
         F.txtcode.Text = "SK" & U : Valid(F.txtcode)
-        F.btndelete.PerformClick()
+        Press(F.btndelete)
         Assert.Contains("Transaction Exists ! Cannot Delete", Messages)
         Assert.Equal("1", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_COD='SK" & U & "'"))
     End Sub
@@ -224,7 +230,7 @@ Public Class MastersTests
             Valid(F.txtcode)
             F.txtname.Text = "SU" & I & U : F.txtplace.Text = "PL"
             DirectCast(F.dgvcompany.DataSource, DataTable).Rows.Add("SC" & U)
-            F.Btnsave.PerformClick()
+            Press(F.Btnsave)
         Next
         Assert.Equal("SU0" & U, Db("SELECT SU_NM FROM SUPMAS WHERE SU_COD='" & Codes(0) & "'"))
         Assert.Equal("2", Db("SELECT COUNT(*) FROM COMSUP WHERE CS_CCOD='SC" & U & "'"))
@@ -232,17 +238,17 @@ Public Class MastersTests
         F.txtcode.Text = Codes(0) : Valid(F.txtcode)
         Assert.Equal("SU0" & U, F.txtname.Text)
         Assert.Equal(1, F.dgvcompany.Rows.Cast(Of DataGridViewRow).Count(Function(R) CStr(R.Cells(0).Value) = "SC" & U))
-        Search("SU1" & U, Sub() F.BtnSearch.PerformClick())
+        Search("SU1" & U, Sub() Press(F.BtnSearch))
         Assert.Equal(Codes(1), F.txtcode.Text)
         Valid(F.txtcode)
         F.txtname.Text = "SE" & U
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Equal("SE" & U, Db("SELECT SU_NM FROM SUPMAS WHERE SU_COD='" & Codes(1) & "'"))
         F.txtcode.Text = Codes(0) : Valid(F.txtcode)
-        F.btndelete.PerformClick()
+        Press(F.btndelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM SUPMAS WHERE SU_COD='" & Codes(0) & "'"))
         F.txtcode.Text = Codes(0) : Valid(F.txtcode)
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Contains("Name Cannot be blank", Messages)
     End Sub
 
@@ -253,7 +259,7 @@ Public Class MastersTests
             F.txtName.Text = "U" & I & U : Valid(F.txtName)
             F.txtPswd.Text = "P" & I : F.txtRetypePswd.Text = "P" & I
             F.lstRights.SetItemChecked(0, True)
-            F.cmdSave.PerformClick()
+            Press(F.cmdSave)
         Next
         Assert.Equal("P0", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='U0" & U & "'"))
         Assert.Equal("1", Db("SELECT COUNT(*) FROM USERRIGHTS WHERE UR_NM='U1" & U & "'"))
@@ -263,15 +269,15 @@ Public Class MastersTests
         Assert.Equal("U1" & U, F.txtName.Text)
         Valid(F.txtName)
         F.txtPswd.Text = "Q1" : F.txtRetypePswd.Text = "Q1"
-        F.cmdSave.PerformClick()
+        Press(F.cmdSave)
         Assert.Equal("Q1", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='U1" & U & "'"))
         F.txtName.Text = "U0" & U : Valid(F.txtName)
-        F.cmdDelete.PerformClick()
+        Press(F.cmdDelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM TBLUSER WHERE usr_sUsername='U0" & U & "'"))
         Assert.DoesNotContain("Cannot Delete", Messages)
         F.txtName.Text = "U2" & U : Valid(F.txtName)
         F.txtPswd.Text = "A" : F.txtRetypePswd.Text = "B"
-        F.cmdSave.PerformClick()
+        Press(F.cmdSave)
         Assert.Contains("Password Mismatch", Messages)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM TBLUSER WHERE usr_sUsername='U2" & U & "'"))
     End Sub
@@ -282,10 +288,10 @@ Public Class MastersTests
         m_LogedinUser = "CP" & U
         Dim F As ChangePswd = Open(M.Change_Password)
         F.txtOld.Text = "BAD" : F.txtNew.Text = "NEW" : F.txtRetype.Text = "NEW"
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Contains("Invalid Password", Messages)
         F.txtOld.Text = "OLD"
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Equal("NEW", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='CP" & U & "'"))
         m_LogedinUser = "ADMIN"
     End Sub
@@ -296,17 +302,17 @@ Public Class MastersTests
         For I As Integer = 0 To 1
             F.txtname.Text = "TR" & I & U : Valid(F.txtname)
             F.txtgstn.Text = "G" & I & U
-            F.Btnsave.PerformClick()
+            Press(F.Btnsave)
         Next
         F.txtname.Text = "TR0" & U : Valid(F.txtname)
         Assert.Equal("G0" & U, F.txtgstn.Text)
-        Search("TR1" & U, Sub() F.BtnSearch.PerformClick())
+        Search("TR1" & U, Sub() Press(F.BtnSearch))
         Assert.Equal("TR1" & U, F.txtname.Text)
         Valid(F.txtname)
         F.txtgstn.Text = "GE" & U
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Equal("GE" & U, Db("SELECT TR_GSTN FROM TRANSPORT WHERE TR_NM='TR1" & U & "'"))
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Contains("Name Cannot be blank", Messages)
     End Sub
 
@@ -316,14 +322,14 @@ Public Class MastersTests
         Assert.Equal("1", F.txtcode.Text)
         For Each C In {"8", "9"}
             F.txtcode.Text = C : F.txtname.Text = "FM" & C & U
-            F.Btnsave.PerformClick()
+            Press(F.Btnsave)
         Next
         F.txtname.Text = "FE" & U
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Equal("FM8" & U, Db("SELECT FM_NM FROM FIRM WHERE FM_COD='8'"))
         Assert.Equal("FE" & U, Db("SELECT FM_NM FROM FIRM WHERE FM_COD='9'"))
         F.txtname.Text = ""
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Contains("Name Cannot be blank", Messages)
         Db("DELETE FROM FIRM WHERE FM_COD IN ('8','9')")
     End Sub
@@ -336,7 +342,7 @@ Public Class MastersTests
             F.TxtFrom.Text = P & U : Assert.True(Valid(F.TxtFrom))
             DirectCast(F.DgvItem.DataSource, DataTable).Rows.Add(1, "K2" & U, "KP2", 8, 10, 12, 3)
             F.TxtSrt.Text = "25"
-            F.Btnsave.PerformClick()
+            Press(F.Btnsave)
         Next
         Assert.Equal("2", Db("SELECT COUNT(*) FROM COMBODET WHERE CD_PMCOD='K2" & U & "'"))
         F.TxtFrom.Text = "K0" & U : Valid(F.TxtFrom)
@@ -346,7 +352,7 @@ Public Class MastersTests
         Assert.Equal("K1" & U, F.TxtFrom.Text)
         Valid(F.TxtFrom)
         F.TxtSrt.Text = "27"
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Equal("27", Db("SELECT CO_SRT FROM COMBOHEAD WHERE CO_PMCOD='K1" & U & "'"))
         F.TxtFrom.Text = "NO" & U
         Assert.False(Valid(F.TxtFrom))
@@ -359,7 +365,7 @@ Public Class MastersTests
         For Each R As DataRow In DirectCast(F.DgOrd.DataSource, DataTable).Rows
             R("Sel") = (CStr(R("code")) = "LC" & U)
         Next
-        F.BtnGenerate.PerformClick()
+        Press(F.BtnGenerate)
         Assert.Equal(2, DirectCast(F.RptView.DataSource, DataTable).Rows.Count)
         F.RptView.CurrentCell = F.RptView.Rows(1).Cells("PM_NM")
         Key(F.RptView, Keys.Enter)
@@ -375,7 +381,7 @@ Public Class MastersTests
         For I As Integer = 0 To 1
             F.txtcode.Text = "AC" & I & U : Valid(F.txtcode)
             F.txtname.Text = "AN" & I & U : F.txtgroup.Text = G
-            F.CmdSave.PerformClick()
+            Press(F.CmdSave)
         Next
         Assert.Equal(G, Db("SELECT AC_GC FROM ACMAS WHERE AC_COD='AC1" & U & "'", True))
         F.txtcode.Text = "AC0" & U : Valid(F.txtcode)
@@ -384,11 +390,11 @@ Public Class MastersTests
         Assert.Equal("AC1" & U, F.txtcode.Text)
         Valid(F.txtcode)
         F.txtname.Text = "AE" & U
-        F.CmdSave.PerformClick()
+        Press(F.CmdSave)
         Assert.Equal("AE" & U, Db("SELECT AC_NM FROM ACMAS WHERE AC_COD='AC1" & U & "'", True))
         F.txtcode.Text = "AC2" & U : Valid(F.txtcode)
         F.txtgroup.Text = G
-        F.CmdSave.PerformClick()
+        Press(F.CmdSave)
         Assert.Contains("Name cannot be blank", Messages)
     End Sub
 
@@ -400,7 +406,7 @@ Public Class MastersTests
         For Each C In {C1, C2}
             F.txtCode.Text = C : Valid(F.txtCode)
             F.txtName.Text = "GN" & C & U : F.Txtunder.Text = C1 : F.Cmbtyp.SelectedIndex = 0
-            F.CmdSave.PerformClick()
+            Press(F.CmdSave)
         Next
         Assert.Equal(C1, Db("SELECT GR_UND FROM GROUPMAS WHERE GR_COD='" & C2 & "'", True))
         F.txtCode.Text = C1 : Valid(F.txtCode)
@@ -409,7 +415,7 @@ Public Class MastersTests
         Assert.Equal(C2, F.txtCode.Text)
         Valid(F.txtCode)
         F.txtName.Text = "GE" & U
-        F.CmdSave.PerformClick()
+        Press(F.CmdSave)
         Assert.Equal("GE" & U, Db("SELECT GR_NM FROM GROUPMAS WHERE GR_COD='" & C2 & "'", True))
         F.Txtunder.Text = "##"
         Assert.False(Valid(F.Txtunder))
@@ -422,7 +428,7 @@ Public Class MastersTests
         For Each C In {C1, C2}
             F.Txtcod.Text = C : Valid(F.Txtcod)
             F.txtName.Text = "PN" & C & U
-            F.CmdSave.PerformClick()
+            Press(F.CmdSave)
         Next
         F.Txtcod.Text = C1 : Valid(F.Txtcod)
         Assert.Equal("PN" & C1 & U, F.txtName.Text)
@@ -430,10 +436,10 @@ Public Class MastersTests
         Assert.Equal(C2, F.Txtcod.Text)
         Valid(F.Txtcod)
         F.txtName.Text = "PE" & U
-        F.CmdSave.PerformClick()
+        Press(F.CmdSave)
         Assert.Equal("PE" & U, Db("SELECT PR_NM FROM PROFIT WHERE PR_COD='" & C2 & "'", True))
         F.Txtcod.Text = C1 : Valid(F.Txtcod)
-        F.cmdDelete.PerformClick()
+        Press(F.cmdDelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM PROFIT WHERE PR_COD='" & C1 & "'", True))
         F.Txtcod.Text = ""
         Assert.False(Valid(F.Txtcod))
@@ -446,7 +452,7 @@ Public Class MastersTests
         For Each C In {C1, C2}
             F.txtCode.Text = C : Valid(F.txtCode)
             F.txtName.Text = "BN" & C & U : F.txtAdd3.Text = "PL"
-            F.CmdSave.PerformClick()
+            Press(F.CmdSave)
         Next
         F.txtCode.Text = C1 : Valid(F.txtCode)
         Assert.Equal("BN" & C1 & U, F.txtName.Text)
@@ -454,10 +460,10 @@ Public Class MastersTests
         Assert.Equal(C2, F.txtCode.Text)
         Valid(F.txtCode)
         F.txtName.Text = "BE" & U
-        F.CmdSave.PerformClick()
+        Press(F.CmdSave)
         Assert.Equal("BE" & U, Db("SELECT BR_NM FROM BRMAS WHERE BR_COD='" & C2 & "'", True))
         F.txtCode.Text = C1 : Valid(F.txtCode)
-        F.cmdDelete.PerformClick()
+        Press(F.cmdDelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM BRMAS WHERE BR_COD='" & C1 & "'", True))
         F.txtCode.Text = ""
         Assert.False(Valid(F.txtCode))
@@ -472,17 +478,17 @@ Public Class MastersTests
         For Each C In {C1, C2}
             F.txtcode.Text = C : Valid(F.txtcode)
             F.txtname.Text = "BM" & C & U : F.txtprefix.Text = "B"
-            F.Btnsave.PerformClick()
+            Press(F.Btnsave)
         Next
         F.txtcode.Text = C1 : Valid(F.txtcode)
         Assert.Equal("BM" & C1 & U, F.txtname.Text)
-        Search("BM" & C2 & U, Sub() F.BtnSearch.PerformClick())
+        Search("BM" & C2 & U, Sub() Press(F.BtnSearch))
         Assert.Equal(C2, F.txtcode.Text)
         Valid(F.txtcode)
         F.txtname.Text = "BX" & U
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Equal("BX" & U, Db("SELECT BR_NM FROM BRMAS WHERE BR_COD='" & C2 & "'"))
-        F.Btnsave.PerformClick()
+        Press(F.Btnsave)
         Assert.Contains("Name Cannot be blank", Messages)
     End Sub
 
@@ -491,7 +497,7 @@ Public Class MastersTests
         Db("INSERT INTO CUSMAS(CU_CODE,CU_NAME) VALUES('CB" & U & "','CB');INSERT INTO SALHEAD(SH_NO,SH_CUCOD) VALUES('1','CB" & U & "')")
         Dim F As CustomerMaster = Open(M.Customer_Master)
         F.txtcode.Text = "CB" & U : Valid(F.txtcode)
-        F.btndelete.PerformClick()
+        Press(F.btndelete)
         Assert.Contains("Transaction Exists ! Cannot Delete", Messages)
         Assert.Equal("1", Db("SELECT COUNT(*) FROM CUSMAS WHERE CU_CODE='CB" & U & "'"))
     End Sub

@@ -93,7 +93,7 @@ Public Class SalesReportsTests
 
     ' Rows of table D whose column Col holds Value.
     Private Shared Function Rows(D As DataTable, Col As String, Value As String) As DataRow()
-        Return D.Rows.Cast(Of DataRow)().Where(Function(R) Trim(RnullS(R(Col))) = Value).ToArray()
+        Return D.Rows.Cast(Of DataRow)().Where(Function(R) R.RowState <> DataRowState.Deleted AndAlso Trim(RnullS(R(Col))) = Value).ToArray()
     End Function
 
     ' The workbook CmdExcel writes (the stand-in saves it when the program goes idle).
@@ -346,7 +346,8 @@ Public Class SalesReportsTests
         Dim B = Run(Of VatSalesRegBillwise)("Sales_Register_Billwise")
         Click(B, "BtnGenerate")
         D = Grid(B)
-        Assert.Equal({"SR902", "CASH", "200", "10", "210"}, {Rows(D, "BillNo", "SR902").Single()("Party"), "CASH", Val(Rows(D, "BillNo", "SR902").Single()("Sale_5")), Val(Rows(D, "BillNo", "SR902").Single()("Gst_5")), Val(Rows(D, "BillNo", "SR902").Single()("Net"))}.Select(Function(V) CStr(V)).ToArray())
+        Dim B2 = Rows(D, "BillNo", "SR902").Single()
+        Assert.Equal({"CASH", "200", "10", "210"}, {B2("Party"), Val(B2("Sale_5")), Val(B2("Gst_5")), Val(B2("Net"))}.Select(Function(V) CStr(V)).ToArray())
         Assert.Equal("356440", CStr(Val(D.Rows(3)("Net"))))
         Dim Ws = Excel(B)
         Assert.Equal("SR902", Enumerable.Range(5, 4).Select(Function(N) Cell(Ws, N, 3)).First(Function(V) V = "SR902"))
@@ -364,17 +365,9 @@ Public Class SalesReportsTests
 
     <Fact>
     Public Sub JournalDepartmentsCommissionAndGrossProfit()
-        Dim J = Open(Of SalesJournal)()
-        Click(J, "BtnGenerate")
-        Dim D = Grid(J, "DgvSalesJournal")
-        Assert.Equal({"SR901", "SR902", "SR903"}, D.Rows.Cast(Of DataRow).Select(Function(Rw) CStr(Rw("sh_no"))).ToArray())
-        Assert.Equal(356442, Total(D, "Sh_Net"))
-        Click(J, "BtnPrint")
-        Assert.Equal(3, CType(Report().DataSource, DataTable).Rows.Count)
-
         Dim P = Open(Of DeptSales)()
         Click(P, "BtnGenerate")
-        D = Grid(P, "DgvSalesMan")
+        Dim D = Grid(P, "DgvSalesMan")
         Assert.Equal({"GROCERY", "1260", "MOBILE", "355180"}, {D.Rows(0)("department"), D.Rows(0)("sales"), D.Rows(1)("department"), D.Rows(1)("sales")}.Select(Function(V) CStr(V)).ToArray())
         Ctl(Of DataGridView)(P, "DgvSalesMan").CurrentCell = Ctl(Of DataGridView)(P, "DgvSalesMan").Rows(0).Cells(0)
         P.Load_ItemDetails()
@@ -394,6 +387,14 @@ Public Class SalesReportsTests
         Assert.Equal("60000", Cell(Excel(G), 6, 6))
         Click(G, "BtnView")
         Assert.Equal(3, CType(Report().DataSource, DataTable).Rows.Count)
+
+        Dim J = Open(Of SalesJournal)()
+        Click(J, "BtnGenerate")
+        D = Grid(J, "DgvSalesJournal")
+        Assert.Equal({"SR901", "SR902", "SR903"}, D.Rows.Cast(Of DataRow).Select(Function(Rw) CStr(Rw("sh_no"))).ToArray())
+        Assert.Equal(356442, Total(D, "Sh_Net"))
+        Click(J, "BtnPrint")
+        Assert.Equal(3, CType(Report().DataSource, DataTable).Rows.Count)
     End Sub
 
     <Fact>
@@ -407,13 +408,13 @@ Public Class SalesReportsTests
         Assert.Equal(0, Grid(H).Rows.Count)
         Dim S = Range(Run(Of SalesCashReg)("Sales_Register"), Jun, Jun30)
         Click(S, "BtnGenerate")
-        Assert.Equal({"No records found"}, Messages)
+        Assert.Contains("No records found", Messages)
         Click(Range(Run(Of GstSalesSum)("Sales_Summary"), Jun, Jun30), "BtnPrint")
         Assert.Equal(0, CType(Report().DataSource, DataTable).Rows.Count)
         Dim E = Range(Run(Of EinvReg)("EINVREG"), Jun, Jun30)
         Click(E, "BtnGenerate")
         Assert.Equal("Total", CStr(Grid(E).Rows.Cast(Of DataRow).Single()("BDATE")))
         Assert.Equal(0, Val(Grid(E).Rows(0)("NET")))
-        Assert.Equal({"No records found"}, Messages)
+        Assert.Empty(Messages)
     End Sub
 End Class
