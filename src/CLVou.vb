@@ -228,7 +228,7 @@ Public Class CLVou
                     Debit = Debit + LDbt
 
                 End If
-                row.Cells("le_sn").Value = i
+                If Not row.IsNewRow Then row.Cells("le_sn").Value = i
             Next
             LblTotal.Text = TransformN(Debit, 12, m_IDecpos, False, "")
             DgvVehicle.Tag = ""

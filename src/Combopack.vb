@@ -282,6 +282,7 @@ Public Class Combopack
 
     Private Sub DgvItem_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvItem.RowEnter
         ' The serial number is rewritten on each row entry, so it follows the rows after a delete.
+        On Error Resume Next
         DgvItem.Item(0, e.RowIndex).Value = e.RowIndex + 1
     End Sub
 

@@ -164,7 +164,7 @@ Public Class JV
             RtcColDt.Columns.Add(New DataColumn("Billdt", GetType(String)))
             RtcColDt.Columns.Add(New DataColumn("Billamt", GetType(Double)))
             RtcColDt.Columns.Add(New DataColumn("Adjamt", GetType(Double)))
-            RtcColDt.Columns.Add(New DataColumn("Disamt", GetType(Double)))
+            RtcColDt.Columns.Add(New DataColumn("disamt", GetType(Double)))
             RtcColDt.Columns.Add(New DataColumn("cotc", GetType(String)))
         Catch
         End Try
@@ -303,8 +303,8 @@ nextpbill:
             Acdt.Columns.Add(New DataColumn("le_cod", GetType(String)))
             Acdt.Columns.Add(New DataColumn("ac_nm", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_rn", GetType(String)))
-            Acdt.Columns.Add(New DataColumn("le_DRamt", GetType(String)))
-            Acdt.Columns.Add(New DataColumn("le_CRamt", GetType(String)))
+            Acdt.Columns.Add(New DataColumn("le_dramt", GetType(String)))
+            Acdt.Columns.Add(New DataColumn("le_cramt", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_rem", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_cdt", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_flg", GetType(String)))
@@ -470,7 +470,7 @@ nextpbill:
 
                     Cramt = Cramt + rnull(row.Cells("le_CRamt").Value)
                 End If
-                row.Cells("le_sn").Value = i
+                If Not row.IsNewRow Then row.Cells("le_sn").Value = i
             Next
             LblTotal.Text = TransformN(Drtotl, 12, m_IDecpos, False, "")
             LblCramt.Text = TransformN(Cramt, 12, m_IDecpos, False, "")

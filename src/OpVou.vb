@@ -134,7 +134,7 @@ Public Class OpVou
             RtcColDt.Columns.Add(New DataColumn("Billdt", GetType(String)))
             RtcColDt.Columns.Add(New DataColumn("Billamt", GetType(Double)))
             RtcColDt.Columns.Add(New DataColumn("Adjamt", GetType(Double)))
-            RtcColDt.Columns.Add(New DataColumn("Disamt", GetType(Double)))
+            RtcColDt.Columns.Add(New DataColumn("disamt", GetType(Double)))
             RtcColDt.Columns.Add(New DataColumn("cotc", GetType(String)))
         Catch
         End Try
@@ -213,8 +213,8 @@ NextBill:
             Acdt.Columns.Add(New DataColumn("le_cod", GetType(String)))
             Acdt.Columns.Add(New DataColumn("ac_nm", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_rn", GetType(String)))
-            Acdt.Columns.Add(New DataColumn("le_DRamt", GetType(String)))
-            Acdt.Columns.Add(New DataColumn("le_CRamt", GetType(String)))
+            Acdt.Columns.Add(New DataColumn("le_dramt", GetType(String)))
+            Acdt.Columns.Add(New DataColumn("le_cramt", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_rem", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_cdt", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_flg", GetType(String)))
@@ -286,7 +286,7 @@ NextBill:
                     Ledger = rnull(DRow.Cells("le_DRamt").Value) : LdgDr = LdgDr + Ledger
                     LdgCr = LdgCr + rnull(DRow.Cells("le_CRamt").Value)
                 End If
-                DRow.Cells("le_sn").Value = K
+                If Not DRow.IsNewRow Then DRow.Cells("le_sn").Value = K
             Next
             LblTotal.Text = TransformN(LdgDr, 12, m_IDecpos) : LblCramt.Text = TransformN(LdgCr, 12, m_IDecpos) : DgvVehicle.Tag = ""
         Catch

@@ -289,7 +289,7 @@ Public Class PRVou
                     tot = tot + amt
                 End If
 
-                sRow.Cells("le_sn").Value = RowCnt
+                If Not sRow.IsNewRow Then sRow.Cells("le_sn").Value = RowCnt
             Next
             LblTotal.Text = TransformN(tot, 12, m_IDecpos, False, "")
             DgvVehicle.Tag = ""

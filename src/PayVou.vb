@@ -469,7 +469,7 @@ Skip:
                     Vamt = rnull(col.Cells.Item("le_amt").Value)
                     tval = tval + Vamt
                 End If
-                col.Cells.Item("le_sn").Value = RowNo
+                If Not col.IsNewRow Then col.Cells.Item("le_sn").Value = RowNo
             Next
             LblTotal.Text = TransformN(tval, 12, m_IDecpos)
             DgvVehicle.Tag = ""

@@ -295,7 +295,7 @@ Public Class PuVou
                     Xamt = rnull(rw.Cells("le_amt").Value)
                     nettamt += Xamt
                 End If
-                rw.Cells("le_sn").Value = itm
+                If Not rw.IsNewRow Then rw.Cells("le_sn").Value = itm
             Next
 
             LblTotal.Text = TransformN(nettamt, 12, m_IDecpos, False, "")

@@ -524,7 +524,7 @@ L1:
                     Total = Total + x
 
                 End If
-                Row.Cells("le_sn").Value = i
+                If Not Row.IsNewRow Then Row.Cells("le_sn").Value = i
             Next
 
             LblTotal.Text = TransformN(Total, 12, m_IDecpos, False, "")

@@ -155,8 +155,8 @@ Public Class SV
             Acdt.Columns.Add(New DataColumn("le_cod", GetType(String)))
             Acdt.Columns.Add(New DataColumn("ac_nm", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_rn", GetType(String)))
-            Acdt.Columns.Add(New DataColumn("le_DRamt", GetType(String)))
-            Acdt.Columns.Add(New DataColumn("le_CRamt", GetType(String)))
+            Acdt.Columns.Add(New DataColumn("le_dramt", GetType(String)))
+            Acdt.Columns.Add(New DataColumn("le_cramt", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_rem", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_cdt", GetType(String)))
             Acdt.Columns.Add(New DataColumn("le_flg", GetType(String)))
@@ -299,7 +299,7 @@ Public Class SV
                     TotDramt = TotDramt + DrAmt
                     NetBillamt = NetBillamt + rnull(R4.Cells("le_CRamt").Value)
                 End If
-                R4.Cells("le_sn").Value = rowcount
+                If Not R4.IsNewRow Then R4.Cells("le_sn").Value = rowcount
 
             Next R4
             LblTotal.Text = TransformN(TotDramt, 12, m_IDecpos, False, "")

@@ -181,7 +181,7 @@ Public Class Srv
             RtcColDt.Columns.Add(New System.Data.DataColumn("Billdt", GetType(String)))
             RtcColDt.Columns.Add(New System.Data.DataColumn("Billamt", GetType(Double)))
             RtcColDt.Columns.Add(New System.Data.DataColumn("Adjamt", GetType(Double)))
-            RtcColDt.Columns.Add(New System.Data.DataColumn("Disamt", GetType(Double)))
+            RtcColDt.Columns.Add(New System.Data.DataColumn("disamt", GetType(Double)))
             RtcColDt.Columns.Add(New System.Data.DataColumn("cotc", GetType(String)))
         Catch
         End Try
@@ -325,8 +325,8 @@ line1:
             Acdt.Columns.Add(New System.Data.DataColumn("le_cod", GetType(String)))
             Acdt.Columns.Add(New System.Data.DataColumn("ac_nm", GetType(String)))
             Acdt.Columns.Add(New System.Data.DataColumn("le_rn", GetType(String)))
-            Acdt.Columns.Add(New System.Data.DataColumn("le_DRamt", GetType(String)))
-            Acdt.Columns.Add(New System.Data.DataColumn("le_CRamt", GetType(String)))
+            Acdt.Columns.Add(New System.Data.DataColumn("le_dramt", GetType(String)))
+            Acdt.Columns.Add(New System.Data.DataColumn("le_cramt", GetType(String)))
             Acdt.Columns.Add(New System.Data.DataColumn("le_rem", GetType(String)))
             Acdt.Columns.Add(New System.Data.DataColumn("le_cdt", GetType(String)))
             Acdt.Columns.Add(New System.Data.DataColumn("le_flg", GetType(String)))
@@ -480,7 +480,7 @@ line1:
                     Dramt += Amount
                     Cramt += rnull(row.Cells("le_CRamt").Value)
                 End If
-                row.Cells("le_sn").Value = slno
+                If Not row.IsNewRow Then row.Cells("le_sn").Value = slno
             Next
 
             LblTotal.Text = TransformN(Dramt, 12, m_IDecpos)

@@ -13,7 +13,7 @@
 -- credit (a bill payable); bill number OAC is the part left unadjusted (on account).
 
 -- Saves, edits or deletes one voucher. @SIGN is the side of the detail lines' le_amt (1 debit,
--- -1 credit) and the header line @HCOD takes the other side; 0: the lines carry le_DRamt/le_CRamt.
+-- -1 credit) and the header line @HCOD takes the other side; 0: the lines carry le_dramt/le_cramt.
 CREATE PROCEDURE SAVE_VOUCHER @VTYP VARCHAR(2),@VN FLOAT,@BRCOD VARCHAR(3),@DT DATETIME,@NAR VARCHAR(100),
 @DETXML NVARCHAR(MAX),@EDITDATA INT,@COMP VARCHAR(50),@HCOD VARCHAR(15),@HAMT FLOAT,@HREM VARCHAR(50),@HRN VARCHAR(20),
 @HCDT DATETIME,@HFLG VARCHAR(1),@HRC VARCHAR(3),@SIGN INT AS
@@ -36,7 +36,7 @@ BEGIN
 END
 EXEC sp_xml_preparedocument @H OUTPUT,@DETXML
 SELECT * INTO #D FROM OPENXML(@H,'/NewDataSet/Table',2) WITH (le_sn INT,le_cod VARCHAR(15),le_rn VARCHAR(20),
-le_amt FLOAT,le_DRamt FLOAT,le_CRamt FLOAT,le_rem VARCHAR(50),le_pc VARCHAR(3),le_rc VARCHAR(3))
+le_amt FLOAT,le_dramt FLOAT,le_cramt FLOAT,le_rem VARCHAR(50),le_pc VARCHAR(3),le_rc VARCHAR(3))
 EXEC sp_xml_removedocument @H
 IF ISNULL(@HCOD,'')<>''
  INSERT INTO LEDGER(LE_VTYP,LE_VN,LE_SN,LE_DT,LE_BC,LE_TC,LE_COD,LE_AMT,LE_REM,LE_RN,LE_CDT,LE_FLG,LE_PC,LE_RC)
@@ -45,7 +45,7 @@ IF ISNULL(@HCOD,'')<>''
 INSERT INTO LEDGER(LE_VTYP,LE_VN,LE_SN,LE_DT,LE_BC,LE_TC,LE_COD,LE_AMT,LE_REM,LE_RN,LE_CDT,LE_FLG,LE_PC,LE_RC)
 SELECT @VTYP,@VN,le_sn,@DT,@BRCOD,CASE WHEN AMT>0 THEN '1' ELSE '2' END,le_cod,AMT,ISNULL(le_rem,''),ISNULL(le_rn,''),
 ISNULL(@HCDT,@DT),ISNULL(@HFLG,''),ISNULL(le_pc,''),ISNULL(le_rc,'')
-FROM (SELECT le_sn,le_cod,le_rem,le_rn,le_pc,le_rc,CASE WHEN @SIGN=0 THEN ISNULL(le_DRamt,0)-ISNULL(le_CRamt,0)
+FROM (SELECT le_sn,le_cod,le_rem,le_rn,le_pc,le_rc,CASE WHEN @SIGN=0 THEN ISNULL(le_dramt,0)-ISNULL(le_cramt,0)
 ELSE @SIGN*ISNULL(le_amt,0) END AMT FROM #D WHERE ISNULL(le_cod,'')<>'') X
 IF ISNULL(@NAR,'')<>'' INSERT INTO NARRATION(NA_VTYP,NA_VN,NA_NAR) VALUES(@VTYP,@VN,@NAR)
 INSERT INTO COLLECTION(CO_VTYP,CO_VN,CO_SN,CO_DT,CO_COD,CO_BNO,CO_BDT,CO_AMT,CO_DIS,CO_DC,CO_DR,CO_TC)

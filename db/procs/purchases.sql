@@ -111,15 +111,16 @@ GO
 -- Posts the purchase: a GRN number (SYSC.SY_GRN), the receipt (RCTHEAD/RCTDET/RCTADJ), a stock
 -- batch per item at its landed cost (the item's share of the bill net per unit bought and free),
 -- with a barcode (the item's own, else the batch id), the product's rates, and the purchase
--- voucher in the accounts database: each posting line (@acpostdet) debited, the supplier's account
--- credited, numbered by @acpupro and written by @acbasepro. The temporary voucher is then cleared.
+-- voucher (type 04) in the accounts database: the supplier's account credited on line 0 with the
+-- bill, each posting line (@acpostdet) debited, numbered by @acpupro and written by @acbasepro.
+-- The temporary voucher is then cleared.
 CREATE PROCEDURE upd_purchase @vn FLOAT,@brcod VARCHAR(3),@Usr VARCHAR(15),@decpos INT,@Dt VARCHAR(10),@acpostdet XML=NULL,
 @acpupro VARCHAR(1000),@acbasepro VARCHAR(1000),@Err VARCHAR(1000) OUTPUT AS
 SET NOCOUNT ON
 DECLARE @GRN FLOAT,@RHID NUMERIC(18,0),@STID NUMERIC(18,0),@handle INT,@NET FLOAT,@BASE FLOAT,@LCOST FLOAT,@RN VARCHAR(25),
 @SUP VARCHAR(15),@BDT DATETIME,@TC VARCHAR(1),@SNO INT,@PC VARCHAR(15),@QTY FLOAT,@FRQ FLOAT,@REPL FLOAT,@SHO FLOAT,@PRT FLOAT,
 @SRT FLOAT,@MRP FLOAT,@TOT FLOAT,@DISAMT FLOAT,@TAXAMT FLOAT,@PTAX FLOAT,@TPS FLOAT,@DIS FLOAT,@DIS2 FLOAT,@GOD VARCHAR(2),
-@BATCH VARCHAR(15),@MBAR VARCHAR(25),@UN FLOAT,@VN FLOAT,@SN INT,@COD VARCHAR(15),@AMT FLOAT,@SUPAC VARCHAR(15)
+@BATCH VARCHAR(15),@MBAR VARCHAR(25),@UN FLOAT,@VN FLOAT,@SN INT,@COD VARCHAR(15),@AMT FLOAT,@SUPAC VARCHAR(15),@REM VARCHAR(50)
 SET @Err=''
 SELECT @RN=TRH_RN,@SUP=TRH_SUP,@BDT=TRH_BDT,@TC=LTRIM(STR(ISNULL(TRH_TYP,0)+1)),
 @NET=ISNULL(TRH_TOT,0)+ISNULL(TRH_ADD,0)-ISNULL(TRH_LESS,0)-ISNULL(TRH_DISAMT,0)+ISNULL(TRH_TAXAMT,0)+ISNULL(TRH_FRI,0)+ISNULL(TRH_EXP,0),
@@ -177,21 +178,21 @@ DEALLOCATE CurRct
 IF ISNULL(@acpupro,'')<>'' AND EXISTS (SELECT * FROM #AcPost)
 BEGIN
 SELECT @SUPAC=ISNULL(NULLIF(SU_AC,''),SU_COD) FROM SUPMAS WHERE SU_COD=@SUP
+SELECT @AMT=-SUM(ac_amt),@REM='GRN No. '+LTRIM(STR(@GRN)) FROM #AcPost
 EXEC @acpupro @VN OUTPUT
+EXEC @acbasepro '04',@VN,0,@Dt,@brcod,'2',@SUPAC,@AMT,@REM,@RN
 SET @SN=1
 DECLARE CurAc CURSOR FOR SELECT ac_cod,ac_amt FROM #AcPost
 OPEN CurAc
 FETCH NEXT FROM CurAc INTO @COD,@AMT
 WHILE @@FETCH_STATUS=0
 BEGIN
-EXEC @acbasepro 'PU',@VN,@SN,@Dt,@brcod,@TC,@COD,@AMT,@RN,@GRN
+EXEC @acbasepro '04',@VN,@SN,@Dt,@brcod,'1',@COD,@AMT,@REM,@RN
 SET @SN=@SN+1
 FETCH NEXT FROM CurAc INTO @COD,@AMT
 END
 CLOSE CurAc
 DEALLOCATE CurAc
-SELECT @AMT=-SUM(ac_amt) FROM #AcPost
-EXEC @acbasepro 'PU',@VN,@SN,@Dt,@brcod,@TC,@SUPAC,@AMT,@RN,@GRN
 END
 DELETE FROM TRCTDET WHERE TRD_VN=@vn
 DELETE FROM TRCTADJ WHERE RA_VN=@vn

@@ -166,6 +166,11 @@ Public Class Session
                 RowCount = rs.Rows.Count
             End If
             If schema IsNot Nothing Then FixColumns(rs, schema)
+            If client AndAlso tr.Names?.Count = rs.Columns.Count Then
+                For k = 0 To rs.Columns.Count - 1
+                    If String.Equals(tr.Names(k), rs.Columns(k).Name, StringComparison.OrdinalIgnoreCase) Then rs.Columns(k).Name = tr.Names(k)
+                Next
+            End If
         End Using
         Return rs
     End Function

@@ -105,6 +105,9 @@ DO $$ BEGIN CREATE CAST (citext AS numeric) WITH FUNCTION public.tsql_num(citext
 DO $$ BEGIN CREATE CAST (citext AS int2) WITH FUNCTION public.tsql_i2(citext) AS ASSIGNMENT; EXCEPTION WHEN duplicate_object THEN NULL; END $$;
 DO $$ BEGIN CREATE CAST (citext AS int8) WITH FUNCTION public.tsql_i8(citext) AS ASSIGNMENT; EXCEPTION WHEN duplicate_object THEN NULL; END $$;
 DO $$ BEGIN CREATE CAST (citext AS date) WITH FUNCTION public.tsql_dt(citext) AS ASSIGNMENT; EXCEPTION WHEN duplicate_object THEN NULL; END $$;
+DO $$ DECLARE t text; BEGIN FOREACH t IN ARRAY ARRAY['int2', 'int4', 'int8', 'float8', 'numeric', 'timestamp', 'date', 'citext', 'text'] LOOP
+ EXECUTE format('CREATE OR REPLACE FUNCTION public.tsql_isnull(%1$s, citext) RETURNS %1$s LANGUAGE sql IMMUTABLE AS $f$ SELECT coalesce($1, $2::%1$s) $f$', t); END LOOP; END $$;
+CREATE OR REPLACE FUNCTION public.tsql_lit(citext, anyelement) RETURNS anyelement LANGUAGE plpgsql STABLE AS $f$ BEGIN $0 := $1; RETURN $0; END $f$;
 CREATE OR REPLACE FUNCTION public.tsql_cat(text, text) RETURNS citext LANGUAGE sql IMMUTABLE STRICT AS $f$ SELECT ($1 || $2)::citext $f$;
 DO $$ BEGIN CREATE OPERATOR public.+ (LEFTARG = text, RIGHTARG = text, FUNCTION = public.tsql_cat); EXCEPTION WHEN duplicate_function OR duplicate_object THEN NULL; END $$;
 CREATE OR REPLACE FUNCTION public.tsql_tsadd(timestamp, float8) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $f$ SELECT $1 + $2 * interval '1 day' $f$;

@@ -14,6 +14,7 @@ Public Class Translation
     Public Params As New List(Of Object)    ' String: a variable (@x, @@x, db_name()...); NpgsqlParameter: a fixed value
     Public Mode As TrMode
     Public Assign As List(Of String)
+    Public Names As List(Of String)         ' result column names as the select list writes them (Nothing: no name)
     Public Pre As Translation               ' UPDATE ... SET @v = ...: computes the variables from the rows first
     Public Before As New List(Of String), After As New List(Of String)
     Public Dml As Boolean, Ddl As Boolean, NoCache As Boolean, DropDb As Boolean
@@ -208,12 +209,40 @@ Public Class Tx
                         i += 1
                     End If
                 Case TK.EOF : Exit While
-                Case Else : s = WordAt(i)
+                Case Else
+                    s = If(tt.W("case"), CaseEx(i), Nothing)
+                    If s Is Nothing Then s = WordAt(i)
             End Select
             If sb.Length > 0 AndAlso s <> "" Then sb.Append(" "c)
             sb.Append(s)
         End While
         Return sb.ToString()
+    End Function
+
+    ''' <summary>A CASE whose results mix string literals with other expressions: the literals take the type of the
+    ''' first other result, as SQL Server converts them to the higher type (THEN '' ELSE float_col gives 0). Nothing: no such mix.</summary>
+    Private Function CaseEx(ByRef i As Integer) As String
+        Dim depth = 0, lvl = 0, k = i + 1, st = -1, res As New List(Of (Integer, Integer))
+        While T(k).K <> TK.EOF
+            If T(k).O("(") Then depth += 1
+            If T(k).O(")") Then depth -= 1
+            If depth = 0 AndAlso T(k).K = TK.Word Then
+                If lvl = 0 AndAlso st >= 0 AndAlso (T(k).L = "when" OrElse T(k).L = "else" OrElse T(k).L = "end") Then res.Add((st, k)) : st = -1
+                If lvl = 0 AndAlso (T(k).L = "then" OrElse T(k).L = "else") Then st = k + 1
+                If T(k).L = "case" Then lvl += 1
+                If T(k).L = "end" Then lvl -= 1 : If lvl < 0 Then Exit While
+            End If
+            k += 1
+        End While
+        Dim isLit = Function(x As (Integer, Integer)) x.Item2 = x.Item1 + 1 AndAlso T(x.Item1).K = TK.Str
+        Dim other = res.FindIndex(Function(x) Not isLit(x) AndAlso Not (x.Item2 = x.Item1 + 1 AndAlso T(x.Item1).W("null")))
+        If other < 0 OrElse Not res.Any(isLit) Then Return Nothing
+        Dim sb As New StringBuilder("case"), cur = i + 1, typ = $"case when false then ({Ex(res(other).Item1, res(other).Item2)}) end"
+        For Each x In res.Where(isLit)
+            sb.Append($" {Ex(cur, x.Item1)} tsql_lit({Lit(T(x.Item1).T)}::citext, {typ})") : cur = x.Item2
+        Next
+        i = k + 1
+        Return sb.Append($" {Ex(cur, k)} end").ToString()
     End Function
 
     Private Function VarRef(tt As Tok) As String
@@ -285,6 +314,8 @@ Public Class Tx
                 If args.Count = 2 AndAlso b.Item2 - b.Item1 = If(neg, 2, 1) AndAlso T(b.Item2 - 1).K = TK.Num AndAlso Not T(b.Item2 - 1).L.StartsWith("0x") Then
                     Return $"coalesce({A(0)}, '{If(neg, "-", "")}{T(b.Item2 - 1).T}')"
                 End If
+                ' A string as replacement takes the first argument's type too (ISNULL(float_col, '') gives 0).
+                If args.Count = 2 AndAlso b.Item2 - b.Item1 = 1 AndAlso T(b.Item1).K = TK.Str Then Return $"tsql_isnull({all})"
                 Return $"coalesce({all})"
             Case "getdate", "sysdatetime" : Return "getdate()"
             Case "getutcdate", "sysutcdatetime" : Return "(clock_timestamp() at time zone 'utc')::timestamp"
@@ -464,6 +495,7 @@ Public Class Tx
         Dim listEnd = If(bounds.Count > 0, bounds(0), b)
         Dim rows = top AndAlso Not seen.Contains("into")
         Dim assign As New List(Of String), items As New List(Of String), aliasMap As New Dictionary(Of String, String), intoNames As New List(Of String)
+        Dim names = If(rows, New List(Of String), Nothing)
         For Each it In SplitTop(k, listEnd)
             Dim s = it.Item1, e = it.Item2, aliasName As String = Nothing
             If T(s).K = TK.Var AndAlso Not T(s).L.StartsWith("@@") AndAlso T(s + 1).O("=") Then
@@ -486,6 +518,7 @@ Public Class Tx
             Dim plain = Enumerable.Range(s, e - s).All(Function(m) T(m).K = TK.Word OrElse T(m).K = TK.QIdent OrElse T(m).O(".") OrElse T(m).O("*"))
             Dim outName = If(aliasName, If(plain AndAlso Not T(e - 1).O("*"), T(e - 1).T, Nothing))
             If outName IsNot Nothing AndAlso outName <> outName.ToLowerInvariant() Then intoNames.Add(outName)
+            If T(e - 1).O("*") Then names = Nothing Else names?.Add(outName)
             If aliasName Is Nothing AndAlso rows AndAlso Not plain Then
                 x &= " as ""?column?"""
             ElseIf aliasName IsNot Nothing Then
@@ -499,6 +532,7 @@ Public Class Tx
         Next
         sb.Append(String.Join(", ", items))
         If assign.Count > 0 AndAlso top Then R.Assign = assign
+        If names IsNot Nothing Then R.Names = names
         For Each kv In pos
             Dim en = clauseEnd(kv.Key)
             Select Case kv.Value

@@ -112,8 +112,8 @@ Public Class AccountsTests
         LoadVoucher(F, F.TxtVou)
         Dim No As Double = Val(F.TxtVou.Text)
         F.txtBc.Text = Br
-        AddLine(F.DgvVehicle, DrCode, "le_DRamt", DrAmt.ToString())
-        AddLine(F.DgvVehicle, CrCode, "le_CRamt", CrAmt.ToString())
+        AddLine(F.DgvVehicle, DrCode, "le_dramt", DrAmt.ToString())
+        AddLine(F.DgvVehicle, CrCode, "le_cramt", CrAmt.ToString())
         F.TxtNar.Text = "JOURNAL " & Br
         F.CmdSave.PerformClick()
         Return No
@@ -163,6 +163,106 @@ Public Class AccountsTests
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='05' AND LE_VN=" & Jv)))
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM NARRATION WHERE NA_VTYP='05' AND NA_VN=" & Jv)))
         J.Close()
+    End Sub
+
+    ' The rows of a book's grid whose column Col holds Text.
+    Private Shared Function Row(Grid As DataGridView, Col As String, Text As String) As DataGridViewRow
+        Return Grid.Rows.Cast(Of DataGridViewRow)().First(Function(R) Trim(RnullS(R.Cells(Col).Value)) = Text)
+    End Function
+
+    ''' <summary>
+    ''' A sale of 1500 on credit (journal: customer Dr, commission income Cr), 1000 received from
+    ''' the customer and 300 of rent paid: cash 700 and the customer's 500 against income 1500 and
+    ''' rent 300, so a net profit of 1200 that the balance sheet sets against the 1200 of assets.
+    ''' </summary>
+    <Fact>
+    Public Sub BooksShowTheVouchers()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Cust As String = NewAccount(Main, "CUSTOMER " & Br, "005", 0)
+        Dim Comm As String = NewAccount(Main, "COMMISSION " & Br, "008", 2)
+        Dim Rent As String = NewAccount(Main, "RENT " & Br, "009", 2)
+        Dim J As JV = Open(Of JV)(Main.Journal_Voucher)
+        Dim Jv As Double = SaveJournal(J, Br, Cust, 1500, Comm, 1500)
+        J.Close()
+        Dim Rv As Double = SaveReceipt(Main, Br, Cust, 1000)
+        Dim Pv As Double = SavePayment(Main, Br, Rent, 300)
+
+        Dim D As DayBook = Open(Of DayBook)(Main.Day_Book)
+        D.txtBc.Text = Br
+        D.CmdDown.PerformClick()
+        Assert.Equal(1000.0, Val(Row(D.RptView, "s_no", "Rv " & Rv).Cells("s_rct").Value))
+        Assert.Equal(300.0, Val(Row(D.RptView, "s_no", "Pv " & Pv).Cells("s_pay").Value))
+        Assert.Equal(1500.0, Val(Row(D.RptView, "s_no", "Jv " & Jv).Cells("s_dr").Value))
+        Assert.Equal(700.0, Val(Row(D.RptView, "s_des", "Closing Balance").Cells("s_pay").Value))
+        D.Close()
+
+        Dim L As Ledger = Open(Of Ledger)(Main.Ledger)
+        L.txtBc.Text = Br
+        L.TxtCode.Text = Cust
+        L.CmdDown.PerformClick()
+        Dim Last As DataGridViewRow = L.RptView.Rows(L.RptView.Rows.Count - 1)
+        Assert.Equal("Closing Balance", Last.Cells("Particulars").Value)
+        Assert.Equal("500.00 Dr", Last.Cells("balance").Value)
+        Assert.Equal("COMMISSION " & Br, Row(L.RptView, "vouno", "Jv " & Jv).Cells("Particulars").Value)
+        L.Close()
+
+        Dim T As Tb = Open(Of Tb)(Main.Trial_Balance)
+        T.txtBc.Text = Br
+        T.CmdDown.PerformClick()
+        Assert.Equal(700.0, Val(Row(T.RptView, "Code", "CASH").Cells("Debit").Value))
+        Assert.Equal(1500.0, Val(Row(T.RptView, "Code", Comm).Cells("Credit").Value))
+        Assert.Equal(1500.0, Val(Row(T.RptView, "Code", "Total").Cells("Debit").Value))
+        Assert.Equal(1500.0, Val(Row(T.RptView, "Code", "Total").Cells("Credit").Value))
+        T.Close()
+
+        Dim P As Pnl = Open(Of Pnl)(Main.PNL)
+        P.txtBc.Text = Br
+        P.CmdDown.PerformClick()
+        Assert.Equal(300.0, Val(Row(P.RptView, "E_Code", Rent).Cells("Debit").Value))
+        Assert.Equal(1500.0, Val(Row(P.RptView, "I_Code", Comm).Cells("Credit").Value))
+        Assert.Equal(1200.0, Val(Row(P.RptView, "Expenditure", "Net Profit").Cells("Debit").Value))
+        P.Close()
+
+        Dim B As Bsheet = Open(Of Bsheet)(Main.Balance_Sheet)
+        B.txtBc.Text = Br
+        B.CmdDown.PerformClick()
+        Assert.Equal(1200.0, Val(Row(B.RptView, "ldes", "Net Profit").Cells("lamt").Value))
+        Assert.Equal(700.0, Val(Row(B.RptView, "aCode", "CASH").Cells("aamt").Value))
+        Assert.Equal(500.0, Val(Row(B.RptView, "aCode", Cust).Cells("aamt").Value))
+        Assert.Equal(1200.0, Val(Row(B.RptView, "ldes", "Total").Cells("lamt").Value))
+        Assert.Equal(1200.0, Val(Row(B.RptView, "ldes", "Total").Cells("aamt").Value))
+        ' Enter on the customer's line opens its ledger.
+        B.RptView.CurrentCell = Row(B.RptView, "aCode", Cust).Cells("ades")
+        Raise(B.RptView, "KeyDown", New KeyEventArgs(Keys.Enter))
+        L = Application.OpenForms.OfType(Of Ledger)().Last()
+        Assert.Equal(Cust, L.TxtCode.Text)
+        Assert.Equal("500.00 Dr", L.RptView.Rows(L.RptView.Rows.Count - 1).Cells("balance").Value)
+        L.Close()
+        B.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A cash bill of the trading database posted by A/c Posting as a sales voucher, once only;
+    ''' a second bill posted by Mainform's timer.
+    ''' </summary>
+    <Fact>
+    Public Sub AcPostingPostsTheBills()
+        Dim Main As Mainform = Login()
+        Dim No1 As String = "P" & Unique(), No2 As String = "P" & Unique()
+        Sql("INSERT INTO SALHEAD(SH_NO,SH_TYP,SH_BRCOD,SH_DT,SH_NET,SH_FLG) VALUES('" & No1 & "','1','001',CONVERT(VARCHAR(10),GETDATE(),120),250,'')", m_Constring)
+        Dim F As AcPost = Open(Of AcPost)(Main.Ac_Posting)
+        F.DtpFr.Value = Date.Today
+        F.DtpTo.Value = Date.Today
+        F.CmdAdd.PerformClick()
+        F.CmdAdd.PerformClick()
+        Assert.Contains("OVER", Messages)
+        Assert.Equal(250.0, CDbl(Sql("SELECT SUM(LE_AMT) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No1 & "' AND LE_COD='CASH'")))
+        Assert.Equal(-250.0, CDbl(Sql("SELECT SUM(LE_AMT) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No1 & "' AND LE_COD='SAL'")))
+        F.Close()
+        Sql("INSERT INTO SALHEAD(SH_NO,SH_TYP,SH_BRCOD,SH_DT,SH_NET,SH_FLG) VALUES('" & No2 & "','1','001',CONVERT(VARCHAR(10),GETDATE(),120),80,'')", m_Constring)
+        Raise(Main.Timer1, "Tick", EventArgs.Empty)
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No2 & "' AND ABS(LE_AMT)=80")))
     End Sub
 
     <Fact>

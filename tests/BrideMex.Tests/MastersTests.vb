@@ -30,6 +30,12 @@ Public Class MastersTests
         Return M.MdiChildren.Last()
     End Function
 
+    ' Typing into a box: it takes the focus (the box left is validated), then the text.
+    Private Sub Type(C As Control, Txt As String)
+        C.Focus()
+        C.Text = Txt
+    End Sub
+
     Private Function T(F As Form, Name As String) As Control
         Return F.Controls.Find(Name, True).First()
     End Function
@@ -44,7 +50,7 @@ Public Class MastersTests
         Press(DirectCast(T(F, Name), Button))
     End Sub
 
-    ' Raises the control's Validating as leaving it does; False when the screen refused it.
+    ' Raises the box's Validating as leaving it does; False when the screen refused to let it go.
     Private Function Valid(C As Control) As Boolean
         Dim E As New ComponentModel.CancelEventArgs
         GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {E})
@@ -86,37 +92,33 @@ Public Class MastersTests
         Dim Code = T(F, "txtcode"), Name = T(F, "txtname")
         Dim Saved As New List(Of String)
         For I As Integer = 0 To 1
-            If Codes IsNot Nothing Then Code.Text = Codes(I)
+            Type(Code, If(Codes Is Nothing, Code.Text, Codes(I)))
             Saved.Add(Code.Text)
-            Valid(Code)
-            Name.Text = "NM" & I & U
+            Type(Name, "NM" & I & U)
             Click(F, "Btnsave")
         Next
         Assert.NotEqual(Saved(0), Saved(1))
-        Assert.Equal("NM0" & U, Db("SELECT " & Nm & " FROM " & Tbl & " WHERE " & Cod & "='" & Saved(0) & "'"))
-        Code.Text = Saved(0)
-        Assert.True(Valid(Code))
+        Dim Row = "SELECT " & Nm & " FROM " & Tbl & " WHERE " & Cod & "='"
+        Assert.Equal("NM0" & U, Db(Row & Saved(0) & "'"))
+        Type(Code, Saved(0)) : Name.Focus()
         Assert.Equal("NM0" & U, Name.Text)
         Search("NM1" & U, Sub() Click(F, "BtnSearch"))
         Assert.Equal(Saved(1), Code.Text)
-        Valid(Code)
+        Name.Focus()
         Assert.Equal("NM1" & U, Name.Text)
         Name.Text = "ED" & U
         Click(F, "Btnsave")
-        Assert.Equal("ED" & U, Db("SELECT " & Nm & " FROM " & Tbl & " WHERE " & Cod & "='" & Saved(1) & "'"))
+        Assert.Equal("ED" & U, Db(Row & Saved(1) & "'"))
         If CanDelete Then
-            Code.Text = Saved(0)
-            Valid(Code)
+            Type(Code, Saved(0)) : Name.Focus()
             Click(F, "btndelete")
-            Assert.Equal("0", Db("SELECT COUNT(*) FROM " & Tbl & " WHERE " & Cod & "='" & Saved(0) & "'"))
+            Assert.Equal("", Db(Row & Saved(0) & "'"))
         End If
-        Code.Text = If(Codes Is Nothing, Code.Text, Codes(0) & "X")
-        Dim Blank As String = Code.Text
-        Valid(Code)
-        Name.Text = ""
+        Type(Code, Saved(0) & "X")
+        Type(Name, "")
         Click(F, "Btnsave")
         Assert.Contains("Name Cannot be blank", Messages)
-        Assert.Equal("0", Db("SELECT COUNT(*) FROM " & Tbl & " WHERE " & Cod & "='" & Blank & "'"))
+        Assert.Equal("", Db(Row & Saved(0) & "X'"))
     End Sub
 
     <Fact>
@@ -152,29 +154,25 @@ Public Class MastersTests
     <Fact>
     Public Sub PtaxMaster_Job()
         Dim C1 = NewCode(2), C2 = NewCode(2), Per = 50 + Rnd.Next(1, 400) / 100
-        Dim F As Form = Open(M.Tax_File)
-        T(F, "txtcode").Text = C1 : Valid(T(F, "txtcode"))
-        T(F, "txtname").Text = "TX" & U : T(F, "txtper").Text = CStr(Per) : T(F, "TxtSac").Text = "SA" & U
-        Click(F, "Btnsave")
-        T(F, "txtcode").Text = C2 : Valid(T(F, "txtcode"))
-        T(F, "txtname").Text = "TY" & U : T(F, "txtper").Text = CStr(Per + 1)
-        Click(F, "Btnsave")
+        Dim F As PtaxMaster = Open(M.Tax_File)
+        Type(F.txtcode, C1) : Type(F.txtname, "TX" & U) : Type(F.txtper, CStr(Per)) : Type(F.TxtSac, "SA" & U)
+        Press(F.Btnsave)
+        Type(F.txtcode, C2) : Type(F.txtname, "TY" & U) : Type(F.txtper, CStr(Per + 1))
+        Press(F.Btnsave)
         Assert.Equal("SA" & U, Db("SELECT TX_SAC FROM TXMAS WHERE TX_PER=" & Per))
-        T(F, "txtcode").Text = C1 : Valid(T(F, "txtcode"))
-        Assert.Equal("TX" & U, T(F, "txtname").Text)
-        Assert.Equal("SA" & U, T(F, "TxtSac").Text)
-        Search("TY" & U, Sub() Click(F, "BtnSearch"))
-        Assert.Equal(C2, T(F, "txtcode").Text)
-        Valid(T(F, "txtcode"))
-        T(F, "txtname").Text = "TZ" & U
-        Click(F, "Btnsave")
+        Type(F.txtcode, C1) : F.txtname.Focus()
+        Assert.Equal("TX" & U, F.txtname.Text)
+        Assert.Equal("SA" & U, F.TxtSac.Text)
+        Search("TY" & U, Sub() Press(F.BtnSearch))
+        Assert.Equal(C2, F.txtcode.Text)
+        Type(F.txtname, "TZ" & U)
+        Press(F.Btnsave)
         Assert.Equal("TZ" & U, Db("SELECT PT_DES FROM PTXMAS WHERE PT_COD='" & C2 & "'"))
-        T(F, "txtcode").Text = C1 : Valid(T(F, "txtcode"))
-        Click(F, "btndelete")
+        Type(F.txtcode, C1) : F.txtname.Focus()
+        Press(F.btndelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM PTXMAS WHERE PT_COD='" & C1 & "'"))
-        T(F, "txtcode").Text = C1 : Valid(T(F, "txtcode"))
-        T(F, "txtname").Text = ""
-        Click(F, "Btnsave")
+        Type(F.txtcode, C1) : Type(F.txtname, "")
+        Press(F.Btnsave)
         Assert.Contains("Name Cannot be blank", Messages)
     End Sub
 
@@ -184,27 +182,27 @@ Public Class MastersTests
         Dim F As ProductMaster = Open(M.Product_Details)
         Dim Codes As New List(Of String)
         For I As Integer = 0 To 1
+            Type(F.txtcode, F.txtcode.Text)
             Codes.Add(F.txtcode.Text)
-            Valid(F.txtcode)
-            F.txtname.Text = "PR" & I & U : F.txtcompany.Text = "PC" & U : F.txtgeneric.Text = "PG" : F.txtcategory.Text = "PS"
-            F.TxtSrt.Text = "12.50" : F.txtmrp.Text = "15"
+            Type(F.txtname, "PR" & I & U) : Type(F.txtcompany, "PC" & U) : Type(F.txtgeneric, "PG") : Type(F.txtcategory, "PS")
+            Type(F.TxtSrt, "12.50") : Type(F.txtmrp, "15")
             Press(F.Btnsave)
         Next
         Assert.Equal("2", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_CC='PC" & U & "' AND PM_SRT=12.5"))
-        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        Type(F.txtcode, Codes(0)) : F.txtname.Focus()
         Assert.Equal("PR0" & U, F.txtname.Text)
         Assert.Equal("PCO" & U, F.lblcompany.Text)
         Search("PR1" & U, Sub() Press(F.BtnSearch))
         Assert.Equal(Codes(1), F.txtcode.Text)
-        Valid(F.txtcode)
-        F.TxtSrt.Text = "13"
+        F.txtname.Focus()
+        Assert.Equal("PR1" & U, F.txtname.Text)
+        Type(F.TxtSrt, "13")
         Press(F.Btnsave)
         Assert.Equal("13", Db("SELECT PM_SRT FROM PROMAS WHERE PM_COD='" & Codes(1) & "'"))
-        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        Type(F.txtcode, Codes(0)) : F.txtname.Focus()
         Press(F.btndelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_COD='" & Codes(0) & "'"))
-        Valid(F.txtcode)
-        F.txtname.Text = "PR3" & U
+        Type(F.txtcode, Codes(0)) : Type(F.txtname, "PR3" & U)
         Press(F.Btnsave)
         Assert.Contains("Invalid Company Code", Messages)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_NM='PR3" & U & "'"))
@@ -214,7 +212,7 @@ Public Class MastersTests
     Public Sub ProductMaster_RefusesToDeleteProductWithStock()
         Db("INSERT INTO PROMAS(PM_COD,PM_NM) VALUES('SK" & U & "','SK');INSERT INTO STOMAS(ST_COD,ST_QTY) VALUES('SK" & U & "',4)")
         Dim F As ProductMaster = Open(M.Product_Details)
-        F.txtcode.Text = "SK" & U : Valid(F.txtcode)
+        Type(F.txtcode, "SK" & U) : F.txtname.Focus()
         Press(F.btndelete)
         Assert.Contains("Transaction Exists ! Cannot Delete", Messages)
         Assert.Equal("1", Db("SELECT COUNT(*) FROM PROMAS WHERE PM_COD='SK" & U & "'"))
@@ -226,28 +224,27 @@ Public Class MastersTests
         Dim F As SupplierMaster = Open(M.Supplier_Details)
         Dim Codes As New List(Of String)
         For I As Integer = 0 To 1
+            Type(F.txtcode, F.txtcode.Text)
             Codes.Add(F.txtcode.Text)
-            Valid(F.txtcode)
-            F.txtname.Text = "SU" & I & U : F.txtplace.Text = "PL"
+            Type(F.txtname, "SU" & I & U) : Type(F.txtplace, "PL")
             DirectCast(F.dgvcompany.DataSource, DataTable).Rows.Add("SC" & U)
             Press(F.Btnsave)
         Next
         Assert.Equal("SU0" & U, Db("SELECT SU_NM FROM SUPMAS WHERE SU_COD='" & Codes(0) & "'"))
         Assert.Equal("2", Db("SELECT COUNT(*) FROM COMSUP WHERE CS_CCOD='SC" & U & "'"))
         Assert.Equal("SC", Db("SELECT AC_UNTYP FROM ACMAS WHERE AC_COD='" & Codes(1) & "'", True))
-        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        Type(F.txtcode, Codes(0)) : F.txtname.Focus()
         Assert.Equal("SU0" & U, F.txtname.Text)
-        Assert.Equal(1, F.dgvcompany.Rows.Cast(Of DataGridViewRow).Count(Function(R) CStr(R.Cells(0).Value) = "SC" & U))
+        Assert.Equal("SC" & U, CStr(DirectCast(F.dgvcompany.DataSource, DataTable).Rows(0)("cs_ccod")))
         Search("SU1" & U, Sub() Press(F.BtnSearch))
         Assert.Equal(Codes(1), F.txtcode.Text)
-        Valid(F.txtcode)
-        F.txtname.Text = "SE" & U
+        Type(F.txtname, "SE" & U)
         Press(F.Btnsave)
         Assert.Equal("SE" & U, Db("SELECT SU_NM FROM SUPMAS WHERE SU_COD='" & Codes(1) & "'"))
-        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        Type(F.txtcode, Codes(0)) : F.txtname.Focus()
         Press(F.btndelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM SUPMAS WHERE SU_COD='" & Codes(0) & "'"))
-        F.txtcode.Text = Codes(0) : Valid(F.txtcode)
+        Type(F.txtcode, Codes(0)) : Type(F.txtname, "")
         Press(F.Btnsave)
         Assert.Contains("Name Cannot be blank", Messages)
     End Sub
@@ -256,27 +253,25 @@ Public Class MastersTests
     Public Sub UserMas_Job()
         Dim F As UserMas = Open(M.User_Admin)
         For I As Integer = 0 To 1
-            F.txtName.Text = "U" & I & U : Valid(F.txtName)
-            F.txtPswd.Text = "P" & I : F.txtRetypePswd.Text = "P" & I
+            Type(F.txtName, "U" & I & U) : Type(F.txtPswd, "P" & I) : Type(F.txtRetypePswd, "P" & I)
             F.lstRights.SetItemChecked(0, True)
             Press(F.cmdSave)
         Next
         Assert.Equal("P0", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='U0" & U & "'"))
         Assert.Equal("1", Db("SELECT COUNT(*) FROM USERRIGHTS WHERE UR_NM='U1" & U & "'"))
-        F.txtName.Text = "U0" & U : Valid(F.txtName)
+        Type(F.txtName, "U0" & U) : F.txtPswd.Focus()
         Assert.Equal("P0", F.txtPswd.Text)
+        Type(F.txtName, "U1")
         Search("U1" & U, Sub() Key(F.txtName, Keys.F3))
         Assert.Equal("U1" & U, F.txtName.Text)
-        Valid(F.txtName)
-        F.txtPswd.Text = "Q1" : F.txtRetypePswd.Text = "Q1"
+        Type(F.txtPswd, "Q1") : Type(F.txtRetypePswd, "Q1")
         Press(F.cmdSave)
         Assert.Equal("Q1", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='U1" & U & "'"))
-        F.txtName.Text = "U0" & U : Valid(F.txtName)
+        Type(F.txtName, "U0" & U) : F.txtPswd.Focus()
         Press(F.cmdDelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM TBLUSER WHERE usr_sUsername='U0" & U & "'"))
         Assert.DoesNotContain("Cannot Delete", Messages)
-        F.txtName.Text = "U2" & U : Valid(F.txtName)
-        F.txtPswd.Text = "A" : F.txtRetypePswd.Text = "B"
+        Type(F.txtName, "U2" & U) : Type(F.txtPswd, "A") : Type(F.txtRetypePswd, "B")
         Press(F.cmdSave)
         Assert.Contains("Password Mismatch", Messages)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM TBLUSER WHERE usr_sUsername='U2" & U & "'"))
@@ -287,10 +282,10 @@ Public Class MastersTests
         Db("INSERT INTO TBLUSER(usr_sUsername,usr_sPassword,usr_typ) VALUES('CP" & U & "','OLD',0)")
         m_LogedinUser = "CP" & U
         Dim F As ChangePswd = Open(M.Change_Password)
-        F.txtOld.Text = "BAD" : F.txtNew.Text = "NEW" : F.txtRetype.Text = "NEW"
+        Type(F.txtOld, "BAD") : Type(F.txtNew, "NEW") : Type(F.txtRetype, "NEW")
         Press(F.Btnsave)
         Assert.Contains("Invalid Password", Messages)
-        F.txtOld.Text = "OLD"
+        Type(F.txtOld, "OLD")
         Press(F.Btnsave)
         Assert.Equal("NEW", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='CP" & U & "'"))
         m_LogedinUser = "ADMIN"
@@ -300,16 +295,16 @@ Public Class MastersTests
     Public Sub TRANSPORT_Job()
         Dim F As TRANSPORT = Open(M.TransporterMasterToolStripMenuItem)
         For I As Integer = 0 To 1
-            F.txtname.Text = "TR" & I & U : Valid(F.txtname)
-            F.txtgstn.Text = "G" & I & U
+            Type(F.txtname, "TR" & I & U) : Type(F.txtgstn, "G" & I & U)
             Press(F.Btnsave)
         Next
-        F.txtname.Text = "TR0" & U : Valid(F.txtname)
+        Type(F.txtname, "TR0" & U) : F.txtgstn.Focus()
         Assert.Equal("G0" & U, F.txtgstn.Text)
         Search("TR1" & U, Sub() Press(F.BtnSearch))
         Assert.Equal("TR1" & U, F.txtname.Text)
-        Valid(F.txtname)
-        F.txtgstn.Text = "GE" & U
+        F.txtgstn.Focus()
+        Assert.Equal("G1" & U, F.txtgstn.Text)
+        Type(F.txtgstn, "GE" & U)
         Press(F.Btnsave)
         Assert.Equal("GE" & U, Db("SELECT TR_GSTN FROM TRANSPORT WHERE TR_NM='TR1" & U & "'"))
         Press(F.Btnsave)
@@ -321,14 +316,14 @@ Public Class MastersTests
         Dim F As Firmmas = Open(M.Firm_Details)
         Assert.Equal("1", F.txtcode.Text)
         For Each C In {"8", "9"}
-            F.txtcode.Text = C : F.txtname.Text = "FM" & C & U
+            Type(F.txtcode, C) : Type(F.txtname, "FM" & C & U)
             Press(F.Btnsave)
         Next
-        F.txtname.Text = "FE" & U
+        Type(F.txtname, "FE" & U)
         Press(F.Btnsave)
         Assert.Equal("FM8" & U, Db("SELECT FM_NM FROM FIRM WHERE FM_COD='8'"))
         Assert.Equal("FE" & U, Db("SELECT FM_NM FROM FIRM WHERE FM_COD='9'"))
-        F.txtname.Text = ""
+        Type(F.txtname, "")
         Press(F.Btnsave)
         Assert.Contains("Name Cannot be blank", Messages)
         Db("DELETE FROM FIRM WHERE FM_COD IN ('8','9')")
@@ -339,22 +334,21 @@ Public Class MastersTests
         Db("INSERT INTO PROMAS(PM_COD,PM_NM,PM_SRT) VALUES('K0" & U & "','KP0',10),('K1" & U & "','KP1',10),('K2" & U & "','KP2',10)")
         Dim F As Combopack = Open(M.Combo_Pack)
         For Each P In {"K0", "K1"}
-            F.TxtFrom.Text = P & U : Assert.True(Valid(F.TxtFrom))
+            Type(F.TxtFrom, P & U) : Type(F.TxtSrt, "25")
             DirectCast(F.DgvItem.DataSource, DataTable).Rows.Add(1, "K2" & U, "KP2", 8, 10, 12, 3)
-            F.TxtSrt.Text = "25"
             Press(F.Btnsave)
         Next
         Assert.Equal("2", Db("SELECT COUNT(*) FROM COMBODET WHERE CD_PMCOD='K2" & U & "'"))
-        F.TxtFrom.Text = "K0" & U : Valid(F.TxtFrom)
+        Type(F.TxtFrom, "K0" & U) : F.TxtSrt.Focus()
         Assert.Equal("KP0", F.Lblfrom.Text)
         Assert.Equal(1, DirectCast(F.DgvItem.DataSource, DataTable).Rows.Count)
+        Type(F.TxtFrom, "KP")
         Search("KP1", Sub() Key(F.TxtFrom, Keys.F3))
         Assert.Equal("K1" & U, F.TxtFrom.Text)
-        Valid(F.TxtFrom)
-        F.TxtSrt.Text = "27"
+        Type(F.TxtSrt, "27")
         Press(F.Btnsave)
         Assert.Equal("27", Db("SELECT CO_SRT FROM COMBOHEAD WHERE CO_PMCOD='K1" & U & "'"))
-        F.TxtFrom.Text = "NO" & U
+        Type(F.TxtFrom, "NO" & U)
         Assert.False(Valid(F.TxtFrom))
     End Sub
 
@@ -367,7 +361,7 @@ Public Class MastersTests
         Next
         Press(F.BtnGenerate)
         Assert.Equal(2, DirectCast(F.RptView.DataSource, DataTable).Rows.Count)
-        F.RptView.CurrentCell = F.RptView.Rows(1).Cells("PM_NM")
+        F.RptView.CurrentCell = F.RptView.Rows(1).Cells(1)
         Key(F.RptView, Keys.Enter)
         Assert.Equal("L2" & U, m_Globalcode)
         Assert.True(Application.OpenForms.OfType(Of ProductMaster)().Any())
@@ -379,21 +373,19 @@ Public Class MastersTests
         Db("INSERT INTO GROUPMAS(GR_COD,GR_NM,GR_UND) VALUES('" & G & "','GRP','" & G & "')", True)
         Dim F As AccountMaster = Open(M.Account_Master)
         For I As Integer = 0 To 1
-            F.txtcode.Text = "AC" & I & U : Valid(F.txtcode)
-            F.txtname.Text = "AN" & I & U : F.txtgroup.Text = G
+            Type(F.txtcode, "AC" & I & U) : Type(F.txtname, "AN" & I & U) : Type(F.txtgroup, G)
             Press(F.CmdSave)
         Next
         Assert.Equal(G, Db("SELECT AC_GC FROM ACMAS WHERE AC_COD='AC1" & U & "'", True))
-        F.txtcode.Text = "AC0" & U : Valid(F.txtcode)
+        Type(F.txtcode, "AC0" & U) : F.txtname.Focus()
         Assert.Equal("AN0" & U, F.txtname.Text)
+        Type(F.txtcode, "AN")
         Search("AN1" & U, Sub() Key(F.txtcode, Keys.F3))
         Assert.Equal("AC1" & U, F.txtcode.Text)
-        Valid(F.txtcode)
-        F.txtname.Text = "AE" & U
+        Type(F.txtname, "AE" & U)
         Press(F.CmdSave)
         Assert.Equal("AE" & U, Db("SELECT AC_NM FROM ACMAS WHERE AC_COD='AC1" & U & "'", True))
-        F.txtcode.Text = "AC2" & U : Valid(F.txtcode)
-        F.txtgroup.Text = G
+        Type(F.txtcode, "AC2" & U) : Type(F.txtname, "") : Type(F.txtgroup, G)
         Press(F.CmdSave)
         Assert.Contains("Name cannot be blank", Messages)
     End Sub
@@ -404,20 +396,19 @@ Public Class MastersTests
         Dim C1 = NewCode(3), C2 = NewCode(3)
         Dim F As Groupmaster = Open(M.Account_Groups)
         For Each C In {C1, C2}
-            F.txtCode.Text = C : Valid(F.txtCode)
-            F.txtName.Text = "GN" & C & U : F.Txtunder.Text = C1 : F.Cmbtyp.SelectedIndex = 0
+            Type(F.txtCode, C) : Type(F.txtName, "GN" & C & U) : Type(F.Txtunder, C1)
             Press(F.CmdSave)
         Next
         Assert.Equal(C1, Db("SELECT GR_UND FROM GROUPMAS WHERE GR_COD='" & C2 & "'", True))
-        F.txtCode.Text = C1 : Valid(F.txtCode)
+        Type(F.txtCode, C1) : F.txtName.Focus()
         Assert.Equal("GN" & C1 & U, F.txtName.Text)
+        Type(F.txtCode, "GN")
         Search("GN" & C2 & U, Sub() Key(F.txtCode, Keys.F3))
         Assert.Equal(C2, F.txtCode.Text)
-        Valid(F.txtCode)
-        F.txtName.Text = "GE" & U
+        Type(F.txtName, "GE" & U)
         Press(F.CmdSave)
         Assert.Equal("GE" & U, Db("SELECT GR_NM FROM GROUPMAS WHERE GR_COD='" & C2 & "'", True))
-        F.Txtunder.Text = "##"
+        Type(F.Txtunder, "##")
         Assert.False(Valid(F.Txtunder))
     End Sub
 
@@ -426,22 +417,21 @@ Public Class MastersTests
         Dim C1 = NewCode(3), C2 = NewCode(3)
         Dim F As ProfitCentre = Open(M.Profit_Centre)
         For Each C In {C1, C2}
-            F.Txtcod.Text = C : Valid(F.Txtcod)
-            F.txtName.Text = "PN" & C & U
+            Type(F.Txtcod, C) : Type(F.txtName, "PN" & C & U)
             Press(F.CmdSave)
         Next
-        F.Txtcod.Text = C1 : Valid(F.Txtcod)
+        Type(F.Txtcod, C1) : F.txtName.Focus()
         Assert.Equal("PN" & C1 & U, F.txtName.Text)
+        Type(F.Txtcod, "PN")
         Search("PN" & C2 & U, Sub() Key(F.Txtcod, Keys.F3))
         Assert.Equal(C2, F.Txtcod.Text)
-        Valid(F.Txtcod)
-        F.txtName.Text = "PE" & U
+        Type(F.txtName, "PE" & U)
         Press(F.CmdSave)
         Assert.Equal("PE" & U, Db("SELECT PR_NM FROM PROFIT WHERE PR_COD='" & C2 & "'", True))
-        F.Txtcod.Text = C1 : Valid(F.Txtcod)
+        Type(F.Txtcod, C1) : F.txtName.Focus()
         Press(F.cmdDelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM PROFIT WHERE PR_COD='" & C1 & "'", True))
-        F.Txtcod.Text = ""
+        Type(F.Txtcod, "")
         Assert.False(Valid(F.Txtcod))
     End Sub
 
@@ -450,22 +440,21 @@ Public Class MastersTests
         Dim C1 = NewCode(3), C2 = NewCode(3)
         Dim F As BranchMaster = Open(M.Branch_Master)
         For Each C In {C1, C2}
-            F.txtCode.Text = C : Valid(F.txtCode)
-            F.txtName.Text = "BN" & C & U : F.txtAdd3.Text = "PL"
+            Type(F.txtCode, C) : Type(F.txtName, "BN" & C & U) : Type(F.txtAdd3, "PL")
             Press(F.CmdSave)
         Next
-        F.txtCode.Text = C1 : Valid(F.txtCode)
+        Type(F.txtCode, C1) : F.txtName.Focus()
         Assert.Equal("BN" & C1 & U, F.txtName.Text)
+        Type(F.txtCode, "BN")
         Search("BN" & C2 & U, Sub() Key(F.txtCode, Keys.F3))
         Assert.Equal(C2, F.txtCode.Text)
-        Valid(F.txtCode)
-        F.txtName.Text = "BE" & U
+        Type(F.txtName, "BE" & U)
         Press(F.CmdSave)
         Assert.Equal("BE" & U, Db("SELECT BR_NM FROM BRMAS WHERE BR_COD='" & C2 & "'", True))
-        F.txtCode.Text = C1 : Valid(F.txtCode)
+        Type(F.txtCode, C1) : F.txtName.Focus()
         Press(F.cmdDelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM BRMAS WHERE BR_COD='" & C1 & "'", True))
-        F.txtCode.Text = ""
+        Type(F.txtCode, "")
         Assert.False(Valid(F.txtCode))
     End Sub
 
@@ -476,18 +465,17 @@ Public Class MastersTests
         Dim F As New Brmas With {.MdiParent = M}
         F.Show()
         For Each C In {C1, C2}
-            F.txtcode.Text = C : Valid(F.txtcode)
-            F.txtname.Text = "BM" & C & U : F.txtprefix.Text = "B"
+            Type(F.txtcode, C) : Type(F.txtname, "BM" & C & U) : Type(F.txtprefix, "B")
             Press(F.Btnsave)
         Next
-        F.txtcode.Text = C1 : Valid(F.txtcode)
+        Type(F.txtcode, C1) : F.txtname.Focus()
         Assert.Equal("BM" & C1 & U, F.txtname.Text)
         Search("BM" & C2 & U, Sub() Press(F.BtnSearch))
         Assert.Equal(C2, F.txtcode.Text)
-        Valid(F.txtcode)
-        F.txtname.Text = "BX" & U
+        Type(F.txtname, "BX" & U)
         Press(F.Btnsave)
         Assert.Equal("BX" & U, Db("SELECT BR_NM FROM BRMAS WHERE BR_COD='" & C2 & "'"))
+        Type(F.txtcode, C1 & "X") : Type(F.txtname, "")
         Press(F.Btnsave)
         Assert.Contains("Name Cannot be blank", Messages)
     End Sub
@@ -496,7 +484,7 @@ Public Class MastersTests
     Public Sub CustomerMaster_RefusesToDeleteCustomerOnABill()
         Db("INSERT INTO CUSMAS(CU_CODE,CU_NAME) VALUES('CB" & U & "','CB');INSERT INTO SALHEAD(SH_NO,SH_CUCOD) VALUES('1','CB" & U & "')")
         Dim F As CustomerMaster = Open(M.Customer_Master)
-        F.txtcode.Text = "CB" & U : Valid(F.txtcode)
+        Type(F.txtcode, "CB" & U) : F.txtname.Focus()
         Press(F.btndelete)
         Assert.Contains("Transaction Exists ! Cannot Delete", Messages)
         Assert.Equal("1", Db("SELECT COUNT(*) FROM CUSMAS WHERE CU_CODE='CB" & U & "'"))

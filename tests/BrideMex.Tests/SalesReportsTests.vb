@@ -282,6 +282,7 @@ Public Class SalesReportsTests
         Dim C = Run(Of ANX1B2CS)("ANNEXUREIB2CToolStripMenuItem")
         Click(C, "BtnGenerate")
         D = Grid(C)
+        Assert.Equal(2, D.Rows.Count)
         Assert.Equal({"27-MAHARASHTRA", "Yes", "150000", "27000", "29-KARNATAKA", "No", "200", "2"}, {D.Rows(0)("PLACE"), D.Rows(0)("IACT"), Val(D.Rows(0)("TXBLE")), Val(D.Rows(0)("IGST")), D.Rows(1)("PLACE"), D.Rows(1)("IACT"), Val(D.Rows(1)("TXBLE")), Val(D.Rows(1)("CESS"))}.Select(Function(V) CStr(V)).ToArray())
         Assert.Equal("29-KARNATAKA", Cell(Excel(C), 6, 1))
     End Sub
