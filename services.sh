@@ -32,4 +32,19 @@ nohup dotnet "$run/sqlserver/SqlServer.dll" --settings stubs/SqlServer/sqlserver
 echo $! >"$run/sqlserver.pid"
 for i in $(seq 1 60); do (echo >/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.5; done
 (echo >/dev/tcp/127.0.0.1/1433) 2>/dev/null || { cat "$run/sqlserver.log"; exit 1; }
+
+# The SMTP stand-in (App.config's MailServer names it): writes each mail to a file.
+dotnet build stubs/Smtp/Smtp.vbproj -v q -nologo -o "$run/smtp" >/dev/null
+if [ -f "$run/smtp.pid" ] && kill -0 "$(cat "$run/smtp.pid")" 2>/dev/null; then
+  kill "$(cat "$run/smtp.pid")"; sleep 1
+fi
+nohup dotnet "$run/smtp/Smtp.dll" stubs/Smtp/smtp.settings >"$run/smtp.log" 2>&1 &
+echo $! >"$run/smtp.pid"
+# The GST e-invoice service stand-in (port in its settings; src/App.config's EInvoiceUrl names it).
+dotnet build stubs/EInvoice/EInvoice.vbproj -v q -nologo -o "$run/einvoice" >/dev/null
+if [ -f "$run/einvoice.pid" ] && kill -0 "$(cat "$run/einvoice.pid")" 2>/dev/null; then
+  kill "$(cat "$run/einvoice.pid")"; sleep 1
+fi
+nohup dotnet "$run/einvoice/EInvoice.dll" --settings stubs/EInvoice/einvoice.settings >"$run/einvoice.log" 2>&1 &
+echo $! >"$run/einvoice.pid"
 echo "services: up"

@@ -47,16 +47,16 @@ Public Class Backup
         End Try
         Try
             ' The previous backup file is removed; a missing file is ignored.
-            Kill(My.Application.Info.DirectoryPath & "\" & Trim(m_sDatabase) & "B.DAT")
+            Kill(My.Application.Info.DirectoryPath & "/" & Trim(m_sDatabase) & "B.DAT")
         Catch ex As Exception
         End Try
         ' Brackets are doubled for the identifier and quotes for the string literal; WITH INIT
         ' overwrites any backup set already in the file.
-        strTemp = "BACKUP DATABASE [" & Replace(Trim(m_sDatabase), "]", "]]") & "] TO DISK='" & Replace(My.Application.Info.DirectoryPath, "'", "''") & "\" & Replace(Trim(m_sDatabase), "'", "''") & "B.DAT' WITH INIT"
+        strTemp = "BACKUP DATABASE [" & Replace(Trim(m_sDatabase), "]", "]]") & "] TO DISK='" & Replace(My.Application.Info.DirectoryPath, "'", "''") & "/" & Replace(Trim(m_sDatabase), "'", "''") & "B.DAT' WITH INIT"
         Voucher.Exec(m_Constring, strTemp)
         ' This reads the file SQL Server wrote, so the server must write into this program's
         ' folder.
-        FileCopy(Trim(My.Application.Info.DirectoryPath) & "\" & Trim(m_sDatabase) & "B.DAT", Trim(txtdbLoc.Text) & "\" & Trim(m_sDatabase) & "B.BAK")
+        FileCopy(Trim(My.Application.Info.DirectoryPath) & "/" & Trim(m_sDatabase) & "B.DAT", Trim(txtdbLoc.Text) & "/" & Trim(m_sDatabase) & "B.BAK")
         Cursor = Cursors.Default
         MessageBox.Show("Backup Completed Successfully")
         Me.Close()

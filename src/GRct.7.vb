@@ -171,7 +171,7 @@ Partial Public Class GRct
             .Item("ac_NM").Width = 300
             .Item("ac_NM").HeaderText = "Description"
             .Item("ac_NM").ReadOnly = True
-            .Item("ac_nm").DisplayIndex = 1
+            .Item("ac_NM").DisplayIndex = 1
             .Item("ac_amt").Width = 100
             .Item("ac_amt").HeaderText = "Amount"
             .Item("ac_amt").DisplayIndex = 2

@@ -87,7 +87,7 @@ Public Class Ledger
     Private Sub SpRct_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         LblBc.Text = ""
         Zflg = 0
-        txtBc.Text = m_Sysc.DefaultBranch
+        If Len(Trim(TxtCode.Text)) = 0 Then txtBc.Text = m_Sysc.DefaultBranch
         If m_Sysc.BranchAccounting = True Then
             LblBc.Visible = True
             txtBc.Visible = True
@@ -97,8 +97,7 @@ Public Class Ledger
                 LblBc.Text = Brdata.Brnm
             End If
         End If
-        MskDtf.Text = m_Sysc.AcStartDate
-        MskDtt.Text = Date.Today
+        If Len(Trim(TxtCode.Text)) = 0 Then MskDtf.Text = m_Sysc.AcStartDate : MskDtt.Text = Date.Today
         FrSrch.Visible = False
     End Sub
     Private Sub DisplayOrder()

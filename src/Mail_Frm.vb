@@ -81,10 +81,11 @@ Public Class Mail_Frm
             ' serves as both the login and the sender.
             Mailcli.Credentials = New System.Net.NetworkCredential(Me.LblFrom.Text, CStr(Me.LblFrom.Tag))
             ' Port 587 with EnableSsl makes SmtpClient connect in plain text and then upgrade
-            ' through STARTTLS.
-            Mailcli.Port = 587
-            Mailcli.Host = "smtp.gmail.com"
-            Mailcli.EnableSsl = True
+            ' through STARTTLS. The MailServer setting (host,port,SSL) names another server.
+            Dim Smtp() As String = Split(If(System.Configuration.ConfigurationManager.AppSettings("MailServer"), "smtp.gmail.com,587,True"), ",")
+            Mailcli.Port = Smtp(1)
+            Mailcli.Host = Smtp(0)
+            Mailcli.EnableSsl = Smtp(2)
             Mailcli.DeliveryMethod = Net.Mail.SmtpDeliveryMethod.Network
             mailmsg = New System.Net.Mail.MailMessage
             mailmsg.From = New System.Net.Mail.MailAddress(Me.LblFrom.Text)

@@ -25,6 +25,34 @@ Partial Public Class Mainform
     End Function
 
     ''' <summary>
+    ''' New Window and the toolbar's New button open another DumGRct child on each click, as in
+    ''' Mainform2. The Windows menu's other items arrange or close the children.
+    ''' </summary>
+    Private Sub ShowNewForm(ByVal sender As Object, ByVal e As EventArgs) Handles NewWindowToolStripMenuItem.Click, AremasToolStripButton.Click
+        Dim ChildForm As New DumGRct
+        ChildForm.MdiParent = Me
+        ChildForm.Show()
+    End Sub
+    Private Sub CascadeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CascadeToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.Cascade)
+    End Sub
+    Private Sub TileVerticalToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TileVerticalToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.TileVertical)
+    End Sub
+    Private Sub TileHorizontalToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TileHorizontalToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.TileHorizontal)
+    End Sub
+    Private Sub ArrangeIconsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ArrangeIconsToolStripMenuItem.Click
+        Me.LayoutMdi(MdiLayout.ArrangeIcons)
+    End Sub
+    Private Sub CloseAllToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CloseAllToolStripMenuItem.Click
+        Dim frm As Form
+        For Each frm In Me.MdiChildren
+            frm.Close()
+        Next
+    End Sub
+
+    ''' <summary>
     ''' On the server machine: checks that the trading database answers, then lets Timer1 post the
     ''' day's trading into the accounts.
     ''' </summary>

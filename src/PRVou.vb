@@ -146,6 +146,7 @@ Public Class PRVou
                 RctData.editdata = 1
             Else
                 RctData.editdata = 0
+                RctData.LeCldt = Dtpdt.Value
                 RctData.Leflg = ""
                 RctData.Rc = ""
             End If

@@ -5,6 +5,7 @@ Partial Public Class Patch
     End Sub
     ' Save runs the patch step. The program names no patch for this screen (the schema patches it
     ' has run from the screens that need them, e.g. GRct, Redeem, Billing), so there is nothing to do.
+    ' DownloadFlip, made from this form (its Load is still Patch_Load), keeps a Patch() that only exits.
     Private Sub a()
     End Sub
     Private Sub Patch_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

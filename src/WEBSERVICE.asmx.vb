@@ -171,6 +171,9 @@ Partial Public Class ClassServer
             Cmd1.Parameters.Add("@su_period", SqlDbType.Int).Value = xmldeserializer.CsuPeriod
             Cmd1.Parameters.Add("@su_email", SqlDbType.VarChar, 100).Value = xmldeserializer.CSU_EMAIL
             Cmd1.Parameters.Add("@su_tin", SqlDbType.VarChar, 25).Value = xmldeserializer.CsuTin
+            Cmd1.Parameters.Add("@su_gst", SqlDbType.VarChar, 25).Value = xmldeserializer.Csugst
+            Cmd1.Parameters.Add("@su_ftyp", SqlDbType.VarChar, 1).Value = xmldeserializer.Csuftyp
+            Cmd1.Parameters.Add("@su_state", SqlDbType.VarChar, 2).Value = xmldeserializer.Sustate
             Cmd1.Parameters.Add("@editdata", SqlDbType.Int, 1).Value = xmldeserializer.CSU_EDIT
             Cmd1.ExecuteNonQuery()
             Cmd1.Parameters.Clear()

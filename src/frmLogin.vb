@@ -32,6 +32,14 @@ Public Class frmLogin
         m_LogedinUser = Trim(txtUserID.Text)
 
         On Error Resume Next
+        ' The e-invoice service and the firm's e-invoice client id, hash and GSTIN, the defaults of the
+        ' e-invoice screens.
+        m_Eurl = System.Configuration.ConfigurationManager.AppSettings("EInvoiceUrl")
+        Dim Fm As New DataTable
+        Dim FmDa As New SqlDataAdapter("select FM_CLIENTID,FM_CLIENTHASH,FM_ST FROM FIRM with (nolock) where FM_NM=@nm", m_Constring)
+        FmDa.SelectCommand.Parameters.AddWithValue("@nm", m_sFirm)
+        FmDa.Fill(Fm)
+        m_clientId = RnullS(Fm.Rows(0)("FM_CLIENTID")) : m_ClientHash = RnullS(Fm.Rows(0)("FM_CLIENTHASH")) : m_Gstin = RnullS(Fm.Rows(0)("FM_ST"))
 
         Dim fnObj As New Mainform
         fnObj.Show()

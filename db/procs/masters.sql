@@ -44,10 +44,10 @@ IF @editdata=0 AND EXISTS(SELECT * FROM PROMAS WHERE PM_COD=@PM_COD)
 ELSE IF @editdata=0
  INSERT INTO PROMAS(PM_COD,PM_NM,PM_CC,PM_UN,PM_STL,PM_PRT,PM_SRT,PM_CRT,PM_WRT,PM_RCK,PM_PTAX,PM_TPS,PM_IG,PM_HSN,
  PM_P1,PM_Q1,PM_P2,PM_Q2,PM_UOM,PM_NRT,PM_BARCODE,PM_INV,PM_OQTY,PM_TFRL,PM_TFRQ,PM_MRP,PM_SG,PM_KGS,PM_PAC,PM_RM,
- PM_DEPT,PM_QTYPROMPT,PM_CESS,PM_CESS2,PM_FQ,PM_LMAR,PM_LID)
+ PM_DEPT,PM_QTYPROMPT,PM_CESS,PM_CESS2,PM_FQ,PM_LMAR)
  VALUES(@PM_COD,@PM_NM,@PM_CC,@PM_UN,@PM_STL,@PM_PRT,@PM_SRT,@PM_CRT,@PM_WRT,@PM_RCK,@PM_ptax,@PM_tps,@PM_IG,@PM_hsn,
  @PM_P1,@PM_Q1,@PM_P2,@PM_Q2,@PM_UOM,@PM_NRT,@PM_BARCODE,@PM_INV,@PM_OQTY,@PM_TFRL,@PM_TFRQ,@PM_MRP,@PM_SG,@PM_KGS,
- @PM_PAC,@PM_RM,@PM_DEPT,@PM_QTYPROMPT,0,0,0,0,0)
+ @PM_PAC,@PM_RM,@PM_DEPT,@PM_QTYPROMPT,0,0,0,0)
 ELSE
  UPDATE PROMAS SET PM_NM=@PM_NM,PM_CC=@PM_CC,PM_UN=@PM_UN,PM_STL=@PM_STL,PM_PRT=@PM_PRT,PM_SRT=@PM_SRT,PM_CRT=@PM_CRT,
  PM_WRT=@PM_WRT,PM_RCK=@PM_RCK,PM_PTAX=@PM_ptax,PM_TPS=@PM_tps,PM_IG=@PM_IG,PM_HSN=@PM_hsn,PM_P1=@PM_P1,PM_Q1=@PM_Q1,
@@ -300,18 +300,21 @@ GO
 
 CREATE PROCEDURE ADD_SUPMAS @su_cod VARCHAR(15),@su_nm VARCHAR(50),@su_ad1 NVARCHAR(30),@su_ad2 NVARCHAR(30),
 @su_sf NVARCHAR(5),@su_pl NVARCHAR(25),@su_ph NVARCHAR(25),@su_pn NVARCHAR(25),@su_dy NVARCHAR(3),@su_ac NVARCHAR(15),
-@su_fax VARCHAR(25),@su_terms INT,@su_period INT,@su_email VARCHAR(100),@su_tin VARCHAR(25),@editdata INT AS
+@su_fax VARCHAR(25),@su_terms INT,@su_period INT,@su_email VARCHAR(100),@su_tin VARCHAR(25),@su_gst VARCHAR(25),
+@su_ftyp VARCHAR(1),@su_state VARCHAR(2),@editdata INT AS
 BEGIN
 SET NOCOUNT ON
 IF @editdata=0 AND EXISTS(SELECT * FROM SUPMAS WHERE SU_COD=@su_cod)
  RAISERROR('Supplier code exists',16,1)
 ELSE IF @editdata=0
- INSERT INTO SUPMAS(SU_COD,SU_NM,SU_AD1,SU_AD2,SU_SF,SU_PL,SU_PH,SU_PN,SU_DY,SU_AC,SU_FAX,SU_TERMS,SU_PERIOD,SU_EMAIL,SU_TIN)
- VALUES(@su_cod,@su_nm,@su_ad1,@su_ad2,@su_sf,@su_pl,@su_ph,@su_pn,@su_dy,@su_ac,@su_fax,@su_terms,@su_period,@su_email,@su_tin)
+ INSERT INTO SUPMAS(SU_COD,SU_NM,SU_AD1,SU_AD2,SU_SF,SU_PL,SU_PH,SU_PN,SU_DY,SU_AC,SU_FAX,SU_TERMS,SU_PERIOD,SU_EMAIL,SU_TIN,
+ SU_GST,SU_FTYP,SU_STATE)
+ VALUES(@su_cod,@su_nm,@su_ad1,@su_ad2,@su_sf,@su_pl,@su_ph,@su_pn,@su_dy,@su_ac,@su_fax,@su_terms,@su_period,@su_email,@su_tin,
+ @su_gst,@su_ftyp,@su_state)
 ELSE
  UPDATE SUPMAS SET SU_NM=@su_nm,SU_AD1=@su_ad1,SU_AD2=@su_ad2,SU_SF=@su_sf,SU_PL=@su_pl,SU_PH=@su_ph,SU_PN=@su_pn,
- SU_DY=@su_dy,SU_AC=@su_ac,SU_FAX=@su_fax,SU_TERMS=@su_terms,SU_PERIOD=@su_period,SU_EMAIL=@su_email,SU_TIN=@su_tin
- WHERE SU_COD=@su_cod
+ SU_DY=@su_dy,SU_AC=@su_ac,SU_FAX=@su_fax,SU_TERMS=@su_terms,SU_PERIOD=@su_period,SU_EMAIL=@su_email,SU_TIN=@su_tin,
+ SU_GST=@su_gst,SU_FTYP=@su_ftyp,SU_STATE=@su_state WHERE SU_COD=@su_cod
 END
 GO
 

@@ -214,6 +214,19 @@ Public Class AccountsTests
         Assert.Equal(1500.0, Val(Row(T.RptView, "Code", Comm).Cells("Credit").Value))
         Assert.Equal(1500.0, Val(Row(T.RptView, "Code", "Total").Cells("Debit").Value))
         Assert.Equal(1500.0, Val(Row(T.RptView, "Code", "Total").Cells("Credit").Value))
+        ' Exported as shown: the workbook the Excel stand-in writes when the program goes idle.
+        Dim Folders As String() = {IO.Path.GetFullPath("Excel"), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")}
+        Dim Files = Function() Folders.Where(AddressOf IO.Directory.Exists).SelectMany(Function(Dir) IO.Directory.GetFiles(Dir, "*.xlsx")).Distinct().ToList()
+        Dim Before = Files()
+        T.CmdExcel.PerformClick()
+        Application.RaiseIdle(EventArgs.Empty)
+        Dim Ws = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(Files().Except(Before).Single()).Worksheets(1)
+        Dim I As Integer = 5
+        While Trim(RnullS(Ws.Cells(I, 1).Value)) <> "Total"
+            I += 1
+        End While
+        Assert.Equal(1500.0, Val(Ws.Cells(I, 3).Value))
+        Assert.Equal(1500.0, Val(Ws.Cells(I, 4).Value))
         T.Close()
 
         Dim P As Pnl = Open(Of Pnl)(Main.PNL)
@@ -263,6 +276,63 @@ Public Class AccountsTests
         Sql("INSERT INTO SALHEAD(SH_NO,SH_TYP,SH_BRCOD,SH_DT,SH_NET,SH_FLG) VALUES('" & No2 & "','1','001',CONVERT(VARCHAR(10),GETDATE(),120),80,'')", m_Constring)
         Raise(Main.Timer1, "Tick", EventArgs.Empty)
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No2 & "' AND ABS(LE_AMT)=80")))
+    End Sub
+
+    ''' <summary>
+    ''' Bill-wise: a bill of 800 on the customer (a journal line with its number), a receipt of 500
+    ''' adjusted against it in the bill panel; Outstanding shows the 300 still due. The screens
+    ''' write bill dates as dd/MM/yyyy and read them back in the user's culture, so the test runs in
+    ''' one that writes dates so.
+    ''' </summary>
+    <Fact>
+    Public Sub ReceiptIsAdjustedAgainstABill()
+        Dim Main As Mainform = Login()
+        Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        m_Sysc.Boutstanding = True
+        Try
+            Dim Br As String = NewBranch()
+            Dim Cust As String = NewAccount(Main, "DEBTOR " & Br, "005", 0)
+            Dim Bill As String = "B" & Unique()
+            Dim J As JV = Open(Of JV)(Main.Journal_Voucher)
+            LoadVoucher(J, J.TxtVou)
+            J.txtBc.Text = Br
+            AddLine(J.DgvVehicle, Cust, "le_dramt", "800", "le_rn", Bill)
+            AddLine(J.DgvVehicle, "SAL", "le_cramt", "800")
+            J.CmdSave.PerformClick()
+            J.Close()
+
+            Dim F As RctVou = Open(Of RctVou)(Main.Receipt_Voucher)
+            LoadVoucher(F, F.TxtVou)
+            Dim Rv As Double = Val(F.TxtVou.Text)
+            F.txtBc.Text = Br
+            AddLine(F.DgvVehicle, Cust, "le_amt", "500", "ac_untyp", "SD")
+            F.DgvVehicle.CurrentCell = F.DgvVehicle.Rows(0).Cells("le_amt")
+            Raise(F.DgvVehicle, "CellEndEdit", New DataGridViewCellEventArgs(4, 0))
+            Assert.True(F.FraCol.Visible)
+            Dim Bills As DataTable = Lines(F.ColGrid)
+            Assert.Equal(800.0, CDbl(Bills.Rows(0)("Billamt")))
+            Bills.Rows(0)("Adjamt") = 500
+            F.ColGrid.DataSource = Nothing
+            F.ColGrid.DataSource = Bills
+            Raise(F.ColGrid, "CellEndEdit", New DataGridViewCellEventArgs(3, 0))
+            F.ActiveControl = F.TxtNar
+            Raise(F.ColGrid, "LostFocus", EventArgs.Empty)
+            F.CmdSave.PerformClick()
+            Assert.Equal(500.0, CDbl(Sql("SELECT CO_AMT FROM COLLECTION WHERE CO_VTYP='01' AND CO_VN=" & Rv & " AND CO_COD='" & Cust & "' AND CO_BNO='" & Bill & "' AND CO_TC='1'")))
+            F.Close()
+
+            Dim O As OUT = Open(Of OUT)(Main.Outstanding)
+            O.txtBc.Text = Br
+            O.TxtCode.Text = Cust
+            O.CmdDown.PerformClick()
+            Assert.Equal(800.0, Val(Row(O.RptView, "Billno", Bill).Cells("Amount").Value))
+            Assert.Equal(300.0, Val(Row(O.RptView, "Billno", Bill).Cells("Balance").Value))
+            O.Close()
+        Finally
+            m_Sysc.Boutstanding = False
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
     End Sub
 
     <Fact>
