@@ -92,6 +92,8 @@ Partial Public Class GRct
         Calc_Total()
         ' Setdata always returns True, so Insertdata runs on every save.
         If Setdata() Then RctdataFn.Insertdata(RctData)
+        ' The voucher saved is the one on screen from here on, so a second save (Update) replaces it.
+        txtVouNo.Text = RctData.Trhvn : RctData.TrhExists = (RctData.Trhvn <> 0)
     End Sub
     Private Function Setdata() As Boolean
         On Error Resume Next

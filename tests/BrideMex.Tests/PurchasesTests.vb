@@ -110,6 +110,7 @@ Public Class PurchasesTests
             Assert.Equal(Grn, CDbl(Sql("SELECT ST_VN FROM STOMAS WHERE ST_COD='" & Codes(i) & "' AND ST_TC='25'")))
             Assert.Equal(40.0 + i, CDbl(Sql("SELECT PM_SRT FROM PROMAS WHERE PM_COD='" & Codes(i) & "'")))
         Next
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'")))
         Assert.Equal(-399.0, CDbl(Sql("SELECT SUM(LE_AMT) FROM BRIDEMEXAC.dbo.LEDGER WHERE LE_VTYP='04' AND LE_COD='" & Sup & "' AND LE_RN='" & Bill & "'")))
         F.Dispose()
     End Sub

@@ -5,10 +5,24 @@ Public Class StartTests
         Dim Main As Mainform = Login()
         Assert.Equal("Server=127.0.0.1,1433;Initial Catalog=BRIDEMEX;User Id=sa;Pwd=bridemex", m_Constring)
         Assert.Equal("Server=127.0.0.1,1433;Initial Catalog=BRIDEMEXAC;User Id=sa;Pwd=bridemex", m_AcConstring)
-        Assert.Contains("User:ADMIN", Main.Text)
+        Assert.Contains("BRIDEMEX STORES   User:ADMIN", Main.Text)
         Assert.True(Main.IsMdiContainer)
         Assert.False(Application.OpenForms.OfType(Of frmLogin)().Any())
-        MsgBox("probe")
-        Assert.Equal({"probe"}, Messages)
+    End Sub
+
+    ''' <summary>File > Settings saves the settings row, and a new read of it gives the changed value.</summary>
+    <Fact>
+    Public Sub SettingsSavesAValueThatIsReadBack()
+        Dim Main As Mainform = Login()
+        Main.Settings.PerformClick()
+        Dim F As Settings = Main.MdiChildren.OfType(Of Settings)().Single()
+        Dim Shown As ClassSettings = F.PropertyGrid1.SelectedObject
+        Dim Lines As Integer = Shown.LinesPerPage + 7
+        Shown.LinesPerPage = Lines
+        F.Btnsave.PerformClick()
+        Dim Again As New ClassSettings
+        Call New ClassSettingFn().GetSysc(Again)
+        Assert.Equal(Lines, Again.LinesPerPage)
+        Assert.Empty(Messages)
     End Sub
 End Class
