@@ -91,7 +91,7 @@ Partial Public Class DumGRct
             .Item("TRD_SNO").HeaderText = "Sn"
             .Item("TRD_SNO").DisplayIndex = 0
             .Item("TRD_SNO").ReadOnly = True
-            CType(DgvItem.Columns(("TRD_pc")), DataGridViewTextBoxColumn).MaxInputLength = 15
+            CType(DgvItem.Columns(("TRD_PC")), DataGridViewTextBoxColumn).MaxInputLength = 15
 
             .Item("TRD_PC").Width = 110
             .Item("TRD_PC").HeaderText = "Code"
@@ -100,7 +100,7 @@ Partial Public Class DumGRct
             .Item("PM_NM").Width = 310
             .Item("PM_NM").HeaderText = "Description"
             .Item("PM_NM").ReadOnly = True
-            .Item("PM_nm").DisplayIndex = 2
+            .Item("PM_NM").DisplayIndex = 2
 
             .Item("TRD_BATCH").Width = 100
             .Item("TRD_BATCH").HeaderText = "Batch No."

@@ -51,15 +51,15 @@ Partial Public Class GRct
             .Item("p_pac").HeaderText = "Packing"
             .Item("p_pac").DisplayIndex = 1
             .Item("p_pac").ReadOnly = True
-            .Item("p_prt").Width = 85
-            .Item("p_prt").HeaderText = "By.Rate"
-            .Item("p_prt").ReadOnly = True
-            .Item("p_prt").DisplayIndex = 2
-            .Item("p_prt").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("p_prt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("P_prt").Width = 85
+            .Item("P_prt").HeaderText = "By.Rate"
+            .Item("P_prt").ReadOnly = True
+            .Item("P_prt").DisplayIndex = 2
+            .Item("P_prt").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("P_prt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             ' Str puts a leading space before a non-negative number and LTrim removes it, so 2
             ' decimal places gives "N2".
-            .Item("p_prt").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
+            .Item("P_prt").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
             .Item("p_mrp").Width = 85
             .Item("p_mrp").HeaderText = "M.R.P"
             .Item("p_mrp").ReadOnly = True

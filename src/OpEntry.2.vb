@@ -53,15 +53,15 @@ Partial Public Class OpEntry
             .Item("p_pac").HeaderText = "Packing"
             .Item("p_pac").DisplayIndex = 1
             .Item("p_pac").ReadOnly = True
-            .Item("p_prt").Width = 85
-            .Item("p_prt").HeaderText = "By.Rate"
-            .Item("p_prt").ReadOnly = True
-            .Item("p_prt").DisplayIndex = 2
-            .Item("p_prt").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("p_prt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("P_prt").Width = 85
+            .Item("P_prt").HeaderText = "By.Rate"
+            .Item("P_prt").ReadOnly = True
+            .Item("P_prt").DisplayIndex = 2
+            .Item("P_prt").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("P_prt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             ' Str puts a leading space before a positive number, and LTrim removes it, so
             ' m_IDecpos of 2 gives "N2".
-            .Item("p_prt").DefaultCellStyle.Format = "N" + LTrim(Str(m_IDecpos))
+            .Item("P_prt").DefaultCellStyle.Format = "N" + LTrim(Str(m_IDecpos))
             .Item("p_mrp").Width = 85
             .Item("p_mrp").HeaderText = "M.R.P"
             .Item("p_mrp").ReadOnly = True
@@ -119,14 +119,14 @@ Partial Public Class OpEntry
                 .Item("TRD_SNO").DisplayIndex = 0
                 .Item("TRD_SNO").ReadOnly = True
                 ' Limits a typed product code to 15 characters.
-                CType(DgvItem.Columns("TRD_pc"), System.Windows.Forms.DataGridViewTextBoxColumn).MaxInputLength = 15
+                CType(DgvItem.Columns("TRD_PC"), System.Windows.Forms.DataGridViewTextBoxColumn).MaxInputLength = 15
                 .Item("TRD_PC").Width = 110
                 .Item("TRD_PC").HeaderText = "Code"
                 .Item("TRD_PC").DisplayIndex = 1
                 .Item("PM_NM").Width = 310
                 .Item("PM_NM").HeaderText = "Description"
                 .Item("PM_NM").ReadOnly = True
-                .Item("PM_nm").DisplayIndex = 2
+                .Item("PM_NM").DisplayIndex = 2
                 .Item("TRD_QTY").Width = 58
                 .Item("TRD_QTY").HeaderText = "Qty"
                 .Item("TRD_QTY").DisplayIndex = 3

@@ -156,7 +156,7 @@ Partial Public Class OpEntry
                         DgvItem.Rows(e.RowIndex).Cells("TRD_SRT").Value = TransformN(rnull(ProData.CPM_SRT), 9, m_IDecPos)
                         DgvItem.Rows(e.RowIndex).Cells("TRD_MRP").Value = TransformN(rnull(ProData.CPM_MRP), 9, m_IDecPos)
                         DgvItem.Rows(e.RowIndex).Cells("TRD_WRT").Value = TransformN(rnull(ProData.Cpm_Wrt), 9, m_IDecPos)
-                        DgvItem.Rows(e.RowIndex).Cells("TRD_cRT").Value = TransformN(rnull(ProData.Cpm_Crt), 9, m_IDecPos)
+                        DgvItem.Rows(e.RowIndex).Cells("TRD_CRT").Value = TransformN(rnull(ProData.Cpm_Crt), 9, m_IDecPos)
                     End If
                     DgvItem(9, e.RowIndex).Value = Trim(RnullS(e.FormattedValue))
                 End If

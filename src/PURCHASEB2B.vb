@@ -153,11 +153,11 @@ Public Class PURCHASEB2B
         RptView.Columns("GSTIN").Width = 110
         RptView.Columns("GSTIN").HeaderText = "GSTIN/UIN of Supplier"
 
-        RptView.Columns("billno").Width = 110
-        RptView.Columns("billno").HeaderText = "Invoice Number"
+        RptView.Columns("BILLNO").Width = 110
+        RptView.Columns("BILLNO").HeaderText = "Invoice Number"
 
-        RptView.Columns("bdate").Width = 110
-        RptView.Columns("bdate").HeaderText = "Invoice date"
+        RptView.Columns("BDATE").Width = 110
+        RptView.Columns("BDATE").HeaderText = "Invoice date"
 
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderText = "Invoice Value"
@@ -165,32 +165,32 @@ Public Class PURCHASEB2B
         RptView.Columns("NET").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
         RptView.Columns("NET").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
-        RptView.Columns("place").Width = 110
-        RptView.Columns("place").HeaderText = "Place Of Supply"
+        RptView.Columns("PLACE").Width = 110
+        RptView.Columns("PLACE").HeaderText = "Place Of Supply"
 
-        RptView.Columns("rcm").Width = 110
-        RptView.Columns("rcm").HeaderText = "Reverse Charge"
+        RptView.Columns("RCM").Width = 110
+        RptView.Columns("RCM").HeaderText = "Reverse Charge"
 
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderText = "Invoice Value"
 
-        RptView.Columns("typ").Width = 110
-        RptView.Columns("typ").HeaderText = "Invoice Type"
+        RptView.Columns("TYP").Width = 110
+        RptView.Columns("TYP").HeaderText = "Invoice Type"
 
         RptView.Columns("RATE").Width = 110
         RptView.Columns("RATE").HeaderText = "Rate"
-        RptView.Columns("rate").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("rate").DefaultCellStyle.Format = "N2"
+        RptView.Columns("RATE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("RATE").DefaultCellStyle.Format = "N2"
 
         RptView.Columns("NET").Width = 110
         RptView.Columns("NET").HeaderText = "Invoice Value"
 
-        RptView.Columns("txble").Width = 110
-        RptView.Columns("txble").HeaderText = "Taxable Value"
-        RptView.Columns("txble").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-        RptView.Columns("txble").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
+        RptView.Columns("TXBLE").Width = 110
+        RptView.Columns("TXBLE").HeaderText = "Taxable Value"
+        RptView.Columns("TXBLE").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+        RptView.Columns("TXBLE").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
     End Sub
 

@@ -372,7 +372,7 @@ Public Class PretGstReg
 
         RptView.Columns.Item("Slno").Width = 50
         RptView.Columns.Item("Date").Width = 80
-        RptView.Columns.Item("Gst").Width = 115
+        RptView.Columns.Item("GST").Width = 115
         With RptView.Columns
             For i = 5 To Totcols - 1
                 .Item(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight

@@ -359,7 +359,7 @@ Public Class PurchaseGstReg
         RptView.Columns("s_flg").Visible = False
         RptView.Columns("Slno").Width = 50
         RptView.Columns("Date").Width = 80
-        RptView.Columns("Gst").Width = 115
+        RptView.Columns("GST").Width = 115
 
         With RptView.Columns
             ' Columns from index 5 up to the hidden s_flg are right-aligned, given the configured

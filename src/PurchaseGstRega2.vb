@@ -19,7 +19,7 @@ Public Class PurchaseGstRega2
     End Sub
     Private Sub Get_Rpt(ByRef Ctl As ComboBox, ByVal Fl As String)
         ' To get the all Rpt files inside the Reports folder and fill in the combobox
-        Dim fileEntries As String() = IO.Directory.GetFiles(Application.StartupPath & "\" & "Reports", Fl)
+        Dim fileEntries As String() = IO.Directory.GetFiles(Application.StartupPath & "/" & "Reports", Fl)
         Dim fileName As String
         Ctl.Items.Clear()
 
@@ -28,7 +28,7 @@ Public Class PurchaseGstRega2
             Dim T As Integer
             If IO.File.Exists(fileName) = True Then
                 l = Len(fileName)
-                T = Len(Application.StartupPath & "\" & "Reports\")
+                T = Len(Application.StartupPath & "/" & "Reports/")
                 ' Strips the folder prefix. E.g. startup "C:\App" gives T = 15, and
                 ' "C:\App\Reports\GSTPURCHASEREGBILL1.RPT" becomes "GSTPURCHASEREGBILL1.RPT".
                 Ctl.Items.Add(Mid(fileName, T + 1, l - T))
@@ -277,7 +277,7 @@ Public Class PurchaseGstRega2
         RptView.Columns("Taxable").HeaderText = "Taxable value (₹)"
         RptView.Columns("Taxable").Width = 120
         RptView.Columns("Tax").HeaderText = "Total tax (₹)"
-        RptView.Columns("tax").Width = 120
+        RptView.Columns("Tax").Width = 120
         RptView.Columns("igst").HeaderText = "Integrated tax (₹)"
         RptView.Columns("igst").Width = 120
         RptView.Columns("cgst").HeaderText = "Central tax (₹)"
@@ -285,7 +285,7 @@ Public Class PurchaseGstRega2
         RptView.Columns("sgst").HeaderText = "State/ UT tax (₹)"
         RptView.Columns("sgst").Width = 120
         RptView.Columns("Cess").HeaderText = "Cess (₹)"
-        RptView.Columns("cess").Width = 120
+        RptView.Columns("Cess").Width = 120
 
         RptView.Columns("Date").Width = 80
         ' Columns 5 to 12 include Date and s_flg. This loop runs after the width lines above, so
@@ -335,7 +335,7 @@ Public Class PurchaseGstRega2
         '-----------------------------------------------------------------------------------
         Csrdatafn.GetRptGstpurchase(Trim(DtpFr.Text), Trim(DtpTo.Text), Mid$(CmbFirm.Text, 52, 1), Dtb, IIf(ChkBdt.Checked = True, "B", "I"))
         '-----------------------------------------------------------------------------------
-        RpPcash.Load(Application.StartupPath & "\" & "Reports\" & CmbRpt.Text)
+        RpPcash.Load(Application.StartupPath & "/" & "Reports/" & CmbRpt.Text)
         RpPcash.SetDataSource(Dtb)
         RpPcash.SetParameterValue("Firm", Trim(Mid$(CmbFirm.Text, 1, 50)))
         RpPcash.SetParameterValue("Hdg", Trim("Purchase Register from " & DtpFr.Text & " to " & DtpTo.Text))

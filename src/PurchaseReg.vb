@@ -108,15 +108,15 @@ Public Class PurchaseReg
         With RptView.Columns
             ' Names like "S_slno" still find column "s_slno" because column lookup by name ignores
             ' case.
-            .Item("S_slno").Width = 30
-            .Item("S_slno").HeaderText = "No"
-            .Item("S_slno").DisplayIndex = 0
-            .Item("S_slno").ReadOnly = True
+            .Item("s_slno").Width = 30
+            .Item("s_slno").HeaderText = "No"
+            .Item("s_slno").DisplayIndex = 0
+            .Item("s_slno").ReadOnly = True
 
-            .Item("S_dt").Width = 100
-            .Item("S_dt").HeaderText = "Date"
-            .Item("S_dt").DisplayIndex = 1
-            .Item("S_dt").ReadOnly = True
+            .Item("s_dt").Width = 100
+            .Item("s_dt").HeaderText = "Date"
+            .Item("s_dt").DisplayIndex = 1
+            .Item("s_dt").ReadOnly = True
 
             .Item("s_grno").Width = 100
             .Item("s_grno").HeaderText = "Gr No"
@@ -138,10 +138,10 @@ Public Class PurchaseReg
             .Item("s_sunm").DisplayIndex = 5
             .Item("s_sunm").Visible = True
 
-            .Item("S_amt").HeaderText = "Amount"
-            .Item("S_amt").Width = 100
-            .Item("S_amt").DisplayIndex = 6
-            .Item("S_amt").Visible = True
+            .Item("s_amt").HeaderText = "Amount"
+            .Item("s_amt").Width = 100
+            .Item("s_amt").DisplayIndex = 6
+            .Item("s_amt").Visible = True
             .Item("s_amt").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("s_amt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
 
@@ -236,15 +236,15 @@ Public Class PurchaseReg
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         With DgvItem.Columns
-            .Item("S_slno").Width = 30
-            .Item("S_slno").HeaderText = "No"
-            .Item("S_slno").DisplayIndex = 0
-            .Item("S_slno").ReadOnly = True
+            .Item("s_slno").Width = 30
+            .Item("s_slno").HeaderText = "No"
+            .Item("s_slno").DisplayIndex = 0
+            .Item("s_slno").ReadOnly = True
 
-            .Item("S_code").Width = 100
-            .Item("S_code").HeaderText = "Code"
-            .Item("S_code").DisplayIndex = 1
-            .Item("S_code").ReadOnly = True
+            .Item("s_code").Width = 100
+            .Item("s_code").HeaderText = "Code"
+            .Item("s_code").DisplayIndex = 1
+            .Item("s_code").ReadOnly = True
 
 
             .Item("s_pmnm").Width = 250
@@ -267,18 +267,18 @@ Public Class PurchaseReg
             .Item("s_mrp").DisplayIndex = 5
             .Item("s_mrp").Visible = True
 
-            .Item("S_NRT").HeaderText = "Net.Rate"
-            .Item("S_NRT").Width = 100
-            .Item("S_NRT").DisplayIndex = 6
-            .Item("S_NRT").Visible = True
+            .Item("s_nrt").HeaderText = "Net.Rate"
+            .Item("s_nrt").Width = 100
+            .Item("s_nrt").DisplayIndex = 6
+            .Item("s_nrt").Visible = True
 
-            .Item("s_NRT").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("s_NRT").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("s_nrt").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("s_nrt").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
 
-            .Item("S_qty").HeaderText = "Qty"
-            .Item("S_qty").Width = 100
-            .Item("S_qty").DisplayIndex = 7
-            .Item("S_qty").Visible = True
+            .Item("s_qty").HeaderText = "Qty"
+            .Item("s_qty").Width = 100
+            .Item("s_qty").DisplayIndex = 7
+            .Item("s_qty").Visible = True
             .Item("s_qty").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("s_qty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
 

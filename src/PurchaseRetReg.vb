@@ -106,15 +106,15 @@ Public Class PurchaseRetReg
         ' them only in letter case.
         With RptView.Columns
 
-            .Item("S_slno").Width = 30
-            .Item("S_slno").HeaderText = "No"
-            .Item("S_slno").DisplayIndex = 0
-            .Item("S_slno").ReadOnly = True
+            .Item("s_slno").Width = 30
+            .Item("s_slno").HeaderText = "No"
+            .Item("s_slno").DisplayIndex = 0
+            .Item("s_slno").ReadOnly = True
 
-            .Item("S_dt").Width = 100
-            .Item("S_dt").HeaderText = "Date"
-            .Item("S_dt").DisplayIndex = 1
-            .Item("S_dt").ReadOnly = True
+            .Item("s_dt").Width = 100
+            .Item("s_dt").HeaderText = "Date"
+            .Item("s_dt").DisplayIndex = 1
+            .Item("s_dt").ReadOnly = True
 
             .Item("s_grno").Width = 100
             .Item("s_grno").HeaderText = "No"
@@ -138,10 +138,10 @@ Public Class PurchaseRetReg
             .Item("s_sunm").Width = 200
             .Item("s_sunm").DisplayIndex = 5
             .Item("s_sunm").Visible = True
-            .Item("S_amt").HeaderText = "Amount"
-            .Item("S_amt").Width = 100
-            .Item("S_amt").DisplayIndex = 6
-            .Item("S_amt").Visible = True
+            .Item("s_amt").HeaderText = "Amount"
+            .Item("s_amt").Width = 100
+            .Item("s_amt").DisplayIndex = 6
+            .Item("s_amt").Visible = True
             .Item("s_amt").HeaderCell.Style.Alignment = System.Windows.Forms.DataGridViewContentAlignment.BottomRight
             .Item("s_amt").DefaultCellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.BottomRight
 
@@ -258,15 +258,15 @@ Public Class PurchaseRetReg
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         With DgvItem.Columns
-            .Item("S_slno").Width = 30
-            .Item("S_slno").HeaderText = "No"
-            .Item("S_slno").DisplayIndex = 0
-            .Item("S_slno").ReadOnly = True
+            .Item("s_slno").Width = 30
+            .Item("s_slno").HeaderText = "No"
+            .Item("s_slno").DisplayIndex = 0
+            .Item("s_slno").ReadOnly = True
 
-            .Item("S_code").Width = 100
-            .Item("S_code").HeaderText = "Code"
-            .Item("S_code").DisplayIndex = 1
-            .Item("S_code").ReadOnly = True
+            .Item("s_code").Width = 100
+            .Item("s_code").HeaderText = "Code"
+            .Item("s_code").DisplayIndex = 1
+            .Item("s_code").ReadOnly = True
 
             .Item("s_pmnm").Width = 250
             .Item("s_pmnm").HeaderText = "Item"
@@ -288,17 +288,17 @@ Public Class PurchaseRetReg
             .Item("s_mrp").DisplayIndex = 5
             .Item("s_mrp").Visible = True
 
-            .Item("S_NRT").HeaderText = "Net.Rate"
-            .Item("S_NRT").Width = 100
-            .Item("S_NRT").DisplayIndex = 6
-            .Item("S_NRT").Visible = True
-            .Item("s_NRT").HeaderCell.Style.Alignment = System.Windows.Forms.DataGridViewContentAlignment.BottomRight
-            .Item("s_NRT").DefaultCellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.BottomRight
+            .Item("s_nrt").HeaderText = "Net.Rate"
+            .Item("s_nrt").Width = 100
+            .Item("s_nrt").DisplayIndex = 6
+            .Item("s_nrt").Visible = True
+            .Item("s_nrt").HeaderCell.Style.Alignment = System.Windows.Forms.DataGridViewContentAlignment.BottomRight
+            .Item("s_nrt").DefaultCellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.BottomRight
 
-            .Item("S_qty").HeaderText = "Qty"
-            .Item("S_qty").Width = 100
-            .Item("S_qty").DisplayIndex = 7
-            .Item("S_qty").Visible = True
+            .Item("s_qty").HeaderText = "Qty"
+            .Item("s_qty").Width = 100
+            .Item("s_qty").DisplayIndex = 7
+            .Item("s_qty").Visible = True
             .Item("s_qty").HeaderCell.Style.Alignment = System.Windows.Forms.DataGridViewContentAlignment.BottomRight
             .Item("s_qty").DefaultCellStyle.Alignment = System.Windows.Forms.DataGridViewContentAlignment.BottomRight
 

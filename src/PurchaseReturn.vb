@@ -106,13 +106,13 @@ Public Class PurchaseReturn
             .Item("ST_MRP").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("ST_MRP").DefaultCellStyle.Format = "N" + Trim(Str(m_IDecpos))
 
-            .Item("st_qty").Width = 50
-            .Item("st_qty").HeaderText = "Qty"
-            .Item("st_qty").DisplayIndex = 4
-            .Item("st_qty").ReadOnly = True
-            .Item("st_qty").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("st_qty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("st_qty").DefaultCellStyle.Format = "N0"
+            .Item("ST_QTY").Width = 50
+            .Item("ST_QTY").HeaderText = "Qty"
+            .Item("ST_QTY").DisplayIndex = 4
+            .Item("ST_QTY").ReadOnly = True
+            .Item("ST_QTY").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("ST_QTY").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("ST_QTY").DefaultCellStyle.Format = "N0"
 
             .Item("ST_NRT").Width = 100
             .Item("ST_NRT").HeaderText = "Net.Rate"
@@ -210,14 +210,14 @@ Public Class PurchaseReturn
             .Item("TRD_SNO").HeaderText = "Sn"
             .Item("TRD_SNO").DisplayIndex = 0
             .Item("TRD_SNO").ReadOnly = True
-            CType(DgvItem.Columns("TRD_pc"), DataGridViewTextBoxColumn).MaxInputLength = 15
+            CType(DgvItem.Columns("TRD_PC"), DataGridViewTextBoxColumn).MaxInputLength = 15
             .Item("TRD_PC").Width = 110
             .Item("TRD_PC").HeaderText = "Code"
             .Item("TRD_PC").DisplayIndex = 1
             .Item("PM_NM").Width = 310
             .Item("PM_NM").HeaderText = "Description"
             .Item("PM_NM").ReadOnly = True
-            .Item("PM_nm").DisplayIndex = 2
+            .Item("PM_NM").DisplayIndex = 2
             .Item("TRD_BATCH").Width = 100
             .Item("TRD_BATCH").HeaderText = "Batch No."
             .Item("TRD_BATCH").DisplayIndex = 4

@@ -93,14 +93,14 @@ Public Class Reord
             .Item("OD_SNO").HeaderText = "Sn"
             .Item("OD_SNO").DisplayIndex = 0
             .Item("OD_SNO").ReadOnly = True
-            CType(DgvItem.Columns("OD_pc"), DataGridViewTextBoxColumn).MaxInputLength = 15
+            CType(DgvItem.Columns("OD_PC"), DataGridViewTextBoxColumn).MaxInputLength = 15
             .Item("OD_PC").Width = 110
             .Item("OD_PC").HeaderText = "Code"
             .Item("OD_PC").DisplayIndex = 1
             .Item("PM_NM").Width = 410
             .Item("PM_NM").HeaderText = "Description"
             .Item("PM_NM").ReadOnly = True
-            .Item("PM_nm").DisplayIndex = 2
+            .Item("PM_NM").DisplayIndex = 2
             .Item("OD_QTY").Width = 100
             .Item("OD_QTY").HeaderText = "Qty"
             .Item("OD_QTY").DisplayIndex = 3

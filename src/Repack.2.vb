@@ -88,7 +88,7 @@ Public Class Repack
             .Item("TRD_SNO").DisplayIndex = 0
             .Item("TRD_SNO").ReadOnly = True
 
-            CType(Me.DgvItem.Columns("TRD_pc"), DataGridViewTextBoxColumn).MaxInputLength = 15
+            CType(Me.DgvItem.Columns("TRD_PC"), DataGridViewTextBoxColumn).MaxInputLength = 15
 
             .Item("TRD_PC").Width = 110
             .Item("TRD_PC").HeaderText = "Code"
@@ -97,7 +97,7 @@ Public Class Repack
             .Item("PM_NM").Width = 310
             .Item("PM_NM").HeaderText = "Description"
             .Item("PM_NM").ReadOnly = True
-            .Item("PM_nm").DisplayIndex = 2
+            .Item("PM_NM").DisplayIndex = 2
 
             .Item("TRD_WEIGHT").Width = 100
             .Item("TRD_WEIGHT").HeaderText = "C.Factor"
@@ -648,13 +648,13 @@ Public Class Repack
             .Item("ST_NRT").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("ST_NRT").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
-            .Item("st_qty").Width = 50
-            .Item("st_qty").HeaderText = "Qty"
-            .Item("st_qty").DisplayIndex = 2
-            .Item("st_qty").ReadOnly = True
-            .Item("st_qty").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("st_qty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-            .Item("st_qty").DefaultCellStyle.Format = "N0"
+            .Item("ST_QTY").Width = 50
+            .Item("ST_QTY").HeaderText = "Qty"
+            .Item("ST_QTY").DisplayIndex = 2
+            .Item("ST_QTY").ReadOnly = True
+            .Item("ST_QTY").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("ST_QTY").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("ST_QTY").DefaultCellStyle.Format = "N0"
 
             .Item("ST_SRT").Width = 100
             .Item("ST_SRT").HeaderText = "Se.Rate"

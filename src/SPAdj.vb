@@ -73,9 +73,9 @@ Public Class SPAdj
             .Item("ad_spcod").HeaderText = "Code"
             .Item("ad_spcod").DisplayIndex = 1
 
-            .Item("sp_NM").Width = 200
-            .Item("sp_NM").HeaderText = "Description"
-            .Item("sp_NM").ReadOnly = True
+            .Item("sp_nm").Width = 200
+            .Item("sp_nm").HeaderText = "Description"
+            .Item("sp_nm").ReadOnly = True
             .Item("sp_nm").DisplayIndex = 2
 
             .Item("ad_rate").Width = 70
@@ -208,19 +208,19 @@ Public Class SPAdj
                 .Item("ST_SRT").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item("ST_SRT").DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
 
-                .Item("st_qty").Width = 70
-                .Item("st_qty").HeaderText = "QTY"
-                .Item("st_qty").DisplayIndex = 4
-                .Item("st_qty").ReadOnly = True
+                .Item("ST_QTY").Width = 70
+                .Item("ST_QTY").HeaderText = "QTY"
+                .Item("ST_QTY").DisplayIndex = 4
+                .Item("ST_QTY").ReadOnly = True
 
-                .Item("st_qty").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
-                .Item("st_qty").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
-                .Item("st_qty").DefaultCellStyle.Format = "N0"
+                .Item("ST_QTY").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
+                .Item("ST_QTY").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+                .Item("ST_QTY").DefaultCellStyle.Format = "N0"
 
-                .Item("st_Bqty").Width = 80
-                .Item("st_Bqty").HeaderText = "STD.PACK"
-                .Item("st_Bqty").DisplayIndex = 5
-                .Item("st_Bqty").Visible = False
+                .Item("ST_BQTY").Width = 80
+                .Item("ST_BQTY").HeaderText = "STD.PACK"
+                .Item("ST_BQTY").DisplayIndex = 5
+                .Item("ST_BQTY").Visible = False
 
                 .Item("ST_NRT").Width = 100
                 .Item("ST_NRT").HeaderText = "Cost"

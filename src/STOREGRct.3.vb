@@ -69,14 +69,14 @@ Partial Public Class STOREGRct
             .Item("TRD_SNO").HeaderText = "Sn"
             .Item("TRD_SNO").DisplayIndex = 0
             .Item("TRD_SNO").ReadOnly = True
-            CType(DgvItem.Columns.Item("TRD_pc"), DataGridViewTextBoxColumn).MaxInputLength = 15
+            CType(DgvItem.Columns.Item("TRD_PC"), DataGridViewTextBoxColumn).MaxInputLength = 15
             .Item("TRD_PC").Width = 110
             .Item("TRD_PC").HeaderText = "Code"
             .Item("TRD_PC").DisplayIndex = 1
             .Item("PM_NM").Width = 310
             .Item("PM_NM").HeaderText = "Description"
             .Item("PM_NM").ReadOnly = True
-            .Item("PM_nm").DisplayIndex = 2
+            .Item("PM_NM").DisplayIndex = 2
             .Item("TRD_BATCH").Width = 100
             .Item("TRD_BATCH").HeaderText = "Batch No."
             .Item("TRD_BATCH").DisplayIndex = 4

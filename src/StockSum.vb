@@ -118,12 +118,12 @@ Public Class StockSum
         DgvRpt.ReadOnly = True
         DgvRpt.Columns("s_flg").Visible = False
         DgvRpt.Columns("Description").Width = 250
-        DgvRpt.Columns("amount").Width = 100
-        DgvRpt.Columns("amount").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
-        DgvRpt.Columns("amount").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+        DgvRpt.Columns("Amount").Width = 100
+        DgvRpt.Columns("Amount").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
+        DgvRpt.Columns("Amount").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         ' For example, m_IDecpos 2 gives "N2". LTrim strips the leading space Str puts before a
         ' positive number.
-        DgvRpt.Columns("amount").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
+        DgvRpt.Columns("Amount").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
         Call Calc_Total()
     End Sub
 

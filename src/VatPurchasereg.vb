@@ -327,15 +327,15 @@ Public Class VatPurchaseReg
         ' DataGridView column lookup by name ignores case, so "S_slno" and "s_NRT" find the s_slno
         ' and s_nrt columns.
         With DgvItem.Columns
-            .Item("S_slno").Width = 30
-            .Item("S_slno").HeaderText = "No"
-            .Item("S_slno").DisplayIndex = 0
-            .Item("S_slno").ReadOnly = True
+            .Item("s_slno").Width = 30
+            .Item("s_slno").HeaderText = "No"
+            .Item("s_slno").DisplayIndex = 0
+            .Item("s_slno").ReadOnly = True
 
-            .Item("S_code").Width = 100
-            .Item("S_code").HeaderText = "Code"
-            .Item("S_code").DisplayIndex = 1
-            .Item("S_code").ReadOnly = True
+            .Item("s_code").Width = 100
+            .Item("s_code").HeaderText = "Code"
+            .Item("s_code").DisplayIndex = 1
+            .Item("s_code").ReadOnly = True
 
             .Item("s_pmnm").Width = 250
             .Item("s_pmnm").HeaderText = "Item"
@@ -358,20 +358,20 @@ Public Class VatPurchaseReg
             .Item("s_mrp").DisplayIndex = 5
             .Item("s_mrp").Visible = True
 
-            .Item("S_NRT").HeaderText = "Net.Rate"
-            .Item("S_NRT").Width = 100
-            .Item("S_NRT").DisplayIndex = 6
-            .Item("S_NRT").Visible = True
-            .Item("s_NRT").HeaderCell.Style.Alignment = _
+            .Item("s_nrt").HeaderText = "Net.Rate"
+            .Item("s_nrt").Width = 100
+            .Item("s_nrt").DisplayIndex = 6
+            .Item("s_nrt").Visible = True
+            .Item("s_nrt").HeaderCell.Style.Alignment = _
                   DataGridViewContentAlignment.BottomRight
-            .Item("s_NRT").DefaultCellStyle.Alignment = _
+            .Item("s_nrt").DefaultCellStyle.Alignment = _
                   DataGridViewContentAlignment.BottomRight
 
 
-            .Item("S_qty").HeaderText = "Qty"
-            .Item("S_qty").Width = 100
-            .Item("S_qty").DisplayIndex = 7
-            .Item("S_qty").Visible = True
+            .Item("s_qty").HeaderText = "Qty"
+            .Item("s_qty").Width = 100
+            .Item("s_qty").DisplayIndex = 7
+            .Item("s_qty").Visible = True
             .Item("s_qty").HeaderCell.Style.Alignment = _
                   DataGridViewContentAlignment.BottomRight
             .Item("s_qty").DefaultCellStyle.Alignment = _

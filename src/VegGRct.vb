@@ -95,7 +95,7 @@ Public Class VegGRct
             .Item("TRD_SNO").DisplayIndex = 0
             .Item("TRD_SNO").ReadOnly = True
 
-            CType(DgvItem.Columns("TRD_pc"), DataGridViewTextBoxColumn).MaxInputLength = 15
+            CType(DgvItem.Columns("TRD_PC"), DataGridViewTextBoxColumn).MaxInputLength = 15
             .Item("TRD_PC").Width = 110
             .Item("TRD_PC").HeaderText = "Code"
             .Item("TRD_PC").DisplayIndex = 1
@@ -103,7 +103,7 @@ Public Class VegGRct
             .Item("PM_NM").Width = 310
             .Item("PM_NM").HeaderText = "Description"
             .Item("PM_NM").ReadOnly = True
-            .Item("PM_nm").DisplayIndex = 2
+            .Item("PM_NM").DisplayIndex = 2
 
             .Item("TRD_QTY").Width = 100
             .Item("TRD_QTY").HeaderText = "Qty"
@@ -252,10 +252,10 @@ Public Class VegGRct
     Private Sub DgvItem_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvItem.CellClick
         If e.ColumnIndex = 8 Then
 
-            If rnull(DgvItem.Rows(DgvItem.CurrentRow.Index).Cells("trd_typ").Value) = -1 Then
-                DgvItem.Rows(DgvItem.CurrentRow.Index).Cells("Trd_Typ").Value = False
+            If rnull(DgvItem.Rows(DgvItem.CurrentRow.Index).Cells("TRD_TYP").Value) = -1 Then
+                DgvItem.Rows(DgvItem.CurrentRow.Index).Cells("TRD_TYP").Value = False
             Else
-                DgvItem.Rows(DgvItem.CurrentRow.Index).Cells("trd_Typ").Value = True
+                DgvItem.Rows(DgvItem.CurrentRow.Index).Cells("TRD_TYP").Value = True
             End If
         End If
     End Sub

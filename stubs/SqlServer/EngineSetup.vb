@@ -105,6 +105,11 @@ DO $$ BEGIN CREATE CAST (citext AS numeric) WITH FUNCTION public.tsql_num(citext
 DO $$ BEGIN CREATE CAST (citext AS int2) WITH FUNCTION public.tsql_i2(citext) AS ASSIGNMENT; EXCEPTION WHEN duplicate_object THEN NULL; END $$;
 DO $$ BEGIN CREATE CAST (citext AS int8) WITH FUNCTION public.tsql_i8(citext) AS ASSIGNMENT; EXCEPTION WHEN duplicate_object THEN NULL; END $$;
 DO $$ BEGIN CREATE CAST (citext AS date) WITH FUNCTION public.tsql_dt(citext) AS ASSIGNMENT; EXCEPTION WHEN duplicate_object THEN NULL; END $$;
+DO $$ DECLARE t text; BEGIN FOREACH t IN ARRAY ARRAY['float8', 'numeric', 'int4', 'int8'] LOOP
+ EXECUTE format('CREATE OR REPLACE FUNCTION public.tsql_dayts(%s) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $f$ SELECT timestamp ''1900-01-01'' + $1::float8 * interval ''1 day'' $f$', t);
+ EXECUTE format('CREATE OR REPLACE FUNCTION public.tsql_tsday%1$s(timestamp) RETURNS %1$s LANGUAGE sql IMMUTABLE AS $f$ SELECT (extract(epoch FROM $1 - timestamp ''1900-01-01'') / 86400)::%1$s $f$', t);
+ BEGIN EXECUTE format('CREATE CAST (%s AS timestamp) WITH FUNCTION public.tsql_dayts(%1$s) AS ASSIGNMENT', t); EXCEPTION WHEN duplicate_object THEN NULL; END;
+ BEGIN EXECUTE format('CREATE CAST (timestamp AS %1$s) WITH FUNCTION public.tsql_tsday%1$s(timestamp) AS ASSIGNMENT', t); EXCEPTION WHEN duplicate_object THEN NULL; END; END LOOP; END $$;
 DO $$ DECLARE t text; BEGIN FOREACH t IN ARRAY ARRAY['int2', 'int4', 'int8', 'float8', 'numeric', 'timestamp', 'date', 'citext', 'text'] LOOP
  EXECUTE format('CREATE OR REPLACE FUNCTION public.tsql_isnull(%1$s, citext) RETURNS %1$s LANGUAGE sql IMMUTABLE AS $f$ SELECT coalesce($1, $2::%1$s) $f$', t); END LOOP; END $$;
 CREATE OR REPLACE FUNCTION public.tsql_lit(citext, anyelement) RETURNS anyelement LANGUAGE plpgsql STABLE AS $f$ BEGIN $0 := $1; RETURN $0; END $f$;

@@ -189,7 +189,7 @@ Public Class Tx
         While i < b
             Dim tt = T(i), s As String
             Select Case tt.K
-                Case TK.Str : s = Lit(tt.T) & "::citext" : i += 1
+                Case TK.Str : s = Lit(If(Compared(a, i), tt.T.TrimEnd(" "c), tt.T)) & "::citext" : i += 1
                 Case TK.Num
                     s = If(tt.L.StartsWith("0x"), "'\x" & tt.T.Substring(2) & "'::bytea", tt.T) : i += 1
                 Case TK.Var : s = VarRef(tt) : i += 1
@@ -243,6 +243,13 @@ Public Class Tx
         Next
         i = k + 1
         Return sb.Append($" {Ex(cur, k)} end").ToString()
+    End Function
+
+    ''' <summary>A string literal compared (x = 'a '): SQL Server's comparisons ignore trailing spaces.</summary>
+    Private Function Compared(a As Integer, i As Integer) As Boolean
+        Dim cmp = {"=", "<>", "!=", "<", ">", "<=", ">="}
+        Return (i > a AndAlso cmp.Contains(T(i - 1).T) AndAlso Not T(i + 1).O("+") AndAlso Not (i - 2 >= a AndAlso T(i - 2).K = TK.Var)) OrElse
+            (T(i + 1).K = TK.Op AndAlso cmp.Contains(T(i + 1).T) AndAlso (i = a OrElse Not T(i - 1).O("+")))
     End Function
 
     Private Function VarRef(tt As Tok) As String
@@ -584,6 +591,13 @@ Public Class Tx
             Return
         End If
         If T(k).W("default") Then R.Sql = "insert into " & tgt & " default values" : Return
+        If T(k).W("values") Then ' a string value stored without its trailing spaces, which comparisons ignore
+            For Each tu In SplitTop(k + 1, n).Where(Function(x) T(x.Item1).O("("))
+                For Each it In SplitTop(tu.Item1 + 1, Match(tu.Item1)).Where(Function(x) x.Item2 = x.Item1 + 1 AndAlso T(x.Item1).K = TK.Str)
+                    T(it.Item1) = New Tok With {.K = TK.Str, .T = T(it.Item1).T.TrimEnd(" "c), .L = "", .Line = T(it.Item1).Line}
+                Next
+            Next
+        End If
         R.Sql = "insert into " & tgt & cols & " " & If(T(k).W("values"), Ex(k, n), Query(k, n, False))
     End Sub
 

@@ -22,15 +22,21 @@ Public Class PurchasesTests
         Return Prefix & Format(Now, "HHmmssfff") & Seq
     End Function
 
-    Private Shared Function NewProduct(Rate As Double) As String
+    Private Shared Function NewProduct(Rate As Double, Optional Company As String = "1") As String
         Dim Code As String = NewCode("P")
-        Sql("INSERT INTO PROMAS(PM_COD,PM_NM,PM_UN,PM_PRT,PM_SRT,PM_CRT,PM_WRT,PM_MRP,PM_NRT,PM_PTAX,PM_TPS,PM_INV) VALUES('" & Code & "','ITEM " & Code & "',1," & Rate & "," & Rate * 1.5 & "," & Rate & "," & Rate & "," & Rate * 2 & "," & Rate & ",5,5,0)")
+        Sql("INSERT INTO PROMAS(PM_COD,PM_NM,PM_UN,PM_PRT,PM_SRT,PM_CRT,PM_WRT,PM_MRP,PM_NRT,PM_PTAX,PM_TPS,PM_INV,PM_IG,PM_SG,PM_CC) VALUES('" & Code & "','ITEM " & Code & "',1," & Rate & "," & Rate * 1.5 & "," & Rate & "," & Rate & "," & Rate * 2 & "," & Rate & ",5,5,0,'1','1','" & Company & "')")
         Return Code
     End Function
 
     Private Shared Function NewSupplier() As String
         Dim Code As String = NewCode("S")
         Sql("INSERT INTO SUPMAS(SU_COD,SU_NM,SU_AC,SU_FTYP) VALUES('" & Code & "','SUPPLIER " & Code & "','" & Code & "','0')")
+        Return Code
+    End Function
+
+    Private Shared Function NewCustomer() As String
+        Dim Code As String = NewCode("C")
+        Sql("INSERT INTO CUSMAS(CU_CODE,CU_NAME,CU_BTYP,CU_FTYP) VALUES('" & Code & "','CUSTOMER " & Code & "','1','0')")
         Return Code
     End Function
 
@@ -57,9 +63,18 @@ Public Class PurchasesTests
         Raise(G, "CellEndEdit", New DataGridViewCellEventArgs(Col, Row))
     End Sub
 
+    ' Opens the menu item's screen and leaves its voucher number box, which lays out its grid.
     Private Shared Function Open(Of T As Form)(Item As ToolStripMenuItem) As T
         Item.PerformClick()
-        Return Application.OpenForms.OfType(Of T)().Last()
+        Dim F As T = Application.OpenForms.OfType(Of T)().Last()
+        Dim Vou = F.GetType().GetProperty("txtVouNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If Vou IsNot Nothing Then Raise(Vou.GetValue(F), "Validating", New CancelEventArgs)
+        Return F
+    End Function
+
+    ' The text of the report last shown in the viewer.
+    Private Shared Function Report() As String
+        Return Application.OpenForms.OfType(Of Rpt_Viewer)().Last().CrptV.Text
     End Function
 
     ' A new grid line. Under Mono a bound grid that offers its own new row shows a line added to its
@@ -151,5 +166,165 @@ Public Class PurchasesTests
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM RCTHEAD WHERE RH_SUP='" & Sup & "' AND RH_RN='" & Bill & "'")))
         Assert.Equal(5.0, Stock(Codes(0)))
         F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseReturnOfOneItemLowersTheStock()
+        Dim Main As Mainform = Login()
+        Dim Sup As String = NewSupplier(), A As String = NewProduct(10)
+        Dim Stid As Double = NewBatch(A, Sup, 20)
+        Dim F As PurchaseReturn = Open(Of PurchaseReturn)(Main.Purchase_Return)
+        F.txtSupCode.Text = Sup
+        Raise(F.txtSupCode, "Validating", New CancelEventArgs)
+        F.txtBillNo.Text = "R1"
+        Dim i As Integer = NewLine(F.DgvItem)
+        Type(F.DgvItem, 1, i, A)
+        F.DgvItem.CurrentCell = F.DgvItem(3, i)
+        Type(F.DgvItem, 3, i, 4)
+        ' The batch picker lists the supplier's batch.
+        Assert.Equal(Stid, Val(F.DgStock.Rows(0).Cells("ST_ID").Value))
+        F.BtnUpdate.PerformClick()
+        Assert.Contains(Messages, Function(M) M.StartsWith("Updation Over. DN No. "))
+        Assert.Equal(16.0, Stock(A))
+        Assert.Equal(4.0, CDbl(Sql("SELECT RD_QTY FROM PRETDET,PRETHEAD WHERE RD_RHID=RH_ID AND RH_SUP='" & Sup & "' AND RD_PC='" & A & "'")))
+        Assert.Contains(A, Report())
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RepackTakesTheBatchAndStocksThePacks()
+        Dim Main As Mainform = Login()
+        Dim Bulk As String = NewProduct(100), Pack As String = NewProduct(30)
+        NewBatch(Bulk, NewSupplier(), 10)
+        Dim F As Repack = Open(Of Repack)(Main.Repack)
+        F.TxtFrom.Text = Bulk
+        Raise(F.TxtFrom, "Validating", New CancelEventArgs)
+        F.Txtqty.Text = "4"
+        Raise(F.Txtqty, "Validating", New CancelEventArgs)
+        F.DgStock.CurrentCell = F.DgStock(0, 0)
+        Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Dim i As Integer = NewLine(F.DgvItem)
+        Type(F.DgvItem, 1, i, Pack)
+        Type(F.DgvItem, 3, i, 0.25)
+        Type(F.DgvItem, 5, i, 16)
+        F.BtnUpdate.PerformClick()
+        Assert.Contains(Messages, Function(M) M.StartsWith("Updation Over.  Repack No is "))
+        Assert.Equal(6.0, Stock(Bulk))
+        Assert.Equal(16.0, Stock(Pack))
+        Assert.Equal(16.0, CDbl(Sql("SELECT ST_QTY FROM STOMAS WHERE ST_COD='" & Pack & "' AND ST_TC='26'")))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub StockAdjustmentAddsAndTakesOffTheBatch()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        NewBatch(A, NewSupplier(), 10)
+        Dim F As SPAdj = Open(Of SPAdj)(Main.Stock_Adjustment)
+        Dim i As Integer = NewLine(F.DgvVehicle)
+        Type(F.DgvVehicle, 1, i, A)
+        ' The batch: double click on Select Batch, Enter on the batch listed.
+        Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, i))
+        Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Type(F.DgvVehicle, 4, i, 5)
+        Type(F.DgvVehicle, 6, i, 2)
+        F.CmdUpdate.PerformClick()
+        Assert.Equal(13.0, Stock(A))
+        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM SPADJ WHERE SA_COD='" & A & "' AND SA_AQTY=5 AND SA_MQTY=2")))
+        Assert.Contains(A, Report())
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub StockAdjustmentBeyondTheBatchIsRefused()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        NewBatch(A, NewSupplier(), 3)
+        Dim F As SPAdj = Open(Of SPAdj)(Main.Stock_Adjustment)
+        Dim i As Integer = NewLine(F.DgvVehicle)
+        Type(F.DgvVehicle, 1, i, A)
+        Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, i))
+        Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Type(F.DgvVehicle, 6, i, 5)
+        F.CmdUpdate.PerformClick()
+        Assert.Contains(Messages, Function(M) M.StartsWith("Insufficient Stock for item"))
+        Assert.Equal(3.0, Stock(A))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RateUpdateSetsTheSellingRateFromTheMrp()
+        Dim Main As Mainform = Login()
+        Dim Company As String = NewCode("M")
+        Dim A As String = NewProduct(10, Company), B As String = NewProduct(20, Company)
+        Dim F As RateUpd = Open(Of RateUpd)(Main.Update_Rate)
+        F.txtcompany.Text = Company
+        F.CmdGet.PerformClick()
+        Dim Dt As DataTable = F.DgOrd.DataSource
+        Assert.Equal(2, Dt.Rows.Count)
+        Dt.Select("pm_cod='" & A & "'")(0)("Select") = True
+        F.TxtMrpper.Text = "10"
+        F.CmdAdd.PerformClick()
+        Assert.Equal(18.0, CDbl(Sql("SELECT PM_SRT FROM PROMAS WHERE PM_COD='" & A & "'")))
+        Assert.Equal(30.0, CDbl(Sql("SELECT PM_SRT FROM PROMAS WHERE PM_COD='" & B & "'")))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub StorePurchaseIsPostedToStock()
+        Dim Main As Mainform = Login()
+        Dim Sup As String = NewSupplier(), A As String = NewProduct(10)
+        Dim F As VegGRct = Open(Of VegGRct)(Main.Purchase_Entry)
+        F.txtBillNo.Text = NewCode("V")
+        F.txtSupCode.Text = Sup
+        Raise(F.txtSupCode, "Validating", New CancelEventArgs)
+        Dim i As Integer = NewLine(F.DgvItem)
+        Type(F.DgvItem, 1, i, A)
+        Type(F.DgvItem, 3, i, 12)
+        Type(F.DgvItem, 4, i, 11)
+        F.BtnUpdate.PerformClick()
+        Assert.Equal(12.0, Stock(A))
+        Assert.Equal(132.0, CDbl(Sql("SELECT RD_AMT FROM RCTDET WHERE RD_TC='27' AND RD_PC='" & A & "'")))
+        Assert.Equal(11.0, CDbl(Sql("SELECT PM_PRT FROM PROMAS WHERE PM_COD='" & A & "'")))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TransferIsSavedAndListedInTheTransferReport()
+        Dim Main As Mainform = Login()
+        Dim Cus As String = NewCustomer(), A As String = NewProduct(10)
+        Dim F As Transfer = Open(Of Transfer)(Main.Transfer)
+        F.txtSupCode.Text = Cus
+        Raise(F.txtSupCode, "Validating", New CancelEventArgs)
+        Dim i As Integer = NewLine(F.DgvItem)
+        Type(F.DgvItem, 1, i, A)
+        Type(F.DgvItem, 3, i, 7)
+        F.Btnsave.PerformClick()
+        Assert.Equal(70.0, CDbl(Sql("SELECT TD_AMT FROM TTFRDET,TTFRHEAD WHERE TD_VN=TRH_VN AND TRH_CUCOD='" & Cus & "' AND TD_PC='" & A & "'")))
+        Dim R As Tfrreport = Open(Of Tfrreport)(Main.Transfer_Report)
+        R.txtUserID.Text = Cus
+        R.BtnPrint.PerformClick()
+        Assert.Contains(A, Report())
+        F.Dispose()
+        R.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub OrderIsSavedAndOnTheOrderForm()
+        Dim Main As Mainform = Login()
+        Dim Cus As String = NewCustomer(), A As String = NewProduct(10)
+        Dim F As Reord = Open(Of Reord)(Main.Order_Entry)
+        F.txtSupCode.Text = Cus
+        Raise(F.txtSupCode, "Validating", New CancelEventArgs)
+        Dim i As Integer = NewLine(F.DgvItem)
+        Type(F.DgvItem, 1, i, A)
+        Type(F.DgvItem, 3, i, 9)
+        F.Btnsave.PerformClick()
+        Assert.Equal(9.0, CDbl(Sql("SELECT OD_QTY FROM ORDDET,ORDHEAD WHERE OD_VN=OH_VN AND OH_CUCOD='" & Cus & "' AND OD_PC='" & A & "'")))
+        Dim O As VegOrderform = Open(Of VegOrderform)(Main.Order_Form)
+        O.BtnPrint.PerformClick()
+        Assert.Contains(A, Report())
+        F.Dispose()
+        O.Dispose()
     End Sub
 End Class

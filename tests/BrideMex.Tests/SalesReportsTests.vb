@@ -388,6 +388,10 @@ Public Class SalesReportsTests
         Assert.Equal("60000", Cell(Excel(G), 6, 6))
         Click(G, "BtnView")
         Assert.Equal(3, CType(Report().DataSource, DataTable).Rows.Count)
+        Dim Printed = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print")
+        Dim Before = If(IO.Directory.Exists(Printed), IO.Directory.GetFiles(Printed, "GPBILL_*"), {})
+        Click(G, "BtnPrint")
+        Assert.Contains("SR903", IO.File.ReadAllText(IO.Directory.GetFiles(Printed, "GPBILL_*").Except(Before).Single()))
 
         ' SalesJournal finds its report through the Reportfolder setting, which the test host's own
         ' settings lack: it is given the folder the program's settings name (".", the program's).

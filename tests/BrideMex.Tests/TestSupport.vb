@@ -3,8 +3,8 @@
 ''' <summary>
 ''' What the tests share. The program reads its settings file and Reports folder beside
 ''' Application.StartupPath, which under vstest is the test host's folder, so the run files are
-''' copied there once. Login runs frmLogin as the program does, which sets Module1's connection
-''' strings and signs ADMIN in. While a test runs, a timer answers the program's message boxes
+''' copied there, and its AppSettings into the test host's configuration. Login runs frmLogin as
+''' the program does, which sets Module1's connection strings and signs ADMIN in. While a test runs, a timer answers the program's message boxes
 ''' with Answer and keeps their texts in Messages.
 ''' </summary>
 Public Module TestSupport
@@ -13,13 +13,19 @@ Public Module TestSupport
     Private WithEvents BoxTimer As Timer
 
     Public Function Login() As Mainform
-        For Each Name As String In {"BrideMex.xml", "BrideMex.exe.config"}
+        For Each Name As String In {"BrideMex.xml"}
             IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Name), IO.Path.Combine(Application.StartupPath, Name), True)
         Next
         Dim Reports As String = IO.Path.Combine(Application.StartupPath, "Reports")
         IO.Directory.CreateDirectory(Reports)
         For Each Rpt As String In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports"))
             IO.File.Copy(Rpt, IO.Path.Combine(Reports, IO.Path.GetFileName(Rpt)), True)
+        Next
+        ' vstest gives the test host a configuration of its own: the program's AppSettings are put in it.
+        Dim Settings = Configuration.ConfigurationManager.AppSettings
+        GetType(Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Settings, False)
+        For Each S As Configuration.KeyValueConfigurationElement In Configuration.ConfigurationManager.OpenExeConfiguration(GetType(Mainform).Assembly.Location).AppSettings.Settings
+            Settings(S.Key) = S.Value
         Next
         If BoxTimer Is Nothing Then
             BoxTimer = New Timer With {.Interval = 200}

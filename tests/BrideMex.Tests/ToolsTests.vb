@@ -134,10 +134,6 @@ Public Class ToolsTests
             Dir = Dir.Parent
         End While
         Dim Folder = IO.File.ReadAllLines(IO.Path.Combine(Dir.FullName, "stubs/Smtp/smtp.settings")).Single(Function(L) L.StartsWith("Folder=")).Substring(7)
-        ' vstest gives the test host a configuration of its own: the program's MailServer is put in it.
-        Dim Settings = Configuration.ConfigurationManager.AppSettings
-        GetType(Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Settings, False)
-        Settings("MailServer") = Configuration.ConfigurationManager.OpenExeConfiguration(GetType(Mainform).Assembly.Location).AppSettings.Settings("MailServer").Value
         Dim Att As String = IO.Path.Combine(IO.Path.GetTempPath(), "bill" & U & ".txt")
         IO.File.WriteAllText(Att, "BILL " & U)
         Dim F As New Mail_Frm
