@@ -248,7 +248,7 @@ Public Class Tx
     ''' <summary>A string literal compared (x = 'a '): SQL Server's comparisons ignore trailing spaces.</summary>
     Private Function Compared(a As Integer, i As Integer) As Boolean
         Dim cmp = {"=", "<>", "!=", "<", ">", "<=", ">="}
-        Return (i > a AndAlso cmp.Contains(T(i - 1).T) AndAlso Not T(i + 1).O("+") AndAlso Not (i - 2 >= a AndAlso T(i - 2).K = TK.Var)) OrElse
+        Return (i > a AndAlso cmp.Contains(T(i - 1).T) AndAlso Not T(i + 1).O("+")) OrElse
             (T(i + 1).K = TK.Op AndAlso cmp.Contains(T(i + 1).T) AndAlso (i = a OrElse Not T(i - 1).O("+")))
     End Function
 

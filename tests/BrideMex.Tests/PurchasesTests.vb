@@ -55,6 +55,13 @@ Public Class PurchasesTests
         Ctl.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Arg.GetType()}, Nothing).Invoke(Ctl, {Arg})
     End Sub
 
+    ' Types Text into a box and leaves it.
+    Private Shared Sub Enter(Ctl As Control, Text As String)
+        Ctl.FindForm().ActiveControl = Ctl
+        Ctl.Text = Text
+        Raise(Ctl, "Validating", New CancelEventArgs)
+    End Sub
+
     ' Types Text into a grid cell: the cell's validation, its value, then leaving it.
     Private Shared Sub Type(G As DataGridView, Col As Integer, Row As Integer, Text As Object)
         Dim Arg = CType(Activator.CreateInstance(GetType(DataGridViewCellValidatingEventArgs), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public, Nothing, {Col, Row, Text}, Nothing), DataGridViewCellValidatingEventArgs)
@@ -80,6 +87,7 @@ Public Class PurchasesTests
     ' A new grid line. Under Mono a bound grid that offers its own new row shows a line added to its
     ' table as that blank new row, so the grid is kept to the table's lines.
     Private Shared Function NewLine(G As DataGridView) As Integer
+        G.FindForm().ActiveControl = G
         G.AllowUserToAddRows = False
         CType(G.DataSource, DataTable).Rows.Add()
         Return G.Rows.Count - 1
@@ -87,9 +95,8 @@ Public Class PurchasesTests
 
     ' The purchase header and one grid line per product: quantity, buying and selling rate.
     Private Shared Sub EnterPurchase(F As GRct, Sup As String, Bill As String, Codes As String(), Qty As Double())
-        F.txtBillNo.Text = Bill
-        F.txtSupCode.Text = Sup
-        Raise(F.txtSupCode, "Validating", New CancelEventArgs)
+        Enter(F.txtBillNo, Bill)
+        Enter(F.txtSupCode, Sup)
         For i As Integer = 0 To Codes.Length - 1
             NewLine(F.DgvItem)
             Type(F.DgvItem, 1, i, Codes(i))
@@ -139,8 +146,7 @@ Public Class PurchasesTests
         EnterPurchase(F, Sup, Bill, Codes, {5, 6})
         F.Btnsave.PerformClick()
         Dim Vn As Double = CDbl(Sql("SELECT TRH_VN FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'"))
-        F.txtVouNo.Text = Vn.ToString()
-        Raise(F.txtVouNo, "Validating", New CancelEventArgs)
+        Enter(F.txtVouNo, Vn.ToString())
         Assert.Equal(Sup, F.txtSupCode.Text)
         Assert.Equal(Codes(1), F.DgvItem(1, 1).Value)
         Type(F.DgvItem, 3, 1, 9)
@@ -174,9 +180,8 @@ Public Class PurchasesTests
         Dim Sup As String = NewSupplier(), A As String = NewProduct(10)
         Dim Stid As Double = NewBatch(A, Sup, 20)
         Dim F As PurchaseReturn = Open(Of PurchaseReturn)(Main.Purchase_Return)
-        F.txtSupCode.Text = Sup
-        Raise(F.txtSupCode, "Validating", New CancelEventArgs)
-        F.txtBillNo.Text = "R1"
+        Enter(F.txtSupCode, Sup)
+        Enter(F.txtBillNo, "R1")
         Dim i As Integer = NewLine(F.DgvItem)
         Type(F.DgvItem, 1, i, A)
         F.DgvItem.CurrentCell = F.DgvItem(3, i)
@@ -197,10 +202,8 @@ Public Class PurchasesTests
         Dim Bulk As String = NewProduct(100), Pack As String = NewProduct(30)
         NewBatch(Bulk, NewSupplier(), 10)
         Dim F As Repack = Open(Of Repack)(Main.Repack)
-        F.TxtFrom.Text = Bulk
-        Raise(F.TxtFrom, "Validating", New CancelEventArgs)
-        F.Txtqty.Text = "4"
-        Raise(F.Txtqty, "Validating", New CancelEventArgs)
+        Enter(F.TxtFrom, Bulk)
+        Enter(F.Txtqty, "4")
         F.DgStock.CurrentCell = F.DgStock(0, 0)
         Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
         Dim i As Integer = NewLine(F.DgvItem)
@@ -275,9 +278,8 @@ Public Class PurchasesTests
         Dim Main As Mainform = Login()
         Dim Sup As String = NewSupplier(), A As String = NewProduct(10)
         Dim F As VegGRct = Open(Of VegGRct)(Main.Purchase_Entry)
-        F.txtBillNo.Text = NewCode("V")
-        F.txtSupCode.Text = Sup
-        Raise(F.txtSupCode, "Validating", New CancelEventArgs)
+        Enter(F.txtBillNo, NewCode("V"))
+        Enter(F.txtSupCode, Sup)
         Dim i As Integer = NewLine(F.DgvItem)
         Type(F.DgvItem, 1, i, A)
         Type(F.DgvItem, 3, i, 12)
@@ -294,8 +296,7 @@ Public Class PurchasesTests
         Dim Main As Mainform = Login()
         Dim Cus As String = NewCustomer(), A As String = NewProduct(10)
         Dim F As Transfer = Open(Of Transfer)(Main.Transfer)
-        F.txtSupCode.Text = Cus
-        Raise(F.txtSupCode, "Validating", New CancelEventArgs)
+        Enter(F.txtSupCode, Cus)
         Dim i As Integer = NewLine(F.DgvItem)
         Type(F.DgvItem, 1, i, A)
         Type(F.DgvItem, 3, i, 7)
@@ -314,8 +315,7 @@ Public Class PurchasesTests
         Dim Main As Mainform = Login()
         Dim Cus As String = NewCustomer(), A As String = NewProduct(10)
         Dim F As Reord = Open(Of Reord)(Main.Order_Entry)
-        F.txtSupCode.Text = Cus
-        Raise(F.txtSupCode, "Validating", New CancelEventArgs)
+        Enter(F.txtSupCode, Cus)
         Dim i As Integer = NewLine(F.DgvItem)
         Type(F.DgvItem, 1, i, A)
         Type(F.DgvItem, 3, i, 9)

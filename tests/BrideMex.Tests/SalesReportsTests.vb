@@ -393,12 +393,6 @@ Public Class SalesReportsTests
         Click(G, "BtnPrint")
         Assert.Contains("SR903", IO.File.ReadAllText(IO.Directory.GetFiles(Printed, "GPBILL_*").Except(Before).Single()))
 
-        ' SalesJournal finds its report through the Reportfolder setting, which the test host's own
-        ' settings lack: it is given the folder the program's settings name (".", the program's).
-        Dim Cfg = Type.GetType("System.Configuration.ConfigurationManager, System.Configuration, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")
-        Dim AppSettings = CType(Cfg.GetProperty("AppSettings").GetValue(Nothing), Specialized.NameValueCollection)
-        GetType(Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(AppSettings, False)
-        AppSettings("Reportfolder") = Application.StartupPath
         Dim J = Open(Of SalesJournal)()
         Click(J, "BtnGenerate")
         D = Grid(J, "DgvSalesJournal")
