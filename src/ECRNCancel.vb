@@ -227,6 +227,7 @@ Public Class ECRNCancel
             End Using
             response = DirectCast(request.GetResponse(), HttpWebResponse)
             Dim res = New StreamReader(response.GetResponseStream()).ReadToEnd()
+            response.Close() ' Mono frees the connection only on Close
 
             Dim ju = JsonConvert.DeserializeObject(Of EinvoiceResultModel)(res)
             ' Only WebException is caught below. A malformed response body, or a non-numeric

@@ -174,7 +174,6 @@ Public Class EINV
                 dtInvoice.Rows.Add(1, RnullS(Drow("qr_billno")), Format(Drow("qr_bdt"), "yyyy-MM-dd"), NAME, SalesMan, rnull(Drow("qr_id")), RnullS(Drow("qr_irn")), RnullS(Drow("qr_qrcod")), Nocopy, Ledtype, Remark)
             End If
         Next
-        DgBarcode.DataSource = dtInvoice
         DgBarcode.EnableHeadersVisualStyles = False
         DgBarcode.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgBarcode.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -188,6 +187,7 @@ Public Class EINV
         ' Adding a column with a DefaultValue fills rows already in the table. As a result, every
         ' unprinted invoice starts selected and printed ones start cleared.
         dtInvoice.Columns.Add(dg)
+        DgBarcode.DataSource = dtInvoice
         With DgBarcode.Columns
             .Item("st_slno").Width = 50
             .Item("st_slno").HeaderText = "No."
@@ -204,7 +204,7 @@ Public Class EINV
             .Item("st_id").Visible = False
             .Item("st_irn").Visible = False
             .Item("st_qrcod").Visible = False
-            .Item("noc").Visible = False
+            .Item("Noc").Visible = False
             .Item("Type").Width = 40
             .Item("Select").Width = 50
         End With

@@ -218,6 +218,7 @@ Public Class EINVCancel
       httpResponse = httpWebRequest.GetResponse()
 
       Dim responseDetail As String = New StreamReader(httpResponse.GetResponseStream()).ReadToEnd()
+      httpResponse.Close() ' Mono frees the connection only on Close
       Dim responseList As EinvoiceResultModel = JsonConvert.DeserializeObject(Of EinvoiceResultModel)(responseDetail)
 
       ' The local record is changed only after the gateway reports status 1. A failed post leaves

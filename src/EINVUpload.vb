@@ -124,7 +124,9 @@ Public Class EINVUpload
             Using requestStream = Request.GetRequestStream()
                 requestStream.Write(data, 0, data.Length)
             End Using
-            Dim Reply As String = New StreamReader(Request.GetResponse().GetResponseStream()).ReadToEnd()
+            Dim Resp As WebResponse = Request.GetResponse()
+            Dim Reply As String = New StreamReader(Resp.GetResponseStream()).ReadToEnd()
+            Resp.Close() ' Mono frees the connection only on Close
             Dim Res As EinvoiceResultModel = JsonConvert.DeserializeObject(Of EinvoiceResultModel)(Reply)
             If Convert.ToInt32(Res.Status) = 1 Then
                 Dim D As EinvoiceResultData = JsonConvert.DeserializeObject(Of EinvoiceResultData)(Res.Data)

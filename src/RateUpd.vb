@@ -15,16 +15,16 @@ Public Class RateUpd
         ' Only the company code is trimmed here. Group and sub-group are passed as typed.
         Call Updata.GetProducts(Trim(txtcompany.Text), txtgeneric.Text, txtcategory.Text, OrdDt)
         DgOrd.Refresh()
-        DgOrd.DataSource = OrdDt
         DgOrd.EnableHeadersVisualStyles = False
         DgOrd.ColumnHeadersDefaultCellStyle.BackColor = Color.DodgerBlue
         DgOrd.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         Dim CheckOrd As DataColumn = New DataColumn("Select")
         CheckOrd.DataType = System.Type.GetType("System.Boolean")
         CheckOrd.DefaultValue = False
-        ' Adding "Select" after the table is bound makes the grid show it as a checkbox column.
-        ' DefaultValue fills it with False for rows already loaded.
+        ' DefaultValue fills "Select" with False for rows already loaded. The table is bound once it
+        ' has the column, so every grid (Mono's too) shows it as a checkbox column.
         OrdDt.Columns.Add(CheckOrd)
+        DgOrd.DataSource = OrdDt
         With DgOrd.Columns
             .Item("pm_cod").Width = 50
             .Item("pm_cod").HeaderText = "No."

@@ -26,7 +26,7 @@ Public Class SPAdj
         ' ClearAll.
         If Editing = True Then
             With SpBilldata
-                MskDate.Text = .Sbdt
+                MskDate.Value = .Sbdt
             End With
         End If
 
@@ -376,7 +376,7 @@ Public Class SPAdj
 
         With SpBilldata
             .Sbhvn = Val(txtVouNo.Text)
-            .Sbdt = MskDate.Text
+            .Sbdt = MskDate.Value
             .Sbhbc = m_BranchCode
             .Sbhvn = CDbl(txtVouNo.Text)
             .Spdet = Sw.ToString()
@@ -390,7 +390,7 @@ Public Class SPAdj
     End Function
 
     Private Sub ClearAll()
-        MskDate.Text = m_Date
+        MskDate.Value = m_Date
         txtVouNo.Text = SpBilldataFn.GetVouno()
         ' Clears rows but keeps the columns, so the grid stays bound and laid out.
         SpDt.Clear()

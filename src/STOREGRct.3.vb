@@ -173,7 +173,7 @@ Partial Public Class STOREGRct
                 .Item("TRD_TOT").ReadOnly = False
                 LastCol = 16
             End If
-            .Item("TRD_OCOD").Width = 0
+            .Item("TRD_OCOD").Width = 5
             .Item("TRD_OCOD").Visible = False
             .Item("TRD_OCOD").DisplayIndex = 17
             .Item("TRD_DISAMT").DisplayIndex = 18
@@ -288,7 +288,7 @@ Partial Public Class STOREGRct
         cmbType.SelectedIndex = 0
         CmbRtyp.SelectedIndex = 0
         cmbType.Tag = ""
-        DtpBdt.Text = CStr(Now)
+        DtpBdt.Value = Now
         TxtOrdno.Text = ""
         txtSupCode.Text = ""
         txtBillNo.Text = ""

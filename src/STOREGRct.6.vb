@@ -36,6 +36,8 @@ Partial Public Class STOREGRct
         Dim ActTotal As Double = 0
         Dim Index As Integer
         For Index = 0 To AcGrid.Rows.Count - 1
+            ' The grid's blank new row holds no amount to format (Mono refuses a value there).
+            If AcGrid.Rows(Index).IsNewRow Then Continue For
             ' Only rows with both a non-zero amount and a non-blank code count towards the total.
             If Not rnull(AcGrid(2, Index).Value) = 0 And Not Len(Trim(RnullS(AcGrid(0, Index).Value))) = 0 Then
                 ActTotal = ActTotal + rnull(AcGrid(2, Index).Value)

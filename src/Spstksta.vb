@@ -181,7 +181,7 @@ Public Class SpStksta
         RptView.Width = PanelMain.Width - 15
         PanelBottom.Width = PanelMain.Width - 15
 
-        DtpDtf.Text = m_Date
+        If m_Date > DtpDtf.MinDate Then DtpDtf.Value = m_Date
         ' When a branch is already set for the session, it is fixed and cannot be changed here.
         If Len(Trim(m_BranchCode)) <> 0 Then
             TxtBranch.Text = m_BranchCode

@@ -235,6 +235,7 @@ Partial Class VatPurchaseReg
         Me.RptView.Location = New System.Drawing.Point(5, 51)
         Me.RptView.Name = "RptView"
         Me.RptView.ReadOnly = True
+        Me.RptView.AllowUserToAddRows = False
         Me.RptView.RowHeadersVisible = False
         Me.RptView.RowTemplate.DefaultCellStyle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.RptView.RowTemplate.DefaultCellStyle.ForeColor = System.Drawing.Color.Black

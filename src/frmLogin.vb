@@ -32,8 +32,7 @@ Public Class frmLogin
         m_LogedinUser = Trim(txtUserID.Text)
 
         On Error Resume Next
-        ' The e-invoice service and the firm's e-invoice client id, hash and GSTIN, the defaults of the
-        ' e-invoice screens.
+        ' The e-invoice service, and the firm's client id, hash and GSTIN the e-invoice screens default to.
         m_Eurl = System.Configuration.ConfigurationManager.AppSettings("EInvoiceUrl")
         Dim Fm As New DataTable
         Dim FmDa As New SqlDataAdapter("select FM_CLIENTID,FM_CLIENTHASH,FM_ST FROM FIRM with (nolock) where FM_NM=@nm", m_Constring)

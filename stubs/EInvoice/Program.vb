@@ -45,6 +45,7 @@ Module Program
             Dim bytes = Encoding.UTF8.GetBytes(reply)
             ctx.Response.StatusCode = status
             ctx.Response.ContentType = "application/json"
+            ctx.Response.KeepAlive = False
             ctx.Response.ContentLength64 = bytes.Length
             ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
             ctx.Response.Close()

@@ -113,6 +113,11 @@ DO $$ DECLARE t text; BEGIN FOREACH t IN ARRAY ARRAY['float8', 'numeric', 'int4'
 DO $$ DECLARE t text; BEGIN FOREACH t IN ARRAY ARRAY['int2', 'int4', 'int8', 'float8', 'numeric', 'timestamp', 'date', 'citext', 'text'] LOOP
  EXECUTE format('CREATE OR REPLACE FUNCTION public.tsql_isnull(%1$s, citext) RETURNS %1$s LANGUAGE sql IMMUTABLE AS $f$ SELECT coalesce($1, $2::%1$s) $f$', t); END LOOP; END $$;
 CREATE OR REPLACE FUNCTION public.tsql_lit(citext, anyelement) RETURNS anyelement LANGUAGE plpgsql STABLE AS $f$ BEGIN $0 := $1; RETURN $0; END $f$;
+CREATE OR REPLACE FUNCTION public.tsql_namecols(regclass) RETURNS void LANGUAGE plpgsql AS $f$ DECLARE r record; BEGIN
+ FOR r IN SELECT a.attname, min(d.description) n FROM pg_attribute a JOIN pg_attribute b ON b.attname = a.attname JOIN pg_class c ON c.oid = b.attrelid
+  JOIN pg_description d ON d.objoid = b.attrelid AND d.objsubid = b.attnum AND d.classoid = 'pg_class'::regclass
+  WHERE a.attrelid = $1 AND a.attnum > 0 AND col_description($1, a.attnum) IS NULL AND c.relnamespace IN (current_schema()::regnamespace, pg_my_temp_schema()) GROUP BY a.attname
+ LOOP EXECUTE format('COMMENT ON COLUMN %s.%I IS %L', $1, r.attname, r.n); END LOOP; END $f$;
 CREATE OR REPLACE FUNCTION public.tsql_cat(text, text) RETURNS citext LANGUAGE sql IMMUTABLE STRICT AS $f$ SELECT ($1 || $2)::citext $f$;
 DO $$ BEGIN CREATE OPERATOR public.+ (LEFTARG = text, RIGHTARG = text, FUNCTION = public.tsql_cat); EXCEPTION WHEN duplicate_function OR duplicate_object THEN NULL; END $$;
 CREATE OR REPLACE FUNCTION public.tsql_tsadd(timestamp, float8) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $f$ SELECT $1 + $2 * interval '1 day' $f$;

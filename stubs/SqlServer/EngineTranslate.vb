@@ -524,7 +524,7 @@ Public Class Tx
             Dim x = Ex(s, e)
             Dim plain = Enumerable.Range(s, e - s).All(Function(m) T(m).K = TK.Word OrElse T(m).K = TK.QIdent OrElse T(m).O(".") OrElse T(m).O("*"))
             Dim outName = If(aliasName, If(plain AndAlso Not T(e - 1).O("*"), T(e - 1).T, Nothing))
-            If outName IsNot Nothing AndAlso outName <> outName.ToLowerInvariant() Then intoNames.Add(outName)
+            If outName IsNot Nothing Then intoNames.Add(outName)
             If T(e - 1).O("*") Then names = Nothing Else names?.Add(outName)
             If aliasName Is Nothing AndAlso rows AndAlso Not plain Then
                 x &= " as ""?column?"""
@@ -552,6 +552,7 @@ Public Class Tx
                     For Each n In intoNames.Distinct()
                         R.After.Add($"comment on column {nm}.{Id(n)} is {Lit(n)}")
                     Next
+                    R.After.Add($"select tsql_namecols({Lit(nm)})")
                 Case "option", "for"
                 Case "order"
                     If rows Then Aliases = aliasMap

@@ -18,13 +18,6 @@ Public Class EInvoiceTests
         End Using
     End Function
 
-    ' The test host reads no AppSettings of the program: take the service's address from its config file.
-    Private Shared Function SignIn() As Mainform
-        Dim Main As Mainform = Login()
-        If m_Eurl = "" Then m_Eurl = System.Configuration.ConfigurationManager.OpenMappedExeConfiguration(New System.Configuration.ExeConfigurationFileMap With {.ExeConfigFilename = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "BrideMex.exe.config")}, System.Configuration.ConfigurationUserLevel.None).AppSettings.Settings("EInvoiceUrl").Value
-        Return Main
-    End Function
-
     ' A bill (Head SALHEAD) or credit note (SRETHEAD) of today of one item of 100 + 18 GST to a new
     ' customer with GSTIN Tin; gives its number.
     Private Shared Function NewBill(Head As String, Det As String, Tin As String) As String
@@ -68,7 +61,7 @@ Public Class EInvoiceTests
 
     <Fact>
     Public Sub EInvoiceIsPrintedWithItsQr()
-        Dim Main As Mainform = SignIn()
+        Dim Main As Mainform = Login()
         Dim No As String = NewBill("SALHEAD", "SALDET", "32AAACD5678E1Z2")
         NewIrn("EINVQRC", No)
         Main.E_INVOICE.PerformClick()
@@ -87,7 +80,7 @@ Public Class EInvoiceTests
 
     <Fact>
     Public Sub ECreditNoteIsPrintedWithItsQr()
-        Dim Main As Mainform = SignIn()
+        Dim Main As Mainform = Login()
         Dim No As String = NewBill("SRETHEAD", "SRETDET", "32AAACD5678E1Z2")
         NewIrn("ECRNQRC", No)
         Main.E_CRNOTE.PerformClick()
@@ -105,7 +98,7 @@ Public Class EInvoiceTests
 
     <Fact>
     Public Sub EWayBillIsSavedAndPrinted()
-        Dim Main As Mainform = SignIn()
+        Dim Main As Mainform = Login()
         Dim No As String = NewBill("SALHEAD", "SALDET", "32AAACD5678E1Z2")
         Main.EWayBillToolStripMenuItem.PerformClick()
         Dim F As EWAYBILL = Main.MdiChildren.OfType(Of EWAYBILL)().Last()
@@ -127,7 +120,7 @@ Public Class EInvoiceTests
     ' gets an IRN from the service, which refuses it a second time, but UPDATEEINVOICE refuses to store it.
     <Fact>
     Public Sub EInvoiceUploadGetsAnIrnThatIsNotStored()
-        Dim Main As Mainform = SignIn()
+        Dim Main As Mainform = Login()
         Dim No As String = NewBill("SALHEAD", "SALDET", "32AAACD5678E1Z2")
         Main.EInvoiceUploadToolStripMenuItem.PerformClick()
         Dim F As EINVUpload = Main.MdiChildren.OfType(Of EINVUpload)().Last()
@@ -141,7 +134,7 @@ Public Class EInvoiceTests
     ' Cancel: the service cancels an IRN it gave, once; CANCELEINVOICE refuses to mark it.
     <Fact>
     Public Sub EInvoiceCancelOfAnUploadedIrnIsAcceptedOnce()
-        Dim Main As Mainform = SignIn()
+        Dim Main As Mainform = Login()
         Dim No As String = NewBill("SALHEAD", "SALDET", "")
         Assert.Equal("Uploaded", New EINVUpload().UploadEinvoice(Doc("INV", No), m_Eurl & "/e2e_gsp_generate", No, Format(Today, "yyyy-MM-dd")))
         Dim F As New EINVCancel
@@ -151,7 +144,7 @@ Public Class EInvoiceTests
 
     <Fact>
     Public Sub CancelOfAnIrnNeverUploadedIsRefused()
-        SignIn()
+        Login()
         Dim Res As String = New EINVCancel().CancelEinvoice(CancelJson(Irn("INV", "NEVER" & Format(Now, "HHmmssfff"))), m_Eurl + "/e2e_gsp_cancel", 0)
         Assert.Contains("""ErrorMessage"":""Requested IRN data is not available""", Res)
     End Sub
@@ -159,7 +152,7 @@ Public Class EInvoiceTests
     ' The credit note goes the same way: ECRNUpload's post gets an IRN, ECRNCancel's post cancels it.
     <Fact>
     Public Sub ECreditNoteUploadAndCancelReachTheService()
-        Dim Main As Mainform = SignIn()
+        Dim Main As Mainform = Login()
         Dim No As String = NewBill("SRETHEAD", "SRETDET", "32AAACD5678E1Z2")
         Main.ECreditNoteToolStripMenuItem.PerformClick()
         Dim F As ECRNUpload = Main.MdiChildren.OfType(Of ECRNUpload)().Last()
@@ -174,7 +167,7 @@ Public Class EInvoiceTests
     ' refuse (Nothing, "" or 0) and an e-invoice is not marked cancelled.
     <Fact>
     Public Sub ServiceMethodsRefuseTheScreensCredentials()
-        SignIn()
+        Login()
         Dim No As String = NewBill("SALHEAD", "SALDET", "")
         NewIrn("EINVQRC", No)
         Dim Id As Double = CDbl(Sql("SELECT QR_ID FROM EINVQRC WHERE QR_BILLNO='" & No & "'"))

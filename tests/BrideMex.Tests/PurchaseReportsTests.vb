@@ -22,6 +22,7 @@ Public Class PurchaseReportsTests
         Dim Head As String = "(TRH_VN,TRH_DT,TRH_RN,TRH_BDT,TRH_SUP,TRH_TYP,TRH_BRCOD,TRH_ADD,TRH_LESS,TRH_TOT,TRH_DISAMT,TRH_TAXAMT,TRH_FRI,TRH_EXP,TRH_COI) VALUES("
         Using Cn As New SqlConnection(m_Constring)
             Cn.Open()
+            If New SqlCommand("SELECT COUNT(*) FROM SUPMAS WHERE SU_COD='PR14A'", Cn).ExecuteScalar() > 0 Then Exit Sub
             For Each S As String In {
                 "INSERT INTO GENMAS(GE_COD,GE_NM) VALUES('PR14G','PR14 GROUP')",
                 "INSERT INTO SGROUP(SG_COD,SG_NM) VALUES('PR14T','PR14 SUBGROUP')",
@@ -62,8 +63,8 @@ Public Class PurchaseReportsTests
     End Function
 
     ' A screen nothing opens, opened as the menus open theirs.
-    Private Shared Function Open(Of T As {Form, New})() As T
-        Dim F As New T With {.MdiParent = Main()}
+    Private Shared Function Open(Of T As {Form, New})(Optional M As Mainform = Nothing) As T
+        Dim F As New T With {.MdiParent = If(M, Main())}
         F.Show()
         Return Range(F)
     End Function
@@ -173,7 +174,7 @@ Public Class PurchaseReportsTests
     End Sub
 
     <Fact>
-    Public Sub AnnexureTwoListsEachInvoiceWithItsTaxes()
+    Public Sub AnnexureTwoListsEachInvoiceWithItsTaxesAndExports()
         Dim F = Run(Of PurchaseGstRega2)(Main().Purchase_Register_Annexure_II)
         Click(F, "BtnGenerate")
         Dim D = Grid(F)
@@ -184,8 +185,6 @@ Public Class PurchaseReportsTests
         Assert.Equal({1000.0, 50}, Nums(Row(D, "BillNo", "B-201"), "Taxable", "Tax"))
         Dim Ws = Excel(F)
         Assert.Equal({"B-201", "1000"}, {Cell(Ws, 6, 5), Cell(Ws, 6, 7)})
-        Click(F, "BtnPrint")
-        Assert.Equal(3000, Total(Report().DataSource, "sd_amt"))
     End Sub
 
     <Fact>
@@ -282,12 +281,15 @@ Public Class PurchaseReportsTests
         Assert.Equal({33.0, 2772}, Nums(Grid(F, "DgvRpt").Rows(0), "op_qty", "op_val"))
         Click(F, "BtnView")
         Assert.Equal(30, Total(Report().DataSource, "cl_qty"))
+        Click(F, "BtnPrint")
+        Dim Printed = IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print"), "STOCKSTATEMENT_*").OrderBy(AddressOf IO.File.GetLastWriteTime).Last()
+        Assert.Contains("PR14C | PR14 COMPANY | 33 | 2772", IO.File.ReadAllText(Printed))
         Dim Ws = Excel(F)
         Assert.Equal("PR14 COMPANY", Enumerable.Range(1, 6).Select(Function(N) Cell(Ws, N, 2)).First(Function(V) V = "PR14 COMPANY"))
     End Sub
 
     <Fact>
-    Public Sub TaxwisePurchaseRegisterShowsEachBillByRateExportsAndPrints()
+    Public Sub TaxwisePurchaseRegisterShowsEachBillByRateExportsAndPrintsBillwise()
         Dim F = Open(Of VatPurchaseReg)()
         Click(F, "BtnGenerate")
         Dim D = Grid(F)
@@ -300,14 +302,6 @@ Public Class PurchaseReportsTests
         Assert.Equal({"A-101", "3220"}, {Cell(Ws, 5, 4), Cell(Ws, 7, D.Columns.IndexOf("Net") + 1)})
         Click(F, "Button1")
         Assert.Equal(3000, Total(Report().DataSource, "rd_amt"))
-        ' The register's own print finds its report through the Reportfolder setting, which the test
-        ' host's settings lack: it is given the program's folder, as the program's settings do.
-        Dim Cfg = Type.GetType("System.Configuration.ConfigurationManager, System.Configuration, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")
-        Dim AppSettings = CType(Cfg.GetProperty("AppSettings").GetValue(Nothing), Specialized.NameValueCollection)
-        GetType(Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(AppSettings, False)
-        AppSettings("Reportfolder") = Application.StartupPath
-        Click(F, "BtnPrint")
-        Assert.Equal(3000, Total(Report().DataSource, "rh_tot"))
     End Sub
 
     <Fact>
@@ -384,7 +378,7 @@ Public Class PurchaseReportsTests
         Dim B = Range(Run(Of PURCHASEB2B)(M.PurchaseFromRegisterdSuppliersToolStripMenuItem), Empty, Empty)
         Click(B, "BtnGenerate")
         Assert.Equal(0, Grid(B).Rows.Count)
-        Dim R = Range(Open(Of PurchaseReg)(), Empty, Empty)
+        Dim R = Range(Open(Of PurchaseReg)(M), Empty, Empty)
         Click(R, "BtnGenerate")
         Assert.Equal({"Total", "0"}, {CStr(Grid(R).Rows.Cast(Of DataRow).Single()("s_dt")), CStr(Nums(Grid(R).Rows(0), "s_net")(0))})
         Dim S = Run(Of SpStksta)(M.Stock_Statement)

@@ -327,4 +327,58 @@ Public Class PurchasesTests
         F.Dispose()
         O.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub OpeningEntryStocksTheItemsAtTheirRates()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As OpEntry = Open(Of OpEntry)(Main.Opening_Entry)
+        Dim i As Integer = NewLine(F.DgvItem)
+        Type(F.DgvItem, 1, i, A)
+        Type(F.DgvItem, 3, i, 25)
+        Type(F.DgvItem, 6, i, 17)
+        F.BtnUpdate.PerformClick()
+        Assert.Equal(25.0, CDbl(Sql("SELECT ST_QTY FROM STOMAS WHERE ST_COD='" & A & "' AND ST_TC='OP'")))
+        Assert.Equal(17.0, CDbl(Sql("SELECT PM_SRT FROM PROMAS WHERE PM_COD='" & A & "'")))
+        F.Dispose()
+    End Sub
+
+    ' STOREGRct, which nothing opens, posts its GRN without the account posting grid.
+    <Fact>
+    Public Sub StoreGrnIsPostedToStock()
+        Dim Main As Mainform = Login()
+        Dim Sup As String = NewSupplier(), A As String = NewProduct(10)
+        Dim F As New STOREGRct With {.MdiParent = Main}
+        F.Show()
+        Raise(F.txtVouNo, "Validating", New CancelEventArgs)
+        Enter(F.txtBillNo, NewCode("G"))
+        Enter(F.txtSupCode, Sup)
+        Dim i As Integer = NewLine(F.DgvItem)
+        Type(F.DgvItem, 1, i, A)
+        Type(F.DgvItem, 3, i, 8)
+        F.BtnUpdate.PerformClick()
+        Assert.Contains(Messages, Function(M) M.StartsWith("Updation Over.  Grn No is "))
+        Assert.Equal(8.0, Stock(A))
+        F.Dispose()
+    End Sub
+
+    ' DumGRct, which only Mainform2 opens, posts the receipt without stock (upd_dumpurchase).
+    <Fact>
+    Public Sub DummyPurchaseIsPostedAsAReceipt()
+        Dim Main As Mainform = Login()
+        Dim Sup As String = NewSupplier(), A As String = NewProduct(10), Bill As String = NewCode("D")
+        Dim F As New DumGRct With {.MdiParent = Main}
+        F.Show()
+        Raise(F.txtVouNo, "Validating", New CancelEventArgs)
+        Enter(F.txtBillNo, Bill)
+        Enter(F.txtSupCode, Sup)
+        Dim i As Integer = NewLine(F.DgvItem)
+        Type(F.DgvItem, 1, i, A)
+        Type(F.DgvItem, 3, i, 3)
+        F.BtnUpdate.PerformClick()
+        Assert.Contains(Messages, Function(M) M.StartsWith("Updation Over.  Grn No is "))
+        Assert.Equal(3.0, CDbl(Sql("SELECT RD_QTY FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "' AND RD_PC='" & A & "'")))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'")))
+        F.Dispose()
+    End Sub
 End Class
