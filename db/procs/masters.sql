@@ -390,9 +390,9 @@ SET NOCOUNT ON
 IF @editdata=0 AND EXISTS(SELECT * FROM CUSMAS WHERE CU_CODE=@cu_code)
  RAISERROR('Customer code exists',16,1)
 ELSE IF @editdata=0
- INSERT INTO CUSMAS(CU_CODE,CU_NAME,CU_AD1,CU_AD2,CU_AD3,CU_ADD3,CU_PH,CU_MOBILE,CU_FAX,CU_EMAIL,CU_TIN,CU_IDNO,
+ INSERT INTO CUSMAS(CU_CODE,CU_COD,CU_NAME,CU_AD1,CU_AD2,CU_AD3,CU_ADD3,CU_PH,CU_MOBILE,CU_FAX,CU_EMAIL,CU_TIN,CU_IDNO,
  CU_BTYP,CU_LIM,CU_POINT,CU_FTYP)
- VALUES(@cu_code,@cu_name,@cu_ad1,@cu_ad2,@cu_ad3,@cu_ad3,@cu_ph,@cu_mobile,@cu_fax,@cu_email,@cu_tin,@cu_idno,
+ VALUES(@cu_code,@cu_code,@cu_name,@cu_ad1,@cu_ad2,@cu_ad3,@cu_ad3,@cu_ph,@cu_mobile,@cu_fax,@cu_email,@cu_tin,@cu_idno,
  CONVERT(VARCHAR(1),@cu_Btyp),@Cu_Lim,ISNULL(@Cu_point,0),CONVERT(VARCHAR(1),@Cu_ftyp))
 ELSE
  UPDATE CUSMAS SET CU_NAME=@cu_name,CU_AD1=@cu_ad1,CU_AD2=@cu_ad2,CU_AD3=@cu_ad3,CU_ADD3=@cu_ad3,CU_PH=@cu_ph,
