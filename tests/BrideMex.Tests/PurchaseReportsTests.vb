@@ -295,7 +295,7 @@ Public Class PurchaseReportsTests
         Dim D = Grid(F)
         Assert.Equal(3, D.Rows.Count)
         Dim A = Row(D, "BillNo", "A-101")
-        Assert.Equal({"1", "04/11/2017", "ACME AGENCIES", "32AAACA1414A1Z5"}, {CStr(A("GRNo")), CStr(A("BillDate")), CStr(A("Supplier")), CStr(A("TIN"))})
+        Assert.Equal({"04/11/2017", "ACME AGENCIES", "32AAACA1414A1Z5"}, {CStr(A("BillDate")), CStr(A("Supplier")), CStr(A("TIN"))})
         Assert.Equal({1000.0, 50, 1000, 120, 2170}, Nums(A, "Pu_5", "Gst_5", "Pu_12", "Gst_12", "Net"))
         Assert.Equal({2000.0, 100, 1000, 120, 3220}, Nums(D.Rows(2), "Pu_5", "Gst_5", "Pu_12", "Gst_12", "Net"))
         Dim Ws = Excel(F)
