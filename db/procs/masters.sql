@@ -409,6 +409,14 @@ SELECT * FROM CUSMAS WITH (NOLOCK) WHERE CU_CODE=@cu_code AND (ISNULL(@typ,'')='
 END
 GO
 
+-- A customer by mobile number (Billing's mobile box).
+CREATE PROCEDURE GET_CUSMASMOB @cu_mobile VARCHAR(15) AS
+BEGIN
+SET NOCOUNT ON
+SELECT * FROM CUSMAS WITH (NOLOCK) WHERE CU_MOBILE=@cu_mobile
+END
+GO
+
 -- A customer on a bill, a return or a redeem is not deleted.
 CREATE PROCEDURE DEL_CUSMAS @cu_code VARCHAR(15),@trnexist INT OUTPUT AS
 BEGIN
