@@ -282,7 +282,7 @@ Public Class PurchaseReportsTests
         Click(F, "BtnView")
         Assert.Equal(30, Total(Report().DataSource, "cl_qty"))
         Click(F, "BtnPrint")
-        Dim Printed = IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print"), "STOCKSTATEMENT_*").OrderBy(AddressOf IO.File.GetLastWriteTime).Last()
+        Dim Printed = {IO.Path.GetFullPath("Print"), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print")}.Where(AddressOf IO.Directory.Exists).SelectMany(Function(D) IO.Directory.GetFiles(D, "STOCKSTATEMENT_*")).OrderBy(AddressOf IO.File.GetLastWriteTime).Last()
         Assert.Contains("PR14C | PR14 COMPANY | 33 | 2772", IO.File.ReadAllText(Printed))
         Dim Ws = Excel(F)
         Assert.Equal("PR14 COMPANY", Enumerable.Range(1, 6).Select(Function(N) Cell(Ws, N, 2)).First(Function(V) V = "PR14 COMPANY"))
