@@ -335,19 +335,6 @@ Public Class GSTR1HSNNEW
     ' CSV of the HSN grid with the Excel export's columns (0 to Totcols - 1), written to
     ' StartupPath/CSV/GSTR1HSNNEW.csv.
     Private Sub BtnCsv_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCsv.Click
-        Dim Fl As String = Application.StartupPath & "/CSV/" & Me.GetType().Name & ".csv"
-        Dim Ln As String
-        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
-        Using Sw As New System.IO.StreamWriter(Fl)
-            For i As Integer = -1 To RptView.RowCount - 1
-                If i >= 0 AndAlso RptView.Rows(i).IsNewRow Then Exit For
-                Ln = ""
-                For j As Integer = 0 To Totcols - 1
-                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, RptView.Columns(j).HeaderText, RptView.Rows(i).Cells(j).Value))), """", """""") & """"
-                Next
-                Sw.WriteLine(Ln)
-            Next
-        End Using
-        MsgBox("Saved to " & Fl)
+        WriteGridCsv(RptView, Totcols, Me.GetType().Name)
     End Sub
 End Class

@@ -676,5 +676,25 @@ L0:
 
     End Function
 
+    ''' <summary>
+    ''' Writes a report grid's first Cols columns, headings first, to StartupPath/CSV/Name.csv with
+    ''' each value quoted, and says where. The grid's blank new row is left out.
+    ''' </summary>
+    Public Sub WriteGridCsv(ByVal Grid As DataGridView, ByVal Cols As Integer, ByVal Name As String)
+        Dim Fl As String = Application.StartupPath & "/CSV/" & Name & ".csv"
+        Dim Ln As String
+        System.IO.Directory.CreateDirectory(Application.StartupPath & "/CSV")
+        Using Sw As New System.IO.StreamWriter(Fl)
+            For i As Integer = -1 To Grid.RowCount - 1
+                If i >= 0 AndAlso Grid.Rows(i).IsNewRow Then Exit For
+                Ln = ""
+                For j As Integer = 0 To Cols - 1
+                    Ln = Ln & If(j = 0, "", ",") & """" & Replace(Trim(RnullS(If(i < 0, Grid.Columns(j).HeaderText, Grid.Rows(i).Cells(j).Value))), """", """""") & """"
+                Next
+                Sw.WriteLine(Ln)
+            Next
+        End Using
+        MsgBox("Saved to " & Fl)
+    End Sub
 
 End Module
