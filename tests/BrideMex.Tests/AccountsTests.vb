@@ -17,11 +17,6 @@ Public Class AccountsTests
         End Using
     End Function
 
-    ' Raises a control's event as Windows does (OnValidating, OnRowValidating...).
-    Private Shared Sub Raise(Ctl As Object, EventName As String, Arg As EventArgs)
-        Ctl.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Arg.GetType()}, Nothing).Invoke(Ctl, {Arg})
-    End Sub
-
     Private Shared Function Unique() As String
         Seq += 1
         Return Format(Now, "HHmmss") & Seq

@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports Newtonsoft.Json
 
 ''' <summary>
@@ -10,13 +9,6 @@ Imports Newtonsoft.Json
 ''' </summary>
 Public Class EInvoiceTests
     Private Shared Seq As Integer
-
-    Private Shared Function Sql(Text As String) As Object
-        Using Cn As New SqlConnection(m_Constring)
-            Cn.Open()
-            Return New SqlCommand(Text, Cn).ExecuteScalar()
-        End Using
-    End Function
 
     ' A bill (Head SALHEAD) or credit note (SRETHEAD) of today of one item of 100 + 18 GST to a new
     ' customer with GSTIN Tin; gives its number.

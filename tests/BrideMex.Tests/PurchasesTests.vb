@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Data.SqlClient
 
 ''' <summary>
 ''' The purchase and store screens from Mainform (Transaction and Store are hidden: their items are
@@ -9,13 +8,6 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class PurchasesTests
     Private Shared Seq As Integer
-
-    Private Shared Function Sql(Text As String) As Object
-        Using Cn As New SqlConnection(m_Constring)
-            Cn.Open()
-            Return New SqlCommand(Text, Cn).ExecuteScalar()
-        End Using
-    End Function
 
     Private Shared Function NewCode(Prefix As String) As String
         Seq += 1
@@ -49,11 +41,6 @@ Public Class PurchasesTests
     Private Shared Function Stock(Code As String) As Double
         Return CDbl(Sql("SELECT ISNULL(SUM(ST_QTY),0) FROM STOMAS WHERE ST_COD='" & Code & "'"))
     End Function
-
-    ' Raises a control's event as Windows does (OnValidating, OnCellEndEdit...).
-    Private Shared Sub Raise(Ctl As Object, EventName As String, Arg As EventArgs)
-        Ctl.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Arg.GetType()}, Nothing).Invoke(Ctl, {Arg})
-    End Sub
 
     ' Types Text into a box and leaves it.
     Private Shared Sub Enter(Ctl As Control, Text As String)

@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Data.SqlClient
 
 ''' <summary>
 ''' The sales screens from Mainform (Transaction is hidden: its items are clicked with PerformClick).
@@ -9,13 +8,6 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class SalesTests
     Private Shared Seq As Integer
-
-    Private Shared Function Sql(Text As String, Optional Cons As String = Nothing) As Object
-        Using Cn As New SqlConnection(If(Cons, m_Constring))
-            Cn.Open()
-            Return New SqlCommand(Text, Cn).ExecuteScalar()
-        End Using
-    End Function
 
     Private Shared Function NewProduct(Rate As Double) As String
         Seq += 1
@@ -28,11 +20,6 @@ Public Class SalesTests
     Private Shared Function Stock(Code As String) As Double
         Return CDbl(Sql("SELECT SUM(ST_QTY) FROM STOMAS WHERE ST_COD='" & Code & "'"))
     End Function
-
-    ' Raises a control's event as Windows does (OnValidating, OnKeyDown, OnCellEndEdit...).
-    Private Shared Sub Raise(Ctl As Object, EventName As String, Arg As EventArgs)
-        Ctl.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Arg.GetType()}, Nothing).Invoke(Ctl, {Arg})
-    End Sub
 
     Private Shared Sub AddItem(F As Billing, Code As String, Qty As Double)
         F.ActiveControl = F.TxtQty

@@ -52,4 +52,17 @@ Public Module TestSupport
             End If
         Next
     End Sub
+
+    ''' <summary>Runs Text on the trading database, or on Cons, and gives the first value.</summary>
+    Public Function Sql(Text As String, Optional Cons As String = Nothing) As Object
+        Using Cn As New SqlClient.SqlConnection(If(Cons, m_Constring))
+            Cn.Open()
+            Return New SqlClient.SqlCommand(Text, Cn).ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Raises a control's event as Windows does (OnValidating, OnKeyDown, OnCellEndEdit...).</summary>
+    Public Sub Raise(Ctl As Object, EventName As String, Arg As EventArgs)
+        Ctl.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Arg.GetType()}, Nothing).Invoke(Ctl, {Arg})
+    End Sub
 End Module

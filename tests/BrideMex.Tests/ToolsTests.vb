@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.Reflection
 
 ''' <summary>
@@ -14,13 +13,6 @@ Public Class ToolsTests
         M = Login()
         Answer = DialogResult.Yes
     End Sub
-
-    Private Function Db(Sql As String) As Object
-        Using Cn As New SqlConnection(m_Constring)
-            Cn.Open()
-            Return New SqlCommand(Sql, Cn).ExecuteScalar()
-        End Using
-    End Function
 
     ' A workbook of Sheets sheets whose last one holds Rows from row First down (row 1 a heading).
     Private Function Book(Sheets As Integer, First As Integer, ParamArray Rows As Object()()) As String
@@ -79,7 +71,7 @@ Public Class ToolsTests
             "INSERT INTO RCTHEAD(RH_GRN,RH_TC,RH_BRCOD,RH_DT,RH_RN,RH_SUP,RH_BDT,RH_TOT,RH_DISAMT,RH_TAX,RH_COI,RH_FLG) VALUES(8801,'25','001','2022-07-05','A" & U & "','T" & U & "','2022-07-05',1000,0,50,0,'')",
             "INSERT INTO RCTHEAD(RH_GRN,RH_TC,RH_BRCOD,RH_DT,RH_RN,RH_SUP,RH_BDT,RH_TOT,RH_DISAMT,RH_TAX,RH_COI,RH_FLG) VALUES(8802,'25','001','2022-07-08','B" & U & "','T" & U & "','2022-07-08',2000,0,360,0,'')",
             "INSERT INTO RCTDET(RD_RHID,RD_TC,RD_BRCOD,RD_GRN,RD_SNO,RD_PC,RD_QTY,RD_PRT,RD_NRT,RD_AMT,RD_DISAMT,RD_PTAX,RD_TAXAMT) SELECT RH_ID,'25','001',RH_GRN,1,'X',10,100,105,RH_TOT,0,CASE WHEN RH_TAX=50 THEN 5 ELSE 18 END,RH_TAX FROM RCTHEAD WHERE RH_SUP='T" & U & "'"}
-            Db(S)
+            Sql(S)
         Next
         ' The portal's B2B sheet (the fourth): GSTIN, supplier, bill no, type, date, value, place,
         ' reverse charge, rate, taxable, IGST, CGST, SGST, cess, period, filing date; data from row 7.
@@ -94,8 +86,8 @@ Public Class ToolsTests
         F.cmdSave.PerformClick()
         Assert.Equal({"Over", "Over"}, Messages.ToArray())
         ' Imported twice, each invoice is there once.
-        Assert.Equal(3, CInt(Db("SELECT COUNT(*) FROM GSTR2B WHERE G2B_GSTN='" & Gst & "'")))
-        Assert.Equal(590, CDbl(Db("SELECT G2B_NET FROM GSTR2B WHERE G2B_BILLNO='C" & U & "' AND G2B_BDT='2022-07-20' AND G2B_FDT='2022-08-11'")))
+        Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM GSTR2B WHERE G2B_GSTN='" & Gst & "'")))
+        Assert.Equal(590, CDbl(Sql("SELECT G2B_NET FROM GSTR2B WHERE G2B_BILLNO='C" & U & "' AND G2B_BDT='2022-07-20' AND G2B_FDT='2022-08-11'")))
 
         M.GSTR2_Matching.PerformClick()
         Dim G = M.MdiChildren.OfType(Of GSTR2MATCHNEW)().Last()
@@ -119,12 +111,12 @@ Public Class ToolsTests
             {"K2" & U, "KURTA BLUE", "APPAREL", "NOS", "", "891" & U, 549, 320})
         F.cmdAp.PerformClick()
         Assert.Contains("Over", Messages)
-        Assert.Equal("KURTA BLUE|891" & U & "|549|320", CStr(Db("SELECT PM_NM+'|'+PM_BARCODE+'|'+CONVERT(VARCHAR,PM_SRT)+'|'+CONVERT(VARCHAR,PM_PRT) FROM PROMAS WHERE PM_COD='K2" & U & "'")))
+        Assert.Equal("KURTA BLUE|891" & U & "|549|320", CStr(Sql("SELECT PM_NM+'|'+PM_BARCODE+'|'+CONVERT(VARCHAR,PM_SRT)+'|'+CONVERT(VARCHAR,PM_PRT) FROM PROMAS WHERE PM_COD='K2" & U & "'")))
         ' A code already there takes the new sheet's rates; nothing is added twice.
         F.TxtFilename.Text = Book(1, 2, {"K2" & U, "KURTA BLUE", "APPAREL", "NOS", "", "891" & U, 599, 330})
         F.cmdAp.PerformClick()
-        Assert.Equal(599, CDbl(Db("SELECT PM_SRT FROM PROMAS WHERE PM_COD='K2" & U & "'")))
-        Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM PROMAS WHERE PM_COD LIKE 'K_" & U & "'")))
+        Assert.Equal(599, CDbl(Sql("SELECT PM_SRT FROM PROMAS WHERE PM_COD='K2" & U & "'")))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM PROMAS WHERE PM_COD LIKE 'K_" & U & "'")))
     End Sub
 
     <Fact>
