@@ -124,8 +124,9 @@ Public Class VatPurchaseReg
         m_Dt.Columns.Add(New DataColumn("Coin", GetType(String)))
         m_Dt.Columns.Add(New DataColumn("Net", GetType(String)))
         m_Dt.Columns.Add(New DataColumn("s_flg", GetType(String)))
-        ' Adds the 7 leading and 5 trailing fixed columns, so Totcols equals m_Dt's column count
-        ' and Totcols - 1 is the index of s_flg, the last column.
+        m_Dt.Columns.Add(New DataColumn("s_id", GetType(String)))
+        ' Adds the 7 leading and 5 trailing fixed columns, so Totcols - 1 is the index of s_flg; the
+        ' bill's id (s_id, hidden, which Enter reads) follows it and is not exported.
         Totcols = Totcols + 12
         Tadd = 0
         Tless = 0
@@ -149,6 +150,7 @@ Public Class VatPurchaseReg
                 Slno = Slno + 1
                 ' Slno counts rows added so far, so Slno - 1 is the index of the row just added.
                 m_Dt.Rows.Add(Slno, VDt, Vinv, Vbillno, VCname, Vbranchnm, VTinno)
+                m_Dt.Rows(Slno - 1)("s_id") = VHdrId
                 Vexpr = ""
                 VPTaxCols = 0
                 For I = 1 To vX
@@ -204,6 +206,7 @@ Public Class VatPurchaseReg
         ' The loop writes a bill only when the next one starts, so the last bill is flushed here.
         Slno = Slno + 1
         m_Dt.Rows.Add(Slno, VDt, Vinv, Vbillno, VCname, Vbranchnm, VTinno)
+        m_Dt.Rows(Slno - 1)("s_id") = VHdrId
         Vexpr = ""
         VPTaxCols = 0
         For I = 1 To vX
@@ -262,6 +265,7 @@ Public Class VatPurchaseReg
         RptView.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         ' s_flg is internal and is hidden on screen.
         RptView.Columns.Item("s_flg").Visible = False
+        RptView.Columns.Item("s_id").Visible = False
         For i1 = 1 To 1
             For I = 1 To 12 + vX
                 RptView.Rows(Slno - 1).Cells(I).Style.BackColor = Color.SteelBlue

@@ -298,6 +298,13 @@ Public Class PurchaseReportsTests
         Assert.Equal({"04/11/2017", "ACME AGENCIES", "32AAACA1414A1Z5"}, {CStr(A("BillDate")), CStr(A("Supplier")), CStr(A("TIN"))})
         Assert.Equal({1000.0, 50, 1000, 120, 2170}, Nums(A, "Pu_5", "Gst_5", "Pu_12", "Gst_12", "Net"))
         Assert.Equal({2000.0, 100, 1000, 120, 3220}, Nums(D.Rows(2), "Pu_5", "Gst_5", "Pu_12", "Gst_12", "Net"))
+        ' Enter on B-201 shows that receipt's one line.
+        F.RptView.CurrentCell = F.RptView.Rows(D.Rows.IndexOf(Row(D, "BillNo", "B-201"))).Cells("Date")
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.RptView, {New KeyEventArgs(Keys.Enter)})
+        Assert.True(F.DgvItem.Visible)
+        Dim I = Grid(F, "DgvItem").Rows.Cast(Of DataRow).Single()
+        Assert.Equal("PR14P1", CStr(I("s_code")))
+        Assert.Equal({20.0, 50, 1000, 50}, Nums(I, "s_qty", "s_prt", "s_amt", "s_tax"))
         Dim Ws = Excel(F)
         Assert.Equal({"A-101", "3220"}, {Cell(Ws, 5, 4), Cell(Ws, 7, D.Columns.IndexOf("Net") + 1)})
         Click(F, "Button1")
