@@ -218,7 +218,7 @@ Partial Public Class GRct
             End If
             LastCol = 24
             ' A width of 0 and hidden keep the value in each row without any space on screen.
-            .Item("TRD_OCOD").Width = 0
+            .Item("TRD_OCOD").Width = 5
             .Item("TRD_OCOD").Visible = False
             .Item("TRD_DISAMT").HeaderText = "Dis.Amt"
             .Item("TRD_DISAMT").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight

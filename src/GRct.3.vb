@@ -34,7 +34,7 @@ Partial Public Class GRct
                 Akdumfirst = False
                 Clearflex()
             End If
-
+            DgvItem.AllowUserToAddRows = False
             For Each R As DataRow In Dt.Rows
                 ' Values must stay in the column order of SpDt. The net column is total plus tax
                 ' less discount, e.g. 1000 + 50 - 20 = 1030. The two zeros fill the margin
@@ -43,6 +43,7 @@ Partial Public Class GRct
                                             TransformN(rnull(R("TRD_PRT")), 9, m_IDecpos), TransformN(rnull(R("TRD_MRP")), 9, m_IDecpos), TransformN(rnull(R("TRD_SRT")), 9, m_IDecpos), RnullS(R("TRD_GOD")), rnull(R("TRD_FRQ")), rnull(R("TRD_REPL")), TransformN(rnull(R("TRD_DIS")), 6, 2), TransformN(rnull(R("TRD_DIS2")), 6 + 4, 2), rnull(R("TRD_SHO")), _
                                             TransformN(rnull(R("TRD_TOT")), 6 + 6, m_IDecpos), RnullS(R("TRD_OCOD")), rnull(R("TRD_DISAMT")), TransformN(rnull(R("TRD_TAXAMT")), 12, m_IDecpos), RnullS(R("TRD_MBARCODE")), TransformN(rnull(R("TRD_TOT")) + rnull(R("TRD_TAXAMT")) - rnull(R("TRD_DISAMT")), 12, m_IDecpos), 0, 0, TransformN(rnull(R("TRD_ADDDISAMT")), 12, m_IDecpos), rnull(R("TRD_CESS")), rnull(R("TRD_CESS2")), RnullS(R("TRD_HSN"))})
             Next
+            DgvItem.AllowUserToAddRows = True
 
             ' The next line number follows the rows already in the grid.
             Me.TxtSlno.Text = DgvItem.Rows.Count + 1

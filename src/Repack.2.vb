@@ -415,6 +415,7 @@ Public Class Repack
     End Sub
 
     Private Sub DgvItem_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvItem.RowEnter
+        On Error Resume Next
         ' Serial numbers are one-based: row index 0 shows 1.
         DgvItem(0, e.RowIndex).Value = e.RowIndex + 1
 

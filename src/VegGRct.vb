@@ -144,7 +144,7 @@ Public Class VegGRct
             ' LastCol is the Mobile No. column; Enter there goes back to the start of the row.
             LastCol = 8
 
-            .Item("TRD_OCOD").Width = 0
+            .Item("TRD_OCOD").Width = 5
             .Item("TRD_OCOD").Visible = False
             .Item("TRD_OCOD").DisplayIndex = 9
         End With
@@ -898,11 +898,13 @@ Public Class VegGRct
         ' The date is passed as the picker's short-date text. This replaces Dt with the order
         ' lines.
         Csrdatafn.GetORDERFORM(Trim(DtpFr.Text), Dt, 0)
+        DgvItem.AllowUserToAddRows = False
         For Each Dr As DataRow In Dt.Rows
             ' Order lines are added without rates or amount and with Credit off. The code also
             ' goes into TRD_OCOD. Calc_Total renumbers the serials.
             SpDt.Rows.Add(SpDt.Rows.Count, RnullS(Dr("od_PC")), RnullS(Dr("PM_NM")), rnull(Dr("od_QTY")), "", "", "", 0, "", RnullS(Dr("od_pc")))
         Next
+        DgvItem.AllowUserToAddRows = True
         Call Calc_Total()
         DgvItem.CurrentCell = DgvItem.Rows(DgvItem.Rows.Count - 1).Cells(1)
 

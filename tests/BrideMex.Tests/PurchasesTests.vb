@@ -71,13 +71,15 @@ Public Class PurchasesTests
         Return Application.OpenForms.OfType(Of Rpt_Viewer)().Last().CrptV.Text
     End Function
 
-    ' A new grid line. Under Mono a bound grid that offers its own new row shows a line added to its
-    ' table as that blank new row, so the grid is kept to the table's lines.
+    ' A new grid line, as typing in the grid's new row gives one. Under Mono the new row of a bound
+    ' grid takes one typed line at most, and shows a line added to the table as that blank row, so the
+    ' line is added with the new row off for the moment, as the screens fill their grids.
     Private Shared Function NewLine(G As DataGridView) As Integer
         G.FindForm().ActiveControl = G
         G.AllowUserToAddRows = False
         CType(G.DataSource, DataTable).Rows.Add()
-        Return G.Rows.Count - 1
+        G.AllowUserToAddRows = True
+        Return G.Rows.Count - 2
     End Function
 
     ' The purchase header and one grid line per product: quantity, buying and selling rate.
@@ -128,17 +130,21 @@ Public Class PurchasesTests
     Public Sub SavedPurchaseIsLoadedEditedAndSaved()
         Dim Main As Mainform = Login()
         Dim Sup As String = NewSupplier(), Bill As String = NewCode("B")
-        Dim Codes As String() = {NewProduct(10), NewProduct(20)}
+        Dim Codes As String() = {NewProduct(10), NewProduct(20), NewProduct(30)}
         Dim F As GRct = Open(Of GRct)(Main.Purchase)
-        EnterPurchase(F, Sup, Bill, Codes, {5, 6})
+        EnterPurchase(F, Sup, Bill, Codes, {5, 6, 7})
         F.Btnsave.PerformClick()
         Dim Vn As Double = CDbl(Sql("SELECT TRH_VN FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'"))
         Enter(F.txtVouNo, Vn.ToString())
         Assert.Equal(Sup, F.txtSupCode.Text)
-        Assert.Equal(Codes(1), F.DgvItem(1, 1).Value)
+        ' All three lines show, then the grid's new row, and they are in the totals.
+        Assert.Equal(Codes, From R As DataGridViewRow In F.DgvItem.Rows Where Not R.IsNewRow Select Convert.ToString(R.Cells(1).Value))
+        Assert.Equal(399.0, Val(F.LblNet.Text))
         Type(F.DgvItem, 3, 1, 9)
+        Assert.Equal(462.0, Val(F.LblNet.Text))
         F.Btnsave.PerformClick()
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'")))
+        Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM TRCTDET WHERE TRD_VN=" & Vn)))
         Assert.Equal(9.0, CDbl(Sql("SELECT TRD_QTY FROM TRCTDET WHERE TRD_VN=" & Vn & " AND TRD_PC='" & Codes(1) & "'")))
         F.Dispose()
     End Sub
