@@ -13,7 +13,8 @@ if [ "${1:-}" = stop ]; then
 fi
 
 # PostgreSQL: Debian's cluster, a superuser role and a fresh database for the stand-in.
-ver=$(ls /etc/postgresql | sort -n | tail -1)
+ver=$(ls /usr/lib/postgresql | sort -n | tail -1)
+[ -d "/etc/postgresql/$ver/main" ] || pg_createcluster "$ver" main
 pg_ctlcluster "$ver" main status >/dev/null 2>&1 || pg_ctlcluster "$ver" main start
 as_pg() { if [ "$(id -u)" = 0 ]; then su postgres -c "$1"; else sh -c "$1"; fi; }
 as_pg "psql -qtAc \"select 1 from pg_roles where rolname='bridemex'\" | grep -q 1 || psql -qc \"create role bridemex login superuser password 'bridemex'\""
