@@ -697,4 +697,33 @@ L0:
         MsgBox("Saved to " & Fl)
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a bound grid's own new row loses the lines typed into it. The entry grids call this
+    ''' where they bind or clear their table: the grid's new row is turned off and the table keeps one
+    ''' blank line at its end; when an edit ends and the last line has a value in the code column
+    ''' CodeCol, the next blank line is added. BlankLine tells such a line, which a save leaves out.
+    ''' </summary>
+    Public Sub KeepNewLine(ByVal Grid As DataGridView, Optional ByVal CodeCol As Integer = 1)
+        Grid.AllowUserToAddRows = False
+        NewLineCols(Grid) = CodeCol
+        RemoveHandler Grid.CellEndEdit, AddressOf NewLine_CellEndEdit
+        AddHandler Grid.CellEndEdit, AddressOf NewLine_CellEndEdit
+        AddNewLine(Grid)
+    End Sub
+
+    Private NewLineCols As New Dictionary(Of DataGridView, Integer)
+
+    Private Sub NewLine_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        If Not CType(sender, DataGridView).AllowUserToAddRows Then AddNewLine(sender)
+    End Sub
+
+    Private Sub AddNewLine(ByVal Grid As DataGridView)
+        Dim Dt As DataTable = TryCast(Grid.DataSource, DataTable)
+        If Dt Is Nothing Then Exit Sub
+        If Dt.Rows.Count = 0 OrElse Not BlankLine(Dt.Rows(Dt.Rows.Count - 1), NewLineCols(Grid)) Then Dt.Rows.Add()
+    End Sub
+
+    Public Function BlankLine(ByVal Row As DataRow, Optional ByVal CodeCol As Integer = 1) As Boolean
+        Return Row.RowState = DataRowState.Deleted OrElse Trim(RnullS(Row(CodeCol))) = ""
+    End Function
 End Module
