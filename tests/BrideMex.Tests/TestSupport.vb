@@ -65,4 +65,14 @@ Public Module TestSupport
     Public Sub Raise(Ctl As Object, EventName As String, Arg As EventArgs)
         Ctl.GetType().GetMethod("On" & EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {Arg.GetType()}, Nothing).Invoke(Ctl, {Arg})
     End Sub
+
+    ''' <summary>Types Text into a grid cell as a user does, through the grid's own editing control: the cell made current, the edit begun, the text typed, the edit ended.</summary>
+    Public Sub TypeCell(G As DataGridView, Col As Integer, Row As Integer, Text As String)
+        G.Focus()
+        G.CurrentCell = G(Col, Row)
+        G.BeginEdit(True)
+        G.EditingControl.Text = Text
+        G.EndEdit()
+        Application.DoEvents()
+    End Sub
 End Module
