@@ -6,4 +6,6 @@ cd "$(dirname "$0")"
 bash services.sh
 dotnet build src/BrideMex.vbproj -nologo -v q -o /tmp/bridemex-run/app
 cd /tmp/bridemex-run/app
+# The program writes and reads dates as dd/MM/yyyy: it runs in the culture it was written for.
+export LANG=en_GB.UTF-8
 if [ -n "${DISPLAY:-}" ]; then exec mono BrideMex.exe; else exec xvfb-run -a -s "-screen 0 1280x800x24" mono BrideMex.exe; fi

@@ -275,15 +275,11 @@ Public Class AccountsTests
 
     ''' <summary>
     ''' Bill-wise: a bill of 800 on the customer (a journal line with its number), a receipt of 500
-    ''' adjusted against it in the bill panel; Outstanding shows the 300 still due. The screens
-    ''' write bill dates as dd/MM/yyyy and read them back in the user's culture, so the test runs in
-    ''' one that writes dates so.
+    ''' adjusted against it in the bill panel; Outstanding shows the 300 still due.
     ''' </summary>
     <Fact>
     Public Sub ReceiptIsAdjustedAgainstABill()
         Dim Main As Mainform = Login()
-        Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
         m_Sysc.Boutstanding = True
         Try
             Dim Br As String = NewBranch()
@@ -326,7 +322,6 @@ Public Class AccountsTests
             O.Close()
         Finally
             m_Sysc.Boutstanding = False
-            Threading.Thread.CurrentThread.CurrentCulture = Culture
         End Try
     End Sub
 
