@@ -41,7 +41,7 @@ Public Class ClassBarcodeFn
     Public Sub Getecrnheadforupload(ByVal Dat As String, ByVal Fil As String, ByRef Dt As DataTable)
         Dim ds As New DataSet
         Try
-            ds = Srv.GET_INVHEADFORECRNOTE(m_Constring, Dat, Fil, "api_user", "<API_PASSWORD>")
+            ds = Srv.GET_INVHEADFORECRNOTE(m_Constring, Dat, Fil, "SERVICE_USER", "SERVICE_PASSWORD")
             Dt = ds.Tables(0)
         Catch ex As Exception
             MessageBox.Show(ex.Message + Environment.NewLine)
@@ -50,7 +50,7 @@ Public Class ClassBarcodeFn
     Public Sub Geteinvheadforupload(ByVal Dat As String, ByVal Fil As String, ByRef Dt As DataTable)
         Dim ds As New DataSet
         Try
-            ds = Srv.GET_INVHEADFOREINVOICE(m_Constring, Dat, Fil, "api_user", "<API_PASSWORD>")
+            ds = Srv.GET_INVHEADFOREINVOICE(m_Constring, Dat, Fil, "SERVICE_USER", "SERVICE_PASSWORD")
             Dt = ds.Tables(0)
         Catch ex As Exception
             MessageBox.Show(ex.Message + Environment.NewLine)
@@ -59,7 +59,7 @@ Public Class ClassBarcodeFn
     Public Sub GeteinvheadforCancel(ByVal Dat As String, ByVal Fil As String, ByRef Dt As DataTable)
         Dim ds As New DataSet
         Try
-            ds = Srv.GET_INVHEADFORECANCEL(m_Constring, Dat, Fil, "api_user", "<API_PASSWORD>")
+            ds = Srv.GET_INVHEADFORECANCEL(m_Constring, Dat, Fil, "SERVICE_USER", "SERVICE_PASSWORD")
             Dt = ds.Tables(0)
         Catch ex As Exception
             MessageBox.Show(ex.Message + Environment.NewLine)
@@ -68,7 +68,7 @@ Public Class ClassBarcodeFn
     Public Sub GeteCRNheadforCancel(ByVal Dat As String, ByVal Fil As String, ByRef Dt As DataTable)
         Dim ds As New DataSet
         Try
-            ds = Srv.GET_CRNHEADFORECANCEL(m_Constring, Dat, Fil, "api_user", "<API_PASSWORD>")
+            ds = Srv.GET_CRNHEADFORECANCEL(m_Constring, Dat, Fil, "SERVICE_USER", "SERVICE_PASSWORD")
             Dt = ds.Tables(0)
         Catch ex As Exception
             MessageBox.Show(ex.Message + Environment.NewLine)

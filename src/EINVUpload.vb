@@ -25,8 +25,7 @@ Public Class EINVUpload
         CmbMth.Items.Clear()
         CmbMth.Items.Add("Today")
         CmbMth.Items.Add("Current Month")
-        ' Get_months answers Nothing when it refuses these service credentials.
-        Dim Months As DataSet = B.Get_months("gst_user", "YOUR_PASSWORD", m_Constring)
+        Dim Months As DataSet = B.Get_months("service_user", "YOUR_SERVICE_PASSWORD", m_Constring)
         If Months IsNot Nothing Then
             For Each r As DataRow In Months.Tables(0).Rows
                 CmbMth.Items.Add(RnullS(r!m_nm))
@@ -85,7 +84,7 @@ Public Class EINVUpload
         For Each h As DataRow In Dt.Rows
             If Not CBool(h("Select")) Then Continue For
             Dim Bdt As String = Format(h("s_dt"), "yyyy-MM-dd")
-            Dim Items As DataTable = K.GET_INVDETFOREINVOICE(m_Constring, RnullS(h("s_no")), Bdt, RnullS(h("s_typ")), InvTable(), SaleTable(), "api_user", "<API_PASSWORD>").Tables(0)
+            Dim Items As DataTable = K.GET_INVDETFOREINVOICE(m_Constring, RnullS(h("s_no")), Bdt, RnullS(h("s_typ")), InvTable(), SaleTable(), "service_user", "YOUR_SERVICE_PASSWORD").Tables(0)
             Dim Doc As New EinvoiceRoot1Model
             Doc.Version = "1.1"
             Doc.TranDtls = New TranDtlsModel With {.TaxSch = "GST", .SupTyp = "B2B", .RegRev = "N", .IgstOnIntra = "N"}
@@ -130,7 +129,7 @@ Public Class EINVUpload
             Dim Res As EinvoiceResultModel = JsonConvert.DeserializeObject(Of EinvoiceResultModel)(Reply)
             If Convert.ToInt32(Res.Status) = 1 Then
                 Dim D As EinvoiceResultData = JsonConvert.DeserializeObject(Of EinvoiceResultData)(Res.Data)
-                K.UPDATEEINVOICE(Billno, Bdt, D.Irn, D.SignedQRCode, D.AckNo, CDate(D.AckDt), D.SignedInvoice, "api_user", "<API_PASSWORD>", m_Constring)
+                K.UPDATEEINVOICE(Billno, Bdt, D.Irn, D.SignedQRCode, D.AckNo, CDate(D.AckDt), D.SignedInvoice, "service_user", "YOUR_SERVICE_PASSWORD", m_Constring)
                 s = "Uploaded"
             Else
                 s = Reply.Replace("\", "")

@@ -19,8 +19,7 @@ Public Class EWAYBILL
         CmbMth.Items.Clear()
         CmbMth.Items.Add("Today")
         CmbMth.Items.Add("Current Month")
-        ' Get_months answers Nothing when it refuses these service credentials.
-        Dim Months As DataSet = B.Get_months("gst_user", "YOUR_PASSWORD", m_Constring)
+        Dim Months As DataSet = B.Get_months("service_user", "YOUR_SERVICE_PASSWORD", m_Constring)
         If Months IsNot Nothing Then
             For Each r As DataRow In Months.Tables(0).Rows
                 CmbMth.Items.Add(RnullS(r!m_nm))
