@@ -153,16 +153,16 @@ SELECT FM_COD F_COD,FM_NM F_NM,F_AD1,F_AD2,F_AD3,F_PHONE,F_STN,F_CSTN,FM_NM,FM_C
 END
 GO
 
--- Adds or changes firm @cod.
+-- Adds or changes firm @cod; its tax number is also the seller GSTIN (FM_ST) of the e-invoices.
 CREATE PROCEDURE ADD_firm @cod VARCHAR(1),@f_nm VARCHAR(50),@f_ad1 VARCHAR(50),@f_ad2 VARCHAR(50),@f_ad3 VARCHAR(50),
 @f_phone VARCHAR(50),@f_stn VARCHAR(50),@f_cstn VARCHAR(50) AS
 BEGIN
 SET NOCOUNT ON
 IF EXISTS(SELECT * FROM FIRM WHERE FM_COD=@cod)
- UPDATE FIRM SET FM_NM=@f_nm,F_AD1=@f_ad1,F_AD2=@f_ad2,F_AD3=@f_ad3,F_PHONE=@f_phone,F_STN=@f_stn,F_CSTN=@f_cstn
+ UPDATE FIRM SET FM_NM=@f_nm,F_AD1=@f_ad1,F_AD2=@f_ad2,F_AD3=@f_ad3,F_PHONE=@f_phone,F_STN=@f_stn,F_CSTN=@f_cstn,FM_ST=LEFT(@f_stn,15)
  WHERE FM_COD=@cod
 ELSE
- INSERT INTO FIRM(FM_COD,FM_NM,F_AD1,F_AD2,F_AD3,F_PHONE,F_STN,F_CSTN) VALUES(@cod,@f_nm,@f_ad1,@f_ad2,@f_ad3,@f_phone,@f_stn,@f_cstn)
+ INSERT INTO FIRM(FM_COD,FM_NM,F_AD1,F_AD2,F_AD3,F_PHONE,F_STN,F_CSTN,FM_ST) VALUES(@cod,@f_nm,@f_ad1,@f_ad2,@f_ad3,@f_phone,@f_stn,@f_cstn,LEFT(@f_stn,15))
 END
 GO
 
