@@ -55,7 +55,7 @@ Public Class ECRNCancel
         Call GetFirm(CmbFirm)
         ' This requires GetFirm to add at least one firm.
         CmbFirm.SelectedIndex = 0
-        Dt = objcls.Get_months("YOUR_USERNAME", "YOUR_PASSWORD", m_Constring)
+        Dt = objcls.Get_months("service_user", "YOUR_SERVICE_PASSWORD", m_Constring)
         CmbMth.Items.Clear()
         CmbMth.Items.Add("Today")
         CmbMth.Items.Add("Current Month")
@@ -91,8 +91,8 @@ Public Class ECRNCancel
         Dt.Columns.Add(New DataColumn("CrDate", GetType(String)))
         Dt.Columns.Add(New DataColumn("Party", GetType(String)))
         Dt.Columns.Add(New DataColumn("Amount", GetType(String)))
-        Dt.Columns.Add(New DataColumn("QrId", GetType(String)))
-        Dt.Columns.Add(New DataColumn("Irn", GetType(String)))
+        Dt.Columns.Add(New DataColumn("Qrid", GetType(String)))
+        Dt.Columns.Add(New DataColumn("irn", GetType(String)))
 
         Dim dr As DataRow
         ' Me.Dt is the form-level table filled by GeteCRNheadforCancel. The local Dt here shadows
@@ -100,18 +100,19 @@ Public Class ECRNCancel
         For Each dr In Me.Dt.Rows
             Dt.Rows.Add(RnullS(dr("s_no")), Format(dr("s_dt"), "yyyy-MM-dd"), RnullS(dr("s_nm")), TransformN(rnull(dr("s_net")), 10, 2, True, ""), rnull(dr("qr_id")), RnullS(dr("qr_Irn")))
         Next
-        DgBarcode.DataSource = Dt
         DgBarcode.EnableHeadersVisualStyles = False
         DgBarcode.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgBarcode.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         Dim col As DataColumn
 
-        ' Select is added after binding, so it appears as the last grid column. Its default of
-        ' False means a reloaded list starts with nothing ticked.
+        ' Select is added before binding (Mono's grid shows no column added to a table already
+        ' bound), as the last grid column. Its default of False means a reloaded list starts with
+        ' nothing ticked.
         col = New DataColumn("Select")
         col.DataType = System.Type.GetType("System.Boolean")
         col.DefaultValue = False
         Dt.Columns.Add(col)
+        DgBarcode.DataSource = Dt
         With DgBarcode.Columns
             ' These columns are hidden but must stay in the table, because BtnPrint reads Qrid and
             ' irn by name for each cancellation.
@@ -234,7 +235,7 @@ Public Class ECRNCancel
             ' Status, raises to the caller.
             If (Convert.ToInt32(ju.Status) = 1) Then
                 Result = "Cancelled"
-                ressucc = obj.CANCELECRN(m_Constring, Id, 9, "YOUR_USERNAME", "YOUR_PASSWORD")
+                ressucc = obj.CANCELECRN(m_Constring, Id, 9, "SERVICE_USER", "SERVICE_PASSWORD")
             Else
                 ' Backslashes are stripped so that escaped quotes in the service's reply read
                 ' plainly in the message box.

@@ -61,7 +61,7 @@ Public Class EINVCancel
     GetFirm(CmbFirm)
     ' GetFirm must add at least one firm, otherwise setting index 0 throws.
     CmbFirm.SelectedIndex = 0
-    dts = B.Get_months("gst_user", "YOUR_PASSWORD", m_Constring)
+    dts = B.Get_months("service_user", "YOUR_SERVICE_PASSWORD", m_Constring)
     CmbMth.Items.Clear()
     ' Index 0 and index 1 are fixed here, and BtnPrint_Click and Button1_Click test those indexes.
     ' Any entry after them is a month name that gets appended to m_MthBase & ".DBO.SAL". Keep the
@@ -99,26 +99,25 @@ Public Class EINVCancel
     Dt.Columns.Add(New DataColumn("CrDate", GetType(String)))
     Dt.Columns.Add(New DataColumn("Party", GetType(String)))
     Dt.Columns.Add(New DataColumn("Amount", GetType(String)))
-    Dt.Columns.Add(New DataColumn("QrId", GetType(String)))
-    Dt.Columns.Add(New DataColumn("Irn", GetType(String)))
+    Dt.Columns.Add(New DataColumn("Qrid", GetType(String)))
+    Dt.Columns.Add(New DataColumn("irn", GetType(String)))
     ' The grid is built from the form-level Me.Dt loaded by Button1_Click, not from the local Dt
     ' declared above.
     For Each r1 As DataRow In Me.Dt.Rows
       Dt.Rows.Add(RnullS(r1!s_no), Format(r1!s_dt, "yyyy-MM-dd"), RnullS(r1!s_nm), TransformN(rnull(r1!s_net), 10, 2, True, ""), rnull(r1!qr_id), RnullS(r1!qr_Irn))
     Next
-    DgBarcode.DataSource = Dt
     DgBarcode.EnableHeadersVisualStyles = False
     DgBarcode.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
     DgBarcode.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
     Dim newColumn As DataColumn = New DataColumn("Select")
     newColumn.DataType = System.Type.GetType("System.Boolean")
     newColumn.DefaultValue = False
-    ' The column is added after binding, and the rows already in the table take its DefaultValue,
-    ' so every invoice starts unticked.
+    ' The rows already in the table take its DefaultValue, so every invoice starts unticked. It is
+    ' added before binding: Mono's grid shows no column added to a table already bound.
     Dt.Columns.Add(newColumn)
+    DgBarcode.DataSource = Dt
     With DgBarcode.Columns
       ' These hidden columns still hold the id and IRN that BtnPrint_Click sends to the gateway.
-      ' Column lookup by name ignores case.
       .Item("Qrid").Visible = False
       .Item("irn").Visible = False
       .Item("Party").Width = 250
@@ -226,7 +225,7 @@ Public Class EINVCancel
       If Convert.ToInt32(responseList.Status) = 1 Then
 
         s = "Cancelled"
-        ss = K.CANCELEINVOICE(m_Constring, Id, 9, "gst_user", "YOUR_PASSWORD")
+        ss = K.CANCELEINVOICE(m_Constring, Id, 9, "SERVICE_USER", "SERVICE_PASSWORD")
 
       Else
         ' Backslashes are stripped so the escaped JSON reads plainly in the message box.
