@@ -2,10 +2,8 @@ Imports Newtonsoft.Json
 
 ''' <summary>
 ''' The e-invoice screens from Mainform, against the GST e-invoice service stand-in (stubs/EInvoice) at
-''' m_Eurl. The service methods that check the fixed service credentials (Get_months, GET_INVHEAD*,
-''' GET_INVDET*, UPDATEEINVOICE, UPDATEECRNOTE, CANCELEINVOICE, CANCELECRN) refuse the values the
-''' screens pass, so uploads and cancels reach the service but store nothing, and the lists they fill
-''' stay empty; the prints and the e-way bill work. Each test makes its own bills with unique numbers.
+''' m_Eurl: uploads store the IRN and signed QR the service gives, cancels mark them cancelled, and the
+''' prints and the e-way bill work. Each test makes its own bills with unique numbers.
 ''' </summary>
 Public Class EInvoiceTests
     Private Shared Seq As Integer
@@ -25,6 +23,19 @@ Public Class EInvoiceTests
     Private Shared Sub NewIrn(Tbl As String, No As String)
         Sql("INSERT INTO " & Tbl & "(QR_BILLNO,QR_BDT,QR_IRN,QR_QRCOD,QR_ACKNO,QR_ACKDT,FLG) VALUES('" & No & "','" & Format(Today, "yyyy-MM-dd") & "','IRN" & No & "','eyJhbGciOiJIUzI1NiJ9.QR" & No & ".sig','1" & No.Substring(1) & "',GETDATE(),0)")
     End Sub
+
+    ' The seller of the documents the screens post: the firm's GSTIN (FM_ST), which Firm Details writes.
+    Private Shared Sub SellerGstin()
+        Sql("UPDATE FIRM SET FM_ST='32AABCB1234C1Z5' WHERE ISNULL(FM_ST,'')=''")
+    End Sub
+
+    ' Ticks the grid line of No (in column Col) and no other; False when No is not listed.
+    Private Shared Function Tick(G As DataGridView, Col As String, No As String) As Boolean
+        For Each R As DataGridViewRow In G.Rows
+            R.Cells("Select").Value = (Trim(CStr(R.Cells(Col).Value)) = No)
+            If Trim(CStr(R.Cells(Col).Value)) = No Then Tick = True
+        Next
+    End Function
 
     Private Shared Function Printed(Pattern As String, Text As String) As Boolean
         Dim Folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print")
@@ -108,30 +119,38 @@ Public Class EInvoiceTests
         Assert.Contains("BUYER " & No, Application.OpenForms.OfType(Of Rpt_Viewer)().Last().CrptV.ReportSource.ToString())
     End Sub
 
-    ' Upload: the list of the day's bills stays empty (GET_INVHEADFOREINVOICE refuses); a bill posted
-    ' gets an IRN from the service, which refuses it a second time, but UPDATEEINVOICE refuses to store it.
+    ' Upload: a B2B bill of today is listed under "Current Month" and "Today"; the ticked one is posted
+    ' and the IRN and signed QR the service gives are stored.
     <Fact>
-    Public Sub EInvoiceUploadGetsAnIrnThatIsNotStored()
+    Public Sub EInvoiceUploadStoresTheIrn()
         Dim Main As Mainform = Login()
+        SellerGstin()
         Dim No As String = NewBill("SALHEAD", "SALDET", "32AAACD5678E1Z2")
         Main.EInvoiceUploadToolStripMenuItem.PerformClick()
         Dim F As EINVUpload = Main.MdiChildren.OfType(Of EINVUpload)().Last()
+        F.CmbMth.SelectedIndex = 1
         F.BtnRefresh.PerformClick()
-        Assert.Equal(0, F.DgBarcode.Rows.Count)
-        Assert.Equal("Uploaded", F.UploadEinvoice(Doc("INV", No), m_Eurl & "/e2e_gsp_generate", No, Format(Today, "yyyy-MM-dd")))
-        Assert.Contains("Duplicate IRN", F.UploadEinvoice(Doc("INV", No), m_Eurl & "/e2e_gsp_generate", No, Format(Today, "yyyy-MM-dd")))
-        Assert.Null(Sql("SELECT QR_IRN FROM EINVQRC WHERE QR_BILLNO='" & No & "'"))
+        Assert.True(Tick(F.DgBarcode, "s_no", No))
+        F.CmbMth.SelectedIndex = 0
+        F.BtnRefresh.PerformClick()
+        Assert.True(Tick(F.DgBarcode, "s_no", No))
+        F.BtnPrint.PerformClick()
+        Assert.Equal(64, CStr(Sql("SELECT QR_IRN FROM EINVQRC WHERE QR_BILLNO='" & No & "'")).Length)
+        Assert.StartsWith("ey", CStr(Sql("SELECT QR_QRCOD FROM EINVQRC WHERE QR_BILLNO='" & No & "'")))
     End Sub
 
-    ' Cancel: the service cancels an IRN it gave, once; CANCELEINVOICE refuses to mark it.
+    ' Cancel: an uploaded e-invoice is listed, cancelled at the service and marked cancelled (FLG 9).
     <Fact>
-    Public Sub EInvoiceCancelOfAnUploadedIrnIsAcceptedOnce()
+    Public Sub EInvoiceCancelMarksItCancelled()
         Dim Main As Mainform = Login()
-        Dim No As String = NewBill("SALHEAD", "SALDET", "")
+        Dim No As String = NewBill("SALHEAD", "SALDET", "32AAACD5678E1Z2")
         Assert.Equal("Uploaded", New EINVUpload().UploadEinvoice(Doc("INV", No), m_Eurl & "/e2e_gsp_generate", No, Format(Today, "yyyy-MM-dd")))
-        Dim F As New EINVCancel
-        Assert.Equal("Cancelled", F.CancelEinvoice(CancelJson(Irn("INV", No)), m_Eurl + "/e2e_gsp_cancel", 0))
-        Assert.Contains("Invoice is not active", F.CancelEinvoice(CancelJson(Irn("INV", No)), m_Eurl + "/e2e_gsp_cancel", 0))
+        Main.EInvoiceCancelToolStripMenuItem.PerformClick()
+        Dim F As EINVCancel = Main.MdiChildren.OfType(Of EINVCancel)().Last()
+        F.BtnRefresh.PerformClick()
+        Assert.True(Tick(F.DgBarcode, "CrNo", No))
+        F.BtnPrint.PerformClick()
+        Assert.Equal(9, CInt(Sql("SELECT FLG FROM EINVQRC WHERE QR_BILLNO='" & No & "'")))
     End Sub
 
     <Fact>
@@ -141,34 +160,30 @@ Public Class EInvoiceTests
         Assert.Contains("""ErrorMessage"":""Requested IRN data is not available""", Res)
     End Sub
 
-    ' The credit note goes the same way: ECRNUpload's post gets an IRN, ECRNCancel's post cancels it.
+    ' The credit note goes the same way: a sales return of today is listed and its e-credit note stored.
     <Fact>
-    Public Sub ECreditNoteUploadAndCancelReachTheService()
+    Public Sub ECreditNoteUploadStoresTheIrn()
         Dim Main As Mainform = Login()
+        SellerGstin()
         Dim No As String = NewBill("SRETHEAD", "SRETDET", "32AAACD5678E1Z2")
         Main.ECreditNoteToolStripMenuItem.PerformClick()
         Dim F As ECRNUpload = Main.MdiChildren.OfType(Of ECRNUpload)().Last()
         F.BtnRefresh.PerformClick()
-        Assert.Equal(0, F.DgBarcode.Rows.Count)
-        Assert.Equal("Uploaded", F.UploadEcrnote(Doc("CRN", No), m_Eurl & "/e2e_gsp_generate", No, Format(Today, "yyyy-MM-dd")))
-        Assert.Null(Sql("SELECT QR_IRN FROM ECRNQRC WHERE QR_BILLNO='" & No & "'"))
-        Assert.Equal("Cancelled", New ECRNCancel().CancelEinvoice(CancelJson(Irn("CRN", No)), m_Eurl & "/e2e_gsp_cancel", 0))
+        Assert.True(Tick(F.DgBarcode, "s_no", No))
+        F.BtnPrint.PerformClick()
+        Assert.Equal(64, CStr(Sql("SELECT QR_IRN FROM ECRNQRC WHERE QR_BILLNO='" & No & "'")).Length)
     End Sub
 
-    ' The credential check stays in force: with the values the screens pass, the service methods
-    ' refuse (Nothing, "" or 0) and an e-invoice is not marked cancelled.
     <Fact>
-    Public Sub ServiceMethodsRefuseTheScreensCredentials()
-        Login()
-        Dim No As String = NewBill("SALHEAD", "SALDET", "")
-        NewIrn("EINVQRC", No)
-        Dim Id As Double = CDbl(Sql("SELECT QR_ID FROM EINVQRC WHERE QR_BILLNO='" & No & "'"))
-        Dim S As New ClassServer
-        Assert.Null(S.Get_months("gst_user", "YOUR_PASSWORD", m_Constring))
-        Assert.Null(S.GET_INVHEADFORECANCEL(m_Constring, Format(Today, "yyyy-MM-dd"), "SALESMON", "api_user", "<API_PASSWORD>"))
-        Assert.Null(S.GET_INVDETFOREINVOICE(m_Constring, No, Format(Today, "yyyy-MM-dd"), "1", "INVDAT", "SALESMON", "api_user", "<API_PASSWORD>"))
-        Assert.Equal(0, S.UPDATEEINVOICE(No, Format(Today, "yyyy-MM-dd"), "IRN", "QR", "1", Now, "", "api_user", "<API_PASSWORD>", m_Constring))
-        Assert.Equal("", S.CANCELEINVOICE(m_Constring, Id, 9, "gst_user", "YOUR_PASSWORD"))
-        Assert.Equal(0, CInt(Sql("SELECT FLG FROM EINVQRC WHERE QR_ID=" & Id)))
+    Public Sub ECreditNoteCancelMarksItCancelled()
+        Dim Main As Mainform = Login()
+        Dim No As String = NewBill("SRETHEAD", "SRETDET", "32AAACD5678E1Z2")
+        Assert.Equal("Uploaded", New ECRNUpload().UploadEcrnote(Doc("CRN", No), m_Eurl & "/e2e_gsp_generate", No, Format(Today, "yyyy-MM-dd")))
+        Main.ECreditNoteCancelToolStripMenuItem.PerformClick()
+        Dim F As ECRNCancel = Main.MdiChildren.OfType(Of ECRNCancel)().Last()
+        F.BtnRefresh.PerformClick()
+        Assert.True(Tick(F.DgBarcode, "CrNo", No))
+        F.BtnPrint.PerformClick()
+        Assert.Equal(9, CInt(Sql("SELECT FLG FROM ECRNQRC WHERE QR_BILLNO='" & No & "'")))
     End Sub
 End Class

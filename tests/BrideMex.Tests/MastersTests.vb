@@ -299,13 +299,15 @@ Public Class MastersTests
 
     <Fact>
     Public Sub TRANSPORT_Job()
-        ' Add_TRANSPORT refuses the service credentials ClassLogiisticFn passes (a check that stays
-        ' in force), so the save answers "0" and no row is written.
         Dim F As TRANSPORT = Open(M.TransporterMasterToolStripMenuItem)
-        Type(F.txtname, "TR0" & U) : Type(F.txtgstn, "G0" & U)
-        Press(F.Btnsave)
-        Assert.Contains("0", Messages)
-        Assert.Equal("0", Db("SELECT COUNT(*) FROM TRANSPORT WHERE TR_NM='TR0" & U & "'"))
+        For Each C In {"1", "2"}
+            Type(F.txtname, "TR" & C & U) : Type(F.txtgstn, "G" & C & U)
+            Press(F.Btnsave)
+        Next
+        Assert.Equal("G1" & U, Db("SELECT TR_GSTN FROM TRANSPORT WHERE TR_NM='TR1" & U & "'"))
+        Type(F.txtname, "TR2" & U)
+        Assert.True(Valid(F.txtname))
+        Assert.Equal("G2" & U, F.txtgstn.Text)
         Type(F.txtname, "")
         Press(F.Btnsave)
         Assert.Contains("Name Cannot be blank", Messages)
@@ -316,12 +318,13 @@ Public Class MastersTests
         Dim F As Firmmas = Open(M.Firm_Details)
         Assert.Equal("1", F.txtcode.Text)
         For Each C In {"8", "9"}
-            Type(F.txtcode, C) : Type(F.txtname, "FM" & C & U)
+            Type(F.txtcode, C) : Type(F.txtname, "FM" & C & U) : Type(F.txtstn, "S" & C & U)
             Press(F.Btnsave)
         Next
         Type(F.txtname, "FE" & U)
         Press(F.Btnsave)
         Assert.Equal("FM8" & U, Db("SELECT FM_NM FROM FIRM WHERE FM_COD='8'"))
+        Assert.Equal("S8" & U, Db("SELECT FM_ST FROM FIRM WHERE FM_COD='8'"))
         Assert.Equal("FE" & U, Db("SELECT FM_NM FROM FIRM WHERE FM_COD='9'"))
         Type(F.txtname, "")
         Press(F.Btnsave)

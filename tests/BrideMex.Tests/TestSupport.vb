@@ -22,6 +22,9 @@ Public Module TestSupport
             IO.File.Copy(Rpt, IO.Path.Combine(Reports, IO.Path.GetFileName(Rpt)), True)
         Next
         ' vstest gives the test host a configuration of its own: the program's AppSettings are put in it.
+        ' Under Mono each read of AppSettings is a new copy until the program's settings (My.Settings,
+        ' read by the DBService proxy Mainform makes) are loaded: they are loaded first.
+        Dim Proxy As New DBService.DBService
         Dim Settings = Configuration.ConfigurationManager.AppSettings
         GetType(Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Settings, False)
         For Each S As Configuration.KeyValueConfigurationElement In Configuration.ConfigurationManager.OpenExeConfiguration(GetType(Mainform).Assembly.Location).AppSettings.Settings
