@@ -59,9 +59,8 @@ Public Class EWAYBILL
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         Dim K As New ClassServer
         Dim Sfil As String, Ifil As String
-        If CmbMth.SelectedIndex = 0 Then
-            Sfil = "SAL" : Ifil = "inv"
-        ElseIf CmbMth.SelectedIndex = 1 Then
+        ' Today's bills are in the current month's file (SALESMON) too; nothing writes SAL.
+        If CmbMth.SelectedIndex <= 1 Then
             Sfil = "SALESMON" : Ifil = "invdat"
         Else
             Sfil = m_mthbase & ".DBO.SAL" & CmbMth.Text : Ifil = m_mthbase & ".DBO.INV" & CmbMth.Text

@@ -113,7 +113,6 @@ Public Class EInvoiceTests
         F.Btnsave.PerformClick()
         Assert.Contains("Saved", Messages)
         Assert.Equal("KL07AB1234", Sql("SELECT EW_VEHNO FROM EWAYBILL WHERE EW_BILLNO='" & No & "' AND EW_NO='3310" & No.Substring(1) & "'"))
-        F.CmbMth.SelectedIndex = 1
         F.BtnPrint.PerformClick()
         Assert.Equal(&H89, CType(Sql("SELECT EW_IMAGE FROM EWAYBILL WHERE EW_BILLNO='" & No & "'"), Byte())(0))
         Assert.Contains("BUYER " & No, Application.OpenForms.OfType(Of Rpt_Viewer)().Last().CrptV.ReportSource.ToString())
