@@ -19,8 +19,7 @@ Public Class EWAYBILL
         CmbMth.Items.Clear()
         CmbMth.Items.Add("Today")
         CmbMth.Items.Add("Current Month")
-        ' Get_months answers Nothing when it refuses these service credentials.
-        Dim Months As DataSet = B.Get_months("gst_user", "YOUR_PASSWORD", m_Constring)
+        Dim Months As DataSet = B.Get_months("service_user", "YOUR_SERVICE_PASSWORD", m_Constring)
         If Months IsNot Nothing Then
             For Each r As DataRow In Months.Tables(0).Rows
                 CmbMth.Items.Add(RnullS(r!m_nm))
@@ -60,9 +59,8 @@ Public Class EWAYBILL
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         Dim K As New ClassServer
         Dim Sfil As String, Ifil As String
-        If CmbMth.SelectedIndex = 0 Then
-            Sfil = "SAL" : Ifil = "inv"
-        ElseIf CmbMth.SelectedIndex = 1 Then
+        ' Today's bills are in the current month's file (SALESMON) too; nothing writes SAL.
+        If CmbMth.SelectedIndex <= 1 Then
             Sfil = "SALESMON" : Ifil = "invdat"
         Else
             Sfil = m_mthbase & ".DBO.SAL" & CmbMth.Text : Ifil = m_mthbase & ".DBO.INV" & CmbMth.Text
