@@ -39,6 +39,8 @@ Public Class frmLogin
         FmDa.SelectCommand.Parameters.AddWithValue("@nm", m_sFirm)
         FmDa.Fill(Fm)
         m_clientId = RnullS(Fm.Rows(0)("FM_CLIENTID")) : m_ClientHash = RnullS(Fm.Rows(0)("FM_CLIENTHASH")) : m_Gstin = RnullS(Fm.Rows(0)("FM_ST"))
+        ' The settings row, with the working date m_Date, read once here so that every screen has it.
+        SyscFn.GetSysc(Sysc)
 
         Dim fnObj As New Mainform
         fnObj.Show()

@@ -10,6 +10,16 @@ Public Class StartTests
         Assert.False(Application.OpenForms.OfType(Of frmLogin)().Any())
     End Sub
 
+    ''' <summary>The login gives the working date, so Stock Adjustment opens first after it on today's date.</summary>
+    <Fact>
+    Public Sub LoginGivesTheWorkingDateToTheFirstScreen()
+        m_Date = Nothing
+        Dim Main As Mainform = Login()
+        Main.Stock_Adjustment.PerformClick()
+        Dim F As SPAdj = Main.MdiChildren.OfType(Of SPAdj)().Single()
+        Assert.Equal(Date.Today, F.MskDate.Value.Date)
+    End Sub
+
     ''' <summary>File > Settings saves the settings row, and a new read of it gives the changed value.</summary>
     <Fact>
     Public Sub SettingsSavesAValueThatIsReadBack()
