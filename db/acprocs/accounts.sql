@@ -333,17 +333,15 @@ balance AS balance,s_flg AS s_flg,s_vtyp AS s_vtyp,s_vou AS s_vou,s_slno AS s_sl
 DROP TABLE #T
 END
 GO
--- Trial balance: each account's balance (debit above 0), by group. @TBCUM 1 takes the year from
--- @TBACDTF, else @TBDTF to @TBDTT; @GRPCOD, when given, lists the groups to take.
+-- Trial balance: each account's balance as on @TBDTT (debit above 0), by group, the rows before the
+-- year start or @TBDTF taken in as opening balances; @GRPCOD, when given, lists the groups to take.
 CREATE PROCEDURE rpt_Wtb @TBACDTF VARCHAR(10),@TBDTF VARCHAR(10),@TBDTT VARCHAR(10),@TBBRCOD VARCHAR(3),@TBCUM INT,
 @GRPCOD VARCHAR(8000) AS
 BEGIN
 SET NOCOUNT ON
-DECLARE @F VARCHAR(10)
-SET @F=CASE WHEN @TBCUM=1 THEN @TBACDTF ELSE @TBDTF END
 SELECT G.GR_COD grcod,G.GR_NM grnm,L.LE_COD accod,A.AC_NM acnm,ROUND(SUM(L.LE_AMT),2) debit
 FROM LEDGER L LEFT JOIN ACMAS A ON A.AC_COD=L.LE_COD LEFT JOIN GROUPMAS G ON G.GR_COD=A.AC_GC
-WHERE L.LE_DT>=@F AND L.LE_DT<DATEADD(DD,1,@TBDTT) AND L.LE_VTYP<>'CL' AND (ISNULL(@TBBRCOD,'')='' OR L.LE_BC=@TBBRCOD)
+WHERE L.LE_DT<DATEADD(DD,1,@TBDTT) AND L.LE_VTYP<>'CL' AND (ISNULL(@TBBRCOD,'')='' OR L.LE_BC=@TBBRCOD)
 AND (ISNULL(@GRPCOD,'')='' OR CHARINDEX(''''+A.AC_GC+'''',@GRPCOD)>0)
 GROUP BY G.GR_COD,G.GR_NM,L.LE_COD,A.AC_NM HAVING ROUND(SUM(L.LE_AMT),2)<>0 ORDER BY G.GR_COD,L.LE_COD
 END
@@ -389,7 +387,8 @@ END
 GO
 -- Balance sheet: the balance sheet accounts (any type but 2 to 5), liabilities (groups of type 1)
 -- on the left and assets on the right, the closing stock with the assets and the net profit of
--- rpt_wpl's reckoning on the left (a loss on the right).
+-- rpt_wpl's reckoning on the left (a loss on the right). The balances are as on @DTT: rows before
+-- the year start or @DTF come in as opening balances.
 CREATE PROCEDURE rpt_Wbsheet @ACDTF VARCHAR(10),@DTF VARCHAR(10),@DTT VARCHAR(10),@CUM INT,@BRCOD VARCHAR(3),
 @GRPCOD VARCHAR(8000) AS
 BEGIN
@@ -401,7 +400,7 @@ CREATE TABLE #R(N INT IDENTITY,COD VARCHAR(15),DES NVARCHAR(50),AMT FLOAT,GC VAR
 SELECT L.LE_COD COD,A.AC_NM NM,A.AC_GC GC,CASE WHEN A.AC_TYP IN ('2','3','4','5') THEN 0 ELSE 1 END BS,
 CASE WHEN G.GR_TYP='1' THEN 1 ELSE 0 END LIAB,ROUND(SUM(L.LE_AMT),2) BAL INTO #B
 FROM LEDGER L LEFT JOIN ACMAS A ON A.AC_COD=L.LE_COD LEFT JOIN GROUPMAS G ON G.GR_COD=A.AC_GC
-WHERE L.LE_DT>=@F AND L.LE_DT<DATEADD(DD,1,@DTT) AND L.LE_VTYP<>'CL' AND (ISNULL(@BRCOD,'')='' OR L.LE_BC=@BRCOD)
+WHERE L.LE_DT<DATEADD(DD,1,@DTT) AND L.LE_VTYP<>'CL' AND (ISNULL(@BRCOD,'')='' OR L.LE_BC=@BRCOD)
 GROUP BY L.LE_COD,A.AC_NM,A.AC_GC,A.AC_TYP,G.GR_TYP HAVING ROUND(SUM(L.LE_AMT),2)<>0
 SELECT TOP 1 @CLVN=LE_VN FROM LEDGER WHERE LE_VTYP='CL' AND LE_DT>=@F AND LE_DT<DATEADD(DD,1,@DTT)
 AND (ISNULL(@BRCOD,'')='' OR LE_BC=@BRCOD) ORDER BY LE_DT DESC,LE_VN DESC

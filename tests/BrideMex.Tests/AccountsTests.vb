@@ -251,6 +251,31 @@ Public Class AccountsTests
     End Sub
 
     ''' <summary>
+    ''' An opening voucher dated the day before the year start (CASH Dr 5000, a supplier Cr 5000,
+    ''' its ledger lines written here) comes into the trial balance and the balance sheet.
+    ''' </summary>
+    <Fact>
+    Public Sub OpeningBalancesComeIntoTrialBalanceAndBalanceSheet()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Supp As String = NewAccount(Main, "SUPPLIER " & Br, "002", 0)
+        Dim Dt As String = Format(DateAdd("d", -1, m_Sysc.AcStartDate), "yyyy-MM-dd")
+        Sql("INSERT INTO LEDGER(LE_VTYP,LE_VN,LE_SN,LE_DT,LE_BC,LE_TC,LE_COD,LE_AMT) VALUES('Op',0,1,'" & Dt & "','" & Br & "','1','CASH',5000),('Op',0,2,'" & Dt & "','" & Br & "','2','" & Supp & "',-5000)")
+        Dim T As Tb = Open(Of Tb)(Main.Trial_Balance)
+        T.txtBc.Text = Br
+        T.CmdDown.PerformClick()
+        Assert.Equal(5000.0, Val(Row(T.RptView, "Code", "CASH").Cells("Debit").Value))
+        Assert.Equal(5000.0, Val(Row(T.RptView, "Code", Supp).Cells("Credit").Value))
+        T.Close()
+        Dim B As Bsheet = Open(Of Bsheet)(Main.Balance_Sheet)
+        B.txtBc.Text = Br
+        B.CmdDown.PerformClick()
+        Assert.Equal(5000.0, Val(Row(B.RptView, "aCode", "CASH").Cells("aamt").Value))
+        Assert.Equal(5000.0, Val(Row(B.RptView, "lCode", Supp).Cells("lamt").Value))
+        B.Close()
+    End Sub
+
+    ''' <summary>
     ''' A cash bill of the trading database posted by A/c Posting as a sales voucher, once only;
     ''' a second bill posted by Mainform's timer.
     ''' </summary>
