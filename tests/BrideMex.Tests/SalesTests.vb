@@ -211,6 +211,22 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub StoreBillCancelGivesTheStockBack()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(25)
+        Dim F As StoreBilling = StoreBill(Main, A, 4)
+        Assert.Equal(96.0, Stock(A))
+        F.BtnCancel.PerformClick()
+        F.ActiveControl = F.TxtLno
+        F.TxtLno.Text = CStr(Sql("SELECT SD_NO FROM SALDET WHERE SD_PC='" & A & "'"))
+        Raise(F.TxtLno, "Validating", New CancelEventArgs)
+        F.BtnCancelOk.PerformClick()
+        Assert.Equal("C", Sql("SELECT SH_FLG FROM SALHEAD JOIN SALDET ON SD_SHID=SH_ID WHERE SD_PC='" & A & "'"))
+        Assert.Equal(100.0, Stock(A))
+        F.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub CashierCollectsAStoreBill()
         Dim Main As Mainform = Login()
         Dim A As String = NewProduct(10)
