@@ -183,10 +183,12 @@ Public Class SupplierMaster
                     Exit Sub
                 End If
             End If
-            ' The ledger account takes the supplier code as its own code. It is created only when
-            ' no account with that code exists, and an existing account is left unchanged.
+            ' The ledger account takes the supplier code as its own code. A new supplier's account
+            ' is written with its name, also over the account a deleted supplier of the same code
+            ' left; an edited supplier's existing account is left unchanged.
             AcdataFn.GetAcmas(Trim(txtcode.Text), Acdata)
-            If Acdata.Acexists = False Then
+            If Acdata.Acexists = False Or Not Editing Then
+                Acdata.Aceditdata = IIf(Acdata.Acexists, 1, 0)
                 Acdata.Accod = Trim(txtcode.Text)
                 Acdata.Acnm = Trim(txtname.Text)
                 Acdata.Acpl = Trim(txtplace.Text)

@@ -255,6 +255,21 @@ Public Class MastersTests
         Assert.Contains("Name Cannot be blank", Messages)
     End Sub
 
+    ' A supplier deleted and its code saved again for another: the ledger account takes the new name.
+    <Fact>
+    Public Sub SupplierMaster_NewSupplierOnAFreedCodeNamesItsAccount()
+        Dim F As SupplierMaster = Open(M.Supplier_Details)
+        Dim Code As String = "S" & U
+        Type(F.txtcode, Code) : Type(F.txtname, "OLD" & U) : Type(F.txtplace, "PL")
+        Press(F.Btnsave)
+        Type(F.txtcode, Code) : F.txtname.Focus()
+        Press(F.btndelete)
+        Type(F.txtcode, Code) : Type(F.txtname, "NEW" & U) : Type(F.txtplace, "PL")
+        Press(F.Btnsave)
+        Assert.Equal("NEW" & U, Db("SELECT SU_NM FROM SUPMAS WHERE SU_COD='" & Code & "'"))
+        Assert.Equal("NEW" & U, Db("SELECT AC_NM FROM ACMAS WHERE AC_COD='" & Code & "'", True))
+    End Sub
+
     <Fact>
     Public Sub UserMas_Job()
         Dim F As UserMas = Open(M.User_Admin)
