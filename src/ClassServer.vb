@@ -527,15 +527,16 @@ Partial Public Class ClassServer
     Dim sXmlConstring As String
 
     ''' <summary>
-    ''' Reads the settings file beside the program and returns its twelve fields joined by "|":
+    ''' Reads the settings file beside the program and returns its thirteen fields joined by "|":
     ''' server, database, user, password, decimal places, firm, firm address, accounts database,
-    ''' weighing-scale port, mail account, mail password, mail CC.
+    ''' weighing-scale port, mail account, mail password, mail CC, and the name of the machine that
+    ''' runs the day's posting (Mainform's Timer1).
     ''' </summary>
     Public Function fsGetXMLData() As String
         Dim sFile As String = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, "BrideMex.xml")
-        Dim aFld() As String = {"Server", "Database", "User", "Password", "Decimal", "Firm", "FirmAddress", "AcDatabase", "WsPort", "MailAccount", "MailPassword", "MailCC"}
-        Dim aVal(11) As String
-        For i As Integer = 0 To 11
+        Dim aFld() As String = {"Server", "Database", "User", "Password", "Decimal", "Firm", "FirmAddress", "AcDatabase", "WsPort", "MailAccount", "MailPassword", "MailCC", "ComputerName"}
+        Dim aVal(12) As String
+        For i As Integer = 0 To 12
             aVal(i) = SplitXml(sFile, "/BrideMex/" & aFld(i))
         Next
         sXmlConstring = "Server=" & aVal(0) & ";Initial Catalog=" & aVal(1) & ";User Id=" & aVal(2) & ";Pwd=" & aVal(3) & ""

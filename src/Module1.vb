@@ -672,7 +672,8 @@ L0:
         xmld.XmlResolver = Nothing
         xmld.Load(Filname)
         Dim x As System.Xml.XmlNode = xmld.DocumentElement
-        SplitXml = x.SelectSingleNode(Node).ChildNodes(0).Value
+        ' An empty or missing element reads as "".
+        SplitXml = x.SelectSingleNode(Node)?.InnerText
 
     End Function
 

@@ -87,6 +87,7 @@ Public Class frmLogin
         m_Gmailac = Data(9)
         m_GmailPwd = Data(10)
         m_emailCC = Data(11)
+        m_Computername = Data(12)
         m_IQtypos = 3
 
         m_Constring = "Server=" & m_sServer & ";Initial Catalog=" & m_sDatabase & ";User Id=" & m_sUser & ";Pwd=" & m_sPwd & ""

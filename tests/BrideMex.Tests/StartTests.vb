@@ -20,6 +20,20 @@ Public Class StartTests
         Assert.Equal(Date.Today, F.MskDate.Value.Date)
     End Sub
 
+    ''' <summary>The settings file's ComputerName naming this machine turns on Mainform's day's posting timer.</summary>
+    <Fact>
+    Public Sub SettingsComputerNameRunsThePostingTimer()
+        Dim Xml As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "BrideMex.xml")
+        Dim Shipped As String = IO.File.ReadAllText(Xml)
+        Try
+            IO.File.WriteAllText(Xml, Shipped.Replace("<ComputerName></ComputerName>", "<ComputerName>" & LCase(Environment.MachineName) & "</ComputerName>"))
+            Assert.True(Login().Timer1.Enabled)
+        Finally
+            IO.File.WriteAllText(Xml, Shipped)
+        End Try
+        Assert.False(Login().Timer1.Enabled)
+    End Sub
+
     ''' <summary>File > Settings saves the settings row, and a new read of it gives the changed value.</summary>
     <Fact>
     Public Sub SettingsSavesAValueThatIsReadBack()
