@@ -133,7 +133,6 @@ Partial Class Tfrreport
         Me.DgvSalesMan.Size = New System.Drawing.Size(543, 253)
         Me.DgvSalesMan.TabIndex = 251
         Me.DgvSalesMan.TabStop = False
-        Me.DgvSalesMan.Visible = False
         '
         'GroupBox2
         '
@@ -241,7 +240,6 @@ Partial Class Tfrreport
         Me.BtnGenerate.Text = "&Generate"
         Me.BtnGenerate.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.BtnGenerate.UseVisualStyleBackColor = False
-        Me.BtnGenerate.Visible = False
         '
         'btnexit
         '

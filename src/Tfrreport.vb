@@ -30,42 +30,32 @@ Public Class Tfrreport
 
         ' The dates go out as the pickers' short-date text, so their form follows the machine's
         ' regional settings.
-        Csrdatafn.GetSalesSummary(Trim(DtpFr.Text), Trim(DtpTo.Text), Trim(txtUserID.Text), T_Table)
+        Csrdatafn.GetTfrSummary(Trim(DtpFr.Text), Trim(DtpTo.Text), Trim(txtUserID.Text), T_Table)
         DgvSalesMan.DataSource = T_Table
 
         DgvSalesMan.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgvSalesMan.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
 
-        ' Every column named below must be in the table just filled; a missing name fails here.
+        ' The transfers' lines, as the print lists them; every column named below must be in the
+        ' table just filled, a missing name fails here.
         With DgvSalesMan.Columns
-            .Item("SH_USR").Width = 100
-            .Item("SH_USR").HeaderText = "CASHIER"
-            .Item("SH_USR").DisplayIndex = 0
-            .Item("SH_USR").ReadOnly = True
-
-            .Item("CR_COD").Width = 200
-            .Item("CR_COD").HeaderText = "Name"
-            .Item("CR_COD").DisplayIndex = 1
-            .Item("CR_COD").Visible = False
-
+            .Item("TRH_VN").HeaderText = "No."
+            .Item("TRH_DT").HeaderText = "Date"
+            .Item("TRH_CUCOD").Visible = False
             .Item("CU_NAME").Width = 200
-            .Item("CU_NAME").HeaderText = "Particulars"
-            .Item("CU_NAME").DisplayIndex = 2
-            .Item("CU_NAME").ReadOnly = True
+            .Item("CU_NAME").HeaderText = "Customer"
+            .Item("TD_SNO").Visible = False
+            .Item("TD_PC").HeaderText = "Code"
+            .Item("PM_NM").Width = 200
+            .Item("PM_NM").HeaderText = "Product"
+            .Item("TD_QTY").HeaderText = "Qty"
+            .Item("TD_RATE").HeaderText = "Rate"
+            .Item("TD_AMT").HeaderText = "Amount"
 
-            .Item("CR_AMT").HeaderText = "Amount"
-            .Item("CR_AMT").Width = 100
-            .Item("CR_AMT").DisplayIndex = 3
-            .Item("CR_AMT").ReadOnly = True
-
-            .Item("CR_AMT").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
+            .Item("TD_AMT").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             ' Str puts a leading space before a positive number, which LTrim drops; with m_IDecpos
             ' = 2 the format is "N2", showing 1234.5 as 1,234.50.
-            .Item("CR_AMT").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
-
-            .Item("NOS").Visible = False
-            .Item("CR_RATE").Visible = False
-
+            .Item("TD_AMT").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
         End With
         Call Calc_Total()
     End Sub
@@ -77,8 +67,8 @@ Public Class Tfrreport
 
         For Each orow In DgvSalesMan.Rows
             ' Blank amounts are skipped, including the empty new row at the end of the grid.
-            If Len(Trim(RnullS(orow.Cells("CR_AMT").Value))) <> 0 Then
-                T_Qty = rnull(T_Qty) + rnull(orow.Cells("CR_AMT").Value)
+            If Len(Trim(RnullS(orow.Cells("TD_AMT").Value))) <> 0 Then
+                T_Qty = rnull(T_Qty) + rnull(orow.Cells("TD_AMT").Value)
             End If
            
         Next

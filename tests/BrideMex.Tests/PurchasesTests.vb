@@ -299,6 +299,8 @@ Public Class PurchasesTests
         R.txtUserID.Text = Cus
         R.BtnPrint.PerformClick()
         Assert.Contains(A, Report())
+        R.BtnGenerate.PerformClick()
+        Assert.Equal(70.0, CDbl(R.DgvSalesMan.Rows.Cast(Of DataGridViewRow).Single(Function(X) RnullS(X.Cells("TD_PC").Value) = A).Cells("TD_AMT").Value))
         F.Dispose()
         R.Dispose()
     End Sub
