@@ -39,6 +39,8 @@ Public Class frmLogin
         FmDa.SelectCommand.Parameters.AddWithValue("@nm", m_sFirm)
         FmDa.Fill(Fm)
         m_clientId = RnullS(Fm.Rows(0)("FM_CLIENTID")) : m_ClientHash = RnullS(Fm.Rows(0)("FM_CLIENTHASH")) : m_Gstin = RnullS(Fm.Rows(0)("FM_ST"))
+        ' The settings row, with the working date m_Date, read once here so that every screen has it.
+        SyscFn.GetSysc(Sysc)
 
         Dim fnObj As New Mainform
         fnObj.Show()
@@ -85,6 +87,7 @@ Public Class frmLogin
         m_Gmailac = Data(9)
         m_GmailPwd = Data(10)
         m_emailCC = Data(11)
+        m_Computername = Data(12)
         m_IQtypos = 3
 
         m_Constring = "Server=" & m_sServer & ";Initial Catalog=" & m_sDatabase & ";User Id=" & m_sUser & ";Pwd=" & m_sPwd & ""
