@@ -43,7 +43,6 @@ Partial Public Class GRct
                                             TransformN(rnull(R("TRD_PRT")), 9, m_IDecpos), TransformN(rnull(R("TRD_MRP")), 9, m_IDecpos), TransformN(rnull(R("TRD_SRT")), 9, m_IDecpos), RnullS(R("TRD_GOD")), rnull(R("TRD_FRQ")), rnull(R("TRD_REPL")), TransformN(rnull(R("TRD_DIS")), 6, 2), TransformN(rnull(R("TRD_DIS2")), 6 + 4, 2), rnull(R("TRD_SHO")), _
                                             TransformN(rnull(R("TRD_TOT")), 6 + 6, m_IDecpos), RnullS(R("TRD_OCOD")), rnull(R("TRD_DISAMT")), TransformN(rnull(R("TRD_TAXAMT")), 12, m_IDecpos), RnullS(R("TRD_MBARCODE")), TransformN(rnull(R("TRD_TOT")) + rnull(R("TRD_TAXAMT")) - rnull(R("TRD_DISAMT")), 12, m_IDecpos), 0, 0, TransformN(rnull(R("TRD_ADDDISAMT")), 12, m_IDecpos), rnull(R("TRD_CESS")), rnull(R("TRD_CESS2")), RnullS(R("TRD_HSN"))})
             Next
-            DgvItem.AllowUserToAddRows = True
 
             ' The next line number follows the rows already in the grid.
             Me.TxtSlno.Text = DgvItem.Rows.Count + 1
@@ -51,6 +50,7 @@ Partial Public Class GRct
             For Int As Integer = 0 To DgvItem.Rows.Count - 1
                 Mar_Disp(Int)
             Next
+            KeepNewLine(DgvItem)
             DgvItem.Tag = ""
             If Editing Then
                 ' The queued keys go to the focused grid. DoEvents lets them run before the
@@ -101,9 +101,9 @@ Partial Public Class GRct
         Dim M_spWRDt, M_adjWDt As StringWriter
         M_spWRDt = New StringWriter
         M_adjWDt = New StringWriter
-        M_SpRDt = CType(DgvItem.DataSource, DataTable)
+        M_SpRDt = FilledLines(CType(DgvItem.DataSource, DataTable))
         ' WriteXml needs a table name. Both grids are written as "Table" so their XML has the same
-        ' shape. The name is set on the grid's own bound table.
+        ' shape.
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(M_spWRDt)
         ' From here M_SpRDt refers to the adjustment grid's table, not the item table.
@@ -165,6 +165,7 @@ Partial Public Class GRct
         SpDt.Clear()
         ' The grids are bound again after clearing, so they show the emptied tables.
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         AcDt.Clear()
         AcGrid.DataSource = AcDt
     End Sub
