@@ -252,6 +252,7 @@ Partial Public Class DumGRct
         ' The next serial number is one past the current row count.
         TxtSlno.Text = DgvItem.Rows.Count + 1
         Calc_Total()
+        KeepNewLine(DgvItem)
         DgvItem.Tag = ""
 
         If Editing Then
@@ -298,10 +299,10 @@ Partial Public Class DumGRct
         Dim Rsw As New System.IO.StringWriter
         Dim Asw As New System.IO.StringWriter
 
-        M_SpRDt = DgvItem.DataSource
+        M_SpRDt = FilledLines(DgvItem.DataSource)
         ' DataTable.WriteXml throws when TableName is empty. Naming both tables "Table" lets
-        ' them serialize, and both XML strings use the same element name. Both variables hold
-        ' the grid's own table, so the rename stays on SpDt and AcDt.
+        ' them serialize, and both XML strings use the same element name. The item lines are
+        ' written without their blank ones; the rename of the account table stays on AcDt.
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(Rsw)
 
@@ -358,6 +359,7 @@ Partial Public Class DumGRct
         ' place for the next entry.
         SpDt.Clear()
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         AcDt.Clear()
         AcGrid.DataSource = AcDt
     End Sub

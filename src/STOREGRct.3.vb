@@ -193,6 +193,7 @@ Partial Public Class STOREGRct
         ' Next serial number is one past the row count. A new receipt starts at 1 below.
         TxtSlno.Text = CStr(DgvItem.Rows.Count + 1)
         Calc_Total()
+        KeepNewLine(DgvItem)
         DgvItem.Tag = ""
         ' When editing, the cursor is moved to the Code cell of the last row. DoEvents lets the
         ' queued keys and focus change be processed before CurrentCell is set.
@@ -238,10 +239,10 @@ Partial Public Class STOREGRct
     Private Function Setdata() As Boolean
         Dim m_GridText As New System.IO.StringWriter
         Dim m_SpRText As New System.IO.StringWriter
-        ' DataSource is used as a DataTable, so this is the same SpDt object, renamed.
+        ' The item lines are written without their blank ones.
         ' DataTable.WriteXml refuses a table with no name, which is why TableName is set before
         ' each write.
-        M_SpRDt = DgvItem.DataSource
+        M_SpRDt = FilledLines(DgvItem.DataSource)
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(m_GridText)
         M_SpRDt = AcGrid.DataSource
@@ -305,6 +306,7 @@ Partial Public Class STOREGRct
         ' been built by Scatter, or this call fails.
         SpDt.Clear()
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         AcDt.Clear()
         AcGrid.DataSource = AcDt
     End Sub

@@ -151,6 +151,7 @@ Public Class VegGRct
         TxtSlno.Text = DgvItem.Rows.Count + 1
 
         Calc_Total()
+        KeepNewLine(DgvItem)
         DgvItem.Tag = ""
         If Editing Then
             ' The key presses run after this handler returns, so CurrentCell below is set first.
@@ -193,9 +194,9 @@ Public Class VegGRct
         Dim StWrite1 As New StringWriter
         Dim STWrite2 As New StringWriter
 
-        ' Both XML strings are written from the same grid table, so Tdet and Adjdet carry
-        ' identical content. The table name sets the element name in the XML.
-        M_SpRDt = CType(DgvItem.DataSource, DataTable)
+        ' Both XML strings are written from the grid's lines without the blank ones, so Tdet and
+        ' Adjdet carry identical content. The table name sets the element name in the XML.
+        M_SpRDt = FilledLines(CType(DgvItem.DataSource, DataTable))
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(StWrite1)
         M_SpRDt.TableName = "Table"
@@ -227,6 +228,7 @@ Public Class VegGRct
         ' GetVouno supplies the next voucher number for a new entry.
         txtVouNo.Text = RctdataFn.GetVouno
         SpDt.Clear() : DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
     End Sub
 
     Private Sub MarCheck()
@@ -904,7 +906,7 @@ Public Class VegGRct
             ' goes into TRD_OCOD. Calc_Total renumbers the serials.
             SpDt.Rows.Add(SpDt.Rows.Count, RnullS(Dr("od_PC")), RnullS(Dr("PM_NM")), rnull(Dr("od_QTY")), "", "", "", 0, "", RnullS(Dr("od_pc")))
         Next
-        DgvItem.AllowUserToAddRows = True
+        KeepNewLine(DgvItem)
         Call Calc_Total()
         DgvItem.CurrentCell = DgvItem.Rows(DgvItem.Rows.Count - 1).Cells(1)
 
