@@ -82,15 +82,15 @@ Public Class PurchasesTests
         Return G.Rows.Count - 2
     End Function
 
-    ' The purchase header and one grid line per product: quantity, buying and selling rate.
+    ' The purchase header and one grid line per product, typed into the grid's cells: code,
+    ' quantity, selling rate.
     Private Shared Sub EnterPurchase(F As GRct, Sup As String, Bill As String, Codes As String(), Qty As Double())
         Enter(F.txtBillNo, Bill)
         Enter(F.txtSupCode, Sup)
         For i As Integer = 0 To Codes.Length - 1
-            NewLine(F.DgvItem)
-            Type(F.DgvItem, 1, i, Codes(i))
-            Type(F.DgvItem, 3, i, Qty(i))
-            Type(F.DgvItem, 9, i, 40 + i)
+            TypeCell(F.DgvItem, 1, i, Codes(i))
+            TypeCell(F.DgvItem, 3, i, Qty(i))
+            TypeCell(F.DgvItem, 9, i, 40 + i)
         Next
     End Sub
 
@@ -137,10 +137,10 @@ Public Class PurchasesTests
         Dim Vn As Double = CDbl(Sql("SELECT TRH_VN FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'"))
         Enter(F.txtVouNo, Vn.ToString())
         Assert.Equal(Sup, F.txtSupCode.Text)
-        ' All three lines show, then the grid's new row, and they are in the totals.
-        Assert.Equal(Codes, From R As DataGridViewRow In F.DgvItem.Rows Where Not R.IsNewRow Select Convert.ToString(R.Cells(1).Value))
+        ' All three lines show, then one blank line, and they are in the totals.
+        Assert.Equal(Codes.Concat({""}), From R As DataGridViewRow In F.DgvItem.Rows Select Convert.ToString(R.Cells(1).Value))
         Assert.Equal(399.0, Val(F.LblNet.Text))
-        Type(F.DgvItem, 3, 1, 9)
+        TypeCell(F.DgvItem, 3, 1, 9)
         Assert.Equal(462.0, Val(F.LblNet.Text))
         F.Btnsave.PerformClick()
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'")))
@@ -269,18 +269,21 @@ Public Class PurchasesTests
     <Fact>
     Public Sub StorePurchaseIsPostedToStock()
         Dim Main As Mainform = Login()
-        Dim Sup As String = NewSupplier(), A As String = NewProduct(10)
+        Dim Sup As String = NewSupplier(), A As String = NewProduct(10), B As String = NewProduct(20), Bill As String = NewCode("V")
         Dim F As VegGRct = Open(Of VegGRct)(Main.Purchase_Entry)
-        Enter(F.txtBillNo, NewCode("V"))
+        Enter(F.txtBillNo, Bill)
         Enter(F.txtSupCode, Sup)
-        Dim i As Integer = NewLine(F.DgvItem)
-        Type(F.DgvItem, 1, i, A)
-        Type(F.DgvItem, 3, i, 12)
-        Type(F.DgvItem, 4, i, 11)
+        TypeCell(F.DgvItem, 1, 0, A)
+        TypeCell(F.DgvItem, 3, 0, 12)
+        TypeCell(F.DgvItem, 4, 0, 11)
+        TypeCell(F.DgvItem, 1, 1, B)
+        TypeCell(F.DgvItem, 3, 1, 2)
         F.BtnUpdate.PerformClick()
         Assert.Equal(12.0, Stock(A))
+        Assert.Equal(2.0, Stock(B))
         Assert.Equal(132.0, CDbl(Sql("SELECT RD_AMT FROM RCTDET WHERE RD_TC='27' AND RD_PC='" & A & "'")))
         Assert.Equal(11.0, CDbl(Sql("SELECT PM_PRT FROM PROMAS WHERE PM_COD='" & A & "'")))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "'")))
         F.Dispose()
     End Sub
 
@@ -340,18 +343,21 @@ Public Class PurchasesTests
     <Fact>
     Public Sub StoreGrnIsPostedToStock()
         Dim Main As Mainform = Login()
-        Dim Sup As String = NewSupplier(), A As String = NewProduct(10)
+        Dim Sup As String = NewSupplier(), A As String = NewProduct(10), B As String = NewProduct(20), Bill As String = NewCode("G")
         Dim F As New STOREGRct With {.MdiParent = Main}
         F.Show()
         Raise(F.txtVouNo, "Validating", New CancelEventArgs)
-        Enter(F.txtBillNo, NewCode("G"))
+        Enter(F.txtBillNo, Bill)
         Enter(F.txtSupCode, Sup)
-        Dim i As Integer = NewLine(F.DgvItem)
-        Type(F.DgvItem, 1, i, A)
-        Type(F.DgvItem, 3, i, 8)
+        TypeCell(F.DgvItem, 1, 0, A)
+        TypeCell(F.DgvItem, 3, 0, 8)
+        TypeCell(F.DgvItem, 1, 1, B)
+        TypeCell(F.DgvItem, 3, 1, 4)
         F.BtnUpdate.PerformClick()
         Assert.Contains(Messages, Function(M) M.StartsWith("Updation Over.  Grn No is "))
         Assert.Equal(8.0, Stock(A))
+        Assert.Equal(4.0, Stock(B))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "'")))
         F.Dispose()
     End Sub
 
@@ -359,18 +365,21 @@ Public Class PurchasesTests
     <Fact>
     Public Sub DummyPurchaseIsPostedAsAReceipt()
         Dim Main As Mainform = Login()
-        Dim Sup As String = NewSupplier(), A As String = NewProduct(10), Bill As String = NewCode("D")
+        Dim Sup As String = NewSupplier(), A As String = NewProduct(10), B As String = NewProduct(20), Bill As String = NewCode("D")
         Dim F As New DumGRct With {.MdiParent = Main}
         F.Show()
         Raise(F.txtVouNo, "Validating", New CancelEventArgs)
         Enter(F.txtBillNo, Bill)
         Enter(F.txtSupCode, Sup)
-        Dim i As Integer = NewLine(F.DgvItem)
-        Type(F.DgvItem, 1, i, A)
-        Type(F.DgvItem, 3, i, 3)
+        TypeCell(F.DgvItem, 1, 0, A)
+        TypeCell(F.DgvItem, 3, 0, 3)
+        TypeCell(F.DgvItem, 1, 1, B)
+        TypeCell(F.DgvItem, 3, 1, 4)
         F.BtnUpdate.PerformClick()
         Assert.Contains(Messages, Function(M) M.StartsWith("Updation Over.  Grn No is "))
         Assert.Equal(3.0, CDbl(Sql("SELECT RD_QTY FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "' AND RD_PC='" & A & "'")))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "'")))
+        Assert.Equal(110.0, CDbl(Sql("SELECT RH_TOT FROM RCTHEAD WHERE RH_RN='" & Bill & "'")))
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'")))
         F.Dispose()
     End Sub
