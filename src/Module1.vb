@@ -708,7 +708,16 @@ L0:
         NewLineCols(Grid) = CodeCol
         RemoveHandler Grid.CellEndEdit, AddressOf NewLine_CellEndEdit
         AddHandler Grid.CellEndEdit, AddressOf NewLine_CellEndEdit
+        RemoveHandler Grid.CellValidated, AddressOf NewLine_CellValidated
+        AddHandler Grid.CellValidated, AddressOf NewLine_CellValidated
         AddNewLine(Grid)
+    End Sub
+
+    ' Mono gives the form's first control (the voucher number) the focus when an edit ends and its
+    ' box is taken off the grid, and validates it when the grid takes the focus back, which binds the
+    ' grid anew in mid edit. The grid is made the form's active control before that.
+    Private Sub NewLine_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        If CType(sender, DataGridView).FindForm() IsNot Nothing Then CType(sender, DataGridView).FindForm().ActiveControl = sender
     End Sub
 
     Private NewLineCols As New Dictionary(Of DataGridView, Integer)
