@@ -107,6 +107,7 @@ Partial Public Class OpEntry
                 End With
             Next
             DgvItem.DataSource = SpDt
+            KeepNewLine(DgvItem)
             DgvItem.EnableHeadersVisualStyles = False
             DgvItem.ColumnHeadersDefaultCellStyle.BackColor = SteelBlue
             DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = White
@@ -239,7 +240,11 @@ Partial Public Class OpEntry
         Dim WrStr As New System.IO.StringWriter
         Dim WrStradj As New System.IO.StringWriter
         ' This relies on the grid being bound to a DataTable, which Scatter and ClearAll arrange.
-        M_SpRDt = DgvItem.DataSource
+        ' A copy is written, without the blank line kept at the end of the grid.
+        M_SpRDt = CType(DgvItem.DataSource, DataTable).Copy()
+        For Each R As DataRow In M_SpRDt.Select()
+            If BlankLine(R) Then M_SpRDt.Rows.Remove(R)
+        Next
         ' Naming the table "Table" fixes the row element name in the written XML.
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(WrStr)
@@ -268,6 +273,7 @@ Partial Public Class OpEntry
         ' place.
         SpDt.Clear()
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         AcDt.Clear()
     End Sub
 
