@@ -53,7 +53,8 @@ Public Class PurchaseReturn
 
         Tustock = 0
         ' Batches are looked up for the current row's product code and the selected supplier. Both
-        ' are trimmed first.
+        ' are trimmed first. The row is kept in the tag for the batch chosen in DgStock_KeyDown.
+        DgStock.Tag = DgvItem.CurrentRow.Index
         RctdataFn.GetStockshow(Trim(RnullS(DgvItem.Rows(DgvItem.CurrentRow.Index).Cells("TRD_PC").Value)), Trim(txtSupCode.Text), dt1)
 
         dt2.Columns.Add(New DataColumn("ST_BN", GetType(System.String)))
@@ -195,6 +196,7 @@ Public Class PurchaseReturn
         Next
 
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
 
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
@@ -384,9 +386,12 @@ Public Class PurchaseReturn
         Dim stwrT As New IO.StringWriter
         Dim stwrA As New IO.StringWriter
 
-        ' The grid's own table is serialized, so the saved detail is exactly what Calc_Total just
-        ' wrote into the cells.
-        M_SpRDt = CType(DgvItem.DataSource, DataTable)
+        ' A copy of the grid's own table is serialized, so the saved detail is exactly what
+        ' Calc_Total just wrote into the cells, without the blank line kept at the end of the grid.
+        M_SpRDt = CType(DgvItem.DataSource, DataTable).Copy()
+        For Each R As DataRow In M_SpRDt.Select()
+            If BlankLine(R) Then M_SpRDt.Rows.Remove(R)
+        Next
         ' DataTable.WriteXml throws when TableName is empty, so a name is set before each write.
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(stwrT)
@@ -440,6 +445,7 @@ Public Class PurchaseReturn
         txtVouNo.Text = RctdataFn.GetVouno()
         SpDt.Clear()
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         AcDt.Clear()
     End Sub
 #End Region
@@ -447,6 +453,8 @@ Public Class PurchaseReturn
 #Region "DGGVITEM Events"
     Private Sub DgvItem_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvItem.CellEndEdit
         On Error Resume Next
+        ' Totals follow each edit: under Mono RowValidating does not come when a line is typed.
+        Call Calc_Total()
         With DgvItem
             ' Leaving the Qty cell opens the batch picker for that row instead of moving on.
             If e.ColumnIndex = 3 Then ' QTY
@@ -1041,16 +1049,17 @@ Public Class PurchaseReturn
          On Error Resume Next
         If e.KeyCode = Keys.Enter Then
             ' DgStock indices follow the dt2 columns in Showstock: 2 By.Rate, 3 MRP, 4 Qty, 6
-            ' ST_ID. A batch holding less than the row's quantity is refused.
-            If rnull(DgStock.Item(4, DgStock.CurrentRow.Index).Value) < rnull(DgvItem.Rows(DgvItem.CurrentRow.Index).Cells("TRD_QTY").Value) Then
+            ' ST_ID. A batch holding less than the quantity of the row kept in DgStock.Tag is refused.
+            If rnull(DgStock.Item(4, DgStock.CurrentRow.Index).Value) < rnull(DgvItem.Rows(DgStock.Tag).Cells("TRD_QTY").Value) Then
                 MsgBox("NO STOCK")
                 Exit Sub
             End If
-            ' The batch id, MRP and By.Rate are written into the row above the current one. {up}
-            ' then moves the caret back to that row.
-            DgvItem.Rows(DgvItem.CurrentRow.Index - 1).Cells("TRD_STID").Value = rnull(DgStock.Item(6, DgStock.CurrentRow.Index).Value)
-            DgvItem.Rows(DgvItem.CurrentRow.Index - 1).Cells("TRD_MRP").Value = rnull(DgStock.Item(3, DgStock.CurrentRow.Index).Value)
-            DgvItem.Rows(DgvItem.CurrentRow.Index - 1).Cells("TRD_PRT").Value = rnull(DgStock.Item(2, DgStock.CurrentRow.Index).Value)
+            ' The batch id, MRP and By.Rate are written into the row whose stock was shown. {up}
+            ' then moves the caret back up.
+            DgvItem.Rows(DgStock.Tag).Cells("TRD_STID").Value = rnull(DgStock.Item(6, DgStock.CurrentRow.Index).Value)
+            DgvItem.Rows(DgStock.Tag).Cells("TRD_MRP").Value = rnull(DgStock.Item(3, DgStock.CurrentRow.Index).Value)
+            DgvItem.Rows(DgStock.Tag).Cells("TRD_PRT").Value = rnull(DgStock.Item(2, DgStock.CurrentRow.Index).Value)
+            Call Calc_Total()
             FraStock.Visible = False
             DgvItem.Focus()
             SendKeys.Send("{up}")
