@@ -78,6 +78,7 @@ Public Class Repack
         Next
 
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -169,8 +170,8 @@ Public Class Repack
             SendKeys.Send("{UP}")
             DgvItem.Focus()
             Application.DoEvents()
-            ' DgvItem allows user-added rows, so the last row is the new-row line. Focus lands on
-            ' its code cell, ready for the next item.
+            ' The last row is the blank line KeepNewLine keeps. Focus lands on its code cell, ready
+            ' for the next item.
             DgvItem.CurrentCell = DgvItem.Rows(DgvItem.Rows.Count - 1).Cells(1)
         End If
 
@@ -198,8 +199,12 @@ Public Class Repack
     Private Function Setdata() As Boolean
         Dim sw As New IO.StringWriter
 
-        ' The whole grid table is stored as XML in Tdet under the table name "Table".
-        M_SpRDt = DgvItem.DataSource
+        ' The grid table, without the blank line kept at its end, is stored as XML in Tdet under
+        ' the table name "Table".
+        M_SpRDt = CType(DgvItem.DataSource, DataTable).Copy()
+        For Each R As DataRow In M_SpRDt.Select()
+            If BlankLine(R) Then M_SpRDt.Rows.Remove(R)
+        Next
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(sw)
 
@@ -228,10 +233,13 @@ Public Class Repack
 
         SpDt.Clear()
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
     End Sub
 
     Private Sub DgvItem_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvItem.CellEndEdit
         On Error Resume Next
+        ' The total follows each edit: under Mono RowValidating does not come when a line is typed.
+        Calc_Total()
 
         If e.ColumnIndex >= 2 And e.ColumnIndex < Lastcol Then
             SendKeys.Send("{TAB}")
