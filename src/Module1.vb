@@ -609,14 +609,15 @@ L1:
         Return rnull
     End Function
     ''' <summary>
-    ''' DoEvents lets pending messages such as the triggering click finish, so that the selection is
-    ''' not lost.
+    ''' DoEvents lets pending messages finish, so that the selection is not lost. Not while a mouse
+    ''' button is down: under Mono the box is focused by the click before it takes the mouse, so the
+    ''' release would run first and the box would keep the mouse, and every later click goes to it.
     ''' </summary>
     Public Sub SelectAll(ByVal Ctl As TextBox)
         On Error GoTo L0
         Ctl.SelectionStart = 0
         Ctl.SelectionLength = Len(Ctl.Text)
-        System.Windows.Forms.Application.DoEvents()
+        If Control.MouseButtons = MouseButtons.None Then System.Windows.Forms.Application.DoEvents()
         Exit Sub
 L0:
         Resume Next
@@ -701,7 +702,13 @@ L0:
     ''' Under Mono a bound grid's own new row loses the lines typed into it. The entry grids call this
     ''' where they bind or clear their table: the grid's new row is turned off and the table keeps one
     ''' blank line at its end; when an edit ends and the last line has a value in the code column
-    ''' CodeCol, the next blank line is added. BlankLine tells such a line, which a save leaves out.
+    ''' CodeCol, the next blank line is added; it is also added when an edit begins on the last line,
+    ''' so that Enter there moves down as it does into a grid's own new row (the screens' queued Up and
+    ''' Right keys count on that). BlankLine tells such a line, which a save leaves out.
+    ''' Mono also takes away the focused editing control when an edit ends, and its form then makes its
+    ''' first control active (on the entry screens the voucher box, whose GotFocus and Validating clear
+    ''' or reload the grid) and goes back to the grid; so the grid takes the focus first, once the cell
+    ''' is validated.
     ''' </summary>
     Public Sub KeepNewLine(ByVal Grid As DataGridView, Optional ByVal CodeCol As Integer = 1)
         Grid.AllowUserToAddRows = False
@@ -710,17 +717,24 @@ L0:
         AddHandler Grid.CellEndEdit, AddressOf NewLine_CellEndEdit
         RemoveHandler Grid.CellValidated, AddressOf NewLine_CellValidated
         AddHandler Grid.CellValidated, AddressOf NewLine_CellValidated
+        RemoveHandler Grid.CellBeginEdit, AddressOf NewLine_CellBeginEdit
+        AddHandler Grid.CellBeginEdit, AddressOf NewLine_CellBeginEdit
         AddNewLine(Grid)
     End Sub
 
-    ' Mono gives the form's first control (the voucher number) the focus when an edit ends and its
-    ' box is taken off the grid, and validates it when the grid takes the focus back, which binds the
-    ' grid anew in mid edit. The grid is made the form's active control before that.
-    Private Sub NewLine_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        If CType(sender, DataGridView).FindForm() IsNot Nothing Then CType(sender, DataGridView).FindForm().ActiveControl = sender
+    Private NewLineCols As New Dictionary(Of DataGridView, Integer)
+
+    Private Sub NewLine_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs)
+        Dim Grid As DataGridView = sender
+        ' Mono begins an edit on any key, the Alt of a button's Alt+letter too; that edit is refused.
+        If (Control.ModifierKeys And Keys.Alt) <> 0 Then e.Cancel = True
+        If Not e.Cancel AndAlso Not Grid.AllowUserToAddRows AndAlso e.RowIndex = Grid.Rows.Count - 1 AndAlso TypeOf Grid.DataSource Is DataTable Then CType(Grid.DataSource, DataTable).Rows.Add()
     End Sub
 
-    Private NewLineCols As New Dictionary(Of DataGridView, Integer)
+    Private Sub NewLine_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Dim Grid As DataGridView = sender
+        If Grid.EditingControl IsNot Nothing AndAlso Grid.EditingControl.Focused Then Grid.Focus()
+    End Sub
 
     Private Sub NewLine_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         If Not CType(sender, DataGridView).AllowUserToAddRows Then AddNewLine(sender)
@@ -729,10 +743,19 @@ L0:
     Private Sub AddNewLine(ByVal Grid As DataGridView)
         Dim Dt As DataTable = TryCast(Grid.DataSource, DataTable)
         If Dt Is Nothing Then Exit Sub
-        If Dt.Rows.Count = 0 OrElse Not BlankLine(Dt.Rows(Dt.Rows.Count - 1), NewLineCols(Grid)) Then Dt.Rows.Add()
+        Dim Rs() As DataRow = Dt.Select()
+        If Rs.Length = 0 OrElse Not BlankLine(Rs(Rs.Length - 1), NewLineCols(Grid)) Then Dt.Rows.Add()
     End Sub
 
     Public Function BlankLine(ByVal Row As DataRow, Optional ByVal CodeCol As Integer = 1) As Boolean
         Return Row.RowState = DataRowState.Deleted OrElse Trim(RnullS(Row(CodeCol))) = ""
+    End Function
+
+    ''' <summary>A copy of the table without its blank lines (BlankLine), which a save writes as XML.</summary>
+    Public Function FilledLines(ByVal Dt As DataTable, Optional ByVal CodeCol As Integer = 1) As DataTable
+        FilledLines = Dt.Clone()
+        For Each R As DataRow In Dt.Rows
+            If Not BlankLine(R, CodeCol) Then FilledLines.ImportRow(R)
+        Next
     End Function
 End Module
