@@ -240,11 +240,8 @@ Partial Public Class OpEntry
         Dim WrStr As New System.IO.StringWriter
         Dim WrStradj As New System.IO.StringWriter
         ' This relies on the grid being bound to a DataTable, which Scatter and ClearAll arrange.
-        ' A copy is written, without the blank line kept at the end of the grid.
-        M_SpRDt = CType(DgvItem.DataSource, DataTable).Copy()
-        For Each R As DataRow In M_SpRDt.Select()
-            If BlankLine(R) Then M_SpRDt.Rows.Remove(R)
-        Next
+        ' The grid's lines are written without the blank one kept at its end.
+        M_SpRDt = FilledLines(DgvItem.DataSource)
         ' Naming the table "Table" fixes the row element name in the written XML.
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(WrStr)

@@ -386,12 +386,9 @@ Public Class PurchaseReturn
         Dim stwrT As New IO.StringWriter
         Dim stwrA As New IO.StringWriter
 
-        ' A copy of the grid's own table is serialized, so the saved detail is exactly what
-        ' Calc_Total just wrote into the cells, without the blank line kept at the end of the grid.
-        M_SpRDt = CType(DgvItem.DataSource, DataTable).Copy()
-        For Each R As DataRow In M_SpRDt.Select()
-            If BlankLine(R) Then M_SpRDt.Rows.Remove(R)
-        Next
+        ' The grid's own lines are serialized, so the saved detail is exactly what Calc_Total just
+        ' wrote into the cells, without the blank line kept at the end of the grid.
+        M_SpRDt = FilledLines(CType(DgvItem.DataSource, DataTable))
         ' DataTable.WriteXml throws when TableName is empty, so a name is set before each write.
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(stwrT)

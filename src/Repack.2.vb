@@ -201,10 +201,7 @@ Public Class Repack
 
         ' The grid table, without the blank line kept at its end, is stored as XML in Tdet under
         ' the table name "Table".
-        M_SpRDt = CType(DgvItem.DataSource, DataTable).Copy()
-        For Each R As DataRow In M_SpRDt.Select()
-            If BlankLine(R) Then M_SpRDt.Rows.Remove(R)
-        Next
+        M_SpRDt = FilledLines(DgvItem.DataSource)
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(sw)
 
