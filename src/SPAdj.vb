@@ -58,6 +58,7 @@ Public Class SPAdj
         ' the failing Remove.
         DgvVehicle.Columns.Remove("ad_select")
         DgvVehicle.DataSource = SpDt
+        KeepNewLine(DgvVehicle)
         DgvVehicle.EnableHeadersVisualStyles = False
         DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -364,9 +365,9 @@ Public Class SPAdj
 
     Private Function Setdata() As Boolean
         Dim Sw As New StringWriter
-        ' M_SpDt now points to the same table the grid is bound to, so rows deleted in the grid
-        ' are not written.
-        M_SpDt = DgvVehicle.DataSource
+        ' M_SpDt holds the lines of the table the grid is bound to, so rows deleted in the grid are
+        ' not written, nor the blank line kept at its end.
+        M_SpDt = FilledLines(DgvVehicle.DataSource)
         ' DataTable.WriteXml refuses to serialise a table without a name.
         M_SpDt.TableName = "Table"
         M_SpDt.WriteXml(Sw)
@@ -394,6 +395,7 @@ Public Class SPAdj
         txtVouNo.Text = SpBilldataFn.GetVouno()
         ' Clears rows but keeps the columns, so the grid stays bound and laid out.
         SpDt.Clear()
+        KeepNewLine(DgvVehicle)
     End Sub
 
 

@@ -220,22 +220,27 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' Each line: the code, its batch (double click on Select Batch, Enter on the batch listed), Add and Less.
     <Fact>
     Public Sub StockAdjustmentAddsAndTakesOffTheBatch()
         Dim Main As Mainform = Login()
-        Dim A As String = NewProduct(10)
+        Dim A As String = NewProduct(10), B As String = NewProduct(20)
         NewBatch(A, NewSupplier(), 10)
+        NewBatch(B, NewSupplier(), 10)
         Dim F As SPAdj = Open(Of SPAdj)(Main.Stock_Adjustment)
-        Dim i As Integer = NewLine(F.DgvVehicle)
-        Type(F.DgvVehicle, 1, i, A)
-        ' The batch: double click on Select Batch, Enter on the batch listed.
-        Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, i))
-        Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
-        Type(F.DgvVehicle, 4, i, 5)
-        Type(F.DgvVehicle, 6, i, 2)
+        For Each L In {New With {.Row = 0, .Code = A, .Add = "5", .Less = "2"}, New With {.Row = 1, .Code = B, .Add = "", .Less = "3"}}
+            TypeCell(F.DgvVehicle, 1, L.Row, L.Code)
+            Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, L.Row))
+            F.DgStock.CurrentCell = F.DgStock(0, 0)
+            Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
+            If L.Add <> "" Then TypeCell(F.DgvVehicle, 4, L.Row, L.Add)
+            TypeCell(F.DgvVehicle, 6, L.Row, L.Less)
+        Next
         F.CmdUpdate.PerformClick()
         Assert.Equal(13.0, Stock(A))
-        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM SPADJ WHERE SA_COD='" & A & "' AND SA_AQTY=5 AND SA_MQTY=2")))
+        Assert.Equal(7.0, Stock(B))
+        Dim No As Object = Sql("SELECT SA_NO FROM SPADJ WHERE SA_COD='" & A & "' AND SA_AQTY=5 AND SA_MQTY=2")
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM SPADJ WHERE SA_BRCOD='001' AND SA_NO=" & No)))
         Assert.Contains(A, Report())
         F.Dispose()
     End Sub
@@ -246,11 +251,10 @@ Public Class PurchasesTests
         Dim A As String = NewProduct(10)
         NewBatch(A, NewSupplier(), 3)
         Dim F As SPAdj = Open(Of SPAdj)(Main.Stock_Adjustment)
-        Dim i As Integer = NewLine(F.DgvVehicle)
-        Type(F.DgvVehicle, 1, i, A)
-        Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, i))
+        TypeCell(F.DgvVehicle, 1, 0, A)
+        Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, 0))
         Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
-        Type(F.DgvVehicle, 6, i, 5)
+        TypeCell(F.DgvVehicle, 6, 0, "5")
         F.CmdUpdate.PerformClick()
         Assert.Contains(Messages, Function(M) M.StartsWith("Insufficient Stock for item"))
         Assert.Equal(3.0, Stock(A))
