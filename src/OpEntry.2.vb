@@ -107,6 +107,7 @@ Partial Public Class OpEntry
                 End With
             Next
             DgvItem.DataSource = SpDt
+            KeepNewLine(DgvItem)
             DgvItem.EnableHeadersVisualStyles = False
             DgvItem.ColumnHeadersDefaultCellStyle.BackColor = SteelBlue
             DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = White
@@ -239,7 +240,8 @@ Partial Public Class OpEntry
         Dim WrStr As New System.IO.StringWriter
         Dim WrStradj As New System.IO.StringWriter
         ' This relies on the grid being bound to a DataTable, which Scatter and ClearAll arrange.
-        M_SpRDt = DgvItem.DataSource
+        ' The grid's lines are written without the blank one kept at its end.
+        M_SpRDt = FilledLines(DgvItem.DataSource)
         ' Naming the table "Table" fixes the row element name in the written XML.
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(WrStr)
@@ -268,6 +270,7 @@ Partial Public Class OpEntry
         ' place.
         SpDt.Clear()
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         AcDt.Clear()
     End Sub
 
