@@ -30,9 +30,9 @@ Partial Public Class Billing
         SpDt.Columns.Add(New DataColumn("TRD_OCOD", GetType(String)))
         SpDt.Columns.Add(New DataColumn("TRD_CESS", GetType(String)))
         SpDt.Columns.Add(New DataColumn("TRD_CESS2", GetType(String)))
-        ' Under Mono a bound grid that lets the user add rows leaves a row added in code blank.
-        DgvItem.AllowUserToAddRows = False
         DgvItem.DataSource = SpDt
+        ' Items are typed into the blank line KeepNewLine keeps at the end of the table.
+        KeepNewLine(DgvItem)
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = System.Drawing.Color.SteelBlue
         DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = System.Drawing.Color.White
@@ -180,8 +180,15 @@ Partial Public Class Billing
         ' DataTable.WriteXml throws when the table has no name, and the table built in ClearFlex
         ' is created without one, so the name must be set before writing.
         SpDt.TableName = "Table"
-        SpDt.WriteXml(sw)
-        Billdata.Billtype = CmbType.SelectedIndex
+        ' The blank line kept for the next item is left out of the bill.
+        Dim Lines As DataTable = SpDt.Clone
+        For Each R As DataRow In SpDt.Rows
+            If Not BlankLine(R) Then Lines.ImportRow(R)
+        Next
+        Lines.WriteXml(sw)
+        ' A bill left with a balance is the credit customer's credit bill (type 2), which the credit
+        ' sales posting (GET_CREDITSALEACPOST) closes.
+        Billdata.Billtype = IIf(Val(LblBalancetopay.Text) > 0.001, 1, CmbType.SelectedIndex)
         Billdata.Rc = Trim(TxtRc.Text)
         Billdata.Cuname = Cunm
         Billdata.Brcod = m_BranchCode

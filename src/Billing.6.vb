@@ -41,7 +41,9 @@ Partial Public Class Billing
     ''' summary for today shown.
     ''' </summary>
     Private Sub TxtCardNo_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtCardNo.Validating
-
+        ' Mono validates every box of the form on closing it; the card is checked only while its
+        ' panel is shown.
+        If Not Frasales.Visible Then Exit Sub
         Check_cardlogin(Trim(TxtCardNo.Text), Userdata, UserdataFn)
         If Not Userdata.UsrExists Then
 
@@ -214,8 +216,9 @@ Partial Public Class Billing
     End Sub
 
     Private Sub TxtHdBillno_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtHdBillno.Validating
-        ' Skip the lookup when focus is moving to the close button, so the frame can be dismissed.
-        If Me.ActiveControl.Name = "CmdCloseHd" Then Exit Sub
+        ' Skip the lookup when focus is moving to the close button, so the frame can be dismissed,
+        ' and while the frame is hidden (Mono validates every box of the form on closing it).
+        If Me.ActiveControl.Name = "CmdCloseHd" Or Not FraHd.Visible Then Exit Sub
 
         BilldataFn.GetHdBalance(Trim(TxtHdBillno.Text), m_LogedinUser, Billdata)
         ' A missing bill and a zero balance are both treated as nothing pending, and both close
@@ -288,6 +291,33 @@ Partial Public Class Billing
 
     Private Sub TxtSodrate_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtSodrate.TextChanged
 
+    End Sub
+
+    ' Card and other payments, as on Cashier: the payment code (an account of the customer master),
+    ' its rate and number; leaving the number adds the line to DgvPay.
+    Private Sub TxtSod_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtSod.Validating
+        If Len(Trim(TxtSod.Text)) = 0 Then Exit Sub
+        Dim Sod As New ClassCustomer
+        CusdataFn.GetCusmas(Trim(TxtSod.Text), Sod, "", "")
+        If Sod.Cuexists = False Then
+            eventArgs.Cancel = True
+            TxtSod.Tag = "Y"
+            m_CusSrch(TxtSod, "")
+            SendKeys.Send("{tab}")
+        Else
+            LblSod.Text = Sod.CuNM
+            ICardno = ""
+            TxtSodqty.Text = 1
+        End If
+    End Sub
+
+    Private Sub TxtSodrate_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtSodrate.Validating
+        LblSodamt.Text = TransformN(Val(TxtSodrate.Text) * Val(TxtSodqty.Text), 10, m_IDecpos, False, "")
+    End Sub
+
+    Private Sub TxtSodqty_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtSodqty.Validating
+        LblSodamt.Text = TransformN(Val(TxtSodrate.Text) * Val(TxtSodqty.Text), 10, m_IDecpos, False, "")
+        AddtoPayGrid()
     End Sub
 
     Private Sub TxtSodRateHd_GotFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtSodRateHd.GotFocus
@@ -638,7 +668,8 @@ Partial Public Class Billing
                                           ProData.CPM_UN, Stid, ProData.CPm_Inv, Disp, Taxamt, ProData.Cpm_Dept, rnull(ProData.CPM_NRT), "", TxtPc.Text)
                     End If
                 Next
-
+                ' The blank line ClearFlex kept goes after the recalled lines.
+                SpDt.Rows.RemoveAt(0) : KeepNewLine(DgvItem)
                 Calc_Total()
                 TxtCrCode.Focus()
             Catch ex As Exception

@@ -98,7 +98,8 @@ L1:
     ' F2 Print: saves the bill with its items and payments (UPD_BILLING), then prints it.
     Private Sub BtnCashOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnCashOk.Click
         Dim Msg As String = ""
-        If Val(LblBalancetopay.Text) > 0.001 Then
+        ' A balance is refused unless a credit customer is set: then it is that customer's credit.
+        If Val(LblBalancetopay.Text) > 0.001 And Len(Trim(LblCrcode.Text)) = 0 Then
             MsgBox("Amount Not tallied")
             Exit Sub
         End If
