@@ -133,7 +133,7 @@ L1:
         If Len(Trim(Hfil)) = 0 Then Hfil = Format(Now, "yyyyMMddHHmmssfff") & ".xml"
         SpDt = DgvItem.DataSource
         SpDt.TableName = "Table"
-        SpDt.WriteXml(Application.StartupPath & "/HOLD/" & Hfil)
+        BillLines().WriteXml(Application.StartupPath & "/HOLD/" & Hfil)
         ClearAll()
         ClearFlex()
         ClearItems()
