@@ -2,9 +2,10 @@ Imports System.ComponentModel
 
 ''' <summary>
 ''' The sales screens from Mainform (Transaction is hidden: its items are clicked with PerformClick).
-''' Items are entered as a cashier does: the code in TxtPc, the quantity in TxtQty, then leaving
-''' TxtFrq adds the line; leaving a box is its Validating event, raised here. Each test makes its own
-''' products (one batch of 100 in stock) and reads what the procedures wrote.
+''' Items are entered as a cashier does: on Billing the code and the quantity typed into the grid's
+''' blank line; on Sales Return the code in TxtPc, the quantity in TxtQty, then leaving TxtFrq adds
+''' the line; leaving a box is its Validating event, raised here. Each test makes its own products
+''' (one batch of 100 in stock) and reads what the procedures wrote.
 ''' </summary>
 Public Class SalesTests
     Private Shared Seq As Integer
@@ -22,11 +23,9 @@ Public Class SalesTests
     End Function
 
     Private Shared Sub AddItem(F As Billing, Code As String, Qty As Double)
-        F.ActiveControl = F.TxtQty
-        F.TxtPc.Text = Code
-        Raise(F.TxtPc, "Validating", New CancelEventArgs)
-        F.TxtQty.Text = Qty.ToString()
-        Raise(F.TxtFrq, "Validating", New CancelEventArgs)
+        Dim Row As Integer = F.DgvItem.Rows.Count - 1
+        TypeCell(F.DgvItem, 1, Row, Code)
+        TypeCell(F.DgvItem, 3, Row, Qty.ToString())
     End Sub
 
     Private Shared Sub AddItem(F As SalesReturn, Code As String, Qty As Double)
@@ -69,6 +68,8 @@ Public Class SalesTests
         Dim No As String = Tender(F, A)
         Dim Id As Object = Sql("SELECT SH_ID FROM SALHEAD WHERE SH_NO='" & No & "' AND SH_TYP='1' AND SH_NET=120")
         Assert.NotNull(Id)
+        ' The two typed lines, without the grid's blank line.
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM SALDET WHERE SD_SHID=" & Id.ToString())))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM SALDET WHERE SD_SHID=" & Id.ToString() & " AND SD_PC IN ('" & A & "','" & B & "')")))
         Assert.Equal(120.0, CDbl(Sql("SELECT CR_AMT FROM CREDIT WHERE CR_SHID=" & Id.ToString() & " AND CR_COD='CASH'")))
         Assert.Equal(98.0, Stock(A))
@@ -90,7 +91,7 @@ Public Class SalesTests
         Raise(F.DgvItem, "CellEndEdit", New DataGridViewCellEventArgs(F.DgvItem.Columns("TRD_DIS").Index, 0))
         Assert.Equal(90, Val(F.LblNet.Text))
         F.Btnsave.PerformClick()
-        Assert.Equal(0, F.DgvItem.Rows.Count)
+        Assert.Equal(1, F.DgvItem.Rows.Count)
         Dim Held As String = New IO.DirectoryInfo(IO.Path.Combine(Application.StartupPath, "HOLD")).GetFiles().OrderBy(Function(H) H.LastWriteTime).Last().FullName
         F.BtnUpdate.PerformClick()
         F.ListHold.SelectedItem = IO.Path.GetFileName(Held)
@@ -121,6 +122,57 @@ Public Class SalesTests
         Assert.Contains("Bill " & No & " Cancelled", Messages)
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No & "' AND LE_BC='001'", m_AcConstring)))
         F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CreditCustomersBalanceIsSavedAsACreditBill()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(50)
+        Sql("INSERT INTO CUSMAS(CU_CODE,CU_NAME,CU_BTYP) VALUES('" & A & "','CUSTOMER " & A & "','0')")
+        Dim F As Billing = OpenBilling(Main)
+        AddItem(F, A, 2)
+        F.TxtCrCode.Text = A
+        Raise(F.TxtCrCode, "Validating", New CancelEventArgs)
+        F.BtnPrint.PerformClick()
+        F.TxtCashPaid.Text = "30"
+        F.BtnCashOk.PerformClick()
+        ' A credit bill (type 2) of the customer with the 70 left as its balance.
+        Dim Id As Object = Sql("SELECT SD_SHID FROM SALDET WHERE SD_PC='" & A & "'")
+        Assert.Equal(70.0, CDbl(Sql("SELECT SH_BAL FROM SALHEAD WHERE SH_ID=" & Id.ToString() & " AND SH_TYP='2' AND SH_CRCOD='" & A & "'")))
+        Assert.Equal(98.0, Stock(A))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CardPaymentIsStoredWithTheBill()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(20), Card As String = "K" & Right(A, 8)
+        Sql("INSERT INTO CUSMAS(CU_CODE,CU_NAME,CU_BTYP) VALUES('" & Card & "','CARD " & Card & "','0')")
+        Dim F As Billing = OpenBilling(Main)
+        AddItem(F, A, 1)
+        F.BtnPrint.PerformClick()
+        ' The card's code, its amount and number on the cash panel.
+        F.TxtSod.Text = Card
+        Raise(F.TxtSod, "Validating", New CancelEventArgs)
+        F.TxtSodrate.Text = "20"
+        Raise(F.TxtSodrate, "Validating", New CancelEventArgs)
+        Raise(F.TxtSodqty, "Validating", New CancelEventArgs)
+        Assert.Equal(0, Val(F.LblBalancetopay.Text))
+        F.BtnCashOk.PerformClick()
+        Assert.Equal(20.0, CDbl(Sql("SELECT CR_AMT FROM CREDIT JOIN SALDET ON CR_SHID=SD_SHID WHERE SD_PC='" & A & "' AND CR_COD='" & Card & "'")))
+        Assert.Equal(99.0, Stock(A))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAsksOnlyWhetherToExit()
+        Dim Main As Mainform = Login()
+        Dim F As Billing = OpenBilling(Main)
+        F.btnexit.PerformClick()
+        Application.DoEvents()
+        Assert.Contains("Do You Want to Exit", Messages)
+        Assert.DoesNotContain("Invalid User", Messages)
+        Assert.DoesNotContain("No pending", Messages)
     End Sub
 
     <Fact>
@@ -177,12 +229,9 @@ Public Class SalesTests
                                Next
                            End Sub
         T.Start()
-        F.ActiveControl = F.TxtQty
-        F.TxtPc.Text = "NOSUCHCODE"
-        Dim E As New CancelEventArgs
-        Raise(F.TxtPc, "Validating", E)
+        TypeCell(F.DgvItem, 1, 0, "NOSUCHCODE")
         T.Stop()
-        Assert.True(E.Cancel)
+        Assert.True(F.DgvItem.IsCurrentCellInEditMode)
         Assert.True(Searched)
         Assert.Equal(0, Val(F.LblNet.Text))
         F.Dispose()
