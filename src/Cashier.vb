@@ -187,7 +187,6 @@ Public Class Cashier
         DgvSalesjournal.DataSource = dt
         DgvSalesjournal.EnableHeadersVisualStyles = False
         DgvSalesjournal.AlternatingRowsDefaultCellStyle = New DataGridViewCellStyle
-        DgvSalesjournal.DefaultCellStyle = New DataGridViewCellStyle
         With DgvSalesjournal
             .ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             .ColumnHeadersDefaultCellStyle.ForeColor = Color.White

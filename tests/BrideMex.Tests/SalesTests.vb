@@ -220,6 +220,8 @@ Public Class SalesTests
         Dim C As Cashier = Application.OpenForms.OfType(Of Cashier)().Last()
         C.OptNot.Checked = True
         C.BtnGenerate.PerformClick()
+        C.DgvSalesjournal.Refresh()
+        Application.DoEvents()
         Dim R As DataGridViewRow = C.DgvSalesjournal.Rows.Cast(Of DataGridViewRow).Single(Function(X) X.Cells("Sh_id").Value.ToString() = Id.ToString())
         C.DgvSalesjournal.CurrentCell = R.Cells("NAME")
         Raise(C.DgvSalesjournal, "CellDoubleClick", New DataGridViewCellEventArgs(0, R.Index))
