@@ -44,16 +44,16 @@ Public Class Productlist
 
         Csrdatafn.GetList(Opt, ListDt)
         DgOrd.Refresh()
-        DgOrd.DataSource = ListDt
         DgOrd.EnableHeadersVisualStyles = False
         DgOrd.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgOrd.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
-        ' The Boolean column is added after binding and shows as a checkbox; rows start unticked.
+        ' The Boolean column is added before binding and shows as a checkbox; rows start unticked.
         ' ChkSel reads and writes it by the name "Sel".
         Dim Col As New DataColumn("Sel")
         Col.DataType = Type.GetType("System.Boolean")
         Col.DefaultValue = False
         ListDt.Columns.Add(Col)
+        DgOrd.DataSource = ListDt
         With DgOrd.Columns
             .Item("code").Visible = False
             .Item("Name").Width = 300

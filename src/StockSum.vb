@@ -62,22 +62,24 @@ Public Class StockSum
         End If
         Csrdatafn.GetList(Opt, ListDt)
         DgOrd.Refresh()
-        DgOrd.DataSource = ListDt
         DgOrd.EnableHeadersVisualStyles = False
         DgOrd.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgOrd.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
-        ' Sel is added after binding, so the grid shows it as a checkbox column. Every group
+        ' Sel is added before binding, so the grid shows it as a checkbox column. Every group
         ' starts unselected.
         Dim clmsel As New DataColumn("Sel")
         clmsel.DataType = Type.GetType("System.Boolean")
         clmsel.DefaultValue = False
         ListDt.Columns.Add(clmsel)
+        DgOrd.DataSource = ListDt
         With DgOrd.Columns
             .Item("code").Visible = False
             .Item("Name").Width = 300
             .Item("Name").HeaderText = "Description"
             .Item("Name").DisplayIndex = 1
             .Item("Name").ReadOnly = True
+            ' DgOrd_MouseClick ticks the row, so the tick cell must not toggle itself too.
+            .Item("Sel").ReadOnly = True
         End With
     End Sub
     Sub Load_Details()

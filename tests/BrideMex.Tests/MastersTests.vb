@@ -356,8 +356,14 @@ Public Class MastersTests
     Public Sub Productlist_OpensProductMasterOnARow()
         Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('LC" & U & "','LCO" & U & "');INSERT INTO PROMAS(PM_COD,PM_NM,PM_CC) VALUES('L1" & U & "','LA','LC" & U & "'),('L2" & U & "','LB','LC" & U & "')")
         Dim F As Productlist = Open(M.Item_List)
-        For Each R As DataRow In DirectCast(F.DgOrd.DataSource, DataTable).Rows
-            R("Sel") = (CStr(R("code")) = "LC" & U)
+        ' The company's tick cell clicked with the mouse, in Mono's order (the click before MouseUp).
+        Dim G As DataGridView = F.DgOrd
+        G.FirstDisplayedScrollingRowIndex = G.Rows.Cast(Of DataGridViewRow)().First(Function(X) CStr(X.Cells("code").Value) = "LC" & U).Index
+        Dim Rc = G.GetCellDisplayRectangle(G.Columns("Sel").Index, G.FirstDisplayedScrollingRowIndex, False)
+        Dim A As New MouseEventArgs(MouseButtons.Left, 1, Rc.X + Rc.Width \ 2, Rc.Y + Rc.Height \ 2, 0)
+        G.Focus()
+        For Each E As String In {"MouseDown", "MouseClick", "MouseUp"}
+            Raise(G, E, A)
         Next
         Press(F.BtnGenerate)
         Assert.Equal(2, DirectCast(F.RptView.DataSource, DataTable).Rows.Count)

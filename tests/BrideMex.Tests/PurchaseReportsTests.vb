@@ -247,12 +247,24 @@ Public Class PurchaseReportsTests
         Assert.Matches("Total\s+2,457\.00", Text)
     End Sub
 
+    ' A mouse click on the tick cell of the list row of Code, in Mono's order (the click before MouseUp).
+    Private Shared Sub Tick(G As DataGridView, Code As String)
+        Dim R As Integer = G.Rows.Cast(Of DataGridViewRow)().First(Function(X) RnullS(X.Cells("code").Value) = Code).Index
+        G.FirstDisplayedScrollingRowIndex = R
+        Dim Rc = G.GetCellDisplayRectangle(G.Columns("Sel").Index, R, False)
+        Dim A As New MouseEventArgs(MouseButtons.Left, 1, Rc.X + Rc.Width \ 2, Rc.Y + Rc.Height \ 2, 0)
+        G.Focus()
+        For Each E As String In {"MouseDown", "MouseClick", "MouseUp"}
+            Raise(G, E, A)
+        Next
+    End Sub
+
     <Fact>
     Public Sub StockSummaryValuesTheTickedCompanyAtBuyingAndSellingRates()
         Dim F = Run(Of StockSum)(Main().Stock_Summary)
         F.DtpFr.Value = Tt
-        Dim L = CType(F.DgOrd.DataSource, DataTable)
-        Row(L, "code", "PR14C")("Sel") = True
+        Tick(F.DgOrd, "PR14C")
+        F.BtnGenerate.Focus()
         Click(F, "BtnGenerate")
         Dim D = Grid(F, "DgvRpt")
         Assert.Equal(2, D.Rows.Count)
@@ -272,7 +284,7 @@ Public Class PurchaseReportsTests
         Dim F = Run(Of StockStatement)(Main().Stock_And_Sales_Statement)
         F.DtpDt.Value = Fr
         F.ChkSel.Checked = False
-        Row(CType(F.DgOrd.DataSource, DataTable), "code", "PR14C")("Sel") = True
+        Tick(F.DgOrd, "PR14C")
         Click(F, "BtnGenerate")
         Dim R = Grid(F, "DgvRpt").Rows.Cast(Of DataRow).Single()
         Assert.Equal({0.0, 33, 2600, 3, 360, 30, 2457}, Nums(R, "op_qty", "pur_qty", "pur_val", "sal_qty", "sal_val", "cl_qty", "cl_val"))
