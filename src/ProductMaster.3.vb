@@ -87,9 +87,9 @@ Partial Public Class ProductMaster
 
     Private Sub txtcode_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtcode.Validating
 
-        ' Focus moving to exit or new code skips validation, so the user is not held in a blank or
-        ' unknown code.
-        If Me.ActiveControl.Name = "btnexit" Or Me.ActiveControl.Name = "BtnNewcode" Then Exit Sub
+        ' Focus moving to exit or new code, or to another screen (no active control then), skips
+        ' validation, so the user is not held in a blank or unknown code.
+        If Me.ActiveControl Is Nothing OrElse Me.ActiveControl.Name = "btnexit" OrElse Me.ActiveControl.Name = "BtnNewcode" Then Exit Sub
         ' A blank code cancels, which keeps the focus in the box.
         If Len(Trim(txtcode.Text)) = 0 Then e.Cancel = True : Exit Sub
         ' The text is replaced by the GetBarcode result before the master lookup, so every later
@@ -367,7 +367,7 @@ Partial Public Class ProductMaster
     End Sub
 
     Private Sub txtcompany_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtcompany.Validating
-        If Me.ActiveControl.Name = "btnexit" Or Me.ActiveControl.Name = "BtnNewcode" Then Exit Sub
+        If Me.ActiveControl Is Nothing OrElse Me.ActiveControl.Name = "btnexit" OrElse Me.ActiveControl.Name = "BtnNewcode" Then Exit Sub
         ' A company code must be non-blank and exist in the company master before focus can leave.
         If Len(Trim(txtcompany.Text)) = 0 Then e.Cancel = True : Exit Sub
         compdatafn.GetComMas(Trim(txtcompany.Text), compdata)

@@ -13,9 +13,9 @@ Partial Public Class ProductMaster
 
     Private Sub txtcategory_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtcategory.Validating
 
-        ' Focus moving to Exit or New Code skips the check, so the user can leave an empty or
-        ' invalid category.
-        If ActiveControl.Name = "btnexit" Or ActiveControl.Name = "BtnNewcode" Then
+        ' Focus moving to Exit or New Code, or to another screen (no active control then), skips
+        ' the check, so the user can leave an empty or invalid category.
+        If ActiveControl Is Nothing OrElse ActiveControl.Name = "btnexit" OrElse ActiveControl.Name = "BtnNewcode" Then
             Exit Sub
         End If
 

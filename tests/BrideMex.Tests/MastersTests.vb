@@ -224,6 +224,14 @@ Public Class MastersTests
     End Sub
 
     <Fact>
+    Public Sub ProductMaster_LetsAnotherScreenOpenFromItsCodeBox()
+        Dim F As ProductMaster = Open(M.Product_Details)
+        Type(F.txtcode, "")
+        Dim S As Form = Open(M.Supplier_Details)
+        Assert.Same(S, M.ActiveMdiChild)
+    End Sub
+
+    <Fact>
     Public Sub SupplierMaster_Job()
         Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('SC" & U & "','SCO')")
         Dim F As SupplierMaster = Open(M.Supplier_Details)
