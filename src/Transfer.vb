@@ -69,6 +69,7 @@ Public Class Transfer
             SpDt.Rows.Add(RnullS(Rw("TD_SNO")), RnullS(Rw("TD_PC")), RnullS(Rw("PM_NM")), TransformN(rnull(Rw("TD_QTY")), 12, m_IQtypos, False), TransformN(rnull(Rw("TD_RATE")), 12, m_IDecpos, False), TransformN(rnull(Rw("TD_AMT")), 12, m_IDecpos, False))
         Next
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -182,7 +183,11 @@ Public Class Transfer
         Call Calc_Total()
         Dim swriter As New StringWriter
         SpDt.TableName = "Table"
-        SpDt.WriteXml(swriter)
+        Dim Lines As DataTable = SpDt.Clone()
+        For Each Rw As DataRow In SpDt.Rows
+            If Not BlankLine(Rw) Then Lines.ImportRow(Rw)
+        Next
+        Lines.WriteXml(swriter)
         With RctData
             .Trhtyp = 0
             .Trhbilldt = DtpBdt.Value

@@ -233,18 +233,19 @@ Public Class MastersTests
 
     <Fact>
     Public Sub SupplierMaster_Job()
-        Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('SC" & U & "','SCO')")
+        Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('SC" & U & "','SCO'),('SD" & U & "','SDO')")
         Dim F As SupplierMaster = Open(M.Supplier_Details)
         Dim Codes As New List(Of String)
         For I As Integer = 0 To 1
             Type(F.txtcode, F.txtcode.Text)
             Codes.Add(F.txtcode.Text)
             Type(F.txtname, "SU" & I & U) : Type(F.txtplace, "PL") : Type(F.TxtGst, "GS" & I & U)
-            DirectCast(F.dgvcompany.DataSource, DataTable).Rows.Add("SC" & U)
+            TypeCell(F.dgvcompany, 0, 0, "SC" & U) : TypeCell(F.dgvcompany, 0, 1, "SD" & U)
             Press(F.Btnsave)
         Next
         Assert.Equal("SU0" & U, Db("SELECT SU_NM FROM SUPMAS WHERE SU_COD='" & Codes(0) & "'"))
         Assert.Equal("2", Db("SELECT COUNT(*) FROM COMSUP WHERE CS_CCOD='SC" & U & "'"))
+        Assert.Equal("2", Db("SELECT COUNT(*) FROM COMSUP WHERE CS_SCOD='" & Codes(1) & "'"))
         Assert.Equal("SC", Db("SELECT AC_UNTYP FROM ACMAS WHERE AC_COD='" & Codes(1) & "'", True))
         Type(F.txtcode, Codes(0)) : F.txtname.Focus()
         Assert.Equal("SU0" & U, F.txtname.Text)
