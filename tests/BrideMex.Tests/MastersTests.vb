@@ -224,19 +224,28 @@ Public Class MastersTests
     End Sub
 
     <Fact>
+    Public Sub ProductMaster_LetsAnotherScreenOpenFromItsCodeBox()
+        Dim F As ProductMaster = Open(M.Product_Details)
+        Type(F.txtcode, "")
+        Dim S As Form = Open(M.Supplier_Details)
+        Assert.Same(S, M.ActiveMdiChild)
+    End Sub
+
+    <Fact>
     Public Sub SupplierMaster_Job()
-        Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('SC" & U & "','SCO')")
+        Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('SC" & U & "','SCO'),('SD" & U & "','SDO')")
         Dim F As SupplierMaster = Open(M.Supplier_Details)
         Dim Codes As New List(Of String)
         For I As Integer = 0 To 1
             Type(F.txtcode, F.txtcode.Text)
             Codes.Add(F.txtcode.Text)
             Type(F.txtname, "SU" & I & U) : Type(F.txtplace, "PL") : Type(F.TxtGst, "GS" & I & U)
-            DirectCast(F.dgvcompany.DataSource, DataTable).Rows.Add("SC" & U)
+            TypeCell(F.dgvcompany, 0, 0, "SC" & U) : TypeCell(F.dgvcompany, 0, 1, "SD" & U)
             Press(F.Btnsave)
         Next
         Assert.Equal("SU0" & U, Db("SELECT SU_NM FROM SUPMAS WHERE SU_COD='" & Codes(0) & "'"))
         Assert.Equal("2", Db("SELECT COUNT(*) FROM COMSUP WHERE CS_CCOD='SC" & U & "'"))
+        Assert.Equal("2", Db("SELECT COUNT(*) FROM COMSUP WHERE CS_SCOD='" & Codes(1) & "'"))
         Assert.Equal("SC", Db("SELECT AC_UNTYP FROM ACMAS WHERE AC_COD='" & Codes(1) & "'", True))
         Type(F.txtcode, Codes(0)) : F.txtname.Focus()
         Assert.Equal("SU0" & U, F.txtname.Text)
@@ -374,8 +383,14 @@ Public Class MastersTests
     Public Sub Productlist_OpensProductMasterOnARow()
         Db("INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('LC" & U & "','LCO" & U & "');INSERT INTO PROMAS(PM_COD,PM_NM,PM_CC) VALUES('L1" & U & "','LA','LC" & U & "'),('L2" & U & "','LB','LC" & U & "')")
         Dim F As Productlist = Open(M.Item_List)
-        For Each R As DataRow In DirectCast(F.DgOrd.DataSource, DataTable).Rows
-            R("Sel") = (CStr(R("code")) = "LC" & U)
+        ' The company's tick cell clicked with the mouse, in Mono's order (the click before MouseUp).
+        Dim G As DataGridView = F.DgOrd
+        G.FirstDisplayedScrollingRowIndex = G.Rows.Cast(Of DataGridViewRow)().First(Function(X) CStr(X.Cells("code").Value) = "LC" & U).Index
+        Dim Rc = G.GetCellDisplayRectangle(G.Columns("Sel").Index, G.FirstDisplayedScrollingRowIndex, False)
+        Dim A As New MouseEventArgs(MouseButtons.Left, 1, Rc.X + Rc.Width \ 2, Rc.Y + Rc.Height \ 2, 0)
+        G.Focus()
+        For Each E As String In {"MouseDown", "MouseClick", "MouseUp"}
+            Raise(G, E, A)
         Next
         Press(F.BtnGenerate)
         Assert.Equal(2, DirectCast(F.RptView.DataSource, DataTable).Rows.Count)
