@@ -133,9 +133,12 @@ Public Class RctVou
         Try
             Dim oStringWriter As New System.IO.StringWriter
             Dim Oupdtstringwriter As New System.IO.StringWriter
-            ' The grid is serialised before the checks below. Naming the table "Table" sets the
-            ' element name used for each row in the detail XML.
-            M_VehRDt = DgvVehicle.DataSource
+            ' The grid is serialised before the checks below, without its blank line. Naming the
+            ' table "Table" sets the element name used for each row in the detail XML.
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
+            For Each R As DataRow In M_VehRDt.Select
+                If BlankLine(R) Then R.Delete()
+            Next
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(oStringWriter)
 
@@ -167,8 +170,7 @@ Public Class RctVou
             RctData.Brcod = Trim(txtBc.Text)
             RctData.Nar = Trim(TxtNar.Text)
             RctData.Ledt = Dtpdt.Value
-            ' The ref. no. and code come from the first grid row, so saving with an empty grid
-            ' throws and the message box shows the error.
+            ' The ref. no. and code come from the first grid row.
             RctData.Lern = Trim(RnullS(DgvVehicle.Item(3, 0).Value))
             RctData.Leopc = Trim(RnullS(DgvVehicle.Item(1, 0).Value))
             RctData.Vouno = Val(TxtVou.Text)
@@ -382,6 +384,7 @@ L1:
                 Acdt.Rows.Add(rnull(BR("le_sn")), RnullS(BR("le_cod")), RnullS(BR("ac_nm")), RnullS(BR("le_rn")), TransformN(rnull(BR("le_amt")), 12, m_IDecpos, False, ""), RnullS(BR("le_rem")), BR("le_cdt"), RnullS(BR("le_flg")), RnullS(BR("le_pc")), RnullS(BR("pr_nm")), RnullS(BR("ac_untyp")), RnullS(BR("le_rc")))
             Next
             DgvVehicle.DataSource = Acdt
+            KeepNewLine(DgvVehicle)
             DgvVehicle.EnableHeadersVisualStyles = False
             DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -627,6 +630,9 @@ L1:
             If Me.ActiveControl.Name = "cmdExit" Then
                 Exit Sub
             End If
+            ' Mono makes this box the active control for a moment when a grid edit ends, and
+            ' validates it again; the voucher in the grid is kept until the box is entered.
+            If DgvVehicle.DataSource Is Acdt Then Exit Sub
 
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
