@@ -121,10 +121,14 @@ Public Class PayVou
     End Sub
 
     Private Sub CmdSave_Click_1(sender As Object, e As System.EventArgs) Handles CmdSave.Click
-        ' The grid is saved as XML under the table name "Table" and passed to AddPayVou as Det.
+        ' The grid is saved as XML, without its blank line, under the table name "Table" and
+        ' passed to AddPayVou as Det.
         Dim SW As New StringWriter
         Try
-            M_VehRDt = DgvVehicle.DataSource
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
+            For Each R As DataRow In M_VehRDt.Select
+                If BlankLine(R) Then R.Delete()
+            Next
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(SW)
             If Len(Trim(txtcode.Text)) = 0 Then
@@ -352,6 +356,7 @@ Skip:
                                           RnullS(drow("le_flg")), RnullS(drow("le_pc")), RnullS(drow("pr_nm")), RnullS(drow("ac_untyp")), RnullS(drow("le_rc")))
             Next
             DgvVehicle.DataSource = Acdt
+            KeepNewLine(DgvVehicle)
 
             DgvVehicle.EnableHeadersVisualStyles = False
             DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
@@ -554,6 +559,9 @@ Skip:
     Private Sub TxtVou_Validating(eventSender As System.Object, eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtVou.Validating
         Try
             If Me.ActiveControl.Name = "cmdExit" Then Exit Sub
+            ' Mono makes this box the active control for a moment when a grid edit ends, and
+            ' validates it without focus; the lines typed stay.
+            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
             If Len(Trim(TxtVou.Text)) = 0 Then
                 eventArgs.Cancel = True
                 Exit Sub

@@ -631,8 +631,8 @@ L1:
                 Exit Sub
             End If
             ' Mono makes this box the active control for a moment when a grid edit ends, and
-            ' validates it again; the voucher in the grid is kept until the box is entered.
-            If DgvVehicle.DataSource Is Acdt Then Exit Sub
+            ' validates it without focus; the lines typed stay.
+            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
 
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
