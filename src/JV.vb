@@ -81,12 +81,16 @@ Public Class JV
         Try
             Dim OPStrGrdData As New StringWriter
             Dim stBSgrid As New StringWriter
-            ' The grid is bound to a DataTable here. WriteXml needs a table name, and each line is
-            ' written as a "Table" element into Det.
-            M_VehRDt = DgvVehicle.DataSource
+            ' The grid is bound to a DataTable here, written without its blank line. WriteXml
+            ' needs a table name, and each line is written as a "Table" element into Det.
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
+            For Each R As DataRow In M_VehRDt.Select
+                If BlankLine(R) Then R.Delete()
+            Next
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(OPStrGrdData)
-            ' This compares the debit and credit totals as they were last shown in the labels.
+            ' This compares the debit and credit totals of the grid at save time.
+            Calc_Total()
             If Val(LblTotal.Text) <> Val(LblCramt.Text) Then
                 MessageBox.Show("Debit/Credit Not tallied ! Cannot Save")
                 Exit Sub
@@ -95,7 +99,6 @@ Public Class JV
                 MessageBox.Show("Branch  Blank ! Cannot Save")
                 Exit Sub
             End If
-            Calc_Total()
             ' editdata is 1 when the number loaded an existing voucher, and 0 for a new one.
             If RctData.VouExists = True Then
                 RctData.editdata = 1
@@ -319,6 +322,7 @@ nextpbill:
                     , Xrow.Item("le_cdt"), RnullS(Xrow.Item("le_flg")), RnullS(Xrow.Item("le_pc")), RnullS(Xrow.Item("pr_nm")), RnullS(Xrow.Item("ac_untyp")), RnullS(Xrow.Item("le_rc")))
             Next
             DgvVehicle.DataSource = Acdt
+            KeepNewLine(DgvVehicle)
             DgvVehicle.EnableHeadersVisualStyles = False
             DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -553,6 +557,9 @@ nextpbill:
             If Me.ActiveControl.Name = "cmdExit" Then
                 Exit Sub
             End If
+            ' Mono makes this box the active control for a moment when a grid edit ends, and
+            ' validates it without focus; the lines typed stay.
+            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
 
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
@@ -590,6 +597,8 @@ nextpbill:
     End Sub
     Private Sub DgvVehicle_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvVehicle.CellEndEdit
         On Error Resume Next
+        ' Mono raises no RowValidating, so the totals are kept here as each cell is left.
+        Calc_Total()
         If DgvVehicle.CurrentCell.ColumnIndex = 4 Or DgvVehicle.CurrentCell.ColumnIndex = 5 Then
             ' A line keeps only one side. If the debit is zero the debit is blanked, otherwise the
             ' credit is. So Dr 100 with Cr 50 keeps Dr 100 and clears the credit.

@@ -599,6 +599,8 @@ Skip:
     ''' </summary>
     Private Sub DgvVehicle_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvVehicle.CellEndEdit
         On Error Resume Next
+        ' Mono raises no RowValidating, so the totals are kept here as each cell is left.
+        Calc_Total()
         If DgvVehicle.CurrentCell.ColumnIndex = 4 Then
             DgvVehicle.Item(4, e.RowIndex).Value = TransformN(rnull(DgvVehicle.Item(4, e.RowIndex).Value), 12, m_IDecpos)
             If m_Sysc.BPayment Then

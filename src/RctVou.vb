@@ -672,6 +672,8 @@ L1:
 
     Private Sub DgvVehicle_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvVehicle.CellEndEdit
         On Error Resume Next
+        ' Mono raises no RowValidating, so the totals are kept here as each cell is left.
+        Calc_Total()
         ' The fixed indices refer to the Acdt layout built in scatter.
         If DgvVehicle.CurrentCell.ColumnIndex = 4 Then
 
