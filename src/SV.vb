@@ -87,16 +87,19 @@ Public Class SV
         Try
             Dim MyStringWriter As New StringWriter
             Dim MyStringtable As New StringWriter
-            M_VehRDt = DgvVehicle.DataSource
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
             ' DataTable.WriteXml throws on a table with no name, and Acdt is built without one.
             ' The name also becomes the row element of the XML saved in Det.
             M_VehRDt.TableName = "Table"
-            ' The XML holds every row of the bound table, hidden columns included. Rows with a
-            ' blank code are written too, although Calc_Total leaves them out of the totals.
+            ' The XML holds every row of the bound table, hidden columns included, but the blank
+            ' line, which Calc_Total also leaves out of the totals.
+            For Each R As DataRow In M_VehRDt.Select
+                If BlankLine(R) Then R.Delete()
+            Next
             M_VehRDt.WriteXml(MyStringWriter)
 
-            ' The tally uses the two label totals as last refreshed by Calc_Total, which also runs
-            ' on every RowValidating.
+            ' The tally uses the two label totals of the grid at save time.
+            Calc_Total()
             If Not Val(LblTotal.Text) = Val(LblCramt.Text) Then
                 MessageBox.Show("Debit/Credit Not tallied ! Cannot Save")
                 Exit Sub
@@ -106,7 +109,6 @@ Public Class SV
                 Exit Sub
             End If
 
-            Calc_Total()
             ' editdata follows the voucher last loaded by GetSv: 1 replaces an existing voucher, 0
             ' adds a new one.
             If RctData.VouExists Then
@@ -175,6 +177,7 @@ Public Class SV
                 RnullS(R1("le_flg")), RnullS(R1("le_pc")), RnullS(R1("pr_nm")), RnullS(R1("ac_untyp")), RnullS(R1("le_rc")))
             Next R1
             DgvVehicle.DataSource = Acdt
+            KeepNewLine(DgvVehicle)
 
             With DgvVehicle
                 .EnableHeadersVisualStyles = False
@@ -381,6 +384,9 @@ Public Class SV
         Try
             ' Leaving toward Close skips validation so the form can close with a bad number.
             If Me.ActiveControl.Name = "cmdExit" Then Exit Sub
+            ' Mono makes this box the active control for a moment when a grid edit ends, and
+            ' validates it without focus; the lines typed stay.
+            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
                 Exit Sub
@@ -415,6 +421,8 @@ Public Class SV
     End Sub
     Private Sub DgvVehicle_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvVehicle.CellEndEdit
         On Error Resume Next
+        ' Mono raises no RowValidating, so the totals are kept here as each cell is left.
+        Calc_Total()
         If e.ColumnIndex = 3 Then
             If Len(Trim(RnullS(DgvVehicle.Item(3, e.RowIndex).Value))) = 0 Then
 
