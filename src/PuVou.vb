@@ -120,9 +120,12 @@ Public Class PuVou
             ' The grid table is written to XML before the blank checks and before Calc_Total
             ' renumbers Sn, so the saved lines carry the Sn values the grid held when Save was
             ' clicked. Renaming the table to "Table" sets the element name wrapping each row in
-            ' that XML, and hidden columns are written too.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable)
+            ' that XML, and hidden columns are written too; the blank line is left out.
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
             M_VehRDt.TableName = "Table"
+            For Each R As DataRow In M_VehRDt.Select
+                If BlankLine(R) Then R.Delete()
+            Next
             M_VehRDt.WriteXml(sw)
             If Len(Trim(txtcode.Text)) = 0 Then
                 MessageBox.Show("Code Blank ! Cannot Save")
@@ -174,7 +177,8 @@ Public Class PuVou
                 TxtNar.Text = Trim(RnullS(RctData.Nar))
                 txtRem.Text = Trim(RnullS(RctData.Lern))
                 txtcode.Text = Trim(RnullS(RctData.Accod))
-                DtpBdt.Text = RctData.Bdt
+                ' CDate reads the date with its time of day, which Mono's picker text refuses.
+                DtpBdt.Value = CDate(RctData.Bdt)
                 LblCabank.Text = Trim(RnullS(RctData.Acnm))
                 If m_Sysc.BranchAccounting = True Then
                     LblBc.Visible = True
@@ -200,11 +204,12 @@ Public Class PuVou
             Acdt.Columns.Add(New Data.DataColumn("le_rc", GetType(System.String)))
 
             ' SpDt is filled by GetPuVou. For a new voucher it may be empty, and the grid then
-            ' starts empty.
+            ' starts with its blank line only.
             For Each dRow As DataRow In SpDt.Rows
                 Acdt.Rows.Add(rnull(dRow("le_sn")), RnullS(dRow("le_cod")), RnullS(dRow("ac_nm")), TransformN(rnull(dRow("le_amt")), 12, m_IDecpos, False, ""), dRow("le_cdt"), RnullS(dRow("le_flg")), RnullS(dRow("le_pc")), RnullS(dRow("pr_nm")), RnullS(dRow("ac_untyp")), RnullS(dRow("le_rc")))
             Next
             DgvVehicle.DataSource = Acdt
+            KeepNewLine(DgvVehicle)
             DgvVehicle.EnableHeadersVisualStyles = False
             DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -372,6 +377,9 @@ Public Class PuVou
     Private Sub TxtVou_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtVou.Validating
         Try
             If Me.ActiveControl.Name = "cmdExit" Then Exit Sub
+            ' Mono makes this box the active control for a moment when a grid edit ends, and
+            ' validates it without focus; the lines typed stay.
+            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
                 Exit Sub
@@ -408,6 +416,8 @@ Public Class PuVou
     End Sub
     Private Sub DgvVehicle_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvVehicle.CellEndEdit
         On Error Resume Next
+        ' Mono raises no RowValidating, so the totals are kept here as each cell is left.
+        Calc_Total()
 
         If DgvVehicle.CurrentCell.ColumnIndex = 3 Then DgvVehicle.Item(3, e.RowIndex).Value = TransformN(rnull(DgvVehicle.Item(3, e.RowIndex).Value), 12, m_IDecpos, False, "")
         ' On Enter the grid commits and moves down one row. Tab then Up brings the cursor back to
