@@ -83,9 +83,9 @@ Public Class JV
             Dim stBSgrid As New StringWriter
             ' The grid is bound to a DataTable here, written without its blank line. WriteXml
             ' needs a table name, and each line is written as a "Table" element into Det.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
-            For Each R As DataRow In M_VehRDt.Select
-                If BlankLine(R) Then R.Delete()
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
             Next
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(OPStrGrdData)
@@ -557,9 +557,9 @@ nextpbill:
             If Me.ActiveControl.Name = "cmdExit" Then
                 Exit Sub
             End If
-            ' Mono makes this box the active control for a moment when a grid edit ends, and
-            ' validates it without focus; the lines typed stay.
-            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
+            ' Mono makes this box the active control for a moment when a grid edit ends and then
+            ' validates it, though it never had the focus; the lines typed stay.
+            If Not TxtVou.Focused Then Exit Sub
 
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True

@@ -125,9 +125,9 @@ Public Class PayVou
         ' passed to AddPayVou as Det.
         Dim SW As New StringWriter
         Try
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
-            For Each R As DataRow In M_VehRDt.Select
-                If BlankLine(R) Then R.Delete()
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
             Next
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(SW)
@@ -559,9 +559,9 @@ Skip:
     Private Sub TxtVou_Validating(eventSender As System.Object, eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtVou.Validating
         Try
             If Me.ActiveControl.Name = "cmdExit" Then Exit Sub
-            ' Mono makes this box the active control for a moment when a grid edit ends, and
-            ' validates it without focus; the lines typed stay.
-            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
+            ' Mono makes this box the active control for a moment when a grid edit ends and then
+            ' validates it, though it never had the focus; the lines typed stay.
+            If Not TxtVou.Focused Then Exit Sub
             If Len(Trim(TxtVou.Text)) = 0 Then
                 eventArgs.Cancel = True
                 Exit Sub

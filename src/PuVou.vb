@@ -121,10 +121,10 @@ Public Class PuVou
             ' renumbers Sn, so the saved lines carry the Sn values the grid held when Save was
             ' clicked. Renaming the table to "Table" sets the element name wrapping each row in
             ' that XML, and hidden columns are written too; the blank line is left out.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
             M_VehRDt.TableName = "Table"
-            For Each R As DataRow In M_VehRDt.Select
-                If BlankLine(R) Then R.Delete()
+            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
             Next
             M_VehRDt.WriteXml(sw)
             If Len(Trim(txtcode.Text)) = 0 Then
@@ -377,9 +377,9 @@ Public Class PuVou
     Private Sub TxtVou_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtVou.Validating
         Try
             If Me.ActiveControl.Name = "cmdExit" Then Exit Sub
-            ' Mono makes this box the active control for a moment when a grid edit ends, and
-            ' validates it without focus; the lines typed stay.
-            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
+            ' Mono makes this box the active control for a moment when a grid edit ends and then
+            ' validates it, though it never had the focus; the lines typed stay.
+            If Not TxtVou.Focused Then Exit Sub
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
                 Exit Sub

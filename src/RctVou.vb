@@ -135,9 +135,9 @@ Public Class RctVou
             Dim Oupdtstringwriter As New System.IO.StringWriter
             ' The grid is serialised before the checks below, without its blank line. Naming the
             ' table "Table" sets the element name used for each row in the detail XML.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
-            For Each R As DataRow In M_VehRDt.Select
-                If BlankLine(R) Then R.Delete()
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
             Next
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(oStringWriter)
@@ -630,9 +630,9 @@ L1:
             If Me.ActiveControl.Name = "cmdExit" Then
                 Exit Sub
             End If
-            ' Mono makes this box the active control for a moment when a grid edit ends, and
-            ' validates it without focus; the lines typed stay.
-            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
+            ' Mono makes this box the active control for a moment when a grid edit ends and then
+            ' validates it, though it never had the focus; the lines typed stay.
+            If Not TxtVou.Focused Then Exit Sub
 
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True

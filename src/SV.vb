@@ -87,14 +87,14 @@ Public Class SV
         Try
             Dim MyStringWriter As New StringWriter
             Dim MyStringtable As New StringWriter
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Copy
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
             ' DataTable.WriteXml throws on a table with no name, and Acdt is built without one.
             ' The name also becomes the row element of the XML saved in Det.
             M_VehRDt.TableName = "Table"
             ' The XML holds every row of the bound table, hidden columns included, but the blank
             ' line, which Calc_Total also leaves out of the totals.
-            For Each R As DataRow In M_VehRDt.Select
-                If BlankLine(R) Then R.Delete()
+            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
             Next
             M_VehRDt.WriteXml(MyStringWriter)
 
@@ -384,9 +384,9 @@ Public Class SV
         Try
             ' Leaving toward Close skips validation so the form can close with a bad number.
             If Me.ActiveControl.Name = "cmdExit" Then Exit Sub
-            ' Mono makes this box the active control for a moment when a grid edit ends, and
-            ' validates it without focus; the lines typed stay.
-            If Me.ActiveControl Is DgvVehicle AndAlso Not TxtVou.Focused Then Exit Sub
+            ' Mono makes this box the active control for a moment when a grid edit ends and then
+            ' validates it, though it never had the focus; the lines typed stay.
+            If Not TxtVou.Focused Then Exit Sub
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
                 Exit Sub
