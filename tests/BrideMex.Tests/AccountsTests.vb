@@ -4,8 +4,7 @@ Imports System.Data.SqlClient
 ''' <summary>
 ''' The accounts screens from Mainform (Accounts and Accounts Reports are hidden: their items are
 ''' clicked with PerformClick). Each test works in a branch of its own, so the books it reads hold
-''' only its vouchers. Voucher lines are typed into the grid's rows; leaving a row is its
-''' RowValidating event, raised here.
+''' only its vouchers. Voucher lines are typed into the grid's cells, in its blank last line.
 ''' </summary>
 Public Class AccountsTests
     Private Shared Seq As Integer
@@ -64,40 +63,39 @@ Public Class AccountsTests
         Return CType(Grid.DataSource, DataTable)
     End Function
 
-    ' One line typed into a voucher grid and left: the account in le_cod, the amounts by column.
-    ' Mono's grid does not show rows added to a table that was empty when bound, so the grid is
-    ' bound to its table again.
-    Private Shared Sub AddLine(Grid As DataGridView, Code As String, ParamArray Amounts As Object())
-        Dim T As DataTable = Lines(Grid)
-        Dim R As DataRow = T.NewRow()
-        R("le_cod") = Code
-        For I As Integer = 0 To Amounts.Length - 1 Step 2
-            R(CStr(Amounts(I))) = Amounts(I + 1)
+    ' One line typed into a voucher grid's blank last line: the account in its code cell, then the
+    ' other cells by column name.
+    Private Shared Sub AddLine(Grid As DataGridView, Code As String, ParamArray Cells As Object())
+        Dim Row As Integer = Grid.Rows.Count - 1
+        TypeCell(Grid, 1, Row, Code)
+        For I As Integer = 0 To Cells.Length - 1 Step 2
+            TypeCell(Grid, Grid.Columns(CStr(Cells(I))).Index, Row, CStr(Cells(I + 1)))
         Next
-        T.Rows.Add(R)
-        Grid.DataSource = Nothing
-        Grid.DataSource = T
-        Raise(Grid, "RowValidating", New DataGridViewCellCancelEventArgs(0, Grid.Rows.Count - 1))
     End Sub
 
-    Private Shared Function SaveReceipt(Main As Mainform, Br As String, Party As String, Amt As Double) As Double
+    ' A receipt of the lines given as account, amount.
+    Private Shared Function SaveReceipt(Main As Mainform, Br As String, ParamArray Accounts As Object()) As Double
         Dim F As RctVou = Open(Of RctVou)(Main.Receipt_Voucher)
         LoadVoucher(F, F.TxtVou)
         Dim No As Double = Val(F.TxtVou.Text)
         F.txtBc.Text = Br
-        AddLine(F.DgvVehicle, Party, "le_amt", Amt.ToString())
+        For I As Integer = 0 To Accounts.Length - 1 Step 2
+            AddLine(F.DgvVehicle, Accounts(I), "le_amt", Accounts(I + 1).ToString())
+        Next
         F.TxtNar.Text = "RECEIPT " & Br
         F.CmdSave.PerformClick()
         F.Close()
         Return No
     End Function
 
-    Private Shared Function SavePayment(Main As Mainform, Br As String, Party As String, Amt As Double) As Double
+    Private Shared Function SavePayment(Main As Mainform, Br As String, ParamArray Accounts As Object()) As Double
         Dim F As PayVou = Open(Of PayVou)(Main.Payment_Voucher)
         LoadVoucher(F, F.TxtVou)
         Dim No As Double = Val(F.TxtVou.Text)
         F.txtBc.Text = Br
-        AddLine(F.DgvVehicle, Party, "le_amt", Amt.ToString())
+        For I As Integer = 0 To Accounts.Length - 1 Step 2
+            AddLine(F.DgvVehicle, Accounts(I), "le_amt", Accounts(I + 1).ToString())
+        Next
         F.CmdSave.PerformClick()
         F.Close()
         Return No
@@ -128,12 +126,14 @@ Public Class AccountsTests
         Assert.Equal("SD", Sql("SELECT AC_UNTYP FROM ACMAS WHERE AC_COD='" & Cust & "'"))
         Assert.Equal("3", Sql("SELECT AC_TYP FROM ACMAS WHERE AC_COD='" & Rent & "' AND AC_GC='009'"))
 
-        Dim Rv As Double = SaveReceipt(Main, Br, Cust, 1000)
-        Assert.Equal(1000.0, Posted("01", Rv, "CASH"))
+        Dim Rv As Double = SaveReceipt(Main, Br, Cust, 1000, Rent, 40)
+        Assert.Equal(1040.0, Posted("01", Rv, "CASH"))
         Assert.Equal(-1000.0, Posted("01", Rv, Cust))
-        Dim Pv As Double = SavePayment(Main, Br, Rent, 300)
-        Assert.Equal(-300.0, Posted("03", Pv, "CASH"))
+        Assert.Equal(-40.0, Posted("01", Rv, Rent))
+        Dim Pv As Double = SavePayment(Main, Br, Rent, 300, Cust, 25)
+        Assert.Equal(-325.0, Posted("03", Pv, "CASH"))
         Assert.Equal(300.0, Posted("03", Pv, Rent))
+        Assert.Equal(25.0, Posted("03", Pv, Cust))
         Dim J As JV = Open(Of JV)(Main.Journal_Voucher)
         Dim Jv As Double = SaveJournal(J, Br, Rent, 50, Cust, 50)
         Assert.Equal(50.0, Posted("05", Jv, Rent))
@@ -144,11 +144,11 @@ Public Class AccountsTests
         LoadVoucher(F, F.TxtVou, Rv)
         Assert.Equal(Cust, F.DgvVehicle.Rows(0).Cells("le_cod").Value)
         Assert.Equal("RECEIPT " & Br, F.TxtNar.Text)
-        F.DgvVehicle.Rows(0).Cells("le_amt").Value = "1200"
+        TypeCell(F.DgvVehicle, 4, 0, "1200")
         F.CmdSave.PerformClick()
-        Assert.Equal(1200.0, Posted("01", Rv, "CASH"))
+        Assert.Equal(1240.0, Posted("01", Rv, "CASH"))
         Assert.Equal(-1200.0, Posted("01", Rv, Cust))
-        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='01' AND LE_VN=" & Rv)))
+        Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='01' AND LE_VN=" & Rv)))
         F.Close()
 
         ' The journal loaded and deleted.
@@ -158,6 +158,63 @@ Public Class AccountsTests
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='05' AND LE_VN=" & Jv)))
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM NARRATION WHERE NA_VTYP='05' AND NA_VN=" & Jv)))
         J.Close()
+    End Sub
+
+    ' The signed total of a branch's vouchers of one type on one account.
+    Private Shared Function BranchPosted(Vtyp As String, Br As String, Code As String) As Double
+        Return CDbl(Sql("SELECT ISNULL(SUM(LE_AMT),0) FROM LEDGER WHERE LE_VTYP='" & Vtyp & "' AND LE_BC='" & Br & "' AND LE_COD='" & Code & "'"))
+    End Function
+
+    <Fact>
+    Public Sub SalesVoucherLinesAreSaved()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Cust As String = NewAccount(Main, "CUSTOMER " & Br, "005", 0)
+        Dim Comm As String = NewAccount(Main, "COMMISSION " & Br, "008", 2)
+        Dim F As SV = Open(Of SV)(Main.Sales_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        F.txtBc.Text = Br
+        AddLine(F.DgvVehicle, Cust, "le_dramt", "600")
+        AddLine(F.DgvVehicle, Comm, "le_cramt", "600")
+        F.CmdSave.PerformClick()
+        Assert.Equal(600.0, BranchPosted("02", Br, Cust))
+        Assert.Equal(-600.0, BranchPosted("02", Br, Comm))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='02' AND LE_BC='" & Br & "'")))
+        F.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A purchase voucher of two lines typed in; then one posted as GRct posts its purchases
+    ''' (get_puvou and add_ledger, which dates the bill with the time of day) loads on the screen.
+    ''' </summary>
+    <Fact>
+    Public Sub PurchaseVoucherIsSavedAndAGrctPostingLoads()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Sup As String = NewAccount(Main, "SUPPLIER " & Br, "005", 0)
+        Dim Rent As String = NewAccount(Main, "RENT " & Br, "009", 2)
+        Dim F As PuVou = Open(Of PuVou)(Main.Purchase_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        F.txtBc.Text = Br
+        F.txtcode.Text = Sup
+        AddLine(F.DgvVehicle, Rent, "le_amt", "90")
+        AddLine(F.DgvVehicle, "PUR", "le_amt", "9.5")
+        F.CmdSave.PerformClick()
+        Assert.Equal(-99.5, BranchPosted("04", Br, Sup))
+        Assert.Equal(90.0, BranchPosted("04", Br, Rent))
+        Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='04' AND LE_BC='" & Br & "'")))
+        F.Close()
+
+        Dim Vn As Double = CDbl(Sql("DECLARE @VN FLOAT,@D VARCHAR(10) SET @D=CONVERT(VARCHAR(10),GETDATE(),120) EXEC get_puvou @VN OUTPUT " &
+            "EXEC add_ledger '04',@VN,0,@D,'" & Br & "','2','" & Sup & "',-52,'GRN No. 1','G" & Br & "' " &
+            "EXEC add_ledger '04',@VN,1,@D,'" & Br & "','1','PUR',52,'GRN No. 1','G" & Br & "' SELECT @VN"))
+        F = Open(Of PuVou)(Main.Purchase_Voucher)
+        LoadVoucher(F, F.TxtVou, Vn)
+        Assert.Equal(Sup, F.txtcode.Text)
+        Assert.Equal(Date.Today, F.DtpBdt.Value.Date)
+        Assert.Equal("PUR", F.DgvVehicle.Rows(0).Cells("le_cod").Value)
+        Assert.Equal(52.0, Val(F.LblTotal.Text))
+        F.Close()
     End Sub
 
     ' The rows of a book's grid whose column Col holds Text.
@@ -301,16 +358,10 @@ Public Class AccountsTests
             LoadVoucher(F, F.TxtVou)
             Dim Rv As Double = Val(F.TxtVou.Text)
             F.txtBc.Text = Br
-            AddLine(F.DgvVehicle, Cust, "le_amt", "500", "ac_untyp", "SD")
-            F.DgvVehicle.CurrentCell = F.DgvVehicle.Rows(0).Cells("le_amt")
-            Raise(F.DgvVehicle, "CellEndEdit", New DataGridViewCellEventArgs(4, 0))
+            AddLine(F.DgvVehicle, Cust, "le_amt", "500")
             Assert.True(F.FraCol.Visible)
-            Dim Bills As DataTable = Lines(F.ColGrid)
-            Assert.Equal(800.0, CDbl(Bills.Rows(0)("Billamt")))
-            Bills.Rows(0)("Adjamt") = 500
-            F.ColGrid.DataSource = Nothing
-            F.ColGrid.DataSource = Bills
-            Raise(F.ColGrid, "CellEndEdit", New DataGridViewCellEventArgs(3, 0))
+            Assert.Equal(800.0, CDbl(Lines(F.ColGrid).Rows(0)("Billamt")))
+            TypeCell(F.ColGrid, 3, 0, "500")
             F.ActiveControl = F.TxtNar
             Raise(F.ColGrid, "LostFocus", EventArgs.Empty)
             F.CmdSave.PerformClick()
