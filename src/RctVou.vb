@@ -133,9 +133,12 @@ Public Class RctVou
         Try
             Dim oStringWriter As New System.IO.StringWriter
             Dim Oupdtstringwriter As New System.IO.StringWriter
-            ' The grid is serialised before the checks below. Naming the table "Table" sets the
-            ' element name used for each row in the detail XML.
-            M_VehRDt = DgvVehicle.DataSource
+            ' The grid is serialised before the checks below, without its blank line. Naming the
+            ' table "Table" sets the element name used for each row in the detail XML.
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
+            Next
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(oStringWriter)
 
@@ -167,8 +170,7 @@ Public Class RctVou
             RctData.Brcod = Trim(txtBc.Text)
             RctData.Nar = Trim(TxtNar.Text)
             RctData.Ledt = Dtpdt.Value
-            ' The ref. no. and code come from the first grid row, so saving with an empty grid
-            ' throws and the message box shows the error.
+            ' The ref. no. and code come from the first grid row.
             RctData.Lern = Trim(RnullS(DgvVehicle.Item(3, 0).Value))
             RctData.Leopc = Trim(RnullS(DgvVehicle.Item(1, 0).Value))
             RctData.Vouno = Val(TxtVou.Text)
@@ -382,6 +384,7 @@ L1:
                 Acdt.Rows.Add(rnull(BR("le_sn")), RnullS(BR("le_cod")), RnullS(BR("ac_nm")), RnullS(BR("le_rn")), TransformN(rnull(BR("le_amt")), 12, m_IDecpos, False, ""), RnullS(BR("le_rem")), BR("le_cdt"), RnullS(BR("le_flg")), RnullS(BR("le_pc")), RnullS(BR("pr_nm")), RnullS(BR("ac_untyp")), RnullS(BR("le_rc")))
             Next
             DgvVehicle.DataSource = Acdt
+            KeepNewLine(DgvVehicle)
             DgvVehicle.EnableHeadersVisualStyles = False
             DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -627,6 +630,9 @@ L1:
             If Me.ActiveControl.Name = "cmdExit" Then
                 Exit Sub
             End If
+            ' Mono makes this box the active control for a moment when a grid edit ends and then
+            ' validates it, though it never had the focus; the lines typed stay.
+            If Not TxtVou.Focused Then Exit Sub
 
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
@@ -666,6 +672,8 @@ L1:
 
     Private Sub DgvVehicle_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvVehicle.CellEndEdit
         On Error Resume Next
+        ' Mono raises no RowValidating, so the totals are kept here as each cell is left.
+        Calc_Total()
         ' The fixed indices refer to the Acdt layout built in scatter.
         If DgvVehicle.CurrentCell.ColumnIndex = 4 Then
 
