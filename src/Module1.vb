@@ -708,7 +708,16 @@ L0:
         NewLineCols(Grid) = CodeCol
         RemoveHandler Grid.CellEndEdit, AddressOf NewLine_CellEndEdit
         AddHandler Grid.CellEndEdit, AddressOf NewLine_CellEndEdit
+        RemoveHandler Grid.CellValidated, AddressOf NewLine_CellValidated
+        AddHandler Grid.CellValidated, AddressOf NewLine_CellValidated
         AddNewLine(Grid)
+    End Sub
+
+    ' Mono gives the form's first control the focus when the editing control goes, and the grid
+    ' taking it back then validates that control (a voucher box reloads its voucher): the grid
+    ' takes the focus from its editing control before the edit ends.
+    Private Sub NewLine_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        If CType(sender, DataGridView).EditingControl IsNot Nothing Then CType(sender, DataGridView).Focus()
     End Sub
 
     Private NewLineCols As New Dictionary(Of DataGridView, Integer)

@@ -127,8 +127,12 @@ Public Class PRVou
             Dim str2 As New StringWriter
 
 
-            ' The grid table is written to XML under the name "Table" and stored as RctData.Det.
-            M_VehRDt = DgvVehicle.DataSource
+            ' The grid table's lines, less the blank one, are written to XML under the name
+            ' "Table" and stored as RctData.Det.
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            For Each Lrow As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(Lrow) Then M_VehRDt.ImportRow(Lrow)
+            Next
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(str1)
 
@@ -202,6 +206,7 @@ Public Class PRVou
                 Acdt.Rows.Add(rnull(rowsel("le_sn")), RnullS(rowsel("le_cod")), RnullS(rowsel("ac_nm")), TransformN(rnull(rowsel("le_amt")), 12, m_IDecpos, False, ""), rowsel("le_cdt"), RnullS(rowsel("le_flg")), RnullS(rowsel("le_pc")), RnullS(rowsel("pr_nm")), RnullS(rowsel("ac_untyp")), RnullS(rowsel("le_rc")))
             Next
             DgvVehicle.DataSource = Acdt
+            KeepNewLine(DgvVehicle)
             DgvVehicle.EnableHeadersVisualStyles = False
             DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White

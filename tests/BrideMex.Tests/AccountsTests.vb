@@ -250,6 +250,29 @@ Public Class AccountsTests
         B.Close()
     End Sub
 
+    ''' <summary>Purchase return: two lines typed into the grid's cells reach the voucher; the blank line does not.</summary>
+    <Fact>
+    Public Sub PurchaseReturnLinesAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Sup As String = NewAccount(Main, "SUPPLIER " & Br, "005", 0)
+        Dim F As PRVou = Open(Of PRVou)(Main.Purchase_Return_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        F.txtcode.Text = Sup
+        TypeCell(F.DgvVehicle, 1, 0, "PUR")
+        TypeCell(F.DgvVehicle, 3, 0, "100")
+        TypeCell(F.DgvVehicle, 1, 1, "CASH")
+        TypeCell(F.DgvVehicle, 3, 1, "50")
+        F.CmdSave.PerformClick()
+        Assert.Equal(150.0, Posted("06", No, Sup))
+        Assert.Equal(-100.0, Posted("06", No, "PUR"))
+        Assert.Equal(-50.0, Posted("06", No, "CASH"))
+        Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='06' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
+
     ''' <summary>
     ''' A cash bill of the trading database posted by A/c Posting as a sales voucher, once only;
     ''' a second bill posted by Mainform's timer.
