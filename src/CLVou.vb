@@ -83,9 +83,12 @@ Public Class CLVou
         Dim Writer As New StringWriter
         Try
 
-            ' The grid's bound DataTable is serialised as the voucher detail. WriteXml needs a
-            ' table name, so it is set to "Table" before writing.
-            M_VehRDt = DgvVehicle.DataSource
+            ' The grid's lines less the blank one are serialised as the voucher detail. WriteXml
+            ' needs a table name, so it is set to "Table" before writing.
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            For Each Lrow As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(Lrow) Then M_VehRDt.ImportRow(Lrow)
+            Next
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(stw)
 
@@ -145,6 +148,7 @@ Public Class CLVou
             Next
 
             DgvVehicle.DataSource = Acdt
+            KeepNewLine(DgvVehicle)
             DgvVehicle.EnableHeadersVisualStyles = False
             DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White

@@ -68,9 +68,12 @@ Public Class OpVou
         Try
             Dim writerGrid As StringWriter = New StringWriter
             Dim writerdt As StringWriter = New StringWriter
-            ' The grid's DataSource must be a DataTable here. DataTable.WriteXml refuses a table
-            ' with no TableName, so the name is set before writing.
-            M_VehRDt = DgvVehicle.DataSource
+            ' The grid's lines less the blank one. DataTable.WriteXml refuses a table with no
+            ' TableName, so the name is set before writing.
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            For Each Lrow As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(Lrow) Then M_VehRDt.ImportRow(Lrow)
+            Next
             M_VehRDt.TableName = "Table"
             ' The XML is taken before Calc_Total renumbers le_sn below, so the saved detail
             ' carries the serial numbers the rows held when Save was clicked.
@@ -227,7 +230,7 @@ NextBill:
                 ' parses them back with rnull or Val.
                 Acdt.Rows.Add(rnull(DRW.Item("le_sn")), RnullS(DRW.Item("le_cod")), RnullS(DRW.Item("ac_nm")), RnullS(DRW.Item("le_rn")), TransformN(rnull(DRW.Item("le_dramt")), 12, m_IDecpos), TransformN(rnull(DRW.Item("le_cramt")), 12, m_IDecpos), RnullS(DRW.Item("le_rem")), DRW.Item("le_cdt"), RnullS(DRW.Item("le_flg")), RnullS(DRW.Item("le_pc")), RnullS(DRW.Item("pr_nm")), RnullS(DRW.Item("ac_untyp")), RnullS(DRW.Item("le_rc")))
             Next
-            DgvVehicle.DataSource = Acdt : DgvVehicle.EnableHeadersVisualStyles = False : DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue : DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
+            DgvVehicle.DataSource = Acdt : KeepNewLine(DgvVehicle) : DgvVehicle.EnableHeadersVisualStyles = False : DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue : DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
             With DgvVehicle.Columns
                 .Item("le_sn").Width = 30 : .Item("le_sn").HeaderText = "Sn" : .Item("le_sn").DisplayIndex = 0 : .Item("le_sn").ReadOnly = True : .Item("le_sn").SortMode = DataGridViewColumnSortMode.NotSortable
                 CType(DgvVehicle.Columns("le_cod"), DataGridViewTextBoxColumn).MaxInputLength = 15

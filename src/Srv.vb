@@ -86,9 +86,12 @@ Public Class Srv
 
             Dim stwRevR As New System.IO.StringWriter
 
-            M_VehRDt = DgvVehicle.DataSource
-            ' WriteXml names each row element after TableName, so this fixes the element name
-            ' stored in Det.
+            ' The lines less the blank one. WriteXml names each row element after TableName, so
+            ' this fixes the element name stored in Det.
+            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            For Each Lrow As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
+                If Not BlankLine(Lrow) Then M_VehRDt.ImportRow(Lrow)
+            Next
             M_VehRDt.TableName = "Table"
 
             M_VehRDt.WriteXml(stwPayR)
@@ -344,6 +347,7 @@ line1:
                 RnullS(DRow("le_flg")), RnullS(DRow("le_pc")), RnullS(DRow("pr_nm")), RnullS(DRow("ac_untyp")), RnullS(DRow("le_rc")))
             Next
             DgvVehicle.DataSource = Acdt
+            KeepNewLine(DgvVehicle)
             DgvVehicle.EnableHeadersVisualStyles = False
             DgvVehicle.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
             DgvVehicle.ColumnHeadersDefaultCellStyle.ForeColor = Color.White

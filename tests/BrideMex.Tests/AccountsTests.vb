@@ -273,6 +273,69 @@ Public Class AccountsTests
         F.Close()
     End Sub
 
+    ''' <summary>Sales return: a debit and a credit line typed into the grid's cells reach the voucher.</summary>
+    <Fact>
+    Public Sub SalesReturnLinesAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim F As Srv = Open(Of Srv)(Main.Sales_Return_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        TypeCell(F.DgvVehicle, 1, 0, "SAL")
+        TypeCell(F.DgvVehicle, 4, 0, "80")
+        TypeCell(F.DgvVehicle, 1, 1, "CASH")
+        TypeCell(F.DgvVehicle, 5, 1, "80")
+        F.DgvVehicle.CurrentCell = F.DgvVehicle(1, 2)
+        F.CmdSave.PerformClick()
+        Assert.Equal(80.0, Posted("07", No, "SAL"))
+        Assert.Equal(-80.0, Posted("07", No, "CASH"))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
+
+    ''' <summary>Opening balances: two lines typed into the grid's cells reach the voucher.</summary>
+    <Fact>
+    Public Sub OpeningBalanceLinesAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim F As OpVou = Open(Of OpVou)(Main.Opening_Balance_Entry)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        TypeCell(F.DgvVehicle, 1, 0, "CASH")
+        TypeCell(F.DgvVehicle, 4, 0, "500")
+        TypeCell(F.DgvVehicle, 1, 1, "SAL")
+        TypeCell(F.DgvVehicle, 5, 1, "500")
+        F.CmdSave.PerformClick()
+        Assert.Equal(500.0, Posted("Op", No, "CASH"))
+        Assert.Equal(-500.0, Posted("Op", No, "SAL"))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='Op' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
+
+    ''' <summary>Closing stock: two lines typed into the grid's cells reach the voucher.</summary>
+    <Fact>
+    Public Sub ClosingStockLinesAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Stock1 As String = NewAccount(Main, "STOCK A " & Br, "007", 3)
+        Dim Stock2 As String = NewAccount(Main, "STOCK B " & Br, "007", 3)
+        Dim F As CLVou = Open(Of CLVou)(Main.Closing_Stock_Entry)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        TypeCell(F.DgvVehicle, 1, 0, Stock1)
+        TypeCell(F.DgvVehicle, 3, 0, "700")
+        TypeCell(F.DgvVehicle, 1, 1, Stock2)
+        TypeCell(F.DgvVehicle, 3, 1, "40")
+        F.CmdSave.PerformClick()
+        Assert.Equal(700.0, Posted("CL", No, Stock1))
+        Assert.Equal(40.0, Posted("CL", No, Stock2))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='CL' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
+
     ''' <summary>
     ''' A cash bill of the trading database posted by A/c Posting as a sales voucher, once only;
     ''' a second bill posted by Mainform's timer.
