@@ -213,7 +213,7 @@ Partial Public Class ClassServer
         Try
             cmd.Connection = fvOpenConn_Main(sCons) : cmd.CommandType = CommandType.StoredProcedure : cmd.CommandText = "Add_exchange"
             cmd.Parameters.Add("@pmcod", SqlDbType.VarChar, 15).Value = oHelate.TrhPmcod
-            cmd.Parameters.Add("@DT", SqlDbType.VarChar, 10).Value = oHelate.TrhDt
+            cmd.Parameters.Add("@DT", SqlDbType.VarChar, 10).Value = Format(oHelate.TrhDt, "yyyy-MM-dd")
             cmd.Parameters.Add("@RATE", SqlDbType.Float, 13).Value = oHelate.TrhSrt
             cmd.Parameters.Add("@USR", SqlDbType.VarChar, 15).Value = Usr
             cmd.Parameters.Add("@RAMT", SqlDbType.Float, 13).Value = oHelate.TrhRamt

@@ -34,6 +34,7 @@ Public Class Exchange
         SpDt.Columns.Add(New System.Data.DataColumn("EI_AMT", GetType(String)))
         SpDt.Columns.Add(New System.Data.DataColumn("EI_OCOD", GetType(String)))
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -104,16 +105,20 @@ Public Class Exchange
         End If
     End Sub
     ''' <summary>
-    ''' The grid is stored as XML under the table name "Table", one element per row with the seven
-    ''' column values.
+    ''' The grid's lines, less the blank one, are stored as XML under the table name "Table", one
+    ''' element per row with the seven column values. The exchange is dated the working date.
     ''' </summary>
     Private Function Setdata() As Boolean
         Dim XmlSW As New System.IO.StringWriter, I As Integer
-        M_SpRDt = DgvItem.DataSource
+        M_SpRDt = CType(DgvItem.DataSource, DataTable).Clone
+        For Each Lrow As DataRow In CType(DgvItem.DataSource, DataTable).Rows
+            If Not BlankLine(Lrow) Then M_SpRDt.ImportRow(Lrow)
+        Next
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(XmlSW)
         With RctData
             .Trhbc = txtBranch.Text
+            .TrhDt = m_Date
             .Tdet = XmlSW.ToString()
             .TrhPmcod = Trim(TxtFrom.Text)
             .TrhPmnm = Trim(Lblfrom.Text)

@@ -164,6 +164,31 @@ Public Class SalesTests
         F.Dispose()
     End Sub
 
+    ''' <summary>Exchange: two old items typed into the grid's cells are saved on the exchange, dated the working date.</summary>
+    <Fact>
+    Public Sub ExchangeItemsAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim P As String = NewProduct(1000)
+        Sql("INSERT INTO SCRAPMAS(SM_COD,SM_NM,SM_DES,SM_RATE) VALUES('S" & P & "','OLD A " & P & "','',150)")
+        Sql("INSERT INTO SCRAPMAS(SM_COD,SM_NM,SM_DES,SM_RATE) VALUES('R" & P & "','OLD B " & P & "','',20)")
+        Main.Exchange.PerformClick()
+        Dim F As Exchange = Application.OpenForms.OfType(Of Exchange)().Last()
+        F.ActiveControl = F.TxtFrom
+        F.TxtFrom.Text = P
+        Raise(F.TxtFrom, "Validating", New CancelEventArgs)
+        TypeCell(F.DgvItem, 1, 0, "S" & P)
+        TypeCell(F.DgvItem, 3, 0, "2")
+        TypeCell(F.DgvItem, 1, 1, "R" & P)
+        TypeCell(F.DgvItem, 3, 1, "5")
+        F.Btnsave.PerformClick()
+        Dim Id As String = Sql("SELECT EX_ID FROM EXCHANGE WHERE EX_PMCOD='" & P & "'").ToString()
+        Assert.Equal(Date.Today, CDate(Sql("SELECT EX_DT FROM EXCHANGE WHERE EX_ID=" & Id)))
+        Assert.Equal(600.0, CDbl(Sql("SELECT EX_RATE FROM EXCHANGE WHERE EX_ID=" & Id)))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM EXCITEM WHERE EI_EXID=" & Id)))
+        Assert.Equal(100.0, CDbl(Sql("SELECT EI_AMT FROM EXCITEM WHERE EI_EXID=" & Id & " AND EI_SMCOD='R" & P & "'")))
+        F.Close()
+    End Sub
+
     <Fact>
     Public Sub UnknownCodeIsRefused()
         Dim Main As Mainform = Login()
