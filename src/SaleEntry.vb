@@ -75,6 +75,7 @@ Public Class SaleEntry
         Next
 
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -158,12 +159,15 @@ Public Class SaleEntry
 
     End Sub
     ''' <summary>
-    ''' Copies the screen into RctData. The item lines are sent as one XML string, with each row
-    ''' written as an element named "Table".
+    ''' Copies the screen into RctData. The item lines, less the blank one, are sent as one XML
+    ''' string, with each row written as an element named "Table".
     ''' </summary>
     Private Function Setdata() As Boolean
         Dim swriter As New StringWriter
-        M_SpRDt = CType(DgvItem.DataSource, DataTable)
+        M_SpRDt = CType(DgvItem.DataSource, DataTable).Clone
+        For Each Lrow As DataRow In CType(DgvItem.DataSource, DataTable).Rows
+            If Not BlankLine(Lrow) Then M_SpRDt.ImportRow(Lrow)
+        Next
 
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(swriter)

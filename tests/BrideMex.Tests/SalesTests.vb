@@ -189,6 +189,30 @@ Public Class SalesTests
         F.Close()
     End Sub
 
+    ''' <summary>Sales entry (opened by no menu): two lines typed into the grid's cells reach the saved order.</summary>
+    <Fact>
+    Public Sub SalesEntryLinesAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10), B As String = NewProduct(20)
+        Dim F As New SaleEntry With {.MdiParent = Main}
+        F.Show()
+        F.ActiveControl = F.txtVouNo
+        Raise(F.txtVouNo, "Validating", New CancelEventArgs)
+        F.txtSupCode.Text = A
+        TypeCell(F.DgvItem, 1, 0, A)
+        TypeCell(F.DgvItem, 3, 0, "3")
+        TypeCell(F.DgvItem, 4, 0, "30")
+        TypeCell(F.DgvItem, 1, 1, B)
+        TypeCell(F.DgvItem, 3, 1, "2")
+        TypeCell(F.DgvItem, 4, 1, "40")
+        F.Btnsave.PerformClick()
+        Dim Vn As String = Sql("SELECT OH_VN FROM ORDHEAD WHERE OH_CUCOD='" & A & "'").ToString()
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM TFRDET WHERE TD_VN=" & Vn)))
+        Assert.Equal(2.0, CDbl(Sql("SELECT TD_QTY FROM TFRDET WHERE TD_VN=" & Vn & " AND TD_PC='" & B & "'")))
+        Assert.Equal(70.0, CDbl(Sql("SELECT SUM(TD_AMT) FROM TFRDET WHERE TD_VN=" & Vn)))
+        F.Close()
+    End Sub
+
     <Fact>
     Public Sub UnknownCodeIsRefused()
         Dim Main As Mainform = Login()
