@@ -307,6 +307,92 @@ Public Class AccountsTests
         B.Close()
     End Sub
 
+    ''' <summary>Purchase return: two lines typed into the grid's cells reach the voucher; the blank line does not.</summary>
+    <Fact>
+    Public Sub PurchaseReturnLinesAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Sup As String = NewAccount(Main, "SUPPLIER " & Br, "005", 0)
+        Dim F As PRVou = Open(Of PRVou)(Main.Purchase_Return_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        F.txtcode.Text = Sup
+        TypeCell(F.DgvVehicle, 1, 0, "PUR")
+        TypeCell(F.DgvVehicle, 3, 0, "100")
+        TypeCell(F.DgvVehicle, 1, 1, "CASH")
+        TypeCell(F.DgvVehicle, 3, 1, "50")
+        F.CmdSave.PerformClick()
+        Assert.Equal(150.0, Posted("06", No, Sup))
+        Assert.Equal(-100.0, Posted("06", No, "PUR"))
+        Assert.Equal(-50.0, Posted("06", No, "CASH"))
+        Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='06' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
+
+    ''' <summary>Sales return: a debit and a credit line typed into the grid's cells reach the voucher.</summary>
+    <Fact>
+    Public Sub SalesReturnLinesAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim F As Srv = Open(Of Srv)(Main.Sales_Return_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        TypeCell(F.DgvVehicle, 1, 0, "SAL")
+        TypeCell(F.DgvVehicle, 4, 0, "80")
+        TypeCell(F.DgvVehicle, 1, 1, "CASH")
+        TypeCell(F.DgvVehicle, 5, 1, "80")
+        F.DgvVehicle.CurrentCell = F.DgvVehicle(1, 2)
+        F.CmdSave.PerformClick()
+        Assert.Equal(80.0, Posted("07", No, "SAL"))
+        Assert.Equal(-80.0, Posted("07", No, "CASH"))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
+
+    ''' <summary>Opening balances: two lines typed into the grid's cells reach the voucher.</summary>
+    <Fact>
+    Public Sub OpeningBalanceLinesAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim F As OpVou = Open(Of OpVou)(Main.Opening_Balance_Entry)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        TypeCell(F.DgvVehicle, 1, 0, "CASH")
+        TypeCell(F.DgvVehicle, 4, 0, "500")
+        TypeCell(F.DgvVehicle, 1, 1, "SAL")
+        TypeCell(F.DgvVehicle, 5, 1, "500")
+        F.CmdSave.PerformClick()
+        Assert.Equal(500.0, Posted("Op", No, "CASH"))
+        Assert.Equal(-500.0, Posted("Op", No, "SAL"))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='Op' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
+
+    ''' <summary>Closing stock: two lines typed into the grid's cells reach the voucher.</summary>
+    <Fact>
+    Public Sub ClosingStockLinesAreTypedIntoTheGrid()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Stock1 As String = NewAccount(Main, "STOCK A " & Br, "007", 3)
+        Dim Stock2 As String = NewAccount(Main, "STOCK B " & Br, "007", 3)
+        Dim F As CLVou = Open(Of CLVou)(Main.Closing_Stock_Entry)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        TypeCell(F.DgvVehicle, 1, 0, Stock1)
+        TypeCell(F.DgvVehicle, 3, 0, "700")
+        TypeCell(F.DgvVehicle, 1, 1, Stock2)
+        TypeCell(F.DgvVehicle, 3, 1, "40")
+        F.CmdSave.PerformClick()
+        Assert.Equal(700.0, Posted("CL", No, Stock1))
+        Assert.Equal(40.0, Posted("CL", No, Stock2))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='CL' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
+
     ''' <summary>
     ''' An opening voucher dated the day before the year start (CASH Dr 5000, a supplier Cr 5000,
     ''' its ledger lines written here) comes into the trial balance and the balance sheet.
