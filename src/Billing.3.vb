@@ -180,7 +180,7 @@ Partial Public Class Billing
         ' DataTable.WriteXml throws when the table has no name, and the table built in ClearFlex
         ' is created without one, so the name must be set before writing.
         SpDt.TableName = "Table"
-        BillLines().WriteXml(sw)
+        FilledLines(SpDt).WriteXml(sw)
         ' A bill left with a balance is the credit customer's credit bill (type 2), which the credit
         ' sales posting (GET_CREDITSALEACPOST) closes.
         Billdata.Billtype = IIf(Val(LblBalancetopay.Text) > 0.001, 1, CmbType.SelectedIndex)
@@ -224,16 +224,6 @@ Partial Public Class Billing
         Xstr.WriteXml(sw1)
         Billdata.Paydet = sw1.ToString
         Return True
-    End Function
-    ''' <summary>
-    ''' The item lines of SpDt without the blank line kept for the next item, as a bill or a held
-    ''' bill stores them.
-    ''' </summary>
-    Private Function BillLines() As DataTable
-        BillLines = SpDt.Clone
-        For Each R As DataRow In SpDt.Rows
-            If Not BlankLine(R) Then BillLines.ImportRow(R)
-        Next
     End Function
     Private Sub ClearAll()
         CmbRtyp.SelectedIndex = 0

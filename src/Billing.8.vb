@@ -133,7 +133,7 @@ L1:
         If Len(Trim(Hfil)) = 0 Then Hfil = Format(Now, "yyyyMMddHHmmssfff") & ".xml"
         SpDt = DgvItem.DataSource
         SpDt.TableName = "Table"
-        BillLines().WriteXml(Application.StartupPath & "/HOLD/" & Hfil)
+        FilledLines(SpDt).WriteXml(Application.StartupPath & "/HOLD/" & Hfil)
         ClearAll()
         ClearFlex()
         ClearItems()

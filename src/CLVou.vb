@@ -85,10 +85,7 @@ Public Class CLVou
 
             ' The grid's lines less the blank one are serialised as the voucher detail. WriteXml
             ' needs a table name, so it is set to "Table" before writing.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
-            For Each Lrow As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
-                If Not BlankLine(Lrow) Then M_VehRDt.ImportRow(Lrow)
-            Next
+            M_VehRDt = FilledLines(DgvVehicle.DataSource)
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(stw)
 

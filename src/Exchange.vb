@@ -110,10 +110,7 @@ Public Class Exchange
     ''' </summary>
     Private Function Setdata() As Boolean
         Dim XmlSW As New System.IO.StringWriter, I As Integer
-        M_SpRDt = CType(DgvItem.DataSource, DataTable).Clone
-        For Each Lrow As DataRow In CType(DgvItem.DataSource, DataTable).Rows
-            If Not BlankLine(Lrow) Then M_SpRDt.ImportRow(Lrow)
-        Next
+        M_SpRDt = FilledLines(DgvItem.DataSource)
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(XmlSW)
         With RctData

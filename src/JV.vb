@@ -83,10 +83,7 @@ Public Class JV
             Dim stBSgrid As New StringWriter
             ' The grid is bound to a DataTable here, written without its blank line. WriteXml
             ' needs a table name, and each line is written as a "Table" element into Det.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
-            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
-                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
-            Next
+            M_VehRDt = FilledLines(DgvVehicle.DataSource)
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(OPStrGrdData)
             ' This compares the debit and credit totals of the grid at save time.

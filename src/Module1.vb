@@ -752,11 +752,12 @@ L0:
         Return Row.RowState = DataRowState.Deleted OrElse Trim(RnullS(Row(CodeCol))) = ""
     End Function
 
-    ''' <summary>A copy of the table without its blank lines (BlankLine), which a save writes as XML.</summary>
+    ''' <summary>A copy of the table without its blank lines (BlankLine), which a save writes as XML.
+    ''' ItemArray takes a line's values as shown, an edit still pending in it included.</summary>
     Public Function FilledLines(ByVal Dt As DataTable, Optional ByVal CodeCol As Integer = 1) As DataTable
         FilledLines = Dt.Clone()
         For Each R As DataRow In Dt.Rows
-            If Not BlankLine(R, CodeCol) Then FilledLines.ImportRow(R)
+            If Not BlankLine(R, CodeCol) Then FilledLines.Rows.Add(R.ItemArray)
         Next
     End Function
 End Module

@@ -70,10 +70,7 @@ Public Class OpVou
             Dim writerdt As StringWriter = New StringWriter
             ' The grid's lines less the blank one. DataTable.WriteXml refuses a table with no
             ' TableName, so the name is set before writing.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
-            For Each Lrow As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
-                If Not BlankLine(Lrow) Then M_VehRDt.ImportRow(Lrow)
-            Next
+            M_VehRDt = FilledLines(DgvVehicle.DataSource)
             M_VehRDt.TableName = "Table"
             ' The XML is taken before Calc_Total renumbers le_sn below, so the saved detail
             ' carries the serial numbers the rows held when Save was clicked.

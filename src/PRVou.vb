@@ -129,10 +129,7 @@ Public Class PRVou
 
             ' The grid table's lines, less the blank one, are written to XML under the name
             ' "Table" and stored as RctData.Det.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
-            For Each Lrow As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
-                If Not BlankLine(Lrow) Then M_VehRDt.ImportRow(Lrow)
-            Next
+            M_VehRDt = FilledLines(DgvVehicle.DataSource)
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(str1)
 

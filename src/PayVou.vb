@@ -125,10 +125,7 @@ Public Class PayVou
         ' passed to AddPayVou as Det.
         Dim SW As New StringWriter
         Try
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
-            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
-                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
-            Next
+            M_VehRDt = FilledLines(DgvVehicle.DataSource)
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(SW)
             If Len(Trim(txtcode.Text)) = 0 Then

@@ -121,11 +121,8 @@ Public Class PuVou
             ' renumbers Sn, so the saved lines carry the Sn values the grid held when Save was
             ' clicked. Renaming the table to "Table" sets the element name wrapping each row in
             ' that XML, and hidden columns are written too; the blank line is left out.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            M_VehRDt = FilledLines(DgvVehicle.DataSource)
             M_VehRDt.TableName = "Table"
-            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
-                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
-            Next
             M_VehRDt.WriteXml(sw)
             If Len(Trim(txtcode.Text)) = 0 Then
                 MessageBox.Show("Code Blank ! Cannot Save")

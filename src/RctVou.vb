@@ -135,10 +135,7 @@ Public Class RctVou
             Dim Oupdtstringwriter As New System.IO.StringWriter
             ' The grid is serialised before the checks below, without its blank line. Naming the
             ' table "Table" sets the element name used for each row in the detail XML.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
-            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
-                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
-            Next
+            M_VehRDt = FilledLines(DgvVehicle.DataSource)
             M_VehRDt.TableName = "Table"
             M_VehRDt.WriteXml(oStringWriter)
 

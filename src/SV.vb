@@ -87,15 +87,12 @@ Public Class SV
         Try
             Dim MyStringWriter As New StringWriter
             Dim MyStringtable As New StringWriter
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
+            M_VehRDt = FilledLines(DgvVehicle.DataSource)
             ' DataTable.WriteXml throws on a table with no name, and Acdt is built without one.
             ' The name also becomes the row element of the XML saved in Det.
             M_VehRDt.TableName = "Table"
             ' The XML holds every row of the bound table, hidden columns included, but the blank
             ' line, which Calc_Total also leaves out of the totals.
-            For Each R As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
-                If Not BlankLine(R) Then M_VehRDt.Rows.Add(R.ItemArray)
-            Next
             M_VehRDt.WriteXml(MyStringWriter)
 
             ' The tally uses the two label totals of the grid at save time.

@@ -164,10 +164,7 @@ Public Class SaleEntry
     ''' </summary>
     Private Function Setdata() As Boolean
         Dim swriter As New StringWriter
-        M_SpRDt = CType(DgvItem.DataSource, DataTable).Clone
-        For Each Lrow As DataRow In CType(DgvItem.DataSource, DataTable).Rows
-            If Not BlankLine(Lrow) Then M_SpRDt.ImportRow(Lrow)
-        Next
+        M_SpRDt = FilledLines(DgvItem.DataSource)
 
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(swriter)

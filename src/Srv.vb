@@ -88,10 +88,7 @@ Public Class Srv
 
             ' The lines less the blank one. WriteXml names each row element after TableName, so
             ' this fixes the element name stored in Det.
-            M_VehRDt = CType(DgvVehicle.DataSource, DataTable).Clone
-            For Each Lrow As DataRow In CType(DgvVehicle.DataSource, DataTable).Rows
-                If Not BlankLine(Lrow) Then M_VehRDt.ImportRow(Lrow)
-            Next
+            M_VehRDt = FilledLines(DgvVehicle.DataSource)
             M_VehRDt.TableName = "Table"
 
             M_VehRDt.WriteXml(stwPayR)

@@ -229,10 +229,7 @@ Public Class SupplierMaster
         ' The grid must be bound to a DataTable here. clearall sets DataSource to Nothing, so this
         ' relies on txtcode_Validating having reloaded the grid since then. WriteXml also needs
         ' the table to have a TableName. The grid's blank last line is left out.
-        dtcomsup = CType(dgvcompany.DataSource, DataTable).Clone()
-        For Each Rw As DataRow In CType(dgvcompany.DataSource, DataTable).Rows
-            If Not BlankLine(Rw, 0) Then dtcomsup.ImportRow(Rw)
-        Next
+        dtcomsup = FilledLines(dgvcompany.DataSource, 0)
         dtcomsup.WriteXml(writter)
         supdata.CCODE = Trim(txtcode.Text)
         supdata.CCOMSUPXML = writter.ToString()

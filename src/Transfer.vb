@@ -183,11 +183,7 @@ Public Class Transfer
         Call Calc_Total()
         Dim swriter As New StringWriter
         SpDt.TableName = "Table"
-        Dim Lines As DataTable = SpDt.Clone()
-        For Each Rw As DataRow In SpDt.Rows
-            If Not BlankLine(Rw) Then Lines.ImportRow(Rw)
-        Next
-        Lines.WriteXml(swriter)
+        FilledLines(SpDt).WriteXml(swriter)
         With RctData
             .Trhtyp = 0
             .Trhbilldt = DtpBdt.Value
