@@ -57,6 +57,7 @@ Public Class Combopack
                           TransformN(rnull(drRow("CD_NRT")), 10, M_IDecpos), TransformN(rnull(drRow("CD_SRT")), 10, M_IDecpos), TransformN(rnull(drRow("CD_MRP")), 10, M_IDecpos), TransformN(rnull(drRow("CD_QTY")), 5, 0))
         Next
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.SteelBlue
         DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
@@ -133,14 +134,14 @@ Public Class Combopack
     End Sub
     Private Function Setdata() As Boolean
         Dim stream As New StringWriter
-        M_SpRDt = DgvItem.DataSource
+        M_SpRDt = FilledLines(DgvItem.DataSource)
         ' WriteXml refuses a DataTable with no name, and SpDt is created unnamed, so the name must
         ' be set first; each row is written as a "Table" element.
         M_SpRDt.TableName = "Table"
         M_SpRDt.WriteXml(stream)
         With RctData
             .Trhbc = txtBranch.Text
-            ' The whole item grid goes into one XML string stored with the pack.
+            ' The grid's filled lines go into one XML string stored with the pack.
             .Tdet = stream.ToString
             ' Val gives 0 for text that does not start with a number.
             .TrhSrt = Val(TxtSrt.Text)
@@ -154,6 +155,7 @@ Public Class Combopack
     Private Sub ClearAll()
         SpDt.Clear()
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
     End Sub
 
     Private Sub DgvItem_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvItem.CellEndEdit

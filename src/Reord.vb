@@ -79,6 +79,7 @@ Public Class Reord
             Next
         End With
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         '------------------------------------
         'set for column ---------------------
         '------------------------------------
@@ -154,7 +155,7 @@ Public Class Reord
     Private Function Setdata() As Boolean
         On Error Resume Next
         Dim Dadstr As New IO.StringWriter, Dtstr As New IO.StringWriter
-        M_SpRDt = DgvItem.DataSource
+        M_SpRDt = FilledLines(DgvItem.DataSource)
         M_SpRDt.TableName = "Table"
         ' The same grid table is written twice, so Tdet and Adjdet hold identical XML with the
         ' table name "Table".
@@ -201,6 +202,7 @@ Public Class Reord
         txtVouNo.Text = RctdataFn.GetVouno()
         SpDt.Clear()
         DgvItem.DataSource = SpDt
+        KeepNewLine(DgvItem)
         AcDt.Clear()
     End Sub
 
