@@ -358,14 +358,17 @@ Public Class MastersTests
 
     <Fact>
     Public Sub Combopack_Job()
-        Db("INSERT INTO PROMAS(PM_COD,PM_NM,PM_SRT) VALUES('K0" & U & "','KP0" & U & "',10),('K1" & U & "','KP1" & U & "',10),('K2" & U & "','KP2',10)")
+        Db("INSERT INTO PROMAS(PM_COD,PM_NM,PM_SRT) VALUES('K0" & U & "','KP0" & U & "',10),('K1" & U & "','KP1" & U & "',10),('K2" & U & "','KP2',10),('K3" & U & "','KP3',20)")
         Dim F As Combopack = Open(M.Combo_Pack)
         For Each P In {"K0", "K1"}
             Type(F.TxtFrom, P & U) : Type(F.TxtSrt, "25")
-            DirectCast(F.DgvItem.DataSource, DataTable).Rows.Add(1, "K2" & U, "KP2", 8, 10, 12, 3)
+            TypeCell(F.DgvItem, 1, 0, "K2" & U) : TypeCell(F.DgvItem, 6, 0, "3")
+            TypeCell(F.DgvItem, 1, 1, "K3" & U) : TypeCell(F.DgvItem, 6, 1, "2")
             Press(F.Btnsave)
         Next
         Assert.Equal("2", Db("SELECT COUNT(*) FROM COMBODET WHERE CD_PMCOD='K2" & U & "'"))
+        Assert.Equal("2", Db("SELECT COUNT(*) FROM COMBODET WHERE CD_COPMCOD='K0" & U & "'"))
+        Assert.Equal("70", Db("SELECT SUM(CD_SRT*CD_QTY) FROM COMBODET WHERE CD_COPMCOD='K0" & U & "'"))
         Type(F.TxtFrom, "K0" & U) : F.TxtSrt.Focus()
         Assert.Equal("KP0" & U, F.Lblfrom.Text)
         Assert.Equal("K2" & U, DirectCast(F.DgvItem.DataSource, DataTable).Rows(0)("CD_PMCOD"))

@@ -49,14 +49,6 @@ Public Class PurchasesTests
         Raise(Ctl, "Validating", New CancelEventArgs)
     End Sub
 
-    ' Types Text into a grid cell: the cell's validation, its value, then leaving it.
-    Private Shared Sub Type(G As DataGridView, Col As Integer, Row As Integer, Text As Object)
-        Dim Arg = CType(Activator.CreateInstance(GetType(DataGridViewCellValidatingEventArgs), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public, Nothing, {Col, Row, Text}, Nothing), DataGridViewCellValidatingEventArgs)
-        Raise(G, "CellValidating", Arg)
-        If Col <> 1 Then G(Col, Row).Value = Text
-        Raise(G, "CellEndEdit", New DataGridViewCellEventArgs(Col, Row))
-    End Sub
-
     ' Opens the menu item's screen and leaves its voucher number box, which lays out its grid.
     Private Shared Function Open(Of T As Form)(Item As ToolStripMenuItem) As T
         Item.PerformClick()
@@ -69,17 +61,6 @@ Public Class PurchasesTests
     ' The text of the report last shown in the viewer.
     Private Shared Function Report() As String
         Return Application.OpenForms.OfType(Of Rpt_Viewer)().Last().CrptV.Text
-    End Function
-
-    ' A new grid line, as typing in the grid's new row gives one. Under Mono the new row of a bound
-    ' grid takes one typed line at most, and shows a line added to the table as that blank row, so the
-    ' line is added with the new row off for the moment, as the screens fill their grids.
-    Private Shared Function NewLine(G As DataGridView) As Integer
-        G.FindForm().ActiveControl = G
-        G.AllowUserToAddRows = False
-        CType(G.DataSource, DataTable).Rows.Add()
-        G.AllowUserToAddRows = True
-        Return G.Rows.Count - 2
     End Function
 
     ' The purchase header and one grid line per product, typed into the grid's cells: code,
@@ -327,14 +308,17 @@ Public Class PurchasesTests
     <Fact>
     Public Sub OrderIsSavedAndOnTheOrderForm()
         Dim Main As Mainform = Login()
-        Dim Cus As String = NewCustomer(), A As String = NewProduct(10)
+        Dim Cus As String = NewCustomer(), A As String = NewProduct(10), B As String = NewProduct(20)
         Dim F As Reord = Open(Of Reord)(Main.Order_Entry)
         Enter(F.txtSupCode, Cus)
-        Dim i As Integer = NewLine(F.DgvItem)
-        Type(F.DgvItem, 1, i, A)
-        Type(F.DgvItem, 3, i, 9)
+        TypeCell(F.DgvItem, 1, 0, A)
+        TypeCell(F.DgvItem, 3, 0, "9")
+        TypeCell(F.DgvItem, 1, 1, B)
+        TypeCell(F.DgvItem, 3, 1, "4")
         F.Btnsave.PerformClick()
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM ORDDET,ORDHEAD WHERE OD_VN=OH_VN AND OH_CUCOD='" & Cus & "'")))
         Assert.Equal(9.0, CDbl(Sql("SELECT OD_QTY FROM ORDDET,ORDHEAD WHERE OD_VN=OH_VN AND OH_CUCOD='" & Cus & "' AND OD_PC='" & A & "'")))
+        Assert.Equal(170.0, CDbl(Sql("SELECT SUM(OD_QTY*OD_PRT) FROM ORDDET,ORDHEAD WHERE OD_VN=OH_VN AND OH_CUCOD='" & Cus & "'")))
         Dim O As VegOrderform = Open(Of VegOrderform)(Main.Order_Form)
         O.BtnPrint.PerformClick()
         Assert.Contains(A, Report())
