@@ -122,7 +122,7 @@ Partial Public Class ClassServer
             CMD.Parameters.Add("@Usr", SqlDbType.VarChar, 15).Value = Usr
             CMD.Parameters.Add("@PARTYCODE", SqlDbType.VarChar, 15).Value = clsOrder.Crcode
             CMD.Parameters.Add("@REFNO", SqlDbType.VarChar, 25).Value = clsOrder.Ref
-            CMD.Parameters.Add("@REFDT", SqlDbType.VarChar, 10).Value = Format(clsOrder.Refdt, "yyyy-MM-dd")
+            CMD.Parameters.Add("@REFDT", SqlDbType.VarChar, 10).Value = Strings.Format(clsOrder.Refdt, "yyyy-MM-dd")
             CMD.Parameters.Add("@TAXC", SqlDbType.Int, 2).Value = clsOrder.Taxc
             Dim my_param As New SqlParameter("@Billno", SqlDbType.VarChar, 25)
             my_param.Direction = ParameterDirection.Output
