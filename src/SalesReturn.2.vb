@@ -26,9 +26,9 @@ Partial Public Class SalesReturn
         SpDt.Columns.Add(New DataColumn("TRD_NRT", GetType(String)))
         SpDt.Columns.Add(New DataColumn("TRD_DES", GetType(String)))
         SpDt.Columns.Add(New DataColumn("TRD_OCOD", GetType(String)))
-        ' Under Mono a bound grid that lets the user add rows leaves a row added in code blank.
-        DgvItem.AllowUserToAddRows = False
         DgvItem.DataSource = SpDt
+        ' Items are typed into the blank line KeepNewLine keeps at the end of the table.
+        KeepNewLine(DgvItem)
         DgvItem.EnableHeadersVisualStyles = False
         DgvItem.ColumnHeadersDefaultCellStyle.BackColor = Color.Pink
         DgvItem.ColumnHeadersDefaultCellStyle.ForeColor = Color.Firebrick
@@ -156,7 +156,7 @@ Partial Public Class SalesReturn
         ' DataTable.WriteXml throws when the table has no name, so the name must be set before
         ' writing.
         SpDt.TableName = "Table"
-        SpDt.WriteXml(SW)
+        FilledLines(SpDt).WriteXml(SW)
 
         Billdata.Rc = Trim(TxtRc.Text)
         Billdata.Cuname = Cunm

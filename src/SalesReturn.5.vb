@@ -428,6 +428,8 @@ Partial Public Class SalesReturn
                     End If
                 Next
 
+                ' The blank line ClearFlex kept goes after the recalled lines.
+                SpDt.Rows.RemoveAt(0) : KeepNewLine(DgvItem)
                 ' Totals are computed once, after all held rows are in.
                 Calc_Total()
                 TxtMob.Focus()
@@ -443,7 +445,7 @@ Partial Public Class SalesReturn
         If Len(Trim(Hfil)) = 0 Then Hfil = Format(Now, "yyyyMMddHHmmssfff") & ".xml"
         SpDt = DgvItem.DataSource
         SpDt.TableName = "Table"
-        SpDt.WriteXml(Application.StartupPath & "/srethold/" & Hfil)
+        FilledLines(SpDt).WriteXml(Application.StartupPath & "/srethold/" & Hfil)
         ClearAll()
         ClearFlex()
         ClearItems()
