@@ -2,9 +2,8 @@ Imports System.ComponentModel
 
 ''' <summary>
 ''' The sales screens from Mainform (Transaction is hidden: its items are clicked with PerformClick).
-''' Items are entered as a cashier does: on Billing the code and the quantity typed into the grid's
-''' blank line; on Sales Return the code in TxtPc, the quantity in TxtQty, then leaving TxtFrq adds
-''' the line; leaving a box is its Validating event, raised here. Each test makes its own products
+''' Items are entered as a cashier does: on Billing and Sales Return the code and the quantity typed
+''' into the grid's blank line; leaving a box is its Validating event, raised here. Each test makes its own products
 ''' (one batch of 100 in stock) and reads what the procedures wrote.
 ''' </summary>
 Public Class SalesTests
@@ -29,11 +28,9 @@ Public Class SalesTests
     End Sub
 
     Private Shared Sub AddItem(F As SalesReturn, Code As String, Qty As Double)
-        F.ActiveControl = F.TxtQty
-        F.TxtPc.Text = Code
-        Raise(F.TxtPc, "Validating", New CancelEventArgs)
-        F.TxtQty.Text = Qty.ToString()
-        Raise(F.TxtFrq, "Validating", New CancelEventArgs)
+        Dim Row As Integer = F.DgvItem.Rows.Count - 1
+        TypeCell(F.DgvItem, 1, Row, Code)
+        TypeCell(F.DgvItem, 3, Row, Qty.ToString())
     End Sub
 
     Private Shared Function OpenBilling(Main As Mainform) As Billing
