@@ -627,9 +627,6 @@ L1:
             If Me.ActiveControl.Name = "cmdExit" Then
                 Exit Sub
             End If
-            ' Mono makes this box the active control for a moment when a grid edit ends and then
-            ' validates it, though it never had the focus; the lines typed stay.
-            If Not TxtVou.Focused Then Exit Sub
 
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
@@ -1125,6 +1122,9 @@ L1:
             If ColGrid.Tag = "Y" Then
                 Exit Sub
             End If
+            ' Mono takes the focus from the grid to its own editing control when an edit begins;
+            ' that does not leave the panel.
+            If ColGrid.IsCurrentCellInEditMode Then Exit Sub
             ' The adjustments are written only when the balance is not negative; otherwise focus
             ' is forced back into the panel.
             If Esc Or ActiveControl.Name <> "ColGrid" Then

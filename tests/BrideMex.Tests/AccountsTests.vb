@@ -443,7 +443,7 @@ Public Class AccountsTests
 
     ''' <summary>
     ''' Bill-wise: a bill of 800 on the customer (a journal line with its number), a receipt of 500
-    ''' adjusted against it in the bill panel; Outstanding shows the 300 still due.
+    ''' adjusted against it in the bill panel, closed with Escape; Outstanding shows the 300 still due.
     ''' </summary>
     <Fact>
     Public Sub ReceiptIsAdjustedAgainstABill()
@@ -469,8 +469,9 @@ Public Class AccountsTests
             Assert.True(F.FraCol.Visible)
             Assert.Equal(800.0, CDbl(Lines(F.ColGrid).Rows(0)("Billamt")))
             TypeCell(F.ColGrid, 3, 0, "500")
-            F.ActiveControl = F.TxtNar
-            Raise(F.ColGrid, "LostFocus", EventArgs.Empty)
+            Assert.True(F.FraCol.Visible)
+            Raise(F.ColGrid, "KeyDown", New KeyEventArgs(Keys.Escape))
+            Assert.False(F.FraCol.Visible)
             F.CmdSave.PerformClick()
             Assert.Equal(500.0, CDbl(Sql("SELECT CO_AMT FROM COLLECTION WHERE CO_VTYP='01' AND CO_VN=" & Rv & " AND CO_COD='" & Cust & "' AND CO_BNO='" & Bill & "' AND CO_TC='1'")))
             F.Close()
