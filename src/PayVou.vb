@@ -556,9 +556,6 @@ Skip:
     Private Sub TxtVou_Validating(eventSender As System.Object, eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtVou.Validating
         Try
             If Me.ActiveControl.Name = "cmdExit" Then Exit Sub
-            ' Mono makes this box the active control for a moment when a grid edit ends and then
-            ' validates it, though it never had the focus; the lines typed stay.
-            If Not TxtVou.Focused Then Exit Sub
             If Len(Trim(TxtVou.Text)) = 0 Then
                 eventArgs.Cancel = True
                 Exit Sub
