@@ -374,9 +374,6 @@ Public Class PuVou
     Private Sub TxtVou_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtVou.Validating
         Try
             If Me.ActiveControl.Name = "cmdExit" Then Exit Sub
-            ' Mono makes this box the active control for a moment when a grid edit ends and then
-            ' validates it, though it never had the focus; the lines typed stay.
-            If Not TxtVou.Focused Then Exit Sub
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
                 Exit Sub
