@@ -989,6 +989,9 @@ nextpbill:
     Private Sub ColGrid_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ColGrid.LostFocus
         Try
             If ColGrid.Tag = "Y" Then Exit Sub
+            ' Mono takes the focus from the grid to its own editing control when an edit begins;
+            ' that does not leave the panel.
+            If ColGrid.IsCurrentCellInEditMode Then Exit Sub
             ' Adjustments are saved only when Escape was pressed or focus really left the grid. A
             ' negative balance pulls focus back instead.
             If Esc = True Or Me.ActiveControl.Name <> "ColGrid" Then

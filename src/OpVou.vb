@@ -647,6 +647,9 @@ NextBill:
     Private Sub ColGrid_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ColGrid.LostFocus
         Try
             If ColGrid.Tag = "Y" Then Exit Sub
+            ' Mono takes the focus from the grid to its own editing control when an edit begins;
+            ' that does not leave the panel.
+            If ColGrid.IsCurrentCellInEditMode Then Exit Sub
             ' Lines are written only on Escape or when focus has moved to another control.
             ' Otherwise the panel stays open.
             If Esc Or Me.ActiveControl.Name <> "ColGrid" Then

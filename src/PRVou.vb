@@ -867,6 +867,9 @@ Br1:
     Private Sub ColGrid_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ColGrid.LostFocus
         Try
             If ColGrid.Tag = "Y" Then Exit Sub
+            ' Mono takes the focus from the grid to its own editing control when an edit begins;
+            ' that does not leave the panel.
+            If ColGrid.IsCurrentCellInEditMode Then Exit Sub
             ' The panel closes on Escape or when focus moves off the grid. Only the focus-loss
             ' path writes the rows through Fill_BillBack.
             If Esc Or Me.ActiveControl.Name <> "ColGrid" Then

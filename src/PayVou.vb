@@ -965,6 +965,9 @@ Skip:
     Private Sub ColGrid_LostFocus(sender As Object, e As EventArgs) Handles ColGrid.LostFocus
         Try
             If ColGrid.Tag = "Y" Then Exit Sub
+            ' Mono takes the focus from the grid to its own editing control when an edit begins;
+            ' that does not leave the panel.
+            If ColGrid.IsCurrentCellInEditMode Then Exit Sub
             ' The bills are written when Escape was pressed or focus left ColGrid for another
             ' control. Focus changes inside ColGrid do not write them.
             If Esc Or Me.ActiveControl.Name <> "ColGrid" Then

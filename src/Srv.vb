@@ -1000,6 +1000,9 @@ line1:
     Private Sub ColGrid_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ColGrid.LostFocus
         Try
             If ColGrid.Tag = "Y" Then Exit Sub
+            ' Mono takes the focus from the grid to its own editing control when an edit begins;
+            ' that does not leave the panel.
+            If ColGrid.IsCurrentCellInEditMode Then Exit Sub
             ' Allocations are written when Esc was pressed or focus moved to another control.
             ' While the balance is negative, focus is forced back to the grid.
             If Esc Or Me.ActiveControl.Name <> "ColGrid" Then
