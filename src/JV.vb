@@ -554,9 +554,6 @@ nextpbill:
             If Me.ActiveControl.Name = "cmdExit" Then
                 Exit Sub
             End If
-            ' Mono makes this box the active control for a moment when a grid edit ends and then
-            ' validates it, though it never had the focus; the lines typed stay.
-            If Not TxtVou.Focused Then Exit Sub
 
             If Len(Trim(TxtVou.Text)) = 0 Then
                 e.Cancel = True
@@ -992,6 +989,9 @@ nextpbill:
     Private Sub ColGrid_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles ColGrid.LostFocus
         Try
             If ColGrid.Tag = "Y" Then Exit Sub
+            ' Mono takes the focus from the grid to its own editing control when an edit begins;
+            ' that does not leave the panel.
+            If ColGrid.IsCurrentCellInEditMode Then Exit Sub
             ' Adjustments are saved only when Escape was pressed or focus really left the grid. A
             ' negative balance pulls focus back instead.
             If Esc = True Or Me.ActiveControl.Name <> "ColGrid" Then

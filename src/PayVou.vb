@@ -556,9 +556,6 @@ Skip:
     Private Sub TxtVou_Validating(eventSender As System.Object, eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtVou.Validating
         Try
             If Me.ActiveControl.Name = "cmdExit" Then Exit Sub
-            ' Mono makes this box the active control for a moment when a grid edit ends and then
-            ' validates it, though it never had the focus; the lines typed stay.
-            If Not TxtVou.Focused Then Exit Sub
             If Len(Trim(TxtVou.Text)) = 0 Then
                 eventArgs.Cancel = True
                 Exit Sub
@@ -968,6 +965,9 @@ Skip:
     Private Sub ColGrid_LostFocus(sender As Object, e As EventArgs) Handles ColGrid.LostFocus
         Try
             If ColGrid.Tag = "Y" Then Exit Sub
+            ' Mono takes the focus from the grid to its own editing control when an edit begins;
+            ' that does not leave the panel.
+            If ColGrid.IsCurrentCellInEditMode Then Exit Sub
             ' The bills are written when Escape was pressed or focus left ColGrid for another
             ' control. Focus changes inside ColGrid do not write them.
             If Esc Or Me.ActiveControl.Name <> "ColGrid" Then
