@@ -51,6 +51,12 @@ Partial Public Class GRct
             End If
         End If
     End Sub
+    Private Sub DgvAcpost_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvAcpost.CellValidated
+        ' Under Mono the end of an edit removes the focused editing box and the form's first box
+        ' (the voucher number) would be entered and validated, which reloads the voucher. The grid
+        ' takes the focus back first, as KeepNewLine does for the item grid.
+        If DgvAcpost.EditingControl IsNot Nothing AndAlso DgvAcpost.EditingControl.Focused Then DgvAcpost.Focus()
+    End Sub
     Private Sub DgvAcpost_RowValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DgvAcpost.RowValidating
         ' Recomputed on every row change so OK compares against the current total.
         Call Calc_AcPosttotal()
@@ -62,6 +68,8 @@ Partial Public Class GRct
     End Sub
     Private Sub CmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdOk.Click
         LblError.Text = ""
+        ' Mono raises no RowValidating, so the posted total is taken again here.
+        Call Calc_AcPosttotal()
         ' Val reads the leading number of each label. The totals must match exactly.
         If Val(Lblacposttotal.Text) <> Val(LblNet.Text) Then
             LblError.Text = "Amount Not tallied.  ! Cannot Update"

@@ -94,14 +94,14 @@ Public Class PurchasesTests
         Next
     End Sub
 
-    ' Update: the posting lines shown get their accounts, and OK posts the purchase.
+    ' Update: the posting lines shown get their account typed in (PUR, the purchase account), and
+    ' OK posts the purchase.
     Private Shared Sub PostPurchase(F As GRct)
         F.BtnUpdate.PerformClick()
         Assert.True(F.FraAcpost.Visible)
-        For Each R As DataGridViewRow In F.DgvAcpost.Rows
-            If Not R.IsNewRow Then R.Cells("ac_cod").Value = "PURCHASE"
+        For i As Integer = 0 To F.DgvAcpost.Rows.Count - 2
+            TypeCell(F.DgvAcpost, F.DgvAcpost.Columns("ac_cod").Index, i, "PUR")
         Next
-        Raise(F.DgvAcpost, "RowValidating", New DataGridViewCellCancelEventArgs(0, 0))
         F.CmdOk.PerformClick()
     End Sub
 
