@@ -265,9 +265,9 @@ Public Class VegGRct
     Private Sub DgvItem_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvItem.CellEndEdit
         On Error Resume Next
         ' Column indexes follow the order SpDt's columns were added, not DisplayIndex: 3 is Qty, 4
-        ' is buying rate, 5 is selling rate, 6 is Amount. Editing the rate sets Amount to qty
-        ' times rate, e.g. 10 × 2.50 = 25.00.
-        If e.ColumnIndex = 4 Then
+        ' is buying rate, 5 is selling rate, 6 is Amount. Editing the qty or the rate sets Amount
+        ' to qty times rate, e.g. 10 × 2.50 = 25.00.
+        If e.ColumnIndex = 3 Or e.ColumnIndex = 4 Then
             DgvItem.Item(6, e.RowIndex).Value = TransformN(rnull(DgvItem.Item(3, e.RowIndex).Value) * rnull(DgvItem.Item(4, e.RowIndex).Value), 12, m_IDecpos, False)
         End If
         ' Editing Amount sets the rate back from it. With a zero or blank qty the divisor becomes

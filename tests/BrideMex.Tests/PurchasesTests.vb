@@ -295,6 +295,8 @@ Public Class PurchasesTests
         Assert.Equal(12.0, Stock(A))
         Assert.Equal(2.0, Stock(B))
         Assert.Equal(132.0, CDbl(Sql("SELECT RD_AMT FROM RCTDET WHERE RD_TC='27' AND RD_PC='" & A & "'")))
+        Assert.Equal(40.0, CDbl(Sql("SELECT RD_AMT FROM RCTDET WHERE RD_TC='27' AND RD_PC='" & B & "'")))
+        Assert.Equal(172.0, CDbl(Sql("SELECT RH_TOT FROM RCTHEAD WHERE RH_TC='27' AND RH_RN='" & Bill & "'")))
         Assert.Equal(11.0, CDbl(Sql("SELECT PM_PRT FROM PROMAS WHERE PM_COD='" & A & "'")))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "'")))
         F.Dispose()
