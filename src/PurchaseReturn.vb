@@ -135,9 +135,13 @@ Public Class PurchaseReturn
 
         End With
 
-        ' The stock panel stays open until a batch is accepted with Enter in DgStock_KeyDown.
+        ' The stock panel stays open until a batch is accepted with Enter in DgStock_KeyDown. It
+        ' takes the focus once the item grid's edit has ended: Mono's grid takes the focus back
+        ' after CellEndEdit. Mono gives rows added after binding no current cell, so the first
+        ' batch is made current.
         FraStock.Visible = True
-        DgStock.Focus()
+        If DgStock.Rows.Count > 0 Then DgStock.CurrentCell = DgStock(0, 0)
+        BeginInvoke(New MethodInvoker(AddressOf DgStock.Select))
     End Sub
 #End Region
 

@@ -167,7 +167,8 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
-    ' Each line's batch is chosen in the picker; A has a newer batch from another supplier, which must stay.
+    ' Each line's batch is chosen in the picker (Enter on the first batch listed); A has a newer
+    ' batch from another supplier, which must stay.
     <Fact>
     Public Sub PurchaseReturnOfTwoItemsLowersTheChosenBatches()
         Dim Main As Mainform = Login()
@@ -176,14 +177,11 @@ Public Class PurchasesTests
         NewBatch(A, NewSupplier(), 5)
         Dim F As PurchaseReturn = Open(Of PurchaseReturn)(Main.Purchase_Return)
         Enter(F.txtSupCode, Sup)
-        Enter(F.txtBillNo, "R1")
         TypeCell(F.DgvItem, 1, 0, A)
         TypeCell(F.DgvItem, 3, 0, "4")
-        F.DgStock.CurrentCell = F.DgStock(0, 0)
         Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
         TypeCell(F.DgvItem, 1, 1, B)
         TypeCell(F.DgvItem, 3, 1, "3")
-        F.DgStock.CurrentCell = F.DgStock(0, 0)
         Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
         Assert.Equal(70.0, Val(F.LblTot.Text))
         F.BtnUpdate.PerformClick()
