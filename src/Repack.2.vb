@@ -735,6 +735,8 @@ Public Class Repack
     Private Sub Txtqty_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Txtqty.Validating
         Showstock(1, 0)
         FraStock.Visible = True
+        ' Mono gives rows added after binding no current cell, so the first batch is made current.
+        If DgStock.Rows.Count > 0 Then DgStock.CurrentCell = DgStock(0, 0)
 
     End Sub
 

@@ -200,8 +200,9 @@ Public Class PurchasesTests
         NewBatch(Bulk, NewSupplier(), 10)
         Dim F As Repack = Open(Of Repack)(Main.Repack)
         Enter(F.TxtFrom, Bulk)
+        ' The qty is corrected once, which fills the batch picker again; Enter picks its first batch.
+        Enter(F.Txtqty, "3")
         Enter(F.Txtqty, "4")
-        F.DgStock.CurrentCell = F.DgStock(0, 0)
         Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
         TypeCell(F.DgvItem, 1, 0, A)
         TypeCell(F.DgvItem, 3, 0, "0.25")
