@@ -244,6 +244,8 @@ Public Class SPAdj
 
             End With
             FraStock.Visible = True
+            ' Mono gives rows added after binding no current cell, so the first batch is made current.
+            If DgStock.Rows.Count > 0 Then DgStock.CurrentCell = DgStock(0, 0)
             DgStock.Focus()
 
         Catch ex As Exception

@@ -230,7 +230,6 @@ Public Class PurchasesTests
         For Each L In {New With {.Row = 0, .Code = A, .Add = "5", .Less = "2"}, New With {.Row = 1, .Code = B, .Add = "", .Less = "3"}}
             TypeCell(F.DgvVehicle, 1, L.Row, L.Code)
             Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, L.Row))
-            F.DgStock.CurrentCell = F.DgStock(0, 0)
             Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
             If L.Add <> "" Then TypeCell(F.DgvVehicle, 4, L.Row, L.Add)
             TypeCell(F.DgvVehicle, 6, L.Row, L.Less)
