@@ -75,14 +75,14 @@ Public Class PurchasesTests
         Next
     End Sub
 
-    ' Update: the posting lines shown get their accounts, and OK posts the purchase.
+    ' Update: the posting lines shown get their account typed in (PUR, the purchase account), and
+    ' OK posts the purchase.
     Private Shared Sub PostPurchase(F As GRct)
         F.BtnUpdate.PerformClick()
         Assert.True(F.FraAcpost.Visible)
-        For Each R As DataGridViewRow In F.DgvAcpost.Rows
-            If Not R.IsNewRow Then R.Cells("ac_cod").Value = "PURCHASE"
+        For i As Integer = 0 To F.DgvAcpost.Rows.Count - 2
+            TypeCell(F.DgvAcpost, F.DgvAcpost.Columns("ac_cod").Index, i, "PUR")
         Next
-        Raise(F.DgvAcpost, "RowValidating", New DataGridViewCellCancelEventArgs(0, 0))
         F.CmdOk.PerformClick()
     End Sub
 
@@ -148,7 +148,8 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
-    ' Each line's batch is chosen in the picker; A has a newer batch from another supplier, which must stay.
+    ' Each line's batch is chosen in the picker (Enter on the first batch listed); A has a newer
+    ' batch from another supplier, which must stay.
     <Fact>
     Public Sub PurchaseReturnOfTwoItemsLowersTheChosenBatches()
         Dim Main As Mainform = Login()
@@ -157,14 +158,11 @@ Public Class PurchasesTests
         NewBatch(A, NewSupplier(), 5)
         Dim F As PurchaseReturn = Open(Of PurchaseReturn)(Main.Purchase_Return)
         Enter(F.txtSupCode, Sup)
-        Enter(F.txtBillNo, "R1")
         TypeCell(F.DgvItem, 1, 0, A)
         TypeCell(F.DgvItem, 3, 0, "4")
-        F.DgStock.CurrentCell = F.DgStock(0, 0)
         Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
         TypeCell(F.DgvItem, 1, 1, B)
         TypeCell(F.DgvItem, 3, 1, "3")
-        F.DgStock.CurrentCell = F.DgStock(0, 0)
         Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
         Assert.Equal(70.0, Val(F.LblTot.Text))
         F.BtnUpdate.PerformClick()
@@ -183,8 +181,9 @@ Public Class PurchasesTests
         NewBatch(Bulk, NewSupplier(), 10)
         Dim F As Repack = Open(Of Repack)(Main.Repack)
         Enter(F.TxtFrom, Bulk)
+        ' The qty is corrected once, which fills the batch picker again; Enter picks its first batch.
+        Enter(F.Txtqty, "3")
         Enter(F.Txtqty, "4")
-        F.DgStock.CurrentCell = F.DgStock(0, 0)
         Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
         TypeCell(F.DgvItem, 1, 0, A)
         TypeCell(F.DgvItem, 3, 0, "0.25")
@@ -212,7 +211,6 @@ Public Class PurchasesTests
         For Each L In {New With {.Row = 0, .Code = A, .Add = "5", .Less = "2"}, New With {.Row = 1, .Code = B, .Add = "", .Less = "3"}}
             TypeCell(F.DgvVehicle, 1, L.Row, L.Code)
             Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, L.Row))
-            F.DgStock.CurrentCell = F.DgStock(0, 0)
             Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
             If L.Add <> "" Then TypeCell(F.DgvVehicle, 4, L.Row, L.Add)
             TypeCell(F.DgvVehicle, 6, L.Row, L.Less)
@@ -276,6 +274,8 @@ Public Class PurchasesTests
         Assert.Equal(12.0, Stock(A))
         Assert.Equal(2.0, Stock(B))
         Assert.Equal(132.0, CDbl(Sql("SELECT RD_AMT FROM RCTDET WHERE RD_TC='27' AND RD_PC='" & A & "'")))
+        Assert.Equal(40.0, CDbl(Sql("SELECT RD_AMT FROM RCTDET WHERE RD_TC='27' AND RD_PC='" & B & "'")))
+        Assert.Equal(172.0, CDbl(Sql("SELECT RH_TOT FROM RCTHEAD WHERE RH_TC='27' AND RH_RN='" & Bill & "'")))
         Assert.Equal(11.0, CDbl(Sql("SELECT PM_PRT FROM PROMAS WHERE PM_COD='" & A & "'")))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "'")))
         F.Dispose()
