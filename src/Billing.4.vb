@@ -262,7 +262,7 @@ Partial Public Class Billing
         Calc_Total()
     End Sub
     Private Sub DgvItem_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DgvItem.KeyDown
-        ' A grid clicked below its lines has no current cell: its keys are left alone.
+        ' Under Mono a grid reached by Tab or clicked below its lines has no current cell: its keys are left alone.
         If DgvItem.CurrentCell Is Nothing Then Exit Sub
         If e.KeyCode = Keys.Left Then LblBIllamt.Tag = "Y"
         If e.KeyCode = Keys.Delete Then

@@ -281,6 +281,8 @@ Public Class Exchange
     End Sub
 
     Private Sub DgvItem_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DgvItem.KeyDown
+        ' Under Mono a grid reached by Tab or clicked below its lines has no current cell: its keys are left alone.
+        If DgvItem.CurrentCell Is Nothing Then Exit Sub
         If e.KeyCode = Keys.Left Then
             txtBranch.Tag = "Y"
         End If

@@ -720,6 +720,8 @@ L0:
         AddHandler Grid.CellValidated, AddressOf NewLine_CellValidated
         RemoveHandler Grid.CellBeginEdit, AddressOf NewLine_CellBeginEdit
         AddHandler Grid.CellBeginEdit, AddressOf NewLine_CellBeginEdit
+        RemoveHandler Grid.Enter, AddressOf NewLine_Enter
+        AddHandler Grid.Enter, AddressOf NewLine_Enter
         AddNewLine(Grid)
     End Sub
 
@@ -730,6 +732,13 @@ L0:
         ' Mono begins an edit on any key, the Alt of a button's Alt+letter too; that edit is refused.
         If (Control.ModifierKeys And Keys.Alt) <> 0 Then e.Cancel = True
         If Not e.Cancel AndAlso Not Grid.AllowUserToAddRows AndAlso e.RowIndex = Grid.Rows.Count - 1 AndAlso TypeOf Grid.DataSource Is DataTable Then CType(Grid.DataSource, DataTable).Rows.Add()
+    End Sub
+
+    ' .NET makes a cell current when a grid without one gets the focus, Mono does not: such a grid
+    ' (reached by Tab, or bound anew) takes its last line's code cell, where the next item is typed.
+    Private Sub NewLine_Enter(ByVal sender As Object, ByVal e As EventArgs)
+        Dim Grid As DataGridView = sender
+        If Grid.CurrentCell Is Nothing AndAlso Grid.Rows.Count > 0 Then Grid.CurrentCell = Grid(NewLineCols(Grid), Grid.Rows.Count - 1)
     End Sub
 
     Private Sub NewLine_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
