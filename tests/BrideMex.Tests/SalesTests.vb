@@ -175,6 +175,25 @@ Public Class SalesTests
         Assert.DoesNotContain("No pending", Messages)
     End Sub
 
+    ''' <summary>Under Mono a grid reached by Tab, or clicked below its lines, has no current cell: Enter there is
+    ''' left alone, and on getting the focus the grid takes its blank line's code cell, where the item is typed.</summary>
+    <Fact>
+    Public Sub GridWithoutACurrentCellTakesTheCodeTypedIntoItsBlankLine()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(40)
+        Dim F As Billing = OpenBilling(Main)
+        F.TxtCrCode.Focus()
+        F.DgvItem.CurrentCell = Nothing
+        Raise(F.DgvItem, "KeyDown", New KeyEventArgs(Keys.Enter))
+        F.DgvItem.Focus()
+        F.DgvItem.BeginEdit(True)
+        F.DgvItem.EditingControl.Text = A
+        F.DgvItem.EndEdit()
+        TypeCell(F.DgvItem, 3, 0, "2")
+        Assert.Equal(80, Val(F.LblNet.Text))
+        F.Dispose()
+    End Sub
+
     <Fact>
     Public Sub ReturnIsSavedAndItsCreditSlipTakenOnANewBill()
         Dim Main As Mainform = Login()
