@@ -133,6 +133,9 @@ Public Class MastersTests
 
     <Fact>
     Public Sub GenericMaster_Job()
+        ' Other tests' products name groups GENMAS lacks; those codes are taken first, so that the
+        ' codes the screen hands out belong to no product and the first can be deleted.
+        Db("INSERT INTO GENMAS(GE_COD,GE_NM) SELECT DISTINCT PM_IG,'IN USE' FROM PROMAS WHERE PM_IG IS NOT NULL AND PM_IG NOT IN (SELECT GE_COD FROM GENMAS)")
         CodeNameJob(M.Group_Master, "GENMAS", "GE_COD", "GE_NM", Nothing, True)
     End Sub
 
