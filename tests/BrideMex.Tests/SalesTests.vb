@@ -21,18 +21,6 @@ Public Class SalesTests
         Return CDbl(Sql("SELECT SUM(ST_QTY) FROM STOMAS WHERE ST_COD='" & Code & "'"))
     End Function
 
-    Private Shared Sub AddItem(F As Billing, Code As String, Qty As Double)
-        Dim Row As Integer = F.DgvItem.Rows.Count - 1
-        TypeCell(F.DgvItem, 1, Row, Code)
-        TypeCell(F.DgvItem, 3, Row, Qty.ToString())
-    End Sub
-
-    Private Shared Sub AddItem(F As SalesReturn, Code As String, Qty As Double)
-        Dim Row As Integer = F.DgvItem.Rows.Count - 1
-        TypeCell(F.DgvItem, 1, Row, Code)
-        TypeCell(F.DgvItem, 3, Row, Qty.ToString())
-    End Sub
-
     Private Shared Function OpenBilling(Main As Mainform) As Billing
         Main.Billing.PerformClick()
         Dim F As Billing = Application.OpenForms.OfType(Of Billing)().Last()
@@ -59,8 +47,8 @@ Public Class SalesTests
         Dim Main As Mainform = Login()
         Dim A As String = NewProduct(50), B As String = NewProduct(20)
         Dim F As Billing = OpenBilling(Main)
-        AddItem(F, A, 2)
-        AddItem(F, B, 1)
+        AddItem(F.DgvItem, A, 2)
+        AddItem(F.DgvItem, B, 1)
         Assert.Equal(120, Val(F.LblNet.Text))
         Dim No As String = Tender(F, A)
         Dim Id As Object = Sql("SELECT SH_ID FROM SALHEAD WHERE SH_NO='" & No & "' AND SH_TYP='1' AND SH_NET=120")
@@ -82,7 +70,7 @@ Public Class SalesTests
         Dim Main As Mainform = Login()
         Dim A As String = NewProduct(100)
         Dim F As Billing = OpenBilling(Main)
-        AddItem(F, A, 1)
+        AddItem(F.DgvItem, A, 1)
         ' A 10% discount on the line, entered in the grid.
         F.DgvItem.Rows(0).Cells("TRD_DIS").Value = "10"
         Raise(F.DgvItem, "CellEndEdit", New DataGridViewCellEventArgs(F.DgvItem.Columns("TRD_DIS").Index, 0))
@@ -106,7 +94,7 @@ Public Class SalesTests
         Dim Main As Mainform = Login()
         Dim A As String = NewProduct(30)
         Dim F As Billing = OpenBilling(Main)
-        AddItem(F, A, 3)
+        AddItem(F.DgvItem, A, 3)
         Dim No As String = Tender(F, A)
         Assert.Equal(97.0, Stock(A))
         F.BtnCancel.PerformClick()
@@ -127,7 +115,7 @@ Public Class SalesTests
         Dim A As String = NewProduct(50)
         Sql("INSERT INTO CUSMAS(CU_CODE,CU_NAME,CU_BTYP) VALUES('" & A & "','CUSTOMER " & A & "','0')")
         Dim F As Billing = OpenBilling(Main)
-        AddItem(F, A, 2)
+        AddItem(F.DgvItem, A, 2)
         F.TxtCrCode.Text = A
         Raise(F.TxtCrCode, "Validating", New CancelEventArgs)
         F.BtnPrint.PerformClick()
@@ -146,7 +134,7 @@ Public Class SalesTests
         Dim A As String = NewProduct(20), Card As String = "K" & Right(A, 8)
         Sql("INSERT INTO CUSMAS(CU_CODE,CU_NAME,CU_BTYP) VALUES('" & Card & "','CARD " & Card & "','0')")
         Dim F As Billing = OpenBilling(Main)
-        AddItem(F, A, 1)
+        AddItem(F.DgvItem, A, 1)
         F.BtnPrint.PerformClick()
         ' The card's code, its amount and number on the cash panel.
         F.TxtSod.Text = Card
@@ -197,13 +185,13 @@ Public Class SalesTests
         Dim A As String = NewProduct(40), B As String = NewProduct(100)
         Sql("INSERT INTO CUSMAS(CU_CODE,CU_NAME,CU_BTYP) VALUES('" & A & "','CUSTOMER " & A & "','0')")
         Dim F As Billing = OpenBilling(Main)
-        AddItem(F, A, 2)
+        AddItem(F.DgvItem, A, 2)
         Dim First As String = Tender(F, A)
         ' The return of one item against the first bill, with its credit note.
         Main.Sales_Return.PerformClick()
         Dim R As SalesReturn = Application.OpenForms.OfType(Of SalesReturn)().Last()
         R.ChkPrint.Checked = True
-        AddItem(R, A, 1)
+        AddItem(R.DgvItem, A, 1)
         R.TxtCrCode.Text = A
         R.TxtBillno.Text = First
         R.BtnPrint.PerformClick()
@@ -212,7 +200,7 @@ Public Class SalesTests
         Assert.Equal(99.0, Stock(A))
         Assert.True(Printed("creditnote*", A, "0011" & Ret))
         ' Its slip (branch, type, number) taken on a new bill of 100: 60 left in cash.
-        AddItem(F, B, 1)
+        AddItem(F.DgvItem, B, 1)
         F.BtnPrint.PerformClick()
         F.CmdSr.PerformClick()
         F.TxtCrno.Text = "0011" & Ret
@@ -223,7 +211,7 @@ Public Class SalesTests
         Dim Bill As Object = Sql("SELECT SH_SRNO FROM SRETHEAD WHERE SH_NO='" & Ret & "'")
         Assert.Equal(40.0, CDbl(Sql("SELECT CR_AMT FROM CREDIT JOIN SALHEAD ON CR_SHID=SH_ID WHERE CR_COD='SR' AND CR_CARDNO='" & Ret & "' AND SH_NO='" & Bill.ToString() & "'")))
         ' The same slip is not taken twice.
-        AddItem(F, B, 1)
+        AddItem(F.DgvItem, B, 1)
         F.BtnPrint.PerformClick()
         F.TxtCrno.Text = "0011" & Ret
         Raise(F.TxtCrno, "Validating", New CancelEventArgs)
@@ -244,10 +232,8 @@ Public Class SalesTests
         F.ActiveControl = F.TxtFrom
         F.TxtFrom.Text = P
         Raise(F.TxtFrom, "Validating", New CancelEventArgs)
-        TypeCell(F.DgvItem, 1, 0, "S" & P)
-        TypeCell(F.DgvItem, 3, 0, "2")
-        TypeCell(F.DgvItem, 1, 1, "R" & P)
-        TypeCell(F.DgvItem, 3, 1, "5")
+        AddItem(F.DgvItem, "S" & P, 2)
+        AddItem(F.DgvItem, "R" & P, 5)
         F.Btnsave.PerformClick()
         Dim Id As String = Sql("SELECT EX_ID FROM EXCHANGE WHERE EX_PMCOD='" & P & "'").ToString()
         Assert.Equal(Date.Today, CDate(Sql("SELECT EX_DT FROM EXCHANGE WHERE EX_ID=" & Id)))

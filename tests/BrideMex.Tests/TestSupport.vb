@@ -78,4 +78,11 @@ Public Module TestSupport
         G.EndEdit()
         Application.DoEvents()
     End Sub
+
+    ''' <summary>Types an item's code (column 1) and quantity (column 3) into the grid's blank last line, as the entry screens lay them out.</summary>
+    Public Sub AddItem(Grid As DataGridView, Code As String, Qty As Double)
+        Dim Row As Integer = Grid.Rows.Count - 1
+        TypeCell(Grid, 1, Row, Code)
+        TypeCell(Grid, 3, Row, Qty.ToString())
+    End Sub
 End Module
