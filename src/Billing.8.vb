@@ -289,12 +289,16 @@ L1:
         TxtCashPartpay.Text = TransformN(Math.Round(Val(LblNet.Text) * Val(TxtCoCashPer.Text) / 100, m_IDecpos), 12, m_IDecpos)
     End Sub
 
-    ' F12 on a batch takes it for the item.
+    ' F12 on a batch takes it and its rate for the grid's current line; the quantity is typed there next.
     Private Sub DgStock_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DgStock.KeyDown
-        If e.KeyCode = Keys.F12 And Not DgStock.CurrentRow Is Nothing Then
+        If e.KeyCode = Keys.F12 And Not DgStock.CurrentRow Is Nothing And Not DgvItem.CurrentRow Is Nothing Then
             Stid = rnull(DgStock.CurrentRow.Cells("ST_ID").Value)
             FraStock.Visible = False
-            AddtoGrid(1)
+            DgvItem.CurrentRow.Cells("TRD_STID").Value = Stid
+            DgvItem.CurrentRow.Cells("TRD_SRT").Value = DgStock.CurrentRow.Cells("ST_SRT").Value
+            Calc_Total()
+            DgvItem.CurrentCell = DgvItem.CurrentRow.Cells("TRD_QTY")
+            DgvItem.Focus()
         End If
     End Sub
 

@@ -267,6 +267,25 @@ Public Class SalesTests
         F.Close()
     End Sub
 
+    ''' <summary>F12 on the second of two batches at different rates takes its id and rate for the line typed: that batch's stock goes down.</summary>
+    <Fact>
+    Public Sub F12TakesTheChosenBatchForTheTypedLine()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(60)
+        Sql("INSERT INTO STOMAS(ST_COD,ST_BRCOD,ST_DT,ST_QTY,ST_SRT,ST_MRP,ST_NRT,ST_PRT) VALUES('" & A & "','001',DATEADD(day,-1,GETDATE()),100,50,50,50,50)")
+        Dim Old As String = Sql("SELECT ST_ID FROM STOMAS WHERE ST_COD='" & A & "' AND ST_SRT=50").ToString()
+        Dim F As Billing = OpenBilling(Main)
+        TypeCell(F.DgvItem, 1, 0, A)
+        F.DgStock.CurrentCell = F.DgStock(0, 1)
+        Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.F12))
+        TypeCell(F.DgvItem, 3, 0, "2")
+        Assert.Equal(100, Val(F.LblNet.Text))
+        Dim No As String = Tender(F, A)
+        Assert.Equal(50.0, CDbl(Sql("SELECT SD_SRT FROM SALDET WHERE SD_NO='" & No & "' AND SD_PC='" & A & "' AND SD_STID=" & Old)))
+        Assert.Equal(98.0, CDbl(Sql("SELECT ST_QTY FROM STOMAS WHERE ST_ID=" & Old)))
+        F.Dispose()
+    End Sub
+
     <Fact>
     Public Sub UnknownCodeIsRefused()
         Dim Main As Mainform = Login()
