@@ -356,6 +356,7 @@ Partial Public Class Billing
                         DgvItem.Rows(e.RowIndex).Cells("TRD_OCOD").Value = Trim(RnullS(e.FormattedValue))
                         DgvItem.Rows(e.RowIndex).Cells("TRD_STID").Value = Me.Stid
                         DgvItem.Rows(e.RowIndex).Cells("TRD_CESS").Value = ProData.Cess
+                        DgvItem.Rows(e.RowIndex).Cells("TRD_DEPT").Value = ProData.Cpm_Dept
                         DgvItem.Rows(e.RowIndex).Cells("TRD_CESS2").Value = ProData.Cess2
                         Me.Showstock(1, 0)
                         FraStock.Visible = True

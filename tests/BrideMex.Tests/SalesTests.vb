@@ -66,6 +66,18 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub TypedLineKeepsItsDepartment()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(630)
+        Sql("UPDATE PROMAS SET PM_DEPT='GROCERY' WHERE PM_COD='" & A & "'")
+        Dim F As Billing = OpenBilling(Main)
+        AddItem(F.DgvItem, A, 1)
+        Tender(F, A)
+        Assert.Equal("GROCERY", Sql("SELECT SD_DEPT FROM SALDET WHERE SD_PC='" & A & "'").ToString())
+        F.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub DiscountedBillIsHeldRecalledAndSaved()
         Dim Main As Mainform = Login()
         Dim A As String = NewProduct(100)
