@@ -95,6 +95,7 @@ Public Class Srv
 
             ' Both labels come from TransformN with the same settings. Val reads only the leading
             ' number, so they compare alike only while both are formatted the same way.
+            Calc_Total()
             If Val(LblTotal.Text) <> Val(LblCramt.Text) Then
                 MessageBox.Show("Debit/Credit Not tallied ! Cannot Save")
                 Exit Sub
@@ -103,7 +104,6 @@ Public Class Srv
                 MessageBox.Show("Branch  Blank ! Cannot Save")
                 Exit Sub
             End If
-            Calc_Total()
 
             ' RctData still holds what GetSRv loaded in TxtVou_Validating; editdata 1 marks an
             ' update of that voucher.
@@ -605,6 +605,8 @@ line1:
     Private Sub DgvVehicle_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvVehicle.CellEndEdit
         ' Any failing step below is skipped and the rest still runs.
         On Error Resume Next
+        ' Mono raises no RowValidating, so the totals are kept here as each cell is left.
+        Calc_Total()
 
         ' A line holds one side only. A nonzero Dr blanks Cr; otherwise Dr is blanked. If both
         ' hold amounts, the debit is kept.

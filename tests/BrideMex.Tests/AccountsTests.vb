@@ -490,4 +490,20 @@ Public Class AccountsTests
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='05' AND LE_VN=" & No)))
         J.Close()
     End Sub
+
+    <Fact>
+    Public Sub UntalliedSalesReturnVoucherIsRefused()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim F As Srv = Open(Of Srv)(Main.Sales_Return_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        AddLine(F.DgvVehicle, "SAL", "le_dramt", "100")
+        AddLine(F.DgvVehicle, "CASH", "le_cramt", "90")
+        F.CmdSave.PerformClick()
+        Assert.Contains("Debit/Credit Not tallied ! Cannot Save", Messages)
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
 End Class
