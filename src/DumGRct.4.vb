@@ -24,6 +24,8 @@ Partial Public Class DumGRct
             Call DgvItem_LostFocus(Me, e)
             Exit Sub
         End If
+        ' The total follows each edit: under Mono RowValidating does not come when a line is typed.
+        Calc_Total()
         ' Enter has already moved the grid down a row, so Tab then Up moves right on the same row.
         If e.ColumnIndex >= 2 And e.ColumnIndex < LastCol Then
             SendKeys.Send("{TAB}")

@@ -275,6 +275,8 @@ Public Class VegGRct
         If e.ColumnIndex = 6 Then
             DgvItem.Item(4, e.RowIndex).Value = TransformN(rnull(DgvItem.Item(6, e.RowIndex).Value) / (IIf(rnull(DgvItem.Item(3, e.RowIndex).Value) = 0, 1, rnull(DgvItem.Item(3, e.RowIndex).Value))), 12, m_IDecpos, False)
         End If
+        ' The total follows each edit: under Mono RowValidating does not come when a line is typed.
+        Calc_Total()
 
         If e.ColumnIndex = 7 Then
             Exit Sub
