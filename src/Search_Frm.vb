@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Search dialog. SearchData runs the caller's base query through ClassServer.fvSrch, the rows are
 ''' filtered here as the user types, and Enter or a double-click writes the chosen row's return
-''' column into RtnControl (and RtnControl2) and closes the dialog. Escape closes it unchanged.
+''' column into RtnControl (and RtnControl2) and closes the dialog. Escape empties RtnControl and
+''' closes it, so the callers find an empty box when nothing was chosen.
 ''' </summary>
 Public Class Search_Frm
     Dim m_RtnControl As Object
@@ -102,6 +103,7 @@ Public Class Search_Frm
 
     Private Sub Search_Frm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
+            If Not m_RtnControl Is Nothing Then m_RtnControl.Text = ""
             Me.Close()
         ElseIf e.KeyCode = Keys.Enter Then
             e.Handled = True

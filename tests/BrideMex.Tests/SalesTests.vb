@@ -271,19 +271,21 @@ Public Class SalesTests
     Public Sub UnknownCodeIsRefused()
         Dim Main As Mainform = Login()
         Dim F As Billing = OpenBilling(Main)
-        Dim Searched As Boolean
+        Dim Searched As Integer
         Dim T As New Timer With {.Interval = 300}
         AddHandler T.Tick, Sub()
                                For Each S As Search_Frm In Application.OpenForms.OfType(Of Search_Frm)().ToList()
-                                   Searched = True
-                                   S.Close()
+                                   Searched += 1
+                                   Raise(S, "KeyDown", New KeyEventArgs(Keys.Escape))
                                Next
                            End Sub
         T.Start()
         TypeCell(F.DgvItem, 1, 0, "NOSUCHCODE")
-        T.Stop()
         Assert.True(F.DgvItem.IsCurrentCellInEditMode)
-        Assert.True(Searched)
+        ' The Enter the cell sends after the search (SendKeys reach no window on the tests' display).
+        F.DgvItem.EndEdit()
+        T.Stop()
+        Assert.Equal(1, Searched)
         Assert.Equal(0, Val(F.LblNet.Text))
         F.Dispose()
     End Sub
