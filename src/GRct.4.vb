@@ -340,9 +340,10 @@ Partial Public Class GRct
 
     Private Sub txtSupCode_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSupCode.Validating
         On Error Resume Next
-        ' The duplicate check needs the bill number and date. While either of those fields has
-        ' focus, both the supplier lookup and the duplicate check are skipped.
-        If Me.txtBillNo.Focused = True Or DtpBdt.Focused = True Then
+        ' The duplicate check needs the bill number and date. While either of those fields takes
+        ' the focus, or the box stays the active control (Mono validates it again when the screen
+        ' is reactivated), both the supplier lookup and the duplicate check are skipped.
+        If Me.ActiveControl Is txtBillNo Or Me.ActiveControl Is DtpBdt Or Me.ActiveControl Is txtSupCode Then
             Exit Sub
         End If
         SupdataFn.GetSupMas(txtSupCode.Text, Supdata)

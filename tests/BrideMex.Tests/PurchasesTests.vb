@@ -147,6 +147,34 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' Tab out of the supplier box of a bill already received: the refusal is shown once, though
+    ' closing it reactivates the screen, and the focus stays in the box; the bill number is then
+    ' corrected and the receipt goes through.
+    <Fact>
+    Public Sub SameSupplierBillIsRefusedOnceWhenTheSupplierIsLeft()
+        Dim Main As Mainform = Login()
+        Dim Sup As String = NewSupplier(), Bill As String = NewCode("B")
+        Dim Codes As String() = {NewProduct(10)}
+        Dim F As GRct = Open(Of GRct)(Main.Purchase)
+        EnterPurchase(F, Sup, Bill, Codes, {5})
+        PostPurchase(F)
+        Enter(F.txtBillNo, Bill)
+        Enter(F.txtSupCode, Sup)
+        Messages.Clear()
+        F.SelectNextControl(F.txtSupCode, True, True, True, True)
+        ' Each closed message box gives the main window back its activation (WM_ACTIVATE).
+        For i As Integer = 1 To 3
+            GetType(Form).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {Message.Create(Main.Handle, &H6, New IntPtr(1), IntPtr.Zero)})
+            Application.DoEvents()
+        Next
+        Assert.Same(F.txtSupCode, F.ActiveControl)
+        EnterPurchase(F, Sup, NewCode("B"), Codes, {3})
+        PostPurchase(F)
+        Assert.Equal(1, Messages.Where(Function(M) M.StartsWith("This bill is already updated in Grn No.")).Count())
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM RCTHEAD WHERE RH_SUP='" & Sup & "'")))
+        F.Dispose()
+    End Sub
+
     ' Each line's batch is chosen in the picker (Enter on the first batch listed); A has a newer
     ' batch from another supplier, which must stay.
     <Fact>
