@@ -79,7 +79,7 @@ Partial Public Class StoreBilling
     End Sub
 
     ' Item code or barcode: an unknown code keeps the focus and opens the product search; a
-    ' known one is added with the quantity in TxtQty (1 when empty).
+    ' known one is shown, and TxtQty_Validating adds it.
     Private Sub TxtPc_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPc.Validating
         If Len(Trim(TxtPc.Text)) = 0 Or TypeOf Me.ActiveControl Is Button Or Me.ActiveControl Is DgvItem Then Exit Sub
         TxtPc.Text = ProDataFn.GetBarcode(Trim(TxtPc.Text), Stid, "")
@@ -91,8 +91,14 @@ Partial Public Class StoreBilling
             Exit Sub
         End If
         ScatterItemdetails()
+    End Sub
+
+    ' Adds the item TxtPc_Validating showed with the quantity typed (1 when empty).
+    Private Sub TxtQty_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtQty.Validating
+        If Len(Trim(TxtPc.Text)) = 0 Then Exit Sub
         If Not QtyEdit(Stid, IIf(Val(TxtQty.Text) = 0, 1, Val(TxtQty.Text)), ProData.CPm_Inv, DgvItem.Rows.Count) Then MsgBox("No Stock FOR ITEM " & lblpc.Text)
         ClearItems()
+        TxtPc.Focus()
     End Sub
 
     ' F1 Print: closes the items and moves to the bill type and customer; BtnFinal saves.

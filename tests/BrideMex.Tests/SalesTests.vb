@@ -293,8 +293,9 @@ Public Class SalesTests
         Dim F As New StoreBilling With {.MdiParent = Main}
         F.Show()
         F.TxtPc.Text = Code
-        F.TxtQty.Text = Qty.ToString()
         Raise(F.TxtPc, "Validating", New CancelEventArgs)
+        F.TxtQty.Text = Qty.ToString()
+        Raise(F.TxtQty, "Validating", New CancelEventArgs)
         F.BtnPrint.PerformClick()
         F.BtnFinal.PerformClick()
         Return F
