@@ -455,6 +455,7 @@ Br1:
         If Not RctData.VouExists Then Exit Sub
         If MsgBox("Delete this voucher ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
         RctData.Vouno = Val(TxtVou.Text)
+        RctData.Bdt = Format(DtpBdt.Value, "yyyy/MM/dd")
         RctData.editdata = 2
         RctDataFn.AddPRVou(RctData, "", DbService1)
         Call ClearAll()

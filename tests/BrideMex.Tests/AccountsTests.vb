@@ -328,6 +328,40 @@ Public Class AccountsTests
         F.Close()
     End Sub
 
+    ''' <summary>A purchase voucher and a purchase return voucher saved, loaded by their numbers and deleted.</summary>
+    <Fact>
+    Public Sub PurchaseAndPurchaseReturnVouchersAreDeleted()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Sup As String = NewAccount(Main, "SUPPLIER " & Br, "005", 0)
+        Dim P As PuVou = Open(Of PuVou)(Main.Purchase_Voucher)
+        LoadVoucher(P, P.TxtVou)
+        Dim Pv As Double = Val(P.TxtVou.Text)
+        P.txtBc.Text = Br
+        P.txtcode.Text = Sup
+        AddLine(P.DgvVehicle, "PUR", "le_amt", "70")
+        P.CmdSave.PerformClick()
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='04' AND LE_VN=" & Pv)))
+        LoadVoucher(P, P.TxtVou, Pv)
+        P.cmdDelete.PerformClick()
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='04' AND LE_VN=" & Pv)))
+        P.Close()
+
+        Dim R As PRVou = Open(Of PRVou)(Main.Purchase_Return_Voucher)
+        LoadVoucher(R, R.TxtVou)
+        Dim Rv As Double = Val(R.TxtVou.Text)
+        R.txtBc.Text = Br
+        R.txtcode.Text = Sup
+        AddLine(R.DgvVehicle, "PUR", "le_amt", "30")
+        R.CmdSave.PerformClick()
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='06' AND LE_VN=" & Rv)))
+        LoadVoucher(R, R.TxtVou, Rv)
+        R.cmdDelete.PerformClick()
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='06' AND LE_VN=" & Rv)))
+        R.Close()
+        Assert.DoesNotContain("Not Saved", Messages)
+    End Sub
+
     ''' <summary>Sales return: a debit and a credit line typed into the grid's cells reach the voucher.</summary>
     <Fact>
     Public Sub SalesReturnLinesAreTypedIntoTheGrid()
