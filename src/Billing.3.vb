@@ -312,7 +312,22 @@ Partial Public Class Billing
                     ' An empty code is accepted without a lookup and leaves the row's other cells
                     ' unchanged.
                     If Len(Trim(e.FormattedValue)) = 0 Then Exit Sub
-                    TxtPc.Text = ProDataFn.GetBarcode(Trim(RnullS(e.FormattedValue)), Stid, "")
+                    ' An exchange slip "#n" is exchange n's product at its EX_RATE, as in
+                    ' TxtPc_Validating. An n with no exchange goes on to the barcode lookup.
+                    TxtPc.Text = Trim(RnullS(e.FormattedValue))
+                    ChangedRate = 0
+                    If Mid(TxtPc.Text, 1, 1) = "#" Then
+                        Dim m_Rssupervisor As New DataTable
+                        BilldataFn.Getexchrate(Val(Mid(TxtPc.Text, 2, 10)), m_Rssupervisor)
+                        If m_Rssupervisor.Rows.Count > 0 Then
+                            ChangedRate = rnull(m_Rssupervisor.Rows(0).Item("EX_RATE"))
+                            TxtPc.Text = Trim(RnullS(m_Rssupervisor.Rows(0).Item("EX_PMCOD")))
+                            ' Mono puts the typed "#n" back into the cell after this event, so the
+                            ' product's code is written into it once the edit has ended.
+                            DgvItem.BeginInvoke(New MethodInvoker(Sub() DgvItem.Item(1, e.RowIndex).Value = m_Rssupervisor.Rows(0).Item("EX_PMCOD")))
+                        End If
+                    End If
+                    TxtPc.Text = ProDataFn.GetBarcode(Trim(TxtPc.Text), Stid, "")
                     ProDataFn.GetProMas(TxtPc.Text, ProData)
 
                     If ProData.CPM_EXIST = False Then
@@ -347,6 +362,7 @@ Partial Public Class Billing
                             Else
                                 DgvItem.Rows(e.RowIndex).Cells("TRD_SRT").Value = TransformN(rnull(ProData.Cpm_Crt), 9, m_IDecpos, False, "")
                             End If
+                            If Not ChangedRate = 0 Then DgvItem.Rows(e.RowIndex).Cells("TRD_SRT").Value = TransformN(ChangedRate, 9, m_IDecpos, False, "")
                             DgvItem.Rows(e.RowIndex).Cells("TRD_TAX").Value = TransformN(rnull(ProData.Cpm_Tps), 6, 2, False, "")
                             DgvItem.Rows(e.RowIndex).Cells("TRD_MRP").Value = TransformN(rnull(ProData.CPM_MRP), 9, m_IDecpos, False, "")
                         End If
