@@ -322,9 +322,6 @@ Partial Public Class Billing
                         If m_Rssupervisor.Rows.Count > 0 Then
                             ChangedRate = rnull(m_Rssupervisor.Rows(0).Item("EX_RATE"))
                             TxtPc.Text = Trim(RnullS(m_Rssupervisor.Rows(0).Item("EX_PMCOD")))
-                            ' Mono puts the typed "#n" back into the cell after this event, so the
-                            ' product's code is written into it once the edit has ended.
-                            DgvItem.BeginInvoke(New MethodInvoker(Sub() DgvItem.Item(1, e.RowIndex).Value = m_Rssupervisor.Rows(0).Item("EX_PMCOD")))
                         End If
                     End If
                     TxtPc.Text = ProDataFn.GetBarcode(Trim(TxtPc.Text), Stid, "")
@@ -348,6 +345,10 @@ Partial Public Class Billing
                     Else
                         DgvItem.Item(1, e.RowIndex).Value = TxtPc.Text
                         DgvItem.RefreshEdit()
+                        ' Mono puts the typed text (a barcode, an exchange slip "#n") back into the cell
+                        ' after this event, so the product's code is written into it once the edit has ended.
+                        Dim Pc As String = TxtPc.Text
+                        DgvItem.BeginInvoke(New MethodInvoker(Sub() DgvItem.Item(1, e.RowIndex).Value = Pc))
                         DgvItem.Item(2, e.RowIndex).Value = ProData.CPM_NM
                         ' Rate, tax and MRP are refilled only when the entered code differs from
                         ' TRD_OCOD, the last code validated on this row. Validating the same code

@@ -144,20 +144,8 @@ Public Class PurchasesTests
         Assert.False(F.FraAcpost.Visible)
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM RCTHEAD WHERE RH_SUP='" & Sup & "' AND RH_RN='" & Bill & "'")))
         Assert.Equal(5.0, Stock(Codes(0)))
-        F.Dispose()
-    End Sub
-
-    ' Tab out of the supplier box of a bill already received: the refusal is shown once, though
-    ' closing it reactivates the screen, and the focus stays in the box; the bill number is then
-    ' corrected and the receipt goes through.
-    <Fact>
-    Public Sub SameSupplierBillIsRefusedOnceWhenTheSupplierIsLeft()
-        Dim Main As Mainform = Login()
-        Dim Sup As String = NewSupplier(), Bill As String = NewCode("B")
-        Dim Codes As String() = {NewProduct(10)}
-        Dim F As GRct = Open(Of GRct)(Main.Purchase)
-        EnterPurchase(F, Sup, Bill, Codes, {5})
-        PostPurchase(F)
+        ' Tab out of the supplier box: the refusal is shown once, though closing it reactivates the
+        ' screen, and the focus stays in the box; the bill number is then corrected and the receipt goes through.
         Enter(F.txtBillNo, Bill)
         Enter(F.txtSupCode, Sup)
         Messages.Clear()

@@ -232,9 +232,10 @@ Public Class SalesTests
         F.Dispose()
     End Sub
 
-    ''' <summary>Exchange: two old items typed into the grid's cells are saved on the exchange, dated the working date.</summary>
+    ''' <summary>Exchange: two old items typed into the grid's cells are saved on the exchange, dated the working date;
+    ''' its slip "#n" typed into a bill's grid bills the product at the exchange rate.</summary>
     <Fact>
-    Public Sub ExchangeItemsAreTypedIntoTheGrid()
+    Public Sub ExchangeItemsAreTypedIntoTheGridAndItsSlipIsBilled()
         Dim Main As Mainform = Login()
         Dim P As String = NewProduct(1000)
         Sql("INSERT INTO SCRAPMAS(SM_COD,SM_NM,SM_DES,SM_RATE) VALUES('S" & P & "','OLD A " & P & "','',150)")
@@ -253,33 +254,16 @@ Public Class SalesTests
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM EXCITEM WHERE EI_EXID=" & Id)))
         Assert.Equal(100.0, CDbl(Sql("SELECT EI_AMT FROM EXCITEM WHERE EI_EXID=" & Id & " AND EI_SMCOD='R" & P & "'")))
         F.Close()
-    End Sub
-
-    ''' <summary>Billing: an exchange's slip "#n" typed into the grid bills the exchange's product at its exchange rate.</summary>
-    <Fact>
-    Public Sub ExchangeSlipIsBilledAtItsExchangeRate()
-        Dim Main As Mainform = Login()
-        Dim P As String = NewProduct(1000)
-        Sql("INSERT INTO SCRAPMAS(SM_COD,SM_NM,SM_DES,SM_RATE) VALUES('S" & P & "','OLD " & P & "','',150)")
-        Main.Exchange.PerformClick()
-        Dim X As Exchange = Application.OpenForms.OfType(Of Exchange)().Last()
-        X.ActiveControl = X.TxtFrom
-        X.TxtFrom.Text = P
-        Raise(X.TxtFrom, "Validating", New CancelEventArgs)
-        AddItem(X.DgvItem, "S" & P, 2)
-        X.Btnsave.PerformClick()
-        X.Close()
-        Dim Id As String = Sql("SELECT EX_ID FROM EXCHANGE WHERE EX_PMCOD='" & P & "'").ToString()
-        Dim F As Billing = OpenBilling(Main)
+        Dim B As Billing = OpenBilling(Main)
         ' Were the slip taken for an unknown code, its product search is closed.
         Dim T As New Timer With {.Interval = 300}
         AddHandler T.Tick, Sub() Application.OpenForms.OfType(Of Search_Frm)().ToList().ForEach(Sub(S) S.Close())
         T.Start()
-        AddItem(F.DgvItem, "#" & Id, 1)
+        AddItem(B.DgvItem, "#" & Id, 1)
         T.Stop()
-        Dim No As String = Tender(F, P)
-        Assert.Equal(700.0, CDbl(Sql("SELECT SD_SRT FROM SALDET WHERE SD_NO='" & No & "' AND SD_PC='" & P & "'")))
-        F.Dispose()
+        Dim No As String = Tender(B, P)
+        Assert.Equal(600.0, CDbl(Sql("SELECT SD_SRT FROM SALDET WHERE SD_NO='" & No & "' AND SD_PC='" & P & "'")))
+        B.Dispose()
     End Sub
 
     ''' <summary>Sales entry (opened by no menu): two lines typed into the grid's cells reach the saved order.</summary>
