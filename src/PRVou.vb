@@ -524,6 +524,8 @@ Br1:
 
 
         On Error Resume Next
+        ' Mono raises no RowValidating, so the totals are kept here as each cell is left.
+        Calc_Total()
         ' Column 3 is le_amt. It is re-stored as formatted text because the column type is String.
         If DgvVehicle.CurrentCell.ColumnIndex = 3 Then DgvVehicle.Item(3, e.RowIndex).Value = TransformN(rnull(DgvVehicle.Item(3, e.RowIndex).Value), 12, m_IDecpos, False, "")
         ' The grid's own Enter has already moved down a row. Tab then Up turns that into a move to

@@ -320,6 +320,7 @@ Public Class AccountsTests
         F.txtcode.Text = Sup
         AddLine(F.DgvVehicle, "PUR", "le_amt", "100")
         AddLine(F.DgvVehicle, "CASH", "le_amt", "50")
+        Assert.Equal(150.0, Val(F.LblTotal.Text))
         F.CmdSave.PerformClick()
         Assert.Equal(150.0, Posted("06", No, Sup))
         Assert.Equal(-100.0, Posted("06", No, "PUR"))
