@@ -316,14 +316,7 @@ Partial Public Class Billing
                     ' TxtPc_Validating. An n with no exchange goes on to the barcode lookup.
                     TxtPc.Text = Trim(RnullS(e.FormattedValue))
                     ChangedRate = 0
-                    If Mid(TxtPc.Text, 1, 1) = "#" Then
-                        Dim m_Rssupervisor As New DataTable
-                        BilldataFn.Getexchrate(Val(Mid(TxtPc.Text, 2, 10)), m_Rssupervisor)
-                        If m_Rssupervisor.Rows.Count > 0 Then
-                            ChangedRate = rnull(m_Rssupervisor.Rows(0).Item("EX_RATE"))
-                            TxtPc.Text = Trim(RnullS(m_Rssupervisor.Rows(0).Item("EX_PMCOD")))
-                        End If
-                    End If
+                    TakeExchange()
                     TxtPc.Text = ProDataFn.GetBarcode(Trim(TxtPc.Text), Stid, "")
                     ProDataFn.GetProMas(TxtPc.Text, ProData)
 

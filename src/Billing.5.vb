@@ -4,7 +4,6 @@ Partial Public Class Billing
 
     Private Sub TxtPc_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPc.Validating
         If BtnCost.Focused Then Exit Sub
-        Dim m_Rssupervisor As New DataTable
         ' Moving focus to these controls, or having the cash panel open, skips code validation.
         ' This lets them be used while the code box is empty or unknown.
         If AltCash.Visible = True _
@@ -59,20 +58,7 @@ Partial Public Class Billing
                 End If
             End If
 
-            If Mid(TxtPc.Text, 1, 1) = "#" Then
-
-                ' Reset first so a rate from an earlier exchange code is not applied to this item.
-                ' If the lookup finds no row, the rate stays 0 and the "#" text goes on to the
-                ' barcode lookup.
-                ChangedRate = 0
-                BilldataFn.Getexchrate(Val(Mid(TxtPc.Text, 2, 10)), m_Rssupervisor)
-                If m_Rssupervisor.Rows.Count > 0 Then
-
-                    ChangedRate = rnull(m_Rssupervisor.Rows(0).Item("EX_RATE"))
-                    TxtPc.Text = Trim(RnullS(m_Rssupervisor.Rows(0).Item("EX_PMCOD")))
-                End If
-
-            End If
+            TakeExchange()
             TxtPc.Text = ProDataFn.GetBarcode(Trim(TxtPc.Text), Stid, "")
             ProDataFn.GetProMas(TxtPc.Text, ProData)
 
@@ -113,6 +99,25 @@ Partial Public Class Billing
             End If
         End If
 
+    End Sub
+
+    ''' <summary>An exchange slip "#n" in TxtPc: exchange n's product, at its EX_RATE in ChangedRate.</summary>
+    Private Sub TakeExchange()
+        Dim m_Rssupervisor As New DataTable
+        If Mid(TxtPc.Text, 1, 1) = "#" Then
+
+            ' Reset first so a rate from an earlier exchange code is not applied to this item.
+            ' If the lookup finds no row, the rate stays 0 and the "#" text goes on to the
+            ' barcode lookup.
+            ChangedRate = 0
+            BilldataFn.Getexchrate(Val(Mid(TxtPc.Text, 2, 10)), m_Rssupervisor)
+            If m_Rssupervisor.Rows.Count > 0 Then
+
+                ChangedRate = rnull(m_Rssupervisor.Rows(0).Item("EX_RATE"))
+                TxtPc.Text = Trim(RnullS(m_Rssupervisor.Rows(0).Item("EX_PMCOD")))
+            End If
+
+        End If
     End Sub
 
     Private Sub ScatterItemdetails()
