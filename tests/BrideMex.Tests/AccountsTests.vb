@@ -185,7 +185,7 @@ Public Class AccountsTests
 
     ''' <summary>
     ''' A purchase voucher of two lines typed in; then one posted as GRct posts its purchases
-    ''' (get_puvou and add_ledger, which dates the bill with the time of day) loads on the screen.
+    ''' (get_puvou and add_ledger, which dates the bill with the time of day) loads on the screen and is deleted.
     ''' </summary>
     <Fact>
     Public Sub PurchaseVoucherIsSavedAndAGrctPostingLoads()
@@ -214,6 +214,9 @@ Public Class AccountsTests
         Assert.Equal(Date.Today, F.DtpBdt.Value.Date)
         Assert.Equal("PUR", F.DgvVehicle.Rows(0).Cells("le_cod").Value)
         Assert.Equal(52.0, Val(F.LblTotal.Text))
+        F.cmdDelete.PerformClick()
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='04' AND LE_VN=" & Vn)))
+        Assert.DoesNotContain("Not Saved", Messages)
         F.Close()
     End Sub
 
@@ -307,9 +310,9 @@ Public Class AccountsTests
         B.Close()
     End Sub
 
-    ''' <summary>Purchase return: two lines typed into the grid's cells reach the voucher; the blank line does not.</summary>
+    ''' <summary>Purchase return: two lines typed into the grid's cells reach the voucher; the blank line does not; loaded again, it is deleted.</summary>
     <Fact>
-    Public Sub PurchaseReturnLinesAreTypedIntoTheGrid()
+    Public Sub PurchaseReturnLinesAreTypedIntoTheGridAndDeleted()
         Dim Main As Mainform = Login()
         Dim Br As String = NewBranch()
         Dim Sup As String = NewAccount(Main, "SUPPLIER " & Br, "005", 0)
@@ -326,44 +329,14 @@ Public Class AccountsTests
         Assert.Equal(-100.0, Posted("06", No, "PUR"))
         Assert.Equal(-50.0, Posted("06", No, "CASH"))
         Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='06' AND LE_VN=" & No)))
+        LoadVoucher(F, F.TxtVou, No)
+        F.cmdDelete.PerformClick()
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='06' AND LE_VN=" & No)))
+        Assert.DoesNotContain("Not Saved", Messages)
         F.Close()
     End Sub
 
-    ''' <summary>A purchase voucher and a purchase return voucher saved, loaded by their numbers and deleted.</summary>
-    <Fact>
-    Public Sub PurchaseAndPurchaseReturnVouchersAreDeleted()
-        Dim Main As Mainform = Login()
-        Dim Br As String = NewBranch()
-        Dim Sup As String = NewAccount(Main, "SUPPLIER " & Br, "005", 0)
-        Dim P As PuVou = Open(Of PuVou)(Main.Purchase_Voucher)
-        LoadVoucher(P, P.TxtVou)
-        Dim Pv As Double = Val(P.TxtVou.Text)
-        P.txtBc.Text = Br
-        P.txtcode.Text = Sup
-        AddLine(P.DgvVehicle, "PUR", "le_amt", "70")
-        P.CmdSave.PerformClick()
-        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='04' AND LE_VN=" & Pv)))
-        LoadVoucher(P, P.TxtVou, Pv)
-        P.cmdDelete.PerformClick()
-        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='04' AND LE_VN=" & Pv)))
-        P.Close()
-
-        Dim R As PRVou = Open(Of PRVou)(Main.Purchase_Return_Voucher)
-        LoadVoucher(R, R.TxtVou)
-        Dim Rv As Double = Val(R.TxtVou.Text)
-        R.txtBc.Text = Br
-        R.txtcode.Text = Sup
-        AddLine(R.DgvVehicle, "PUR", "le_amt", "30")
-        R.CmdSave.PerformClick()
-        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='06' AND LE_VN=" & Rv)))
-        LoadVoucher(R, R.TxtVou, Rv)
-        R.cmdDelete.PerformClick()
-        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='06' AND LE_VN=" & Rv)))
-        R.Close()
-        Assert.DoesNotContain("Not Saved", Messages)
-    End Sub
-
-    ''' <summary>Sales return: a debit and a credit line typed into the grid's cells reach the voucher.</summary>
+    ''' <summary>Sales return: a debit and a credit line typed into the grid's cells reach the voucher once they tally.</summary>
     <Fact>
     Public Sub SalesReturnLinesAreTypedIntoTheGrid()
         Dim Main As Mainform = Login()
@@ -373,7 +346,11 @@ Public Class AccountsTests
         Dim No As Double = Val(F.TxtVou.Text)
         F.txtBc.Text = Br
         AddLine(F.DgvVehicle, "SAL", "le_dramt", "80")
-        AddLine(F.DgvVehicle, "CASH", "le_cramt", "80")
+        AddLine(F.DgvVehicle, "CASH", "le_cramt", "70")
+        F.CmdSave.PerformClick()
+        Assert.Contains("Debit/Credit Not tallied ! Cannot Save", Messages)
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No)))
+        TypeCell(F.DgvVehicle, F.DgvVehicle.Columns("le_cramt").Index, 1, "80")
         F.DgvVehicle.CurrentCell = F.DgvVehicle(1, 2)
         F.CmdSave.PerformClick()
         Assert.Equal(80.0, Posted("07", No, "SAL"))
@@ -524,21 +501,5 @@ Public Class AccountsTests
         Assert.Contains("Debit/Credit Not tallied ! Cannot Save", Messages)
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='05' AND LE_VN=" & No)))
         J.Close()
-    End Sub
-
-    <Fact>
-    Public Sub UntalliedSalesReturnVoucherIsRefused()
-        Dim Main As Mainform = Login()
-        Dim Br As String = NewBranch()
-        Dim F As Srv = Open(Of Srv)(Main.Sales_Return_Voucher)
-        LoadVoucher(F, F.TxtVou)
-        Dim No As Double = Val(F.TxtVou.Text)
-        F.txtBc.Text = Br
-        AddLine(F.DgvVehicle, "SAL", "le_dramt", "100")
-        AddLine(F.DgvVehicle, "CASH", "le_cramt", "90")
-        F.CmdSave.PerformClick()
-        Assert.Contains("Debit/Credit Not tallied ! Cannot Save", Messages)
-        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No)))
-        F.Close()
     End Sub
 End Class
