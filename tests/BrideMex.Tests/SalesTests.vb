@@ -46,6 +46,7 @@ Public Class SalesTests
     Public Sub BillOfTwoItemsWithCashIsSavedAndPrinted()
         Dim Main As Mainform = Login()
         Dim A As String = NewProduct(50), B As String = NewProduct(20)
+        Sql("UPDATE PROMAS SET PM_DEPT='GROCERY' WHERE PM_COD='" & A & "'")
         Dim F As Billing = OpenBilling(Main)
         AddItem(F.DgvItem, A, 2)
         AddItem(F.DgvItem, B, 1)
@@ -56,24 +57,14 @@ Public Class SalesTests
         ' The two typed lines, without the grid's blank line.
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM SALDET WHERE SD_SHID=" & Id.ToString())))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM SALDET WHERE SD_SHID=" & Id.ToString() & " AND SD_PC IN ('" & A & "','" & B & "')")))
+        ' A typed line keeps its product's department.
+        Assert.Equal("GROCERY", Sql("SELECT SD_DEPT FROM SALDET WHERE SD_PC='" & A & "'").ToString())
         Assert.Equal(120.0, CDbl(Sql("SELECT CR_AMT FROM CREDIT WHERE CR_SHID=" & Id.ToString() & " AND CR_COD='CASH'")))
         Assert.Equal(98.0, Stock(A))
         Assert.Equal(99.0, Stock(B))
         Assert.True(Printed("BILL1*", A))
         ' Its sales voucher in the accounts database: cash debited, sales credited.
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No & "' AND LE_BC='001' AND ABS(LE_AMT)=120", m_AcConstring)))
-        F.Dispose()
-    End Sub
-
-    <Fact>
-    Public Sub TypedLineKeepsItsDepartment()
-        Dim Main As Mainform = Login()
-        Dim A As String = NewProduct(630)
-        Sql("UPDATE PROMAS SET PM_DEPT='GROCERY' WHERE PM_COD='" & A & "'")
-        Dim F As Billing = OpenBilling(Main)
-        AddItem(F.DgvItem, A, 1)
-        Tender(F, A)
-        Assert.Equal("GROCERY", Sql("SELECT SD_DEPT FROM SALDET WHERE SD_PC='" & A & "'").ToString())
         F.Dispose()
     End Sub
 
