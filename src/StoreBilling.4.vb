@@ -79,9 +79,11 @@ Partial Public Class StoreBilling
     End Sub
 
     ' Item code or barcode: an unknown code keeps the focus and opens the product search; a
-    ' known one is shown, and TxtQty_Validating adds it.
+    ' known one is shown, and TxtQty_Validating adds it. With Qty (ChkWeight) ticked TxtQty is
+    ' hidden and Enter moves on to btnexit: the item is added here with the scale's weight (1 when
+    ' it reads 0) and the focus comes back for the next code.
     Private Sub TxtPc_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPc.Validating
-        If Len(Trim(TxtPc.Text)) = 0 Or TypeOf Me.ActiveControl Is Button Or Me.ActiveControl Is DgvItem Then Exit Sub
+        If Len(Trim(TxtPc.Text)) = 0 Or TypeOf Me.ActiveControl Is Button And Not (ChkWeight.Checked And Me.ActiveControl Is btnexit) Or Me.ActiveControl Is DgvItem Then Exit Sub
         TxtPc.Text = ProDataFn.GetBarcode(Trim(TxtPc.Text), Stid, "")
         ProDataFn.GetProMas(TxtPc.Text, ProData)
         If Not ProData.CPM_EXIST Then
@@ -91,6 +93,11 @@ Partial Public Class StoreBilling
             Exit Sub
         End If
         ScatterItemdetails()
+        If Not ChkWeight.Checked Then Exit Sub
+        Qty = Get_Weight()
+        If Not QtyEdit(Stid, IIf(Qty = 0, 1, Qty), ProData.CPm_Inv, DgvItem.Rows.Count) Then MsgBox("No Stock FOR ITEM " & lblpc.Text)
+        ClearItems()
+        TxtPc.Focus()
     End Sub
 
     ' Adds the item TxtPc_Validating showed with the quantity typed (1 when empty).

@@ -339,10 +339,22 @@ Public Class SalesTests
     <Fact>
     Public Sub StoreBillingSavesABill()
         Dim Main As Mainform = Login()
-        Dim A As String = NewProduct(25)
+        Dim A As String = NewProduct(25), B As String = NewProduct(10), C As String = NewProduct(20)
         Dim F As StoreBilling = StoreBill(Main, A, 4)
         Assert.Equal(100.0, CDbl(Sql("SELECT SH_BAL FROM SALHEAD JOIN SALDET ON SD_SHID=SH_ID WHERE SD_PC='" & A & "'")))
         Assert.Equal(96.0, Stock(A))
+        ' Qty ticked: Enter leaves each code for the Close button (Mono validates the code box), which
+        ' adds the item at the scale's weight (1: no scale here) and takes the focus back.
+        F.ChkWeight.Checked = True
+        For Each Code As String In {B, C}
+            F.TxtPc.Text = Code
+            F.ActiveControl = F.btnexit
+        Next
+        F.BtnPrint.PerformClick()
+        F.BtnFinal.PerformClick()
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM SALDET WHERE SD_QTY=1 AND SD_PC IN ('" & B & "','" & C & "')")))
+        Assert.Equal(99.0, Stock(B))
+        Assert.Equal(99.0, Stock(C))
         F.Dispose()
     End Sub
 
