@@ -289,13 +289,14 @@ L1:
         TxtCashPartpay.Text = TransformN(Math.Round(Val(LblNet.Text) * Val(TxtCoCashPer.Text) / 100, m_IDecpos), 12, m_IDecpos)
     End Sub
 
-    ' F12 on a batch takes it and its rate for the grid's current line; the quantity is typed there next.
+    ' F12 on a batch takes it, its rate and its M.R.P for the grid's current line; the quantity is typed there next.
     Private Sub DgStock_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles DgStock.KeyDown
         If e.KeyCode = Keys.F12 And Not DgStock.CurrentRow Is Nothing And Not DgvItem.CurrentRow Is Nothing Then
             Stid = rnull(DgStock.CurrentRow.Cells("ST_ID").Value)
             FraStock.Visible = False
             DgvItem.CurrentRow.Cells("TRD_STID").Value = Stid
             DgvItem.CurrentRow.Cells("TRD_SRT").Value = DgStock.CurrentRow.Cells("ST_SRT").Value
+            DgvItem.CurrentRow.Cells("TRD_MRP").Value = DgStock.CurrentRow.Cells("ST_MRP").Value
             Calc_Total()
             DgvItem.CurrentCell = DgvItem.CurrentRow.Cells("TRD_QTY")
             DgvItem.Focus()

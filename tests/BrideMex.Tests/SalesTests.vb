@@ -286,7 +286,7 @@ Public Class SalesTests
     Public Sub F12TakesTheChosenBatchForTheTypedLine()
         Dim Main As Mainform = Login()
         Dim A As String = NewProduct(60)
-        Sql("INSERT INTO STOMAS(ST_COD,ST_BRCOD,ST_DT,ST_QTY,ST_SRT,ST_MRP,ST_NRT,ST_PRT) VALUES('" & A & "','001',DATEADD(day,-1,GETDATE()),100,50,50,50,50)")
+        Sql("INSERT INTO STOMAS(ST_COD,ST_BRCOD,ST_DT,ST_QTY,ST_SRT,ST_MRP,ST_NRT,ST_PRT) VALUES('" & A & "','001',DATEADD(day,-1,GETDATE()),100,50,55,50,50)")
         Dim Old As String = Sql("SELECT ST_ID FROM STOMAS WHERE ST_COD='" & A & "' AND ST_SRT=50").ToString()
         Dim F As Billing = OpenBilling(Main)
         TypeCell(F.DgvItem, 1, 0, A)
@@ -296,6 +296,7 @@ Public Class SalesTests
         Assert.Equal(100, Val(F.LblNet.Text))
         Dim No As String = Tender(F, A)
         Assert.Equal(50.0, CDbl(Sql("SELECT SD_SRT FROM SALDET WHERE SD_NO='" & No & "' AND SD_PC='" & A & "' AND SD_STID=" & Old)))
+        Assert.Equal(55.0, CDbl(Sql("SELECT SD_MRP FROM SALDET WHERE SD_NO='" & No & "' AND SD_PC='" & A & "' AND SD_STID=" & Old)))
         Assert.Equal(98.0, CDbl(Sql("SELECT ST_QTY FROM STOMAS WHERE ST_ID=" & Old)))
         F.Dispose()
     End Sub
