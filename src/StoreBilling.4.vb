@@ -80,8 +80,8 @@ Partial Public Class StoreBilling
 
     ' Item code or barcode: an unknown code keeps the focus and opens the product search; a
     ' known one is shown, and TxtQty_Validating adds it. With Qty (ChkWeight) ticked TxtQty is
-    ' hidden and Enter moves on to btnexit: the item is added here with the scale's weight (1 when
-    ' it reads 0) and the focus comes back for the next code.
+    ' hidden and Enter moves on to btnexit: the scale's weight goes into TxtQty and TxtQty_Validating
+    ' adds the item here (1 when it reads 0).
     Private Sub TxtPc_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtPc.Validating
         If Len(Trim(TxtPc.Text)) = 0 Or TypeOf Me.ActiveControl Is Button And Not (ChkWeight.Checked And Me.ActiveControl Is btnexit) Or Me.ActiveControl Is DgvItem Then Exit Sub
         TxtPc.Text = ProDataFn.GetBarcode(Trim(TxtPc.Text), Stid, "")
@@ -94,10 +94,8 @@ Partial Public Class StoreBilling
         End If
         ScatterItemdetails()
         If Not ChkWeight.Checked Then Exit Sub
-        Qty = Get_Weight()
-        If Not QtyEdit(Stid, IIf(Qty = 0, 1, Qty), ProData.CPm_Inv, DgvItem.Rows.Count) Then MsgBox("No Stock FOR ITEM " & lblpc.Text)
-        ClearItems()
-        TxtPc.Focus()
+        TxtQty.Text = Get_Weight()
+        TxtQty_Validating(TxtQty, e)
     End Sub
 
     ' Adds the item TxtPc_Validating showed with the quantity typed (1 when empty).
