@@ -272,7 +272,7 @@ J1:
         RptView.Columns("CGST").Width = 110
         RptView.Columns("CGST").HeaderText = "Central Tax"
         RptView.Columns("SGST").Width = 110
-        RptView.Columns("SGST").HeaderText = "Central Tax" & vbTab & "State/UT Tax"
+        RptView.Columns("SGST").HeaderText = "State/UT Tax"
 
         RptView.Columns("TXBLE").Width = 110
         RptView.Columns("TXBLE").HeaderText = "Taxable Value"
@@ -389,6 +389,7 @@ J1:
 
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' The search restarts at the next row, so later matches in the same row are skipped.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
 
