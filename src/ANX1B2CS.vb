@@ -135,7 +135,7 @@ Public Class ANX1B2CS
         DtT.Columns.Add(New DataColumn("PLACE", GetType(String)))
         DtT.Columns.Add(New DataColumn("DFT", GetType(String)))
         DtT.Columns.Add(New DataColumn("IACT", GetType(String)))
-        DtT.Columns.Add(New DataColumn("RATE", GetType(String)))
+        DtT.Columns.Add(New DataColumn("RATE", GetType(Double)))
         DtT.Columns.Add(New DataColumn("TXBLE", GetType(String)))
         DtT.Columns.Add(New DataColumn("IGST", GetType(String)))
         DtT.Columns.Add(New DataColumn("CGST", GetType(String)))
