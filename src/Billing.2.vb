@@ -10,13 +10,13 @@ Partial Public Class Billing
         Dim styles1 As System.Drawing.Color
         Paydt = New DataTable
         Paydt.Clear()
-        ' Every column is held as text. The names below must match the ones used later in the With
-        ' block, which finds columns by name.
+        ' Rate, quantity and amount are held as numbers; the other columns are held as text. The
+        ' names below must match the ones used later in the With block, which finds columns by name.
         Paydt.Columns.Add(New DataColumn("PAY_COD", GetType(System.String)))
         Paydt.Columns.Add(New DataColumn("PAY_NM", GetType(System.String)))
-        Paydt.Columns.Add(New DataColumn("PAY_RATE", GetType(System.String)))
-        Paydt.Columns.Add(New DataColumn("PAY_QTY", GetType(System.String)))
-        Paydt.Columns.Add(New DataColumn("PAY_AMT", GetType(System.String)))
+        Paydt.Columns.Add(New DataColumn("PAY_RATE", GetType(System.Decimal)))
+        Paydt.Columns.Add(New DataColumn("PAY_QTY", GetType(System.Decimal)))
+        Paydt.Columns.Add(New DataColumn("PAY_AMT", GetType(System.Decimal)))
         Paydt.Columns.Add(New DataColumn("PAY_CARDNO", GetType(System.String)))
 
         ' Binding has to come before the column settings below: the grid builds its columns from
@@ -85,9 +85,9 @@ Partial Public Class Billing
         Paydt.Clear()
         Paydt.Columns.Add(New DataColumn("PAY_COD", GetType(System.String)))
         Paydt.Columns.Add(New DataColumn("PAY_NM", GetType(System.String)))
-        Paydt.Columns.Add(New DataColumn("PAY_RATE", GetType(System.String)))
-        Paydt.Columns.Add(New DataColumn("PAY_QTY", GetType(System.String)))
-        Paydt.Columns.Add(New DataColumn("PAY_AMT", GetType(System.String)))
+        Paydt.Columns.Add(New DataColumn("PAY_RATE", GetType(System.Decimal)))
+        Paydt.Columns.Add(New DataColumn("PAY_QTY", GetType(System.Decimal)))
+        Paydt.Columns.Add(New DataColumn("PAY_AMT", GetType(System.Decimal)))
         Paydt.Columns.Add(New DataColumn("PAY_CARDNO", GetType(System.String)))
 
         DgvHd.DataSource = Paydt
