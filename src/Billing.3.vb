@@ -284,7 +284,7 @@ Partial Public Class Billing
     ''' </summary>
     Private Sub GetDetails(ByVal Slno As Integer)
         TxtPc.Text = Trim(RnullS(DgvItem.Item(1, Slno).Value))
-        PmUn = rnull(DgvItem.Item(12, Slno).Value)
+        PmUn = rnull(DgvItem.Item(10, Slno).Value)
         PackId = rnull(DgvItem.Item(13, Slno).Value)
         ' TxtPc.Tag and Proediting are set before ScatterItemdetails runs.
         TxtPc.Tag = "Y"
@@ -414,11 +414,8 @@ Partial Public Class Billing
 
     Private Sub SpRct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then 'Escape
-            If MsgBox("Do You Want to Exit", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
-                Me.Close()
-            Else
-                Exit Sub
-            End If
+            ' FormClosing asks for confirmation.
+            Me.Close()
         ElseIf e.KeyCode = Keys.Enter Then
             ' Enter is left alone on buttons and the grid so that a button still clicks and the
             ' grid handles its own Enter. Elsewhere it moves focus like Tab.
