@@ -132,7 +132,7 @@ Partial Public Class Billing
         Else
             Dim b(0 To 0) As Byte
             b(0) = mdataArr
-            Mscomm1.Write(b(0))
+            Mscomm1.Write(b, 0, 1)
         End If
     End Function
 
