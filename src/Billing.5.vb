@@ -333,6 +333,7 @@ Scr:
             End If
 
             tempmrp = rnull(row("ST_SRT"))
+            Tstock = Tstock + rnull(row("ST_QTY"))
             TUstock = TUstock + rnull(row("ST_QTY"))
             ' Quantity is formatted to 3 decimals to match the N3 column format.
             dtshow.Rows.Add(RnullS(row("ST_BN")), RnullS(row("ST_EXP")), TransformN(rnull(row("ST_QTY")), 10, 3, False, ""), TransformN(rnull(row("ST_SRT")), 10, m_IDecpos, False, ""), TransformN(rnull(row("ST_mrp")), 10, m_IDecpos, False, ""), rnull(row("ST_ID")), RnullS(row("ST_BARCODE")), Format(rNullD(row("ST_DT")), "dd/MM/yyyy"))
