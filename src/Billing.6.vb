@@ -174,7 +174,12 @@ Partial Public Class Billing
         crReportdoc.SetParameterValue("Date", Trim(Dt))
         ' The slip prints straight to the default printer, one copy, pages 1 to 999, with no
         ' preview.
-        crReportdoc.PrintToPrinter(1, False, 1, 999)
+        Try
+            crReportdoc.PrintToPrinter(1, False, 1, 999)
+        Finally
+            crReportdoc.Close()
+            crReportdoc.Dispose()
+        End Try
         Exit Sub
 
     End Sub
@@ -673,6 +678,7 @@ Partial Public Class Billing
                 Calc_Total()
                 TxtCrCode.Focus()
             Catch ex As Exception
+                MsgBox("Held bill could not be loaded: " & ex.Message)
             End Try
         End If
     End Sub

@@ -53,6 +53,13 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
             IO.File.WriteAllText(IO.Path.Combine(folder, name), "Copies: " & nCopies & ", pages " & startPageN & "-" & endPageN & vbCrLf & ToString())
         End Sub
 
+        ''' <summary>Releases the report. The stand-in holds no engine handle or temp file, so there is nothing to free.</summary>
+        Public Sub Close()
+        End Sub
+
+        Public Sub Dispose()
+        End Sub
+
         Public Overrides Function ToString() As String
             Dim sb As New StringBuilder
             sb.Append("Report: ").Append(FileName).Append(vbCrLf)
