@@ -12,6 +12,8 @@ Public Class Cashier
     Private Cusdata As New ClassCustomer
     Private CusdataFn As New ClassCustomerFn
     Dim icardno As String
+    ' The bill opened in the cash panel; posting reads it, not the list's current row.
+    Private BillRow As DataRow
     Private Sub txtcode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
@@ -34,6 +36,7 @@ Public Class Cashier
         If (Len(Trim(TxtSod.Text)) = 0 And TxtSod.Tag <> "Y") Then
             TxtCashPaid.Focus()
         End If
+        TxtSod.Tag = ""
     End Sub
 
     Private Sub TxtSod_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSod.Validating
@@ -278,8 +281,9 @@ Public Class Cashier
     Private Sub DgvSalesjournal_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvSalesjournal.CellDoubleClick
         If DgvSalesjournal.CurrentRow Is Nothing Then Exit Sub
         CmbType.SelectedIndex = 0
-        ' The list is not locked (Enabled = False) as Enter's path does not lock it either: Mono
-        ' drops CurrentRow, which posting reads again, from a disabled grid.
+        ' The list is not locked (Enabled = False): Mono drops CurrentRow from a disabled grid. The
+        ' bill's row is kept instead, so moving the list does not change the bill posted.
+        BillRow = CType(DgvSalesjournal.CurrentRow.DataBoundItem, DataRowView).Row
         TxtCashPaid.Text = ""
         LblColtot.Text = ""
         ClearPayFlex()
@@ -295,6 +299,7 @@ Public Class Cashier
             If DgvSalesjournal.CurrentRow Is Nothing Then Exit Sub
             With DgvSalesjournal
                 CmbType.SelectedIndex = 0
+                BillRow = CType(DgvSalesjournal.CurrentRow.DataBoundItem, DataRowView).Row
                 TxtCashPaid.Text = ""
                 LblColtot.Text = ""
                 ClearPayFlex()
@@ -324,14 +329,15 @@ Public Class Cashier
         ' with quantity 1 and rate equal to amount. Cancelling keeps focus here until the bill has
         ' a code.
         If CmbType.SelectedIndex = 1 Then
-            If Len(Trim(RnullS(DgvSalesjournal.Rows(DgvSalesjournal.CurrentRow.Index).Cells("code").Value))) = 0 Then
+            If Len(Trim(RnullS(BillRow("code")))) = 0 Then
                 MsgBox("Code not entered for Credit Party")
                 e.Cancel = True
                 Exit Sub
             End If
-            TxtSod.Text = Trim(RnullS(DgvSalesjournal.Rows(DgvSalesjournal.CurrentRow.Index).Cells("code").Value))
-            LblSod.Text = Trim(RnullS(DgvSalesjournal.Rows(DgvSalesjournal.CurrentRow.Index).Cells("name").Value))
+            TxtSod.Text = Trim(RnullS(BillRow("code")))
+            LblSod.Text = Trim(RnullS(BillRow("name")))
 
+            ClearPayFlex()
             Paydt = DgvPay.DataSource
             Paydt.Rows.Add(Trim(TxtSod.Text), Trim(Replace(LblSod.Text, "'", "`")), TransformN(Val(LblBIllamt.Text), 10, m_IDecpos, False, ""), TransformN(1, 5, 0, False, ""), TransformN(Val(LblBIllamt.Text), 10, m_IDecpos, False, ""), "")
             Calc_PayTotal()
@@ -366,7 +372,7 @@ Public Class Cashier
             strXml = sWriter.ToString
             ' Any reply other than "1" is shown to the cashier as text. The panel closes and the
             ' list reloads either way.
-            mret = StrServer.fBUpdCASHIER(Trim(RnullS(DgvSalesjournal.Rows(DgvSalesjournal.CurrentRow.Index).Cells("billno").Value)), rnull(DgvSalesjournal.Rows(DgvSalesjournal.CurrentRow.Index).Cells("SH_ID").Value), strXml, CmbType.SelectedIndex, Val(TxtCashPaid.Text), Val(LblBIllamt.Text), m_Constring, m_LogedinUser)
+            mret = StrServer.fBUpdCASHIER(Trim(RnullS(BillRow("billno"))), rnull(BillRow("SH_ID")), strXml, CmbType.SelectedIndex, Val(TxtCashPaid.Text), Val(LblBIllamt.Text), m_Constring, m_LogedinUser)
             If mret <> "1" Then MsgBox(mret)
             AltCash.Visible = False
             BtnGenerate_Click(Me, e)
