@@ -44,8 +44,8 @@ Public Class ClassAcmas
     Private mvarAdPhone As String 'local copy
     Private mvarAceditdata As Short 'local copy
     ''' <summary>
-    ''' GetAcmas sets Acexists to True when a row came back for the code and False when none did. If
-    ''' the call throws, the flag keeps its earlier value.
+    ''' GetAcmas sets Acexists to True when a row came back for the code and False when none did or
+    ''' the call threw.
     ''' </summary>
     Private mvarAcexists As Boolean 'local copy
     Private mvarAcbal As Double 'local copy

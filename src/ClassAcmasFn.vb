@@ -43,6 +43,7 @@ Public Class ClassAcmasFn
                 Acdata.Acexists = False
             End If
         Catch ex As Exception
+            Acdata.Acexists = False
             MessageBox.Show((ex.Message + System.Environment.NewLine))
         End Try
     End Sub
