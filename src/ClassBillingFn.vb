@@ -248,6 +248,7 @@ Public Class ClassBillingFn
             GET_SALESRETURNFORADJUST = ln
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message & System.Environment.NewLine)
             GET_SALESRETURNFORADJUST = ln
         End Try
 
@@ -267,6 +268,7 @@ Public Class ClassBillingFn
             GET_REDEEMEDFORADJUST = ln
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message & System.Environment.NewLine)
             GET_REDEEMEDFORADJUST = ln
         End Try
 
