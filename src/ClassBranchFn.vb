@@ -64,6 +64,7 @@ Public Class ClassBranchFn
                 Brdata.Cbrexist = False
             End If
         Catch ex As Exception
+            Brdata.Cbrexist = False
             MessageBox.Show(ex.Message & System.Environment.NewLine)
         End Try
     End Sub
