@@ -59,6 +59,7 @@ Public Class ClassCustomerFn
                 Cusdata.Cuexists = False
             End If
         Catch ex As Exception
+            If Cusdata IsNot Nothing Then Cusdata.Cuexists = False
             MessageBox.Show(ex.Message & Environment.NewLine)
         End Try
     End Sub
