@@ -30,7 +30,7 @@ Public Class ItmDet2
     Public Property samt As Double
     Public Property csamt As Integer
     Public Property rt As Integer
-    Public Property txval As Integer
+    Public Property txval As Double
     Public Property camt As Double
 End Class
 
