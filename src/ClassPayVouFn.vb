@@ -37,9 +37,13 @@ Public Class ClassPayVouFn
                 Rctdata.Acnm = RnullS(ds11.Tables(0).Rows(0).Item("ac_nm"))
                 Rctdata.LeAmt = rnull(ds11.Tables(0).Rows(0).Item("le_amt"))
                 Rctdata.Remark = RnullS(ds11.Tables(0).Rows(0).Item("le_rem"))
-                ' CDate throws on a database null, unlike RnullS and rnull. The catch then leaves
-                ' Rctdata partly filled and VouExists unchanged.
-                Rctdata.LeCldt = CDate(ds11.Tables(0).Rows(0).Item("le_cdt"))
+                ' CDate throws on a database null, unlike RnullS and rnull, so a null clearing
+                ' date falls back to the voucher date, as a new voucher gets.
+                If IsDBNull(ds11.Tables(0).Rows(0).Item("le_cdt")) Then
+                    Rctdata.LeCldt = CDate(ds11.Tables(0).Rows(0).Item("le_dt"))
+                Else
+                    Rctdata.LeCldt = CDate(ds11.Tables(0).Rows(0).Item("le_cdt"))
+                End If
 
                 Rctdata.Leflg = RnullS(ds11.Tables(0).Rows(0).Item("le_flg"))
                 Rctdata.Brcod = RnullS(ds11.Tables(0).Rows(0).Item("le_bc"))
