@@ -50,7 +50,7 @@ Public Class ClassProcatFn
     End Function
     ''' <summary>
     ''' Fills proddata in place and sets cCAT_exist so callers can tell found from not found. If an
-    ''' exception is raised, the message is shown and cCAT_exist keeps its earlier value.
+    ''' exception is raised, the message is shown and cCAT_exist is set to False.
     ''' </summary>
     Public Sub GetProCatMas(ByRef Cucod As String, ByVal proddata As ClassProcat)
         Dim ds As New DataSet
@@ -73,6 +73,7 @@ Public Class ClassProcatFn
 
             End If
         Catch e As Exception
+            proddata.cCAT_exist = False
             MessageBox.Show(e.Message & Environment.NewLine)
         End Try
     End Sub
