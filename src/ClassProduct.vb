@@ -854,8 +854,8 @@
         End Set
     End Property
     ''' <summary>
-    ''' GetProMas sets this to True when a row is found and False when none is. After an exception
-    ''' it keeps its earlier value.
+    ''' GetProMas sets this to True when a row is found and False when none is or an exception
+    ''' occurs.
     ''' </summary>
     Public Property CPM_EXIST() As Boolean
         Get

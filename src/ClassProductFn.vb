@@ -81,7 +81,7 @@ Public Class ClassProductFn
     End Function
     ''' <summary>
     ''' Fills proddata property by property. If a column is missing, Item throws partway through,
-    ''' which leaves the earlier properties already set and CPM_EXIST unchanged.
+    ''' which leaves the earlier properties already set and CPM_EXIST set to False.
     ''' </summary>
     Public Sub GetProMas(ByRef Cucod As String, ByVal proddata As ClassProduct)
         Dim ds As New DataSet
@@ -138,6 +138,7 @@ Public Class ClassProductFn
 
             End If
         Catch e As Exception
+            proddata.CPM_EXIST = False
             MessageBox.Show(e.Message & Environment.NewLine)
         End Try
     End Sub
