@@ -30,6 +30,7 @@ Public Class ClassScrapFn
                 RMldata.ScEXIST = False
             End If
         Catch ex As Exception
+            RMldata.ScEXIST = False
             MessageBox.Show(ex.Message & Environment.NewLine)
             Exit Sub
         End Try
