@@ -24,7 +24,7 @@ Partial Public Class ClassServer
             End If
         Catch ex As Exception
 
-            MsgBox(Err.Description)
+            Throw
 
         End Try
         Return RsTmp
@@ -49,7 +49,7 @@ Partial Public Class ClassServer
 
             End If
         Catch ex As Exception
-
+            Throw
 
         End Try
         Try
@@ -68,6 +68,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
 
+        Finally
+            fvCloseConn_Main()
         End Try
         Return RsTmp
     End Function
@@ -84,7 +86,7 @@ Partial Public Class ClassServer
             last.Direction = ParameterDirection.Output
             cmd.CommandTimeout = 0
             cmd.Parameters.Add(last)
-            cmd.ExecuteReader()
+            cmd.ExecuteNonQuery()
             cmd.Parameters.Clear()
             fvGetLastJV = Convert.ToDouble(last.Value)
         Catch ex As Exception
@@ -106,7 +108,7 @@ Partial Public Class ClassServer
             last.Direction = ParameterDirection.Output
             cmd.CommandTimeout = 0
             cmd.Parameters.Add(last)
-            cmd.ExecuteReader()
+            cmd.ExecuteNonQuery()
             cmd.Parameters.Clear()
             fvGetLastRctVou = Convert.ToDouble(last.Value)
         Catch ex As Exception
@@ -127,7 +129,7 @@ Partial Public Class ClassServer
             last.Direction = ParameterDirection.Output
             cmd.CommandTimeout = 0
             cmd.Parameters.Add(last)
-            cmd.ExecuteReader()
+            cmd.ExecuteNonQuery()
             cmd.Parameters.Clear()
             fvGetLastSV = Convert.ToDouble(last.Value)
         Catch ex As Exception
@@ -159,7 +161,7 @@ Partial Public Class ClassServer
                 oCmd.Dispose()
             End If
         Catch ex As Exception
-            MsgBox(Err.Description)
+            Throw
         End Try
         Return RsTmp
     End Function
@@ -180,7 +182,7 @@ Partial Public Class ClassServer
                 oCmd.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsTmp
     End Function
@@ -228,7 +230,7 @@ Partial Public Class ClassServer
 
             End If
         Catch ex As Exception
-
+            Throw
 
         End Try
         Try
@@ -245,7 +247,7 @@ Partial Public Class ClassServer
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
         Try
@@ -265,6 +267,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
 
+        Finally
+            fvCloseConn_Main()
         End Try
         Return RsTmp
     End Function
@@ -287,7 +291,7 @@ Partial Public Class ClassServer
 
             End If
         Catch ex As Exception
-
+            Throw
 
         End Try
 
@@ -361,6 +365,7 @@ Partial Public Class ClassServer
                 oCmd.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return RsTmp
     End Function
@@ -440,7 +445,7 @@ Partial Public Class ClassServer
 
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsTmp
 
