@@ -65,7 +65,7 @@ Partial Public Class ClassServer
             cmUpd.Parameters.Add("@SY_BARPRNTYP", SqlDbType.VarChar, 2).Value = oSettings.BarPrnTyp
             cmUpd.Parameters.Add("@SY_BILMSG", SqlDbType.VarChar, 1).Value = IIf(oSettings.BilMsg = True, "1", "0")
             cmUpd.Parameters.Add("@SY_GNMSECCODE", SqlDbType.VarChar, 1).Value = IIf(oSettings.GnmSecCode = True, "1", "0")
-            cmUpd.Parameters.Add("@SY_CODINBIL", SqlDbType.VarChar, 1).Value = IIf(oSettings.CodInBill = "0", True, False)
+            cmUpd.Parameters.Add("@SY_CODINBIL", SqlDbType.VarChar, 1).Value = IIf(oSettings.CodInBill = "0", "0", "1")
             cmUpd.Parameters.Add("@SY_REPINBIL", SqlDbType.VarChar, 1).Value = IIf(oSettings.RepInBil = False, "0", "1")
             cmUpd.Parameters.Add("@SY_TRNFRRT", SqlDbType.VarChar, 1).Value = oSettings.TrnfrRate
             cmUpd.Parameters.Add("@SY_SEPBILBR", SqlDbType.VarChar, 1).Value = IIf(oSettings.SepBilNoBr = False, "0", "1")
@@ -202,6 +202,7 @@ Partial Public Class ClassServer
                 AdpDet.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return RsDet
     End Function
@@ -220,6 +221,7 @@ Partial Public Class ClassServer
                 AdpDet.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return RsDet
     End Function
@@ -240,6 +242,7 @@ Partial Public Class ClassServer
                 AdpDet.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return RsDet
     End Function
@@ -260,7 +263,7 @@ Partial Public Class ClassServer
                 AdpHead.Dispose()
             End If
         Catch ex As Exception
-            MsgBox(Err.Description)
+            Throw
         End Try
         Try
             oConn_Main = New SqlConnection(sCons)
@@ -274,7 +277,7 @@ Partial Public Class ClassServer
                 AdpHead.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsHead
     End Function
