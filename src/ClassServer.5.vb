@@ -31,7 +31,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-            MsgBox(Err.Description)
+            Throw
         End Try
         Try
             oConn_Main = New SqlConnection(sCons)
@@ -44,7 +44,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsMst
     End Function
@@ -79,7 +79,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsMst
     End Function
@@ -115,7 +115,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsMst
     End Function
@@ -151,7 +151,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsMst
     End Function
@@ -187,7 +187,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsMst
     End Function
@@ -223,7 +223,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsMst
     End Function
@@ -298,7 +298,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsMst
     End Function
@@ -375,7 +375,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsMst
     End Function
@@ -444,7 +444,7 @@ Partial Public Class ClassServer
                 sda.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return RsMst
     End Function
