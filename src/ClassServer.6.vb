@@ -34,7 +34,7 @@ Partial Public Class ClassServer
                 oDA.Dispose()
             End If
         Catch ex As Exception
-            MsgBox(Err.Description)
+            Throw
         End Try
 
         Try
@@ -50,6 +50,7 @@ Partial Public Class ClassServer
                 oDA.Dispose()
             End If
         Catch ex As Exception
+            Throw
 
         End Try
 
@@ -66,6 +67,7 @@ Partial Public Class ClassServer
                 oDA.Dispose()
             End If
         Catch ex As Exception
+            Throw
 
         End Try
 
@@ -106,6 +108,7 @@ Partial Public Class ClassServer
                 oDA.Dispose()
             End If
         Catch ex As Exception
+            Throw
 
         End Try
 
@@ -372,7 +375,7 @@ Partial Public Class ClassServer
                 oDA.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Try
             oConn_Main = New SqlConnection(sCons)
@@ -386,6 +389,7 @@ Partial Public Class ClassServer
                 oDA.Dispose()
             End If
         Catch ex As Exception
+            Throw
 
         End Try
 
