@@ -28,7 +28,7 @@ Partial Public Class ClassServer
                 da.Dispose()
             End If
         Catch ex As Exception
-            MsgBox(Err.Description)
+            Throw
         End Try
         Return Rs
     End Function
@@ -164,7 +164,7 @@ Partial Public Class ClassServer
                 da.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return Rs
     End Function
@@ -228,7 +228,9 @@ Partial Public Class ClassServer
                 da.Dispose()
             End If
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            Throw
+        Finally
+            If cmd.Connection IsNot Nothing Then cmd.Connection.Close()
         End Try
         Return Rs
     End Function
@@ -283,6 +285,8 @@ Partial Public Class ClassServer
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            If cmd.Connection IsNot Nothing Then cmd.Connection.Close()
         End Try
         Return Rs
     End Function
@@ -313,6 +317,8 @@ Partial Public Class ClassServer
             End If
         Catch ex As Exception
             MsgBox(ex.ToString)
+        Finally
+            If cmd.Connection IsNot Nothing Then cmd.Connection.Close()
         End Try
         Return Rs
     End Function
