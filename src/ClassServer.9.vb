@@ -283,6 +283,7 @@ Partial Public Class ClassServer
             da = New SqlDataAdapter("get_groupmas", oConn_Main) : da.SelectCommand.CommandType = CommandType.StoredProcedure : da.SelectCommand.Parameters.Add(New SqlParameter("@gr_cod", SqlDbType.VarChar, 3)) : da.SelectCommand.Parameters("@gr_cod").Value = sCode
             If IsNothing(da) = False Then ds = New DataSet : da.Fill(ds) : da.Dispose()
         Catch ex As Exception
+            Throw
         End Try
         Return ds
     End Function
@@ -343,9 +344,10 @@ Partial Public Class ClassServer
             cmd.Parameters.Add("@Code1", SqlDbType.VarChar, 3).Value = Code1
             cmd.Parameters.Add("@Code2", SqlDbType.VarChar, 3).Value = Code2
             pYes = New SqlParameter("@Yes", SqlDbType.Int) : pYes.Direction = ParameterDirection.Output : cmd.Parameters.Add(pYes)
-            cmd.ExecuteReader() : cmd.Parameters.Clear() : fiIsParent = Convert.ToInt16(pYes.Value)
+            cmd.ExecuteNonQuery() : cmd.Parameters.Clear() : fiIsParent = Convert.ToInt16(pYes.Value)
         Catch ex As Exception
             fiIsParent = 0
+            MsgBox(Err.Description)
         Finally
             fvCloseConn_Main()
         End Try
@@ -359,6 +361,7 @@ Partial Public Class ClassServer
             da = New SqlDataAdapter("GET_SETTINGS", oConn_Main) : da.SelectCommand.CommandType = CommandType.StoredProcedure
             If IsNothing(da) = False Then ds = New DataSet : da.Fill(ds) : da.Dispose()
         Catch ex As Exception
+            Throw
         End Try
         Return ds
     End Function
