@@ -23,6 +23,7 @@ Partial Public Class ClassServer
                 Da.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return rsDet
     End Function
@@ -42,6 +43,7 @@ Public Function fvRptTVEGRCT(ByVal sConnStr As String, ByVal Billno As Double) A
                 Da.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return rsDet
     End Function
@@ -62,6 +64,7 @@ Public Function fvRptSalesreturn(ByVal sConnStr As String, ByVal Billno As Strin
                 Da.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return rsDet
     End Function
@@ -103,6 +106,7 @@ Public Function fvRptSalesreturn(ByVal sConnStr As String, ByVal Billno As Strin
                 Da.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return rsDet
     End Function
@@ -122,6 +126,7 @@ Public Function fvRptSalesreturn(ByVal sConnStr As String, ByVal Billno As Strin
                 Da.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return rsDet
     End Function
@@ -142,6 +147,7 @@ Public Function fvRptbill_Pay(ByVal sConnStr As String, ByVal Billno As String, 
                 Da.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return rsDet
     End Function
@@ -199,6 +205,7 @@ Public Function fvRptbill_PayHD(ByVal sConnStr As String, ByVal Billno As String
                 Da.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return rsTransfer
     End Function
@@ -237,6 +244,7 @@ Public Function fvRptbill_PayHD(ByVal sConnStr As String, ByVal Billno As String
                 Da.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return rsTransfer
     End Function
