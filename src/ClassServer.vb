@@ -28,7 +28,7 @@ Partial Public Class ClassServer
                 oDa.Dispose()
             End If
         Catch ex As Exception
-            MsgBox(ex.ToString)
+            Throw
         End Try
         Return oDs
     End Function
@@ -52,7 +52,7 @@ Partial Public Class ClassServer
                 oDa.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return oDs
     End Function
@@ -245,7 +245,7 @@ Partial Public Class ClassServer
             oParam.Direction = ParameterDirection.Output
 
             oCmd.Parameters.Add(oParam)
-            oCmd.ExecuteReader()
+            oCmd.ExecuteNonQuery()
             oCmd.Parameters.Clear()
             fiDeleteCusmas = Convert.ToInt16(oParam.Value)
         Catch ex As Exception
@@ -285,7 +285,7 @@ Partial Public Class ClassServer
             oParam.Direction = ParameterDirection.Output
 
             oCmd.Parameters.Add(oParam)
-            oCmd.ExecuteReader()
+            oCmd.ExecuteNonQuery()
             oCmd.Parameters.Clear()
             fsCancelBill = Convert.ToString(oParam.Value)
         Catch ex As Exception
@@ -322,7 +322,7 @@ Partial Public Class ClassServer
             oParam.Direction = ParameterDirection.Output
 
             oCmd.Parameters.Add(oParam)
-            oCmd.ExecuteReader()
+            oCmd.ExecuteNonQuery()
             oCmd.Parameters.Clear()
             fsCancelSalesReturn = Convert.ToString(oParam.Value)
         Catch ex As Exception
@@ -375,7 +375,7 @@ Partial Public Class ClassServer
                 oDa.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return oDs
     End Function
@@ -511,7 +511,7 @@ Partial Public Class ClassServer
             oParam.Direction = ParameterDirection.Output
 
             oCmd.Parameters.Add(oParam)
-            oCmd.ExecuteReader()
+            oCmd.ExecuteNonQuery()
             oCmd.Parameters.Clear()
             fiDeleteGenmas = Convert.ToInt16(oParam.Value)
         Catch ex As Exception
