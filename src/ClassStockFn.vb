@@ -17,6 +17,8 @@ Public Class ClassStockFn
         myWriter.Close()
         Dim result As Boolean
         result = Srv.fbUpdStock(myWriter.ToString, m_Constring)
+        ' The only caller, Stock's save, swallows exceptions, so a failure is shown here.
+        If Not result Then MessageBox.Show("Stock update failed.")
     End Sub
 
     Public Sub GetTotStoQtyoneproduct(ByRef Cucod As String, ByVal stodata As ClassStock)
