@@ -23,7 +23,7 @@ Public Class ClassTaxFileDataFn
 
   ''' <summary>
   ''' Fills taxdata from the first returned row only, and CExist reports whether any row came back.
-  ''' If an exception occurs, CExist keeps whatever value it had before.
+  ''' If an exception occurs, CExist is set to False.
   ''' </summary>
   Sub Gettaxdata(ByRef Cucod As String, ByVal taxdata As ClassTaxfile)
     Dim Ds As New DataSet
@@ -39,6 +39,7 @@ Public Class ClassTaxFileDataFn
       End If
 
     Catch ex As Exception
+      taxdata.CExist = False
       MessageBox.Show(ex.Message + Environment.NewLine)
     End Try
 
@@ -56,6 +57,7 @@ Public Class ClassTaxFileDataFn
       End If
 
     Catch ex As Exception
+      taxdata.CExist = False
       MessageBox.Show(ex.Message + Environment.NewLine)
     End Try
 
