@@ -94,7 +94,7 @@ Public Class ClassVegGRctFn
     Public Sub GetRctAdj(ByRef Vn As Double, ByVal Rctdata As ClassVegGRct, ByVal Acbase As String, ByRef Dt As DataTable)
         Dim Ds As New DataSet
         Try
-            Ds = Srv.fvGetRctAdj(m_Constring, Vn, m_mthbase)
+            Ds = Srv.fvGetRctAdj(m_Constring, Vn, Acbase)
             Dt = Ds.Tables(0)
         Catch ex As Exception
             MessageBox.Show(ex.Message & Environment.NewLine)
