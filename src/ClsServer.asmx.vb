@@ -21,6 +21,7 @@ Partial Public Class ClassServer
             End If
 
         Catch Ex As Exception
+            Throw
         End Try
         Return RsTmas
     End Function
@@ -74,6 +75,7 @@ Partial Public Class ClassServer
                 oDaCheque.Dispose()
             End If
         Catch Ex As Exception
+            Throw
         End Try
         Return RsCheque
     End Function
@@ -133,7 +135,7 @@ Partial Public Class ClassServer
             dvoucher = New SqlParameter("@Vouno", SqlDbType.Float)
             dvoucher.Direction = ParameterDirection.Output
             oCmd.Parameters.Add(dvoucher)
-            oCmd.ExecuteReader()
+            oCmd.ExecuteNonQuery()
             oCmd.Parameters.Clear()
             fdGetSpAdjVou = Convert.ToDouble(dvoucher.Value)
         Catch Ex As Exception
@@ -156,7 +158,7 @@ Partial Public Class ClassServer
             dvoucher = New SqlParameter("@stqty", SqlDbType.Float)
             dvoucher.Direction = ParameterDirection.Output
             oCmd.Parameters.Add(dvoucher)
-            oCmd.ExecuteReader()
+            oCmd.ExecuteNonQuery()
             oCmd.Parameters.Clear()
             fdGetStockID = Convert.ToDouble(dvoucher.Value)
         Catch Ex As Exception
@@ -224,7 +226,7 @@ Partial Public Class ClassServer
                 oDaHead.Dispose()
             End If
         Catch Ex As Exception
-
+            Throw
         End Try
         Try 'Detail
             oConn_Main = New SqlClient.SqlConnection(sCons)
@@ -239,7 +241,7 @@ Partial Public Class ClassServer
                 oDaHead.Dispose()
             End If
         Catch Ex As Exception
-
+            Throw
         End Try
         Return RsHead
     End Function
@@ -326,7 +328,7 @@ Partial Public Class ClassServer
             opResult = New SqlParameter("@trnexists", SqlDbType.Int)
             opResult.Direction = ParameterDirection.Output
             odComm.Parameters.Add(opResult)
-            odComm.ExecuteReader()
+            odComm.ExecuteNonQuery()
             odComm.Parameters.Clear()
             fiDeletePromas = Convert.ToInt16(opResult.Value)
         Catch Ex As Exception
