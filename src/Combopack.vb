@@ -318,7 +318,7 @@ Public Class Combopack
         If e.KeyCode = Keys.Delete Then
             ' Cancel is the default button, so pressing Enter by mistake keeps the row.
             If MsgBox("Delete Row", MsgBoxStyle.OkCancel + vbInformation + vbDefaultButton2) = vbOK Then
-                DgvItem.Rows.Remove(DgvItem.CurrentRow)
+                If Not DgvItem.CurrentRow.IsNewRow Then DgvItem.Rows.Remove(DgvItem.CurrentRow)
                 Calc_Total()
             End If
         End If
@@ -349,6 +349,7 @@ Public Class Combopack
         If e.KeyCode = Keys.F3 Then
             If sSrchFlg = "I" Then
                 LblError.Text = sender.text
+                m_srchpromas(LblError)
                 DgvItem.Item(1, DgvItem.CurrentRow.Index).Value = LblError.Text
                 sender.text = LblError.Text
                 LblError.Text = ""
@@ -375,6 +376,9 @@ Public Class Combopack
                 RemoveHandler DirectCast(e.Control, TextBox).KeyDown, AddressOf CellKeyDown
                 AddHandler DirectCast(e.Control, TextBox).KeyDown, AddressOf CellKeyDown
             End If
+        Else
+            sSrchFlg = ""
+            If TypeOf e.Control Is TextBox Then RemoveHandler DirectCast(e.Control, TextBox).KeyDown, AddressOf CellKeyDown
         End If
         If DgvItem.CurrentCell.ColumnIndex = 0 Then
             If TypeOf e.Control Is TextBox Then
