@@ -7,6 +7,8 @@ Public Class CounterClose
     Dim Csrdatafn As New ClassSalesReportfn
     Dim Userdata As New ClassUser
     Dim UserdataFn As New ClassUserFn
+    Private m_LoadedUser As String = Nothing
+    Private m_LoadedDate As Date = Date.MinValue
     Private Sub AlteaPanel1_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles AlteaPanel1.Paint
     End Sub
     Sub Clearall()
@@ -21,6 +23,10 @@ Public Class CounterClose
     ''' user. An empty box reads as 0 through Val, which also applies to the difference.
     ''' </summary>
     Private Sub BtnPrint_Click(sender As System.Object, e As System.EventArgs) Handles BtnPrint.Click
+        If m_LoadedUser Is Nothing OrElse txtUserID.Text <> m_LoadedUser OrElse DtpFr.Value.Date <> m_LoadedDate Then
+            MsgBox("Click Ok to load the details for this user and date before saving")
+            Exit Sub
+        End If
         ' The date is sent as yyyy-MM-dd whatever the picker's display format is.
         Csrdatafn.ADDCOUNTER(txtUserID.Text, Format(DtpFr.Value, "yyyy-MM-dd"), Val(LblTotal.Text), Val(TxtDiff.Text))
         MsgBox("Saved")
@@ -83,6 +89,8 @@ Public Class CounterClose
 
 
         Calc_Total()
+        m_LoadedUser = txtUserID.Text
+        m_LoadedDate = DtpFr.Value.Date
 
     End Sub
     Private Sub Calc_Total()
@@ -132,6 +140,7 @@ Public Class CounterClose
         UserdataFn.GetUser(Trim(txtUserID.Text), Userdata)
         ' On an unknown user, the grid and the total keep whatever the last load left.
         If Userdata.UsrExists = False Then
+            m_LoadedUser = Nothing
             MessageBox.Show("Invalid User")
             txtUserID.Focus()
         Else
