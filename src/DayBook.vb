@@ -28,9 +28,10 @@ Dim DbService1 As New ClassServer
         ' Opening Balance row with no voucher, so 0 can mean "nothing pending".
         If Zflg <> 0 Then
             CmdDown_Click(Me, e)
-            ' Relies on the rebuilt report having at least as many rows as before. Fewer rows
-            ' makes the row index out of range.
-            RptView.CurrentCell = RptView.Rows(CInt(Zflg)).Cells(1)
+            ' The saved row is restored only if the rebuilt report still has that many rows.
+            If CInt(Zflg) < RptView.Rows.Count Then
+                RptView.CurrentCell = RptView.Rows(CInt(Zflg)).Cells(1)
+            End If
             Zflg = 0
         End If
 
@@ -373,7 +374,7 @@ Dim DbService1 As New ClassServer
 
     Private Sub RptView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RptView.KeyDown
         Dim lcd As String
-        If (e.KeyCode = Keys.Enter) Then
+        If (e.KeyCode = Keys.Enter) AndAlso RptView.CurrentRow IsNot Nothing Then
             ' Only rows with a non-zero voucher number open anything. Opening, closing, total and
             ' narration rows leave s_VOU empty.
             If rnull(RptView.Rows(RptView.CurrentRow.Index).Cells("s_vou").Value) <> 0 Then
