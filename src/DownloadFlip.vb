@@ -124,13 +124,13 @@ Public Class DownloadFlip
    
 
     Private Sub CmdBrowse_Click(sender As Object, e As EventArgs) Handles CmdBrowse.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         TxtFilename.Text = OpenFileDialog1.FileName
         TxtFilename.Tag = OpenFileDialog1.SafeFileName
     End Sub
 
     Private Sub BtnBrowseBill_Click(sender As Object, e As EventArgs) Handles BtnBrowseBill.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         TxtBillfilename.Text = OpenFileDialog1.FileName
         TxtBillfilename.Tag = OpenFileDialog1.SafeFileName
     End Sub
@@ -210,7 +210,7 @@ Public Class DownloadFlip
 
    
     Private Sub Btnreadytodisp_Click(sender As Object, e As EventArgs) Handles Btnreadytodisp.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         TxtRedaydispfilename.Text = OpenFileDialog1.FileName
         TxtRedaydispfilename.Tag = OpenFileDialog1.SafeFileName
     End Sub
@@ -260,7 +260,7 @@ Public Class DownloadFlip
     End Sub
 
     Private Sub BtnBrowseTransit_Click(sender As Object, e As EventArgs) Handles BtnBrowseTransit.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         TxtTransitfilename.Text = OpenFileDialog1.FileName
         TxtTransitfilename.Tag = OpenFileDialog1.SafeFileName
     End Sub
@@ -308,7 +308,7 @@ Public Class DownloadFlip
     End Sub
 
     Private Sub BtnBrowDelivered_Click(sender As Object, e As EventArgs) Handles BtnBrowDelivered.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Txtdeliveredfilename.Text = OpenFileDialog1.FileName
         Txtdeliveredfilename.Tag = OpenFileDialog1.SafeFileName
     End Sub
@@ -353,7 +353,7 @@ Public Class DownloadFlip
     End Sub
 
     Private Sub Btncancel_Click(sender As Object, e As EventArgs) Handles Btncancel.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         TxtCancelfilename.Text = OpenFileDialog1.FileName
         TxtCancelfilename.Tag = OpenFileDialog1.SafeFileName
     End Sub
@@ -429,7 +429,7 @@ Public Class DownloadFlip
     End Sub
 
     Private Sub BtnReturn_Click(sender As Object, e As EventArgs) Handles BtnReturn.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         TxtReturnfilename.Text = OpenFileDialog1.FileName
         TxtReturnfilename.Tag = OpenFileDialog1.SafeFileName
     End Sub
@@ -468,7 +468,7 @@ Public Class DownloadFlip
     End Sub
 
     Private Sub BtnUnset_Click(sender As Object, e As EventArgs) Handles BtnUnset.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         TxtUnsetfilename.Text = OpenFileDialog1.FileName
         TxtUnsetfilename.Tag = OpenFileDialog1.SafeFileName
     End Sub
@@ -562,7 +562,7 @@ Public Class DownloadFlip
 
    
     Private Sub BtnSettled_Click(sender As Object, e As EventArgs) Handles BtnSettled.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         TxtSettledfilename.Text = OpenFileDialog1.FileName
         TxtSettledfilename.Tag = OpenFileDialog1.SafeFileName
     End Sub
