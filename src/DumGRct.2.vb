@@ -8,9 +8,8 @@ Partial Public Class DumGRct
     Private Sub Packdisplay()
         '========== ADD GRID ===============
         Dim DtTrn As DataTable
-        ' Any failing statement below is skipped silently, so the grid can end up with fewer rows
-        ' or unstyled columns and no error is shown.
-        On Error Resume Next
+        ' Any failing statement below stops the fill and its error is shown in a message.
+        On Error GoTo PackErr
         DtTrn = New DataTable
         DtTrn = New DataTable
         DgvPack.Visible = True
@@ -67,5 +66,8 @@ Partial Public Class DumGRct
             .Item("p_mrp").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("p_mrp").DefaultCellStyle.Format = "N" & LTrim(Str(m_IDecpos))
         End With
+        Exit Sub
+PackErr:
+        MsgBox(Err.Description)
     End Sub
 End Class
