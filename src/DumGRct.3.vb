@@ -278,7 +278,7 @@ Partial Public Class DumGRct
         TxtPc.Text = "" : lblpc.Text = ""
         TxtPtax.Text = "" : TxtTps.Text = "" : TxtSrt.Text = "" : TxtPrt.Text = "" : TxtEqty.Text = ""
         TxtFrq.Text = "" : TxtRepl.Text = "" : TxtMrp.Text = "" : TxtDis.Text = "" : TxtAmt.Text = ""
-        TxtDis2.Text = ""
+        TxtDis2.Text = "" : TxtSho.Text = ""
     End Sub
 
     Private Sub SaveData()
@@ -292,9 +292,8 @@ Partial Public Class DumGRct
     End Sub
 
     Private Function Setdata() As Boolean
-        ' Under On Error Resume Next a failing step is skipped, and the function still reaches
-        ' Return True.
-        On Error Resume Next
+        ' A failing step jumps to SetdataErr, and the function returns False.
+        On Error GoTo SetdataErr
 
         Dim Rsw As New System.IO.StringWriter
         Dim Asw As New System.IO.StringWriter
@@ -335,6 +334,8 @@ Partial Public Class DumGRct
             .Coi = Val(LblCoin.Text)
         End With
         Return True
+SetdataErr:
+        Return False
     End Function
 
     Private Sub ClearAll()
@@ -372,24 +373,24 @@ Partial Public Class DumGRct
         ' positions.
         TxtSlno.Text = rnull(DgvItem.Item(0, Slno).Value)
         TxtPc.Text = Trim(RnullS(DgvItem.Item(1, Slno).Value))
-        TxtPtax.Text = Transformn(rnull(DgvItem.Item(3, Slno).Value), 5, 0)
-        TxtTps.Text = Transformn(rnull(DgvItem.Item(4, Slno).Value), 9, m_IDecpos)
-        TxtSrt.Text = Transformn(rnull(DgvItem.Item(7, Slno).Value), 9, m_IDecpos)
-        TxtMrp.Text = Transformn(rnull(DgvItem.Item(6, Slno).Value), 9, m_IDecpos)
-        TxtPrt.Text = Transformn(rnull(DgvItem.Item(5, Slno).Value), 9, m_IDecpos)
-        TxtEqty.Text = Transformn(rnull(DgvItem.Item(8, Slno).Value), 6, 0)
-        TxtEqty.Tag = Trim(rnull(DgvItem.Item(8, Slno).Value))
-        TxtFrq.Text = Transformn(rnull(DgvItem.Item(10, Slno).Value), 6, 0)
-        TxtRepl.Text = Trim(RnullS(DgvItem.Item(11, Slno).Value))
-        TxtSho.Text = Trim(RnullS(DgvItem.Item(14, Slno).Value))
+        TxtPtax.Text = Transformn(rnull(DgvItem.Item(5, Slno).Value), 5, 0)
+        TxtTps.Text = Transformn(rnull(DgvItem.Item(6, Slno).Value), 9, m_IDecpos)
+        TxtSrt.Text = Transformn(rnull(DgvItem.Item(9, Slno).Value), 9, m_IDecpos)
+        TxtMrp.Text = Transformn(rnull(DgvItem.Item(8, Slno).Value), 9, m_IDecpos)
+        TxtPrt.Text = Transformn(rnull(DgvItem.Item(7, Slno).Value), 9, m_IDecpos)
+        TxtEqty.Text = Transformn(rnull(DgvItem.Item(3, Slno).Value), 6, 0)
+        TxtEqty.Tag = Trim(rnull(DgvItem.Item(3, Slno).Value))
+        TxtFrq.Text = Transformn(rnull(DgvItem.Item(11, Slno).Value), 6, 0)
+        TxtRepl.Text = Trim(RnullS(DgvItem.Item(12, Slno).Value))
+        TxtSho.Text = Trim(RnullS(DgvItem.Item(15, Slno).Value))
 
-        TxtDis.Text = Transformn(rnull(DgvItem.Item(12, Slno).Value), 6, 2)
-        TxtDis2.Text = Transformn(rnull(DgvItem.Item(13, Slno).Value), 6, 2)
-        TxtAmt.Text = Transformn(rnull(DgvItem.Item(15, Slno).Value), 12, m_IDecpos)
-        ' These Tags keep the values of grid columns 17 and 18, which have no text box of
+        TxtDis.Text = Transformn(rnull(DgvItem.Item(13, Slno).Value), 6, 2)
+        TxtDis2.Text = Transformn(rnull(DgvItem.Item(14, Slno).Value), 6, 2)
+        TxtAmt.Text = Transformn(rnull(DgvItem.Item(16, Slno).Value), 12, m_IDecpos)
+        ' These Tags keep the values of grid columns 18 and 19, which have no text box of
         ' their own.
-        TxtDis.Tag = Transformn(rnull(DgvItem.Item(17, Slno).Value), 12, m_IDecpos)
-        TxtPtax.Tag = Transformn(rnull(DgvItem.Item(18, Slno).Value), 12, m_IDecpos)
+        TxtDis.Tag = Transformn(rnull(DgvItem.Item(18, Slno).Value), 12, m_IDecpos)
+        TxtPtax.Tag = Transformn(rnull(DgvItem.Item(19, Slno).Value), 12, m_IDecpos)
 
 
         ' TxtPc.Tag is set to "Y" before the product lookup, and Proediting is set after it.
