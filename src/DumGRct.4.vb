@@ -154,7 +154,9 @@ Partial Public Class DumGRct
             End If
         ElseIf e.KeyCode = Keys.F1 Then
             Dim Discamt As Double
-            Discamt = InputBox("Enter Discount Amount")
+            Dim DiscText As String = InputBox("Enter Discount Amount")
+            If Not IsNumeric(DiscText) Then Exit Sub
+            Discamt = CDbl(DiscText)
             ' The typed discount amount becomes a percent of the total: 50 on 1000 gives 5. A zero
             ' total divides by 1 instead.
             Txtdisper.Text = Discamt / IIf(Val(LblTot.Text) = 0, 1, Val(LblTot.Text)) * 100
@@ -272,6 +274,7 @@ Partial Public Class DumGRct
         If e.KeyCode = Keys.F3 Then
             If sSrchFlg = "I" Then
                 LblError.Text = sender.text
+                m_srchpromas(LblError)
                 DgvItem.Item(1, DgvItem.CurrentRow.Index).Value = LblError.Text
                 sender.text = LblError.Text : LblError.Text = ""
             End If : sSrchFlg = ""
