@@ -318,7 +318,14 @@ Partial Public Class DumGRct
             End If
             ' The code returned by the insert goes into TxtPc, ProData and column 1 of the grid
             ' row that opened the panel.
-            TxtPc.Text = ProDataFn.AddProMasGRCT(ProData)
+            Err.Clear()
+            Dim NewCode As String = ProDataFn.AddProMasGRCT(ProData)
+            If Err.Number <> 0 Or Len(Trim(NewCode)) = 0 Then
+                MsgBox("Product not saved: " & Err.Description)
+                Err.Clear()
+                Exit Sub
+            End If
+            TxtPc.Text = NewCode
             ProData.CPM_COD = TxtPc.Text
             DgvItem(1, NewProdRow).Value = ProData.CPM_COD
             NewProd = False
@@ -384,6 +391,7 @@ Partial Public Class DumGRct
             Comdata.CCM_NM = Trim(LblCompany.Text)
             txtcompany.Text = ComdataFn.InsertdataGRCT(Comdata)
         End If
+        BtnAddcom.Tag = ""
     End Sub
 
     Private Sub CmdUexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
