@@ -110,13 +110,17 @@ Partial Public Class DumGRct
 
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         On Error Resume Next
-        Dim I As Integer
+        Dim I As Integer, J As Integer
 
-        For I = 0 To DgBarcode.Rows.Count - 1
+        J = 0
+        For I = 0 To DgvItem.Rows.Count - 1
+            ' Rows left out of the rate list are skipped the same way here.
+            If rnull(DgvItem.Item(3, I).Value) + rnull(DgvItem.Item(11, I).Value) = 0 Then Continue For
             ' Zero or blank selling rates do not overwrite the item's rate.
-            If rnull(DgBarcode.Item(7, I).Value) <> 0 Then
-                DgvItem.Item(9, I).Value = rnull(DgBarcode.Item(7, I).Value)
+            If rnull(DgBarcode.Item(7, J).Value) <> 0 Then
+                DgvItem.Item(9, I).Value = rnull(DgBarcode.Item(7, J).Value)
             End If
+            J = J + 1
         Next
         FraBarcode.Visible = False
         DgvItem.Focus()
