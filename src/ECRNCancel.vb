@@ -227,7 +227,10 @@ Public Class ECRNCancel
                 dataStream.Write(jsonBytes, 0, jsonBytes.Length)
             End Using
             response = DirectCast(request.GetResponse(), HttpWebResponse)
-            Dim res = New StreamReader(response.GetResponseStream()).ReadToEnd()
+            Dim res As String
+            Using reader As New StreamReader(response.GetResponseStream())
+                res = reader.ReadToEnd()
+            End Using
             response.Close() ' Mono frees the connection only on Close
 
             Dim ju = JsonConvert.DeserializeObject(Of EinvoiceResultModel)(res)
@@ -248,6 +251,7 @@ Public Class ECRNCancel
                 ' read.
                 response = DirectCast(exception__1.Response, HttpWebResponse)
                 Result = "Some error occured: " + response.StatusCode.ToString()
+                response.Close()
             Else
                 Result = "Some error occured: " + exception__1.Status.ToString()
             End If
@@ -268,6 +272,7 @@ Public Class ECRNCancel
     Private Sub DgBarcode_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DgBarcode.MouseClick
         ' Any click in the grid flips the tick of the current row, not only clicks on the Select
         ' cell.
+        If DgBarcode.CurrentRow Is Nothing Then Exit Sub
         If DgBarcode.Rows(DgBarcode.CurrentRow.Index).Cells("Select").Value = True Then DgBarcode.Rows(DgBarcode.CurrentRow.Index).Cells("Select").Value = False Else DgBarcode.Rows(DgBarcode.CurrentRow.Index).Cells("Select").Value = True
 
     End Sub
