@@ -223,7 +223,7 @@ Public Class EINV
         qrImage = encoder.Encode(qrData)
         bmp = New Bitmap(qrImage)
         bmp.Save("qrcode.bmp")
-        PictureBox1.ImageLocation = "qrcode.bmp"
+        PictureBox1.Load("qrcode.bmp")
         PictureBox1.Refresh()
         Me.PictureBox1.Image.Save(oStream, System.Drawing.Imaging.ImageFormat.Bmp)
         Dim bmpBytes As Byte() = oStream.GetBuffer()
@@ -260,6 +260,8 @@ Public Class EINV
         Days = 0
         Nob = 0
         Nws = ""
+        Dept = 0
+        RptForm = ""
 
         Try
             cnFirm = New SqlConnection(m_Constring)
@@ -295,6 +297,7 @@ Public Class EINV
               
             End If
         Catch ex As Exception
+            MsgBox(Err.Description)
         End Try
 
         Try
@@ -410,6 +413,7 @@ Public Class EINV
         Dim uwsl As Integer
         Dim Rpt_Form As String
         Dim Za As New ClassServer
+        Dim PrnFail As Boolean = False
         ' Copies printed are the larger of the customer's copy count and the Copies box. A
         ' non-numeric box counts as 0. Example: Nocopy 3 with box 1 gives 3 prints.
         uwsl = IIf(Nocopy > Val(TxtNoc.Text), Nocopy, Val(TxtNoc.Text))
@@ -546,6 +550,7 @@ Public Class EINV
         lblMsg.Text = "Printing Bill No. " & Billno
         lblMsg.Refresh()
         If ChkPrint.Checked = True Then
+            PrnFail = False
             ' One copy, not collated, pages 1 to 9999 so the whole report prints.
             w_report.PrintToPrinter(1, False, 1, 9999)
             If uwsl > 1 Then
@@ -559,8 +564,10 @@ Public Class EINV
             End If
             ' The printed flag is set only on the print path. Previewed invoices stay in the
             ' Unprinted list.
-            Za.fsUpdatePRINTFLAG(m_Constring, Id, 1)
-            If m_WsPort = "I" Then Za.fsUpdatePRINTMARK(m_Constring, Billno, Typ, Un)
+            If Not PrnFail Then Za.fsUpdatePRINTFLAG(m_Constring, Id, 1)
+            If m_WsPort = "I" And Not PrnFail Then Za.fsUpdatePRINTMARK(m_Constring, Billno, Typ, Un)
+            w_report.Close()
+            w_report.Dispose()
 
         Else
             w_viewer.CrptV.ReportSource = w_report
@@ -573,6 +580,7 @@ Public Class EINV
 Err1:
         lblMsg.Text = Err.Description
         lblMsg.Refresh()
+        PrnFail = True
         Resume Next
     End Sub
     Private Sub View_BillRetail(ByVal Billno As String, ByVal Bdt As String, ByVal Typ As String, ByVal Opt As String, ByVal Hd As String, ByVal Un As String, ByVal Id As Double, ByVal Irn As String, ByVal Qrcode As String)
@@ -584,6 +592,7 @@ Err1:
       
         Dim uwsl As Integer
         Dim Za As New ClassServer
+        Dim PrnFail As Boolean = False
         uwsl = IIf(Nocopy > Val(TxtNoc.Text), Nocopy, Val(TxtNoc.Text))
         Dim w_report As New CrystalDecisions.CrystalReports.Engine.ReportDocument
         Dim ds3 As New DataTable
@@ -654,6 +663,7 @@ Err1:
         lblMsg.Text = "Printing Bill No. " & Billno
         lblMsg.Refresh()
         If ChkPrint.Checked = True Then
+            PrnFail = False
             w_report.PrintToPrinter(1, False, 1, 9999)
            
             If uwsl > 1 Then
@@ -663,8 +673,10 @@ Err1:
 
                 Next
             End If
-            Za.fsUpdatePRINTFLAG(m_Constring, Id, 1)
-            If m_WsPort = "I" Then Za.fsUpdatePRINTMARK(m_Constring, Billno, Typ, Un)
+            If Not PrnFail Then Za.fsUpdatePRINTFLAG(m_Constring, Id, 1)
+            If m_WsPort = "I" And Not PrnFail Then Za.fsUpdatePRINTMARK(m_Constring, Billno, Typ, Un)
+            w_report.Close()
+            w_report.Dispose()
 
         Else
             w_viewer.CrptV.ReportSource = w_report
@@ -679,6 +691,7 @@ Err1:
 Err1:
         lblMsg.Text = Err.Description
         lblMsg.Refresh()
+        PrnFail = True
         Resume Next
     End Sub
     Private Sub Get_Rpt(ByRef Ctl As System.Windows.Forms.ComboBox)
@@ -742,15 +755,17 @@ Err1:
             bmp = New Bitmap(qrImage)
             bmp.Save(TmpFile)
             bmp.Dispose()
+            qrImage.Dispose()
             PictureBox1.Load(TmpFile)
             oStream = New MemoryStream
             PictureBox1.Refresh()
             PictureBox1.Image.Save(oStream, System.Drawing.Imaging.ImageFormat.Png)
-            ' GetBuffer returns the stream's internal array, which can be longer than the PNG
-            ' bytes written.
-            buf = oStream.GetBuffer()
+            ' ToArray returns only the PNG bytes written to the stream.
+            buf = oStream.ToArray()
             Application.DoEvents()
+            Dim loadedImg As Image = PictureBox1.Image
             PictureBox1.Image = Nothing
+            loadedImg.Dispose()
 
             ' The QR image is stored before the report is built, because the templates read it
             ' from the QRIMage table.
