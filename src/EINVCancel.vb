@@ -131,7 +131,7 @@ Public Class EINVCancel
     Try
       Dim I, A As Integer
       For I = R To DgBarcode.Rows.Count - 1
-        If Trim(RnullS(DgBarcode.Rows(I).Cells("St_billno").Value)) = Trim(Txtsrch.Text) Then
+        If Trim(RnullS(DgBarcode.Rows(I).Cells("CrNo").Value)) = Trim(Txtsrch.Text) Then
           DgBarcode.Rows(I).Cells(2).Selected = True
           System.Windows.Forms.Application.DoEvents()
           DgBarcode.CurrentCell = DgBarcode.Rows(I).Cells(2)
@@ -216,7 +216,10 @@ Public Class EINVCancel
 
       httpResponse = httpWebRequest.GetResponse()
 
-      Dim responseDetail As String = New StreamReader(httpResponse.GetResponseStream()).ReadToEnd()
+      Dim responseDetail As String
+      Using reader As New StreamReader(httpResponse.GetResponseStream())
+        responseDetail = reader.ReadToEnd()
+      End Using
       httpResponse.Close() ' Mono frees the connection only on Close
       Dim responseList As EinvoiceResultModel = JsonConvert.DeserializeObject(Of EinvoiceResultModel)(responseDetail)
 
@@ -248,6 +251,8 @@ Public Class EINVCancel
 
 
       End If
+    Finally
+      If httpResponse IsNot Nothing Then httpResponse.Close()
     End Try
     Return s
   End Function
