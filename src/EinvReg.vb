@@ -381,7 +381,7 @@ NxtRw:
                         If c <> Totcols Then .Cells(r + 2, c + 1).value = Trim(RnullS(RptView.Rows(r).Cells(c).Value))
                         
                     Next c
-                    If RnullS(RptView.Rows(r).Cells(Totcols - 1).Value) = "*" Then
+                    If RnullS(RptView.Rows(r).Cells(Totcols).Value) = "*" Then
                         .Rows(r + 2, System.Reflection.Missing.Value).Font.FontStyle = "Bold"
                     End If
                 Next r
@@ -407,6 +407,7 @@ NxtRw:
 
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Restarting one row below the current row lets repeated clicks step through the matches.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Call Search(RptView.CurrentRow.Index + 1)
     End Sub
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
