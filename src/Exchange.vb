@@ -286,7 +286,7 @@ Public Class Exchange
         If e.KeyCode = Keys.Left Then
             txtBranch.Tag = "Y"
         End If
-        If e.KeyCode = Keys.Delete Then
+        If e.KeyCode = Keys.Delete AndAlso Not DgvItem.CurrentRow.IsNewRow Then
             If MsgBox("Delete Row", MsgBoxStyle.Information + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok Then
                 DgvItem.Rows.Remove(DgvItem.CurrentRow)
                 Call Calc_Total()
@@ -324,6 +324,7 @@ Public Class Exchange
         If e.KeyCode = Keys.F3 Then
             If sSrchFlg = "I" Then
                 LblError.Text = sender.Text
+                Call m_srchScrapMas(LblError)
                 DgvItem(1, DgvItem.CurrentRow.Index).Value = LblError.Text
                 sender.Text = LblError.Text
                 LblError.Text = ""
@@ -389,6 +390,8 @@ Public Class Exchange
         rptDoc.SetParameterValue("rate", "RM PRICE " & Trim(TransformN(Val(LblExrate.Text), 12, m_IDecpos, False, "")))
         ' Prints one uncollated copy of pages 1 to 999 straight to the printer, with no preview.
         rptDoc.PrintToPrinter(1, False, 1, 999)
+        rptDoc.Close()
+        rptDoc.Dispose()
     End Sub
 
     Private Sub cmdExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
