@@ -246,6 +246,7 @@ Partial Public Class GRct
         sqlstr = "ALTER Procedure Add_TRct" & vbCrLf
         sqlstr = sqlstr & "@vn float,@billno char(25),@billdt datetime,@sucod varchar(15),@typ smallint,@bc varchar(3),@Addamt float,@Lessamt float," & vbCrLf
         sqlstr = sqlstr & "@billtot float,@Disamt float,@Fri float,@Taxamt float,@editflag int,@nvn float output,@Ordno varchar(10),@crp int,@RctXML XML,@EXPENCE FLOAT,@coi float,@ODISPER FLOAT,@adjxml xml As" & vbCrLf
+        sqlstr = sqlstr & "set xact_abort on" & vbCrLf
         sqlstr = sqlstr & "set @nvn=@vn" & vbCrLf
         sqlstr = sqlstr & "begin tran " & vbCrLf
         sqlstr = sqlstr & "Begin" & vbCrLf
@@ -254,8 +255,8 @@ Partial Public Class GRct
         sqlstr = sqlstr & "if @editflag=0" & vbCrLf
         sqlstr = sqlstr & "begin" & vbCrLf
         sqlstr = sqlstr & " set @nvn=1" & vbCrLf
-        sqlstr = sqlstr & " if (select count(*) from trcthead) >0" & vbCrLf
-        sqlstr = sqlstr & "    select @nvn = max(isnull(TRH_vn,0))+1 from Trcthead with (nolock)" & vbCrLf
+        sqlstr = sqlstr & " if (select count(*) from trcthead with (updlock, holdlock)) >0" & vbCrLf
+        sqlstr = sqlstr & "    select @nvn = max(isnull(TRH_vn,0))+1 from Trcthead with (updlock, holdlock)" & vbCrLf
         sqlstr = sqlstr & "End" & vbCrLf
         sqlstr = sqlstr & vbTab & "DECLARE @handle INT" & vbCrLf
         sqlstr = sqlstr & "if exists (select * from dbo.sysobjects where id = object_id(N'dbo.#TempSpRct') and OBJECTPROPERTY(id, N'IsUserTable') = 1)" & vbCrLf
@@ -285,6 +286,7 @@ Partial Public Class GRct
         sqlstr = sqlstr & "EXEC sp_xml_preparedocument @handle OUTPUT, @adjXML" & vbCrLf
         sqlstr = sqlstr & "SELECT * Into #Tempadj FROM OPENXML (@handle, 'DocumentElement/Table', 2) WITH " & vbCrLf
         sqlstr = sqlstr & "(ac_cod varchar(15),ac_amt FLOAT,ac_rem  varchar(25))" & vbCrLf
+        sqlstr = sqlstr & "EXEC sp_xml_removedocument @handle" & vbCrLf
         ' Adjustments for the voucher are replaced in full from @adjxml. An empty document leaves
         ' the voucher with no adjustments.
         sqlstr = sqlstr & "Delete From Trctadj Where ra_vn = @nvn " & vbCrLf
