@@ -151,7 +151,7 @@ Partial Public Class GRct
             EQTY = Val(TxtEqty.Text) * rnull(DgvPack.Item(0, DgvPack.CurrentRow.Index).Value)
             TxtEqty.Tag = EQTY
             DgvPack.Visible = False
-            TxtAmt.Text = TransformN(EQTY * Val(TxtTps.Text) / IIf(Val(TxtPtax.Text) = 0, 1, Val(TxtPtax.Text)), 12, m_IDecpos)
+            TxtAmt.Text = TransformN(EQTY * Val(TxtPrt.Text) / IIf(ProData.CPM_UN = 0, 1, ProData.CPM_UN), 12, m_IDecpos)
             TxtFrq.Focus()
         End If
     End Sub
@@ -176,7 +176,7 @@ Partial Public Class GRct
         EQTY = Val(TxtEqty.Text) * rnull(DgvPack.Item(0, DgvPack.CurrentRow.Index).Value)
         TxtEqty.Tag = EQTY
         DgvPack.Visible = False
-        TxtAmt.Text = TransformN(EQTY * Val(TxtTps.Text) / IIf(Val(TxtPtax.Text) = 0, 1, Val(TxtPtax.Text)), 12, m_IDecpos)
+        TxtAmt.Text = TransformN(EQTY * Val(TxtPrt.Text) / IIf(ProData.CPM_UN = 0, 1, ProData.CPM_UN), 12, m_IDecpos)
     End Sub
     Private Sub TxtSrt_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TxtSrt.Validating
         On Error Resume Next
@@ -416,7 +416,10 @@ Partial Public Class GRct
         ProData.CPM_EDIT = IIf(Nogroup = True, 1, 0)
         ' The code returned by the save replaces TxtPc and is written into column 1 of the row
         ' that triggered the panel.
-        TxtPc.Text = ProDataFn.AddProMasGRCT(ProData)
+        Err.Clear()
+        Dim NewCode As String = ProDataFn.AddProMasGRCT(ProData)
+        If Err.Number <> 0 Or Len(Trim(NewCode)) = 0 Then MsgBox("Product not saved: " & Err.Description) : Exit Sub
+        TxtPc.Text = NewCode
         ProData.CPM_COD = TxtPc.Text
         DgvItem.Item(1, NewProdRow).Value = ProData.CPM_COD
         NewProd = False
