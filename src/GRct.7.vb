@@ -62,6 +62,7 @@ Partial Public Class GRct
             Comdata.CCM_NM = Trim(LblCompany.Text)
             txtcompany.Text = ComdataFn.InsertdataGRCT(Comdata)
         End If
+        BtnAddcom.Tag = ""
     End Sub
 
     Private Sub CmdUexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -415,13 +416,17 @@ Partial Public Class GRct
     End Sub
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         On Error Resume Next
-        Dim i As Integer
+        Dim i As Integer, k As Integer = -1
 
         For i = 0 To DgBarcode.Rows.Count - 1
-            ' Each nonzero selling rate is copied into column 9 of the item row with the same
-            ' index. A zero rate leaves the item's rate untouched.
+            ' Each nonzero selling rate is copied into column 9 of the item row it was built
+            ' from. A zero rate leaves the item's rate untouched.
+            k = k + 1
+            Do While k < DgvItem.Rows.Count AndAlso rnull(DgvItem(3, k).Value) + rnull(DgvItem(11, k).Value) = 0
+                k = k + 1
+            Loop
             If rnull(DgBarcode(7, i).Value) = 0 Then Continue For
-            DgvItem(9, i).Value = rnull(DgBarcode(7, i).Value)
+            DgvItem(9, k).Value = rnull(DgBarcode(7, i).Value)
         Next
         FraBarcode.Visible = False
         DgvItem.Focus()
