@@ -254,8 +254,11 @@ Public Class GSTProdPurchase
     Private Sub BtnGenerate_Click(sender As Object, e As System.EventArgs) Handles BtnGenerate.Click
         ' Disabled while loading so a second click cannot start another load.
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
 
 
     End Sub
