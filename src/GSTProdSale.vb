@@ -341,7 +341,9 @@ Public Class GSTProdSale
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' The search resumes on the row after the current one, so a second match in the same row
         ' is skipped.
-        Search(RptView.CurrentRow.Index + 1)
+        If RptView.CurrentRow IsNot Nothing Then
+            Search(RptView.CurrentRow.Index + 1)
+        End If
     End Sub
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
     ' StartupPath/CSV/<form class>.csv.
