@@ -355,6 +355,7 @@ Public Class GSTR1B2B
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Find Next starts on the row after the current one, so further matches in the current row
         ' are skipped.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
 
