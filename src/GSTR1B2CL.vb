@@ -291,6 +291,7 @@ Public Class GSTR1B2CL
     End Sub
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Find Next resumes one row after the current row.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Call Search(RptView.CurrentRow.Index + 1)
     End Sub
 
