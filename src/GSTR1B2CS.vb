@@ -31,7 +31,7 @@ Public Class GSTR1B2CS
         Try
             K = 0
             For I = R To RptView.Rows.Count - 1
-                For J = 0 To 6
+                For J = 0 To RptView.Columns.Count - 1
                     ' Case-insensitive substring match. Exit For leaves only the column loop, so K
                     ' stops the row loop at the first hit; any exception ends the search quietly.
                     If RnullS(RptView.Item(J, I).Value).ToString.ToUpper.Contains(Txtsrch.Text.ToUpper) And RptView.Item(J, I).Visible Then
@@ -271,6 +271,7 @@ Public Class GSTR1B2CS
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Starts at the row after the current one, so later columns of the current row are
         ' skipped.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
