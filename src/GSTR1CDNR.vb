@@ -248,8 +248,11 @@ Partial Public Class GSTR1CDNR
         ' The button is disabled while loading, so a second click cannot start an overlapping
         ' load.
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
 
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
