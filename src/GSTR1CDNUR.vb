@@ -519,7 +519,7 @@ Public Class GSTR1CDNUR
     Private Sub BtnNextSrch_Click(sender As System.Object, e As System.EventArgs) Handles BtnNextSrch.Click
         ' The next search starts one row below the current one, so further matches later in the
         ' same row are passed over.
-        Call Search(Me.RptView.CurrentRow.Index + 1)
+        If Me.RptView.CurrentRow IsNot Nothing Then Call Search(Me.RptView.CurrentRow.Index + 1)
     End Sub
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
     ' StartupPath/CSV/<form class>.csv.
