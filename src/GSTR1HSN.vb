@@ -363,7 +363,8 @@ Partial Public Class GSTR1HSN
 
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' The next search resumes on the row after the current one, so later matches in the same
-        ' row are not reached. A current row must exist.
+        ' row are not reached. Without a current row nothing is searched.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
 
