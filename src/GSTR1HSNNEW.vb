@@ -329,6 +329,7 @@ Public Class GSTR1HSNNEW
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' The search resumes at the row after the current one, so any further match in the current
         ' row is never visited.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Call Search(RptView.CurrentRow.Index + 1)
     End Sub
 
