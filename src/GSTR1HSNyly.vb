@@ -362,6 +362,7 @@ Public Class GSTR1HSNyly
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' The search resumes on the row after the current one, so further matches in the same row
         ' are skipped.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
 
