@@ -62,13 +62,14 @@ Public Class GSTR2
         TestDt.Columns.Add(New DataColumn("G2B_CESS", GetType(String)))
         TestDt.Columns.Add(New DataColumn("G2B_SUPPLIER", GetType(String)))
 
+        Dim TXTPATH As String
         Dim ExcelObj As Excel.Application = New Excel.ApplicationClass
+        Try
         Dim BooK As Excel.Workbook = ExcelObj.Workbooks.Open(txtloc.Text)
 
         ' Worksheets is indexed by 1-based position. Val reads only the leading digits, so "4a"
         ' gives sheet 4, and blank text gives 0.
         Dim STR_SHEET As Excel.Worksheet = BooK.Worksheets(Val(TxtSheet.Text))
-        Dim TXTPATH As String
         Dim i As Integer
         Dim ROWSHE As Integer = Val(Txtrow.Text)
         ' The loop stops at the used-range row count, counted from Txtrow. The designer default of
@@ -81,6 +82,9 @@ Public Class GSTR2
             TestDt.Rows.Add(RnullS(STR_SHEET.Cells(i, 1).value), RnullS(STR_SHEET.Cells(i, 3).value), Mid(RnullS(STR_SHEET.Cells(i, 5).value), 7, 4) & "/" & Mid(RnullS(STR_SHEET.Cells(i, 5).value), 4, 2) & "/" & Mid(RnullS(STR_SHEET.Cells(i, 5).value), 1, 2), Mid(RnullS(STR_SHEET.Cells(i, 16).value), 7, 4) & "/" & Mid(RnullS(STR_SHEET.Cells(i, 16).value), 4, 2) & "/" & Mid(RnullS(STR_SHEET.Cells(i, 16).value), 1, 2), rnull(STR_SHEET.Cells(i, 6).value), rnull(STR_SHEET.Cells(i, 9).value), rnull(STR_SHEET.Cells(i, 10).value), rnull(STR_SHEET.Cells(i, 11).value), rnull(STR_SHEET.Cells(i, 12).value), rnull(STR_SHEET.Cells(i, 13).value), rnull(STR_SHEET.Cells(i, 14).value), RnullS(STR_SHEET.Cells(i, 2).value))
         Next
         ExcelObj.Workbooks.Close()
+        Finally
+            ExcelObj.Quit()
+        End Try
         ' DataTable.WriteXml throws when TableName is empty, so the name must be set before
         ' writing.
         TestDt.TableName = "Table"
@@ -118,6 +122,7 @@ Public Class GSTR2
         Dim filePath As String = txtloc.Text
         Dim reader As StreamReader = File.OpenText(filePath)
         Dim json As String = reader.ReadToEnd()
+        reader.Close()
         Dim root As RootObject = JsonConvert.DeserializeObject(Of RootObject)(json)
         Dim tot_igst As Double = 0
         Dim tot_cgst As Double = 0
@@ -128,7 +133,7 @@ Public Class GSTR2
         Dim fp As String = root.fp
         Dim cdnList As List(Of Cdn) = root.cdn
         Dim gstin As String = root.gstin
-        For Each ic As B2b In b2bList
+        For Each ic As B2b In If(b2bList, New List(Of B2b))
             dtrow = dt.NewRow()
             dtrow("fp") = RnullS(fp)
             dtrow("gstin") = RnullS(gstin)
@@ -171,9 +176,9 @@ Public Class GSTR2
                     dtrow("updby") = RnullS(it.updby)
                     dtrow("val") = rnull(it.val)
                     Dim itm_det As ItmDet = item.itm_det
-                    ' csamt and rt go through rnullsi because their dt columns are Integer.
+                    ' rt goes through rnullsi because its dt column is Integer.
                     dtrow("samt") = rnull(itm_det.samt)
-                    dtrow("csamt") = rnullsi(itm_det.csamt)
+                    dtrow("csamt") = rnull(itm_det.csamt)
                     dtrow("rt") = rnullsi(itm_det.rt)
                     dtrow("txval") = rnull(itm_det.txval)
                     dtrow("camt") = rnull(itm_det.camt)
@@ -220,9 +225,8 @@ Public Class GSTR2
                         dtrow1("samt") = rnull(itm_det.samt)
                         dtrow1("csamt") = rnull(itm_det.csamt)
                         dtrow1("rt") = rnullsi(itm_det.rt)
-                        ' txval is an Integer column in dt1, unlike dt, so fractional values are
-                        ' rounded here.
-                        dtrow1("txval") = rnullsi(itm_det.txval)
+                        ' txval is a Double column in dt1, as in dt.
+                        dtrow1("txval") = rnull(itm_det.txval)
                         dtrow1("camt") = rnull(itm_det.camt)
                         dt1.Rows.Add(dtrow1)
                     Next
@@ -242,14 +246,15 @@ Public Class GSTR2
             MessageBox.Show(msg)
         End If
 
-        ' msg holds the invoice result. When credit-note rows exist it is replaced, so only the
-        ' credit-note result is shown. Otherwise the invoice result is shown here.
+        ' msg holds the invoice result. When credit-note rows exist it is shown first and then
+        ' replaced by the credit-note result. Otherwise the invoice result is shown here.
         If dt1.Rows.Count > 0 Then
             Dim sw As New System.IO.StringWriter
             Dim tes As New DataTable
             tes = dt1
             tes.TableName = "Table"
             tes.WriteXml(sw)
+            If msg <> "" Then MessageBox.Show(msg)
             msg = clsobjgstr2.AddGSTR2_salereturn(sw.ToString)
             MessageBox.Show(msg)
         Else
@@ -258,8 +263,7 @@ Public Class GSTR2
     End Sub
 
     ''' <summary>
-    ''' Column types differ between the two tables. csamt is Integer in dt but Double in dt1, and
-    ''' txval is the other way round.
+    ''' Column types match between the two tables. csamt and txval are Double in both.
     ''' </summary>
     Public Sub colunmfix()
         dt = New DataTable
@@ -277,7 +281,7 @@ Public Class GSTR2
         dt.Columns.Add("updby", GetType(String))
         dt.Columns.Add("num", GetType(Integer))
         dt.Columns.Add("samt", GetType(Double))
-        dt.Columns.Add("csamt", GetType(Integer))
+        dt.Columns.Add("csamt", GetType(Double))
         dt.Columns.Add("rt", GetType(Integer))
         dt.Columns.Add("txval", GetType(Double))
         dt.Columns.Add("camt", GetType(Double))
@@ -299,7 +303,7 @@ Public Class GSTR2
         dt1.Columns.Add("samt", GetType(Double))
         dt1.Columns.Add("csamt", GetType(Double))
         dt1.Columns.Add("rt", GetType(Integer))
-        dt1.Columns.Add("txval", GetType(Integer))
+        dt1.Columns.Add("txval", GetType(Double))
         dt1.Columns.Add("camt", GetType(Double))
 
     End Sub

@@ -22,6 +22,10 @@ Namespace Global.Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        Public Sub Quit()
+            Workbooks.Close()
+        End Sub
+
         Private Sub SaveAll(sender As Object, e As EventArgs)
             RemoveHandler System.Windows.Forms.Application.Idle, AddressOf SaveAll
             For Each b In Workbooks.List.Where(Function(w) w.Path Is Nothing)
