@@ -74,8 +74,13 @@ Public Class GSTR2MATCH
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         ' The button stays disabled while the report is built, which blocks a second click.
         BtnPrint.Enabled = False
-        View_SalesManWise()
-        BtnPrint.Enabled = True
+        Try
+            View_SalesManWise()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            BtnPrint.Enabled = True
+        End Try
 
     End Sub
     Public Sub Load_Details()
@@ -361,7 +366,7 @@ Public Class GSTR2MATCH
                 J = 0
                 ' Only columns 0 to 6 are checked, so a match in a later column of the unmatched
                 ' grid is not found.
-                For J = 0 To 6
+                For J = 0 To Math.Min(6, RptView.ColumnCount - 1)
                     ' The match is case-insensitive through ToUpper. An empty search box matches
                     ' the first cell checked, because Contains with an empty string is always
                     ' true.
@@ -392,6 +397,7 @@ Public Class GSTR2MATCH
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Find Next starts at the row after the current one, so a second match in the same row is
         ' passed over.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
 
