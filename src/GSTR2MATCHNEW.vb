@@ -71,7 +71,11 @@ Public Class GSTR2MATCHNEW
         ' The button is disabled while the report is built, so a second click cannot start another
         ' build.
         BtnPrint.Enabled = False
-        Call View_SalesManWise()
+        Try
+            Call View_SalesManWise()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
         BtnPrint.Enabled = True
     End Sub
 
@@ -509,7 +513,11 @@ cont:
                 If BtnMissingours.Tag = "Y" Then
                     .Cells(3, 1).value = "Missing From Our side From " & Format(DtpFr.Value, "dd-MM-yyyy") & " To " & Format(DtpTo.Value, "dd-MM-yyyy")
                 ElseIf BtnMissingTheirs.Tag = "Y" Then
-                    .Cells(3, 1).value = "Missing From Their side From " & Format(DtpFr.Value, "dd-MM-yyyy") & " To " & Format(DtpTo.Value, "dd-MM-yyyy")
+                    If ChkFdt.Checked = True Then
+                        .Cells(3, 1).value = "Missing From Their side From " & Format(Dtpfdtf.Value, "dd-MM-yyyy") & " To " & Format(DtpFdtt.Value, "dd-MM-yyyy")
+                    Else
+                        .Cells(3, 1).value = "Missing From Their side From " & Format(DtpFr.Value, "dd-MM-yyyy") & " To " & Format(DtpTo.Value, "dd-MM-yyyy")
+                    End If
                 ElseIf BtnUnmatched.Tag = "Y" Then
                     .Cells(3, 1).value = "Values Mismatch From " & Format(DtpFr.Value, "dd-MM-yyyy") & " To " & Format(DtpTo.Value, "dd-MM-yyyy")
                 End If
@@ -586,6 +594,7 @@ cont:
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' The search starts on the row after the current one, so further hits in the same row are
         ' skipped.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnMissingours.Click
