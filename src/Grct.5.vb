@@ -314,13 +314,13 @@ Partial Public Class GRct
         For i = 0 To DgvItem.Rows.Count - 1
             If Len(Trim(RnullS(DgvItem(1, i).Value))) <> 0 Then
                 ' Spreads the bill-level additions, deductions and expenses over this item in
-                ' proportion to its net value. The result is divided by column 3 plus column 11 to
-                ' give a per-unit landed cost. Example: item 1000, bill ratio 1.05, quantities 10
+                ' proportion to its net value. The result is divided by column 3 plus column 11 (1
+                ' when both are zero) to give a per-unit landed cost. Example: item 1000, bill ratio 1.05, quantities 10
                 ' + 0 gives 105. A selling rate of 105 or less blocks the save.
                 Itmamt = rnull(DgvItem(16, i).Value) + rnull(DgvItem(19, i).Value) - rnull(DgvItem(18, i).Value)
                 Sellrate = Val(LblTot.Text) + Val(TxtAdd.Text) - Val(TxtLess.Text) - Val(LblDis.Text) + Val(LblTax.Text) + Val(TxtExp.Text)
                 Itmamt = (Sellrate / (Val(LblTot.Text) - Val(LblDis.Text) + Val(LblTax.Text))) * Itmamt
-                Itmamt = Math.Round(Itmamt / ((rnull(DgvItem(3, i).Value) + rnull(DgvItem(11, i).Value))), m_IDecpos)
+                Itmamt = Math.Round(Itmamt / IIf(rnull(DgvItem(3, i).Value) + rnull(DgvItem(11, i).Value) = 0, 1, rnull(DgvItem(3, i).Value) + rnull(DgvItem(11, i).Value)), m_IDecpos)
                 If rnull(DgvItem.Rows(i).Cells("TRD_SRT").Value) <= Itmamt Then
                     MsgBox("Selling Rate is Less than Buying Rate for item " & Trim(RnullS(DgvItem(2, i).Value)))
                     DgvItem.Focus()
