@@ -6,6 +6,7 @@ Public Class Groupmaster
     Dim GrdataFn As New ClassGrmasFn
     Dim Dbservice1 As New ClassServer
     Private Sub Transalator()
+        Dim typ As Integer = Cmbtyp.SelectedIndex
         If m_Language = "E" Then
             FraAra.Visible = False
             FraEng.Visible = True
@@ -32,6 +33,7 @@ Public Class Groupmaster
             Cmbtyp.Items.Add("الدخل")
             Cmbtyp.Items.Add("النفقات")
         End If
+        Cmbtyp.SelectedIndex = typ
         M_Transalator(Me)
     End Sub
     Private Sub cmdExit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdExit.Click
