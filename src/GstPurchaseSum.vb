@@ -23,10 +23,13 @@ Public Class GstPurchaseSum
         Clearall()
     End Sub
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
-        ' Re-enabled only if the report call returns without an exception.
+        ' Re-enabled when the report call finishes, whether or not it throws.
         Me.BtnPrint.Enabled = False
-        Call View_SalesManWise()
-        Me.BtnPrint.Enabled = True
+        Try
+            Call View_SalesManWise()
+        Finally
+            Me.BtnPrint.Enabled = True
+        End Try
     End Sub
     Sub View_SalesManWise()
         Dim objRpt As New Rpt_Viewer
