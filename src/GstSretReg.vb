@@ -513,6 +513,7 @@ Public Class GstSretReg
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' The search starts at the row after the current one, so further hits in the same row are
         ' skipped.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Call Search(RptView.CurrentRow.Index + 1)
     End Sub
 
