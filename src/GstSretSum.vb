@@ -21,8 +21,11 @@ Public Class GstSretSum
     End Sub
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         BtnPrint.Enabled = False
-        View_SalesManWise()
-        BtnPrint.Enabled = True
+        Try
+            View_SalesManWise()
+        Finally
+            BtnPrint.Enabled = True
+        End Try
     End Sub
     Public Sub View_SalesManWise()
         Dim Rvr As New Rpt_Viewer
