@@ -25,10 +25,13 @@ Public Class GstSummary
     End Sub
 
     Private Sub BtnPrint_Click(sender As System.Object, e As System.EventArgs) Handles BtnPrint.Click
-        ' Disabled during the run to block repeat clicks. An exception leaves it disabled.
+        ' Disabled during the run to block repeat clicks. It is re-enabled even after an exception.
         BtnPrint.Enabled = False
-        Call View_SalesManWise()
-        BtnPrint.Enabled = True
+        Try
+            Call View_SalesManWise()
+        Finally
+            BtnPrint.Enabled = True
+        End Try
     End Sub
 
     Public Sub View_SalesManWise()
