@@ -244,8 +244,11 @@ Public Class HSNInward
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
         ' Disabled while the load runs, so a second click cannot start another load.
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
 
     End Sub
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
@@ -352,7 +355,7 @@ Public Class HSNInward
     End Sub
 
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
-        Search(RptView.CurrentRow.Index + 1)
+        If RptView.CurrentRow IsNot Nothing Then Search(RptView.CurrentRow.Index + 1)
     End Sub
 
 
