@@ -309,6 +309,7 @@ Public Class HSNValidate
     End Sub
 
     Private Sub BtnNextSrch_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnNextSrch.Click
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
 
