@@ -153,6 +153,8 @@ Public Class JV
                      0.0, 0.0, Code, dbtcr, DbService1)
             End If
         Catch
+            ColGrid.Tag = ""
+            MessageBox.Show(Err.Description)
         End Try
     End Sub
     Private Sub ClearColgrid()
@@ -768,6 +770,7 @@ nextpbill:
                 If DgvVehicle.CurrentCell.ColumnIndex = 5 Then
                     If m_Sysc.Boutstanding Then
                         If Trim(RnullS(DgvVehicle(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SD" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(5, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos, False, "")
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, _
                                     Trim(RnullS(DgvVehicle(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "1")
@@ -778,6 +781,7 @@ nextpbill:
                 If DgvVehicle.CurrentCell.ColumnIndex = 4 Then
                     If m_Sysc.BPayment Then
                         If Trim(RnullS(DgvVehicle(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SC" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(4, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos, False, "")
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, _
                                       Trim(RnullS(DgvVehicle(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "2")
