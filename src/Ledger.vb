@@ -282,6 +282,7 @@ Public Class Ledger
     End Sub
     Private Sub RptView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RptView.KeyDown
         If e.KeyCode <> Keys.Enter Then Exit Sub
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         If rnull(RptView.Rows(RptView.CurrentRow.Index).Cells("s_vou").Value) <> 0 Then
             Select Case RnullS(RptView.Rows(RptView.CurrentRow.Index).Cells("s_vtyp").Value)
                 Case "01"
