@@ -33,6 +33,7 @@ Public Class Mail_Frm
     Dim rowToSelect As DataGridViewRow
     Dim Cusdata As New ClassCustomer
     Dim CusdataFn As New ClassCustomerFn
+    Dim m_FromSet As Boolean
 
     Private Sub Search_Frm_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         WindowState = FormWindowState.Normal
@@ -52,16 +53,19 @@ Public Class Mail_Frm
     End Sub
     Private Sub Search_Frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         m_SetHeading = False
-        ' Load runs when the form is first shown, so it replaces any account and password set
-        ' earlier through Sendmail with the stored ones.
-        Me.LblFrom.Text = m_Gmailac
-        Me.LblFrom.Tag = m_GmailPwd
+        ' Load runs when the form is first shown, so it fills in the stored account and password
+        ' only when none were set earlier through Sendmail.
+        If Not m_FromSet Then
+            Me.LblFrom.Text = m_Gmailac
+            Me.LblFrom.Tag = m_GmailPwd
+        End If
     End Sub
     ''' <summary>
     ''' This only fills the fields; nothing goes out until MailSend runs. Fil becomes attachment 1.
     ''' </summary>
     Public Function Sendmail(ByVal Gmailacc As String, ByVal Gpwd As String, ByVal Subject As String, ByVal Fil As String, ByVal Toad As String, ByVal Cpy As String, ByVal Body As String) As Boolean
         LblFrom.Text = Gmailacc
+        m_FromSet = True
         TxtTo.Text = Toad
         TxtCC.Text = Cpy
         LblFrom.Tag = Gpwd
@@ -115,10 +119,13 @@ Public Class Mail_Frm
                 attachment = New System.Net.Mail.Attachment(Trim(Me.LinkLbl4.Tag))
                 mailmsg.Attachments.Add(attachment)
             End If
-            Mailcli.Send(mailmsg)
-            ' Disposing the attachments closes the files they read, so the chosen files are not
-            ' left locked.
-            mailmsg.Attachments.Dispose()
+            Try
+                Mailcli.Send(mailmsg)
+            Finally
+                ' Disposing the attachments closes the files they read, so the chosen files are not
+                ' left locked.
+                mailmsg.Attachments.Dispose()
+            End Try
             MsgBox("Mail Sent")
             ' The slots are cleared only after a successful send. On any failure the Catch leaves
             ' them as they are, so the user can retry.
@@ -147,7 +154,7 @@ Public Class Mail_Frm
     End Sub
 
     Private Sub CmdAttach_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAttach.Click
-        Me.OpenFileDialog1.ShowDialog()
+        If Me.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Me.TxtFilename.Text = Me.OpenFileDialog1.FileName
         Me.TxtFilename.Tag = Me.OpenFileDialog1.SafeFileName
         Me.TxtBody.Tag = Me.OpenFileDialog1.FileName
@@ -185,25 +192,25 @@ Public Class Mail_Frm
         End If
     End Sub
     Private Sub LinkLblA1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLblA1.LinkClicked
-        Me.OpenFileDialog1.ShowDialog()
+        If Me.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Me.LinkLblA1.Text = Me.OpenFileDialog1.FileName
         Me.TxtBody.Tag = Me.OpenFileDialog1.FileName
     End Sub
 
     Private Sub LinkLblA2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLblA2.LinkClicked
-        Me.OpenFileDialog1.ShowDialog()
+        If Me.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Me.LinkLblA2.Text = Me.OpenFileDialog1.FileName
         Me.LinkLblA2.Tag = Me.OpenFileDialog1.FileName
     End Sub
 
     Private Sub LinkLblA3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLblA3.LinkClicked
-        Me.OpenFileDialog1.ShowDialog()
+        If Me.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Me.LinkLblA3.Text = Me.OpenFileDialog1.FileName
         Me.LinkLblA3.Tag = Me.OpenFileDialog1.FileName
     End Sub
 
     Private Sub LinkLbl4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLbl4.LinkClicked
-        Me.OpenFileDialog1.ShowDialog()
+        If Me.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Me.LinkLbl4.Text = Me.OpenFileDialog1.FileName
         Me.LinkLbl4.Tag = Me.OpenFileDialog1.FileName
     End Sub
