@@ -392,7 +392,7 @@ Partial Public Class Mainform
             End If
         End If
         If e.ClickedItem.Name = "Opening_Entry" Then
-            If Not ChkForm_Loaded("Grct") Then
+            If Not ChkForm_Loaded("OpEntry") Then
                 Dim F As New OpEntry
                 F.MdiParent = Me
                 F.Show()
