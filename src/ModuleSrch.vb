@@ -80,7 +80,7 @@ Module ModuleSrch
             SqlStr = "SELECT cu_name,cu_place,cu_mobile,cu_eclmproviderid FROM cusmas with (nolock) where " & Filt
         End If
         SrchHead = "Customer                                 |Place                |Mobile No.         |ID             "
-        SrchItem(0) = "cu_name" : SrchItem(1) = "cu_add3" : SrchItem(2) = "cu_mob" : SrchItem(3) = "cu_eclmproviderid"
+        SrchItem(0) = "cu_name" : SrchItem(1) = "cu_place" : SrchItem(2) = "cu_mobile" : SrchItem(3) = "cu_eclmproviderid"
         Frm_Obj = New Search_Frm() : Frm_Obj.RtnControl = Ctl
         Frm_Obj.SearchData(SqlStr, "cu_name", "cu_name", Ctl.Text, 3, SrchHead, SrchItem, "D", "N", -1) : Frm_Obj.ShowDialog()
     End Sub
@@ -94,7 +94,7 @@ Module ModuleSrch
             SqlStr = "SELECT cu_name,cu_place,cu_mobile,cu_eclmpairid FROM cusmas with (nolock) where " & Filt
         End If
         SrchHead = "Customer                                 |Place                |Mobile No.         |ID             "
-        SrchItem(0) = "cu_name" : SrchItem(1) = "cu_add3" : SrchItem(2) = "cu_mob" : SrchItem(3) = "cu_eclmpairid"
+        SrchItem(0) = "cu_name" : SrchItem(1) = "cu_place" : SrchItem(2) = "cu_mobile" : SrchItem(3) = "cu_eclmpairid"
         Frm_Obj = New Search_Frm() : Frm_Obj.RtnControl = Ctl
         Frm_Obj.SearchData(SqlStr, "cu_name", "cu_name", Ctl.Text, 3, SrchHead, SrchItem, "D", "N", -1) : Frm_Obj.ShowDialog()
     End Sub
@@ -149,7 +149,7 @@ Module ModuleSrch
 
         Dim SqlStr$ = "SELECT g_pnm,g_cod,g_dosage,g_pkg,g_Status,g_gennm FROM greenrain with (nolock)  "
         SrchHead = "Name                                 |Code        |<Dosage           |<Pkg    |<Status    |<Generic                  "
-        SrchItem(0) = "g_pnm" : SrchItem(1) = "g_cod" : SrchItem(3) = "g_dosage" : SrchItem(4) = "g_pkg" : SrchItem(5) = "g_status" : SrchItem(6) = "g_gennm"
+        SrchItem(0) = "g_pnm" : SrchItem(1) = "g_cod" : SrchItem(2) = "g_dosage" : SrchItem(3) = "g_pkg" : SrchItem(4) = "g_status" : SrchItem(5) = "g_gennm"
         Frm_Obj = New Search_Frm() : Frm_Obj.RtnControl = Pctrl
         Frm_Obj.SearchData(SqlStr, "g_pnm", "g_pnm", Pctrl.Text, 1, SrchHead, SrchItem, "D", "N", -1) : Frm_Obj.ShowDialog()
     End Sub
@@ -159,7 +159,7 @@ Module ModuleSrch
 
         Dim SqlStr$ = "select DDC_TRADENAME,DDC_CODE ,DDC_INGREDIENTSTRENGTH,DDC_DOSAGEFORMPACKAGE,str(DDC_PACKAGEPRICE,2) Price,DDC_STATUS from DDCMAS with (nolock) "
         SrchHead = "Name                                 |Code        |Strength            |<Dosage       |Price     |Status              "
-        SrchItem(0) = "ddc_tradename" : SrchItem(1) = "ddc_code" : SrchItem(3) = "ddc_ingredientstrength" : SrchItem(4) = "ddc_dosageformpackage" : SrchItem(5) = "price" : SrchItem(6) = "ddc_status"
+        SrchItem(0) = "ddc_tradename" : SrchItem(1) = "ddc_code" : SrchItem(2) = "ddc_ingredientstrength" : SrchItem(3) = "ddc_dosageformpackage" : SrchItem(4) = "price" : SrchItem(5) = "ddc_status"
         Frm_Obj = New Search_Frm() : Frm_Obj.RtnControl = Pctrl
         Frm_Obj.SearchData(SqlStr, "ddc_tradename", "ddc_tradename", Pctrl.Text, 1, SrchHead, SrchItem, "D", "N", -1) : Frm_Obj.ShowDialog()
     End Sub
@@ -213,7 +213,7 @@ Module ModuleSrch
 
         Dim SqlStr$ = "SELECT dos_edes,dos_ades,dos_cod FROM dosage with (nolock)  "
         SrchHead = "Name                                        |Arabic                                    |Code        "
-        SrchItem(0) = "dos_edes" : SrchItem(1) = "dos_ades" : SrchItem(2) = "ai_cod"
+        SrchItem(0) = "dos_edes" : SrchItem(1) = "dos_ades" : SrchItem(2) = "dos_cod"
         Frm_Obj = New Search_Frm() : Frm_Obj.RtnControl = Pctrl
         Frm_Obj.SearchData(SqlStr, "dos_edes", "dos_edes", Pctrl.Text, 2, SrchHead, SrchItem, "D", "N", -1) : Frm_Obj.ShowDialog()
     End Sub
