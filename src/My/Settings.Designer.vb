@@ -55,8 +55,8 @@ Namespace My
         
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=db-server.example;Initial Catalog=cmu1y1;Persist Security Info=True;User ID=sa"& _ 
-            ";Password=<password>"),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=db-server.example;Initial Catalog=cmu1y1;Integrated Security=True"& _ 
+            ""),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
         Public ReadOnly Property cmu1y1ConnectionString() As String
             Get
