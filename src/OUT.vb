@@ -278,13 +278,13 @@ Public Class OUT
                 ' right only if its rows come consecutively. A party that reappears later starts a
                 ' second group.
                 If Pcod <> Trim(RnullS(E1("ac_cod"))) Then
-                    ' A Total row is written on a party change only when the running balance is
-                    ' nonzero.
-                    If Tout <> 0 Then
+                    ' A Total row is written on every party change after the first party, and the
+                    ' running totals start again for the new party.
+                    If Pcod <> "" Then
                         Code_Total()
-                        Tout = 0
-                        Tamt = 0
                     End If
+                    Tout = 0
+                    Tamt = 0
                     Pnm = Trim(RnullS(E1("ac_nm"))) & " " & Trim(RnullS(E1("ac_pl")))
                     Pac = Trim(RnullS(E1("ac_cod")))
                 Else
