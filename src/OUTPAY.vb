@@ -235,9 +235,9 @@ Public Class OUTPAY
                     ' totals are still reset for the next supplier.
                     If Tout <> CDbl(0) Then
                         Code_Total()
-                        Tout = 0
-                        Tamt = 0
                     End If
+                    Tout = 0
+                    Tamt = 0
                     itm = Trim(RnullS(dbrow("ac_nm"))) & " " & Trim(RnullS(dbrow("ac_pl")))
                     Acnm = Trim(RnullS(dbrow("ac_cod")))
                 Else
