@@ -227,10 +227,17 @@ Partial Public Class OpEntry
         On Error Resume Next
         DgvItem.Tag = "Y"
         Calc_Total()
+        On Error GoTo NotSaved
         ' Setdata always returns True, so the insert is always attempted.
         If Setdata() Then
             RctdataFn.InsertdataOp(RctData)
         End If
+        Exit Sub
+NotSaved:
+        ' The callers skip errors, so a failed save is told here, and a voucher number of 0
+        ' keeps the lines on screen.
+        MsgBox(Err.Description)
+        RctData.Trhvn = 0
     End Sub
     ''' <summary>
     ''' Copies the grid lines and header fields into RctData for saving.
