@@ -225,9 +225,9 @@ Partial Public Class OpEntry
         If e.KeyCode = Keys.Escape Then
             If MsgBox("Do You Want to Exit", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = vbYes Then
 
-                ' Escape saves only when the grid has more than two rows. With fewer, exiting
-                ' drops the lines.
-                If DgvItem.Rows.Count > 2 Then
+                ' Escape saves only when the grid has a line besides its blank new-entry row.
+                ' Otherwise there is nothing to save.
+                If DgvItem.Rows.Count > 1 Then
                     SaveData()
                 End If
 
