@@ -493,6 +493,7 @@ NextBill:
                 If DgvVehicle.CurrentCell.ColumnIndex = 5 Then
                     If m_Sysc.Boutstanding Then
                         If Trim(RnullS(DgvVehicle.Item(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SD" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(5, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos)
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, Trim(RnullS(DgvVehicle.Item(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "1")
                             Exit Sub
@@ -500,8 +501,9 @@ NextBill:
                     End If
                 End If
                 If DgvVehicle.CurrentCell.ColumnIndex = 4 Then
-                    If m_Sysc.Boutstanding Then
+                    If m_Sysc.BPayment Then
                         If Trim(RnullS(DgvVehicle.Item(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SC" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(4, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos)
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, Trim(RnullS(DgvVehicle.Item(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "2")
                             Exit Sub
