@@ -51,7 +51,7 @@ Partial Public Class OpEntry
                      Val(TxtPtax.Text), Val(TxtTps.Text), Val(TxtPrt.Text), _
                       Val(TxtMrp.Text), Val(TxtSrt.Text), _
                    Val(TxtEqty.Text), "0", Val(TxtFrq.Text), _
-                     Val(TxtRepl.Text), Val(TxtDis.Text), _
+                     Trim(TxtRepl.Text), Val(TxtDis.Text), _
                     Val(TxtDis2.Text), Val(TxtSho.Text), Val(TxtAmt.Text), Trim(TxtPc.Text) _
                     , Val(TxtDis.Tag), Val(TxtPtax.Tag))
 
@@ -297,7 +297,12 @@ Partial Public Class OpEntry
             End If
 
             ' The saved code comes back from AddProMasGRCT and replaces what was typed in TxtPc.
+            Err.Clear()
             TxtPc.Text = ProDataFn.AddProMasGRCT(ProData)
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description)
+                Exit Sub
+            End If
             ProData.CPM_COD = TxtPc.Text
 
             DgvItem(1, NewProdRow).Value = ProData.CPM_COD
