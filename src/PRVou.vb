@@ -565,7 +565,7 @@ Br1:
 
         Try
             LblError.Text = ""
-            If e.ColumnIndex = 4 Then
+            If e.ColumnIndex = 3 Then
                 If Len(Trim(RnullS(DgvVehicle.Item(1, e.RowIndex).Value))) = 0 And rnull(e.FormattedValue) <> 0 Then
                     e.Cancel = True
                     Exit Sub
@@ -923,7 +923,9 @@ Br1:
                 RctDataFn.AddHashcol("06", Val(TxtVou.Text), ComputerName(), slno, "OAC", Dtpdt.Value, Val(LblBal.Text), 0.0, 0.0, 0.0, Code, DbService1)
             End If
             ColGrid.Tag = ""
-        Catch
+        Catch ex As Exception
+            ColGrid.Tag = ""
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
