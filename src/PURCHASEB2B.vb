@@ -258,10 +258,6 @@ Public Class PURCHASEB2B
                 .Rows("1:1").Font.Size = 10
                 .Rows("2:1").Font.FontStyle = "Bold"
                 .Rows("2:1").Font.Size = 10
-                .Rows("3:1").Font.FontStyle = "Bold"
-                .Rows("3:1").Font.Size = 10
-                .Rows("4:1").Font.FontStyle = "Bold"
-                .Rows("4:1").Font.Size = 10
                 .Cells.Columns.AutoFit()
                 .Cells.Select()
                 .Cells.EntireColumn.AutoFit()
@@ -284,6 +280,7 @@ Public Class PURCHASEB2B
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Find Next resumes on the row after the current one, so a second match in the same row is
         ' skipped.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
