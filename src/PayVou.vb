@@ -199,6 +199,8 @@ Public Class PayVou
             If Val(LblBal.Text) > 0.001 Then RctDataFn.AddHashcol("03", Val(TxtVou.Text), ComputerName(), slno, "OAC", Dtpdt.Value, Val(LblBal.Text), 0, 0, 0, Code, DbService1)
             ColGrid.Tag = ""
         Catch
+            MessageBox.Show(Err.Description)
+            ColGrid.Tag = ""
         End Try
     End Sub
 
@@ -749,6 +751,7 @@ Skip:
                 If DgvVehicle.CurrentCell.ColumnIndex = 4 Then
                     If m_Sysc.BPayment Then
                         If Trim(RnullS(DgvVehicle.Item(10, DgvVehicle.CurrentCell.RowIndex).Value)) = "SC" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(4, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos)
                             Call Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, Trim(RnullS(DgvVehicle.Item(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text))
                             Exit Sub
@@ -835,6 +838,7 @@ Skip:
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 Then
                 If TypeOf e.Control Is TextBox Then
                     sSrchFlg = "A"
