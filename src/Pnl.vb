@@ -221,14 +221,14 @@ Public Class Pnl
             If rnull(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("debit").Value) + rnull(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("CREDIT").Value) <> 0 Then
                 ' Columns 0 to 2 are the expenditure side, and the rest are the income side.
                 If Me.RptView.CurrentCell.ColumnIndex < 3 Then
-                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Expenditure").Value))) <> 0 Then
+                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Expenditure").Value))) <> 0 AndAlso Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("E_code").Value))) <> 0 Then
                         Ledger.MskDtf.Text = Me.MskDtf.Text : Ledger.MskDtt.Text = Me.MskDtt.Text : Ledger.txtBc.Text = Me.txtBc.Text
                         Ledger.TxtCode.Text = RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("E_code").Value) : Ledger.LblAcnm.Text = Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Expenditure").Value))
                         Zflg = Me.RptView.CurrentRow.Index
                         Ledger.Show() : Ledger.Create_Ledger() : Ledger.RptView.Focus()
                     End If
                 Else
-                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Income").Value))) <> 0 Then
+                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Income").Value))) <> 0 AndAlso Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("I_code").Value))) <> 0 Then
                         Ledger.MskDtf.Text = Me.MskDtf.Text : Ledger.MskDtt.Text = Me.MskDtt.Text : Ledger.txtBc.Text = Me.txtBc.Text
                         Ledger.TxtCode.Text = RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("I_code").Value) : Ledger.LblAcnm.Text = Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("Income").Value))
                         Zflg = Me.RptView.CurrentRow.Index
