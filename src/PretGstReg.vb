@@ -468,19 +468,19 @@ Public Class PretGstReg
                 .Cells(3, 1).value = "Taxwise Purchase Return Register From " & Format(DtpFr.Value, "dd-MM-yyyy") & " To " & Format(DtpTo.Value, "dd-MM-yyyy")
 
                 For j = 0 To Tcols
-                    If Not j = Totcols - 1 Then
+                    If Not j = Totcols Then
                         .Cells(4, j + 1).Value = RptView.Columns(j).HeaderText
                     End If
                 Next
                 For i = 0 To RC
                     For j = 0 To Tcols
-                        If Not j = Totcols - 1 Then
+                        If Not j = Totcols Then
                             ' The leading apostrophe keeps column 3, Code, as text in Excel so
                             ' leading zeros survive.
                             .Cells(i + 5, j + 1).value = IIf(j = 3, "'" & Trim(RnullS(RptView.Rows(i).Cells(j).Value)), Trim(RnullS(RptView.Rows(i).Cells(j).Value)))
                         End If
                     Next j
-                    If RnullS(RptView.Rows(i).Cells(Totcols - 1).Value) = "*" Then
+                    If RnullS(RptView.Rows(i).Cells(Totcols).Value) = "*" Then
                         .Rows(i + 5).Font.FontStyle = "Bold"
                     End If
                 Next
@@ -539,6 +539,8 @@ Public Class PretGstReg
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Starts at the row after the current one, so further matches in the current row are
         ' skipped.
-        Search(RptView.CurrentRow.Index + 1)
+        If RptView.CurrentRow IsNot Nothing Then
+            Search(RptView.CurrentRow.Index + 1)
+        End If
     End Sub
 End Class
