@@ -91,7 +91,8 @@ Public Class ProductCategory
                     Exit Sub
                 End If
             End If
-
+        Else
+            Exit Sub
         End If
         txtcode.Text = prodatafn.GETNEWCODE
         Call ClearAll()
