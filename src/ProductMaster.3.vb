@@ -261,7 +261,7 @@ Partial Public Class ProductMaster
 
             .Item("st_ptax").Width = 60
             .Item("st_ptax").HeaderText = "P-Tax%"
-            .Item("st_ptax").DisplayIndex = 11
+            .Item("st_ptax").DisplayIndex = 13
             .Item("st_ptax").HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
             .Item("st_ptax").DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
 
