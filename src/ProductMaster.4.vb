@@ -228,7 +228,7 @@ Partial Public Class ProductMaster
         Btnsave.BackColor = Color.SteelBlue
     End Sub
     Private Sub BtnSclose_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSclose.GotFocus
-        BtnSclose.BackColor = Color.SteelBlue
+        BtnSclose.BackColor = Color.MidnightBlue
     End Sub
     Private Sub BtnSclose_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSclose.LostFocus
         BtnSclose.BackColor = Color.SteelBlue
