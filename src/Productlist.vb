@@ -299,6 +299,7 @@ Public Class Productlist
 
     Private Sub BtnNextSrch_Click(sender As Object, e As EventArgs) Handles BtnNextSrch.Click
         ' Find Next starts on the next row, so a second match in the current row is skipped.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Call Search(RptView.CurrentRow.Index + 1)
     End Sub
 End Class
