@@ -91,8 +91,8 @@ Public Class ProfitCentre
             lblname.Text = "الاسم"
             lblseqno.Text = "ترتيب"
             cmdExit.Text = "خروج"
-            CmdSave.Text = "المدينون"
-            cmdDelete.Text = "المتحصلات"
+            CmdSave.Text = "حفظ"
+            cmdDelete.Text = "حذف"
             lblaccountmaster.Text = "مركز الربح"
         End If
         M_Transalator(Me)
