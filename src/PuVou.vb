@@ -85,6 +85,7 @@ Public Class PuVou
             End If
             LblCabank.Text = Acdata.Acnm
         Catch
+            e.Cancel = True
         End Try
     End Sub
 
@@ -396,6 +397,7 @@ Public Class PuVou
             End If
             Call scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
 
@@ -634,6 +636,7 @@ Public Class PuVou
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 AndAlso TypeOf e.Control Is TextBox Then
                 sSrchFlg = "A"
                 ' The grid reuses one editing TextBox across cells, so each handler is removed
