@@ -135,6 +135,7 @@ Public Class PurchaseGstReg
         Call Csrdatafn.GetGstPurchasehead(Format(DtpFr.Value, "yyyy-MM-dd"), Format(DtpTo.Value, "yyyy-MM-dd"), Mid(CmbFirm.Text, 52, 1), Tblbill, IIf(ChkBdt.Checked, "B", "I"))
 
         If Tblbill.Rows.Count < 1 Then
+            RptView.DataSource = Nothing
             MsgBox("No records found")
             Exit Sub
         End If
@@ -362,9 +363,9 @@ Public Class PurchaseGstReg
         RptView.Columns("GST").Width = 115
 
         With RptView.Columns
-            ' Columns from index 5 up to the hidden s_flg are right-aligned, given the configured
+            ' Columns from index 6 up to the hidden s_flg are right-aligned, given the configured
             ' number of decimals, and set to a fixed width.
-            For lni = 5 To Totcols - 1
+            For lni = 6 To Totcols - 1
                 .Item(lni).HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(lni).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(lni).DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
@@ -542,7 +543,7 @@ Public Class PurchaseGstReg
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Find Next starts one row after the current row, so a second match in the same row is
         ' skipped.
-        Call Search(RptView.CurrentRow.Index + 1)
+        If RptView.CurrentRow IsNot Nothing Then Call Search(RptView.CurrentRow.Index + 1)
     End Sub
 
 End Class
