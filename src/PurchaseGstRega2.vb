@@ -182,7 +182,7 @@ Public Class PurchaseGstRega2
 
 
                 ' Invoices whose taxable total is zero are dropped here. The final invoice,
-                ' written after the loop, has no such check.
+                ' written after the loop, has the same check.
                 If shbilltot <> 0 Then
                     '-----------------------------------------------------------------------------
 
@@ -244,11 +244,11 @@ Public Class PurchaseGstRega2
 
 
         ' Slno is raised once per added row, so Slno - 1 is the index of the last grid row.
-        Slno = Slno + 1
-
-        ' Flushes the last invoice. If DtaSale has no rows, this still adds one row with blank
-        ' text and zero amounts.
-        Dta.Rows.Add(gstin, pname, "B2B", "Invoice", Rcptbillno, dtae, TransformN(shbilltot, 15, 2), TransformN(sdeigst + sdecgst + sdesgst, 15, 2), TransformN(sdeigst, 15, 2), TransformN(sdecgst, 15, 2), TransformN(sdesgst, 15, 2), TransformN(sdampt, 15, 2))
+        ' Flushes the last invoice unless its taxable total is zero.
+        If shbilltot <> 0 Then
+            Slno = Slno + 1
+            Dta.Rows.Add(gstin, pname, "B2B", "Invoice", Rcptbillno, dtae, TransformN(shbilltot, 15, 2), TransformN(sdeigst + sdecgst + sdesgst, 15, 2), TransformN(sdeigst, 15, 2), TransformN(sdecgst, 15, 2), TransformN(sdesgst, 15, 2), TransformN(sdampt, 15, 2))
+        End If
 
         '-----------------------------------------------------------------------------
         prevbillno = ""
@@ -296,14 +296,6 @@ Public Class PurchaseGstRega2
             RptView.Columns(C).DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
             RptView.Columns(C).Width = 90
         Next C
-        For L As Integer = 1 To 1
-            For co As Integer = 0 To Totcols - 1
-                ' Only the last grid row, index Slno - 1, gets these colours and the bold font.
-                RptView.Rows(Slno - 1).Cells(co).Style.BackColor = Color.SteelBlue
-                RptView.Rows(Slno - 1).Cells(co).Style.ForeColor = Color.White
-                RptView.Rows(Slno - 1).Cells(co).Style.Font = New Font(RptView.Font, FontStyle.Bold)
-            Next co
-        Next L
 
 
     End Sub
@@ -474,6 +466,10 @@ Public Class PurchaseGstRega2
 
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Continues from the row after the current one, so repeated clicks step through matches.
-        Call Search(RptView.CurrentRow.Index + 1)
+        If RptView.CurrentRow Is Nothing Then
+            Call Search(0)
+        Else
+            Call Search(RptView.CurrentRow.Index + 1)
+        End If
     End Sub
 End Class
