@@ -444,7 +444,7 @@ Public Class PurchaseRetReg
     Private Sub RptView_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RptView.KeyDown
         ' Enter on a register row opens its item lines. The CurrentRow check keeps the lookup from
         ' running on an empty grid.
-        If e.KeyCode = Keys.Enter AndAlso RptView.CurrentRow IsNot Nothing Then
+        If e.KeyCode = Keys.Enter AndAlso RptView.CurrentRow IsNot Nothing AndAlso RnullS(RptView.CurrentRow.Cells("s_flg").Value) <> "*" Then
             ' The grid is shown before it is filled, so Load_ItemDetails can end by giving it
             ' focus.
             DgvItem.Visible = True
