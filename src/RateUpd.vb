@@ -138,8 +138,11 @@ Public Class RateUpd
 
     Private Sub DgOrd_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DgOrd.MouseClick
         If DgOrd.CurrentRow Is Nothing Then Exit Sub
-        ' Any click in the grid flips the tick of the current row, not just a click on the
-        ' checkbox.
+        Dim hit As DataGridView.HitTestInfo = DgOrd.HitTest(e.X, e.Y)
+        If hit.Type <> DataGridViewHitTestType.Cell Then Exit Sub
+        If DgOrd.Columns(hit.ColumnIndex).Name = "Select" Then Exit Sub
+        ' A click on any other cell of a row flips the tick of the current row; the checkbox
+        ' cell toggles itself.
         If DgOrd.Rows(DgOrd.CurrentRow.Index).Cells("Select").Value = True Then
             DgOrd.Rows(DgOrd.CurrentRow.Index).Cells("Select").Value = False
         Else
