@@ -54,6 +54,9 @@ Public Class Redeem
         sales_bill.SetParameterValue("Firmadd", Trim(m_sFirmAdd))
         ' Prints one copy, pages 1 to 999, straight to the printer with no preview.
         sales_bill.PrintToPrinter(1, False, 1, 999)
+        sales_bill.Close()
+        sales_bill.Dispose()
+        frmview.Dispose()
 
     End Sub
 
@@ -101,6 +104,11 @@ Public Class Redeem
             SetData = False
             MessageBox.Show("Name Cannot be blank")
 
+        End If
+
+        If Val(TxtRedeem.Text) < 0 Or Val(TxtRedeem.Text) > Val(TxtPoint.Text) Then
+            SetData = False
+            MessageBox.Show("Invalid Redeem Amount")
         End If
 
         If Editing Then
@@ -293,11 +301,11 @@ Public Class Redeem
         sql_procedure = sql_procedure + "BEGIN TRAN" & Chr(13)
         ' The receipt number is SYSC.SY_JV plus one. It is read and incremented inside the same
         ' transaction, then returned through @NO and stored as PR_RN.
-        sql_procedure = sql_procedure + "SELECT @NO=ISNULL(SY_JV,0)+1 FROM SYSC" & Chr(13)
+        sql_procedure = sql_procedure + "SELECT @NO=ISNULL(SY_JV,0)+1 FROM SYSC WITH (UPDLOCK)" & Chr(13)
         sql_procedure = sql_procedure + "UPDATE SYSC SET SY_JV=ISNULL(SY_JV,0)+1" & Chr(13)
         sql_procedure = sql_procedure + "INSERT INTO POINTREDEEM(PR_DT,PR_ACCOD,PR_AMT,PR_RN,PR_REM,PR_USR,PR_TC)" & Chr(13)
         ' Date style 111 gives yyyy/mm/dd, so PR_DT keeps the date with no time of day.
-        sql_procedure = sql_procedure + "VALUES(CONVERT(CHAR,GETDATE(),111),@CODE,@AMT,@NO,'',@USR,@OPT)" & Chr(13)
+        sql_procedure = sql_procedure + "VALUES(CONVERT(CHAR,GETDATE(),111),@CODE,@AMT,CONVERT(VARCHAR(15),CONVERT(BIGINT,@NO)),'',@USR,@OPT)" & Chr(13)
         ' Customer points are deducted only when @OPT is 1. Any other option still inserts a
         ' POINTREDEEM row.
         sql_procedure = sql_procedure + "IF @OPT=1" & Chr(13)
@@ -331,9 +339,9 @@ Public Class Redeem
     End Sub
 
     Private Sub TxtRedeem_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TxtRedeem.Validating
-        ' Keeps focus here while the amount to redeem is more than the points shown. For example,
+        ' Keeps focus here while the amount to redeem is negative or more than the points shown. For example,
         ' with 120 points, 150 is refused and 120 is accepted.
-        If Val(TxtRedeem.Text) > Val(TxtPoint.Text) Then
+        If Val(TxtRedeem.Text) < 0 Or Val(TxtRedeem.Text) > Val(TxtPoint.Text) Then
             e.Cancel = True
         End If
     End Sub
