@@ -145,7 +145,12 @@ Public Class Reord
         DgvItem.Tag = "Y"
         Calc_Total()
         If Setdata() Then
+            Err.Clear()
             RctdataFn.Insertdata(RctData)
+            If Err.Number <> 0 Then
+                MessageBox.Show("Voucher not saved: " & Err.Description)
+                RctData.Trhvn = 0
+            End If
         End If
     End Sub
 
@@ -514,7 +519,7 @@ Public Class Reord
 
     ''' <summary>
     ''' Rows with a blank code are skipped. Line value is qty × price, e.g. 2.5 × 40 = 100. Serial
-    ''' numbers are renumbered from 1, and the sum goes to LblNet.
+    ''' numbers are renumbered from 1, and the sum goes to LblTot before the net is recomputed.
     ''' </summary>
     Private Sub Calc_Total()
 
@@ -533,7 +538,8 @@ Public Class Reord
             End If
         Next
         DgvItem.Tag = ""
-        LblNet.Text = TransformN(Tot, 12, m_IDecpos, False)
+        LblTot.Text = TransformN(Tot, 12, m_IDecpos, False)
+        TxtAdd_TextChanged(TxtAdd, EventArgs.Empty)
     End Sub
 
     Private Sub DgvItem_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DgvItem.EditingControlShowing
