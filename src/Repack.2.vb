@@ -453,7 +453,7 @@ Public Class Repack
         If e.KeyCode = Keys.Delete Then
             If MsgBox("Delete Row", MsgBoxStyle.Information + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok Then
                 ' The row is removed only after confirmation, and the total is recomputed at once.
-                DgvItem.Rows.Remove(DgvItem.CurrentRow)
+                If Not DgvItem.CurrentRow.IsNewRow Then DgvItem.Rows.Remove(DgvItem.CurrentRow)
                 Calc_Total()
 
             End If
@@ -492,8 +492,9 @@ Public Class Repack
 
     Private Sub CellKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         If e.KeyCode = Keys.F3 Then
-            If sSrchFlg = "I" Then
+            If sSrchFlg = "I" AndAlso DgvItem.CurrentCell.ColumnIndex = 1 Then
                 LblError.Text = sender.text
+                m_srchpromas(LblError)
                 DgvItem(1, DgvItem.CurrentRow.Index).Value = LblError.Text
                 sender.text = LblError.Text
                 LblError.Text = ""
@@ -624,6 +625,7 @@ Public Class Repack
             ' The summed batch quantity goes into LblStock.Tag, and Txtqty_LostFocus reads it to
             ' report "No stock".
             TUstock = TUstock + rnull(Dtrow("ST_QTY"))
+            Tstock = Tstock + rnull(Dtrow("ST_QTY"))
             dt.Rows.Add(RnullS(Dtrow("ST_BN")),
                         rnull(Dtrow("ST_NRT")),
                         rnull(Dtrow("ST_QTY")),
