@@ -306,6 +306,7 @@ Public Class SPAdj
         Try
             Dim R As DataGridViewRow
             Dim bqty, totbqty As Double
+            Dim usedqty As New Dictionary(Of Double, Double)
             totbqty = 0
             For Each R In DgvVehicle.Rows
 
@@ -331,9 +332,10 @@ Public Class SPAdj
                     totbqty = rnull(R.Cells("ad_mqty").Value) * rnull(SpMasData.CPM_UN)
                     totbqty = totbqty + rnull(R.Cells("ad_mlqty").Value)
 
-                    ' Stock is checked against the chosen batch only. totbqty is reassigned for
-                    ' each row, so two rows drawing on the same batch are checked separately, not
-                    ' summed.
+                    ' Stock is checked against the chosen batch only. Quantities of rows drawing
+                    ' on the same batch are summed before comparing.
+                    If usedqty.ContainsKey(rnull(R.Cells("ad_stid").Value)) Then totbqty = totbqty + usedqty(rnull(R.Cells("ad_stid").Value))
+                    usedqty(rnull(R.Cells("ad_stid").Value)) = totbqty
                     bqty = SpBilldataFn.Get_stockid(SpMasData.CPM_COD, m_BranchCode, rnull(R.Cells("ad_stid").Value))
                     If bqty < totbqty Then
                         MsgBox("Insufficient Stock for item " & RnullS(R.Cells("sp_nm").Value))
@@ -345,6 +347,8 @@ Public Class SPAdj
             Next
 
         Catch ex As Exception
+            MsgBox(ex.Message)
+            Check_stock = False
         End Try
 
     End Function
@@ -381,7 +385,7 @@ Public Class SPAdj
             .Sbhvn = Val(txtVouNo.Text)
             .Sbdt = MskDate.Value
             .Sbhbc = m_BranchCode
-            .Sbhvn = CDbl(txtVouNo.Text)
+            .Sbhvn = Val(txtVouNo.Text)
             .Spdet = Sw.ToString()
             If Editing Then
                 .SbhExists = True
@@ -627,7 +631,7 @@ Public Class SPAdj
                 DgvVehicle(1, e.RowIndex).Value = sval
                 DgvVehicle.RefreshEdit()
                 DgvVehicle(2, e.RowIndex).Value = SpMasData.CPM_NM
-                DgvVehicle.CurrentRow.Cells("ad_ocod").Value = Trim(RnullS(DgvVehicle.CurrentRow.Cells("ad_spod").Value))
+                DgvVehicle.CurrentRow.Cells("ad_ocod").Value = Trim(RnullS(DgvVehicle.CurrentRow.Cells("ad_spcod").Value))
             End If
         Else
         End If
