@@ -321,22 +321,22 @@ Partial Public Class STOREGRct
     Private Sub GetDetails(ByVal Slno As Integer)
         TxtSlno.Text = CStr(rnull(DgvItem.Item(0, Slno).Value))
         TxtPc.Text = Trim(RnullS(DgvItem.Item(1, Slno).Value))
-        TxtPtax.Text = TransformN(rnull(DgvItem.Item(3, Slno).Value), 5, 0, False)
-        TxtTps.Text = TransformN(rnull(DgvItem.Item(4, Slno).Value), 9, m_IDecpos, False)
-        TxtSrt.Text = TransformN(rnull(DgvItem.Item(7, Slno).Value), 9, m_IDecpos, False)
-        TxtMrp.Text = TransformN(rnull(DgvItem.Item(6, Slno).Value), 9, m_IDecpos, False)
-        TxtPrt.Text = TransformN(rnull(DgvItem.Item(5, Slno).Value), 9, m_IDecpos, False)
-        TxtEqty.Text = TransformN(rnull(DgvItem.Item(8, Slno).Value), 6, 0, False)
+        TxtPtax.Text = TransformN(rnull(DgvItem.Item(5, Slno).Value), 5, 0, False)
+        TxtTps.Text = TransformN(rnull(DgvItem.Item(6, Slno).Value), 9, m_IDecpos, False)
+        TxtSrt.Text = TransformN(rnull(DgvItem.Item(9, Slno).Value), 9, m_IDecpos, False)
+        TxtMrp.Text = TransformN(rnull(DgvItem.Item(8, Slno).Value), 9, m_IDecpos, False)
+        TxtPrt.Text = TransformN(rnull(DgvItem.Item(7, Slno).Value), 9, m_IDecpos, False)
+        TxtEqty.Text = TransformN(rnull(DgvItem.Item(3, Slno).Value), 6, 0, False)
         ' The Tag keeps the quantity untrimmed by TransformN.
-        TxtEqty.Tag = Trim(rnull(DgvItem.Item(8, Slno).Value))
-        TxtFrq.Text = TransformN(rnull(DgvItem.Item(10, Slno).Value), 6, 0, False)
-        TxtRepl.Text = Trim(RnullS(DgvItem.Item(11, Slno).Value))
-        TxtSho.Text = Trim(RnullS(DgvItem.Item(14, Slno).Value))
-        TxtDis.Text = TransformN(rnull(DgvItem.Item(12, Slno).Value), 6, 2, False)
-        TxtDis2.Text = TransformN(rnull(DgvItem.Item(13, Slno).Value), 6, 2, False)
-        TxtAmt.Text = TransformN(rnull(DgvItem.Item(15, Slno).Value), 12, m_IDecpos, False)
-        TxtDis.Tag = TransformN(rnull(DgvItem.Item(17, Slno).Value), 12, m_IDecpos, False)
-        TxtPtax.Tag = TransformN(rnull(DgvItem.Item(18, Slno).Value), 12, m_IDecpos, False)
+        TxtEqty.Tag = Trim(rnull(DgvItem.Item(3, Slno).Value))
+        TxtFrq.Text = TransformN(rnull(DgvItem.Item(11, Slno).Value), 6, 0, False)
+        TxtRepl.Text = Trim(RnullS(DgvItem.Item(12, Slno).Value))
+        TxtSho.Text = Trim(RnullS(DgvItem.Item(15, Slno).Value))
+        TxtDis.Text = TransformN(rnull(DgvItem.Item(13, Slno).Value), 6, 2, False)
+        TxtDis2.Text = TransformN(rnull(DgvItem.Item(14, Slno).Value), 6, 2, False)
+        TxtAmt.Text = TransformN(rnull(DgvItem.Item(16, Slno).Value), 12, m_IDecpos, False)
+        TxtDis.Tag = TransformN(rnull(DgvItem.Item(18, Slno).Value), 12, m_IDecpos, False)
+        TxtPtax.Tag = TransformN(rnull(DgvItem.Item(19, Slno).Value), 12, m_IDecpos, False)
         TxtPc.Tag = "Y"
         ProDataFn.GetProMas(TxtPc.Text, ProData)
         Proediting = True
@@ -354,11 +354,11 @@ Partial Public Class STOREGRct
         ' buying 90 gives (120 - 90) / 120 * 100 = 25.
         OldMrg = ((Val(TxtSrt.Text) - m_Prt) / IIf(Val(TxtSrt.Text) = 0, 1, Val(TxtSrt.Text))) * 100
         Dim OmarPrt As Double
-        ' Stored buying rate as a percentage of stored selling rate, with a divisor of 1 when the
-        ' stored selling rate is not positive. For example, 90 and 120 give 75.
-        OmarPrt = (rnull(ProData.CPM_PRT) / IIf(rnull(ProData.CPM_SRT) > 0, rnull(ProData.CPM_SRT), 1)) * 100
+        ' Stored margin on stored selling rate, with a divisor of 1 when the
+        ' stored selling rate is not positive. For example, 90 and 120 give 25.
+        OmarPrt = ((rnull(ProData.CPM_SRT) - rnull(ProData.CPM_PRT)) / IIf(rnull(ProData.CPM_SRT) > 0, rnull(ProData.CPM_SRT), 1)) * 100
         ' The two values are compared as exact Doubles. The message appears only when the stored
-        ' ratio is positive.
+        ' margin is positive.
         If OmarPrt <> OldMrg And OmarPrt > 0 Then
             MessageBox.Show("Check Margin Changed ")
         End If
