@@ -268,6 +268,7 @@ Partial Public Class STOREGRct
         If e.KeyCode = Keys.F3 Then
             If sSrchFlg = "I" Then
                 LblError.Text = sender.text
+                Call m_srchpromas(LblError)
                 DgvItem.Item(1, DgvItem.CurrentRow.Index).Value = LblError.Text
                 sender.text = LblError.Text
                 LblError.Text = ""
