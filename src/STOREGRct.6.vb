@@ -178,6 +178,7 @@ Partial Public Class STOREGRct
         BarcDt.Columns.Add(New DataColumn("rt_nrt", GetType(System.String)))
         BarcDt.Columns.Add(New DataColumn("rt_mar", GetType(System.String)))
         BarcDt.Columns.Add(New DataColumn("rt_srt", GetType(System.String)))
+        BarcDt.Columns.Add(New DataColumn("rt_idx", GetType(System.String)))
 
         For Index = 0 To DgvItem.Rows.Count - 1
             ' A row is skipped only when columns 3 and 11 add up to zero, so the division below
@@ -198,7 +199,7 @@ Partial Public Class STOREGRct
                 ' Column order here must match BarcDt: cost is the computed per-unit amount,
                 ' margin starts at 0, and the selling rate starts from the item's current column 9
                 ' value.
-                BarcDt.Rows.Add(Trim(RnullS(DgvItem(0, Index).Value)), Trim(RnullS(DgvItem(1, Index).Value)), Trim(RnullS(DgvItem(2, Index).Value)), Trim(RnullS(DgvItem(7, Index).Value)), Trim(RnullS(DgvItem(8, Index).Value)), Indamt, 0, Trim(RnullS(DgvItem(9, Index).Value)))
+                BarcDt.Rows.Add(Trim(RnullS(DgvItem(0, Index).Value)), Trim(RnullS(DgvItem(1, Index).Value)), Trim(RnullS(DgvItem(2, Index).Value)), Trim(RnullS(DgvItem(7, Index).Value)), Trim(RnullS(DgvItem(8, Index).Value)), Indamt, 0, Trim(RnullS(DgvItem(9, Index).Value)), Index)
             End If
         Next
 
@@ -246,6 +247,8 @@ Partial Public Class STOREGRct
             .Item("rt_srt").HeaderText = "Se.Rate"
             .Item("rt_srt").DisplayIndex = 7
 
+            .Item("rt_idx").Visible = False
+
         End With
 
     End Sub
@@ -278,7 +281,7 @@ Partial Public Class STOREGRct
             ' Zero or blank selling rates are not written back, so the item keeps its existing
             ' rate.
             If Not rnull(DgBarcode(7, Index).Value) = 0 Then
-                DgvItem(9, Index).Value = rnull(DgBarcode(7, Index).Value)
+                DgvItem(9, CInt(rnull(DgBarcode(8, Index).Value))).Value = rnull(DgBarcode(7, Index).Value)
             End If
         Next
         FraBarcode.Visible = False
