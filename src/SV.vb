@@ -653,6 +653,7 @@ Public Class SV
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
 
             If DgvVehicle.CurrentCell.ColumnIndex = 1 Then
                 If TypeOf e.Control Is TextBox Then
