@@ -94,7 +94,6 @@ Public Class SalesCashReg
     Sub Load_Details()
         Dim dt_pr As New DataTable
         Dim Tbl_details As New DataTable
-        Totcols = 0
         Dim Ncols As Integer = 0
         Dim Fnam, Dys As String
         Fnam = "" : Dys = "" : Dim txt_ntam As String = ""
@@ -110,6 +109,7 @@ Public Class SalesCashReg
         If dt_pr.Rows.Count < 1 Then
             MsgBox("No records found") : Exit Sub
         End If
+        Totcols = 0
         ' Each array gets Rows.Count + 1 slots. Slot 0 is unused because Ncols starts counting at
         ' 1, and Ncols can never exceed the heading row count.
         Dim gstname(dt_pr.Rows.Count) As String
@@ -526,7 +526,11 @@ Public Class SalesCashReg
 
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Starts at the row after the current one, so a second match in the same row is skipped.
-        Search(RptView.CurrentRow.Index + 1)
+        If RptView.CurrentRow Is Nothing Then
+            Search(0)
+        Else
+            Search(RptView.CurrentRow.Index + 1)
+        End If
     End Sub
 
     Private Sub SalesCashReg_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
