@@ -209,7 +209,7 @@ Public Class SalesRetReg
         RptView.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         RptView.Columns("s_flg").Visible = False
         With RptView.Columns
-            For i = Totcols - 7 To Totcols - 2
+            For i = 5 To Totcols - 2
                 .Item(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(i).DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
@@ -217,7 +217,7 @@ Public Class SalesRetReg
         End With
 
         For rowscount As Integer = 1 To 1
-            For cellcount As Integer = 1 To 7 + m_LoopNo
+            For cellcount As Integer = 1 To Totcols - 2
                 ' Slno - 1 is the total row here.
                 RptView.Rows(Slno - 1).Cells(cellcount).Style.BackColor = Color.SteelBlue
                 RptView.Rows(Slno - 1).Cells(cellcount).Style.ForeColor = Color.White
