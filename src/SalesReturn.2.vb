@@ -219,10 +219,10 @@ Partial Public Class SalesReturn
 
     Private Sub GetDetails(ByVal Slno As Integer)
         ' Cells are read by index in the order the columns are added in ClearFlex, not by display
-        ' order. Here 12 is TRD_INV and 13 is TRD_DISAMT. Adding or reordering columns there
+        ' order. Here 10 is TRD_UN and 13 is TRD_DISAMT. Adding or reordering columns there
         ' shifts these reads.
         TxtPc.Text = Trim(RnullS(DgvItem.Item(1, Slno).Value))
-        PmUn = rnull(DgvItem.Item(12, Slno).Value)
+        PmUn = rnull(DgvItem.Item(10, Slno).Value)
         PackId = rnull(DgvItem.Item(13, Slno).Value)
         TxtPc.Tag = "Y"
         ProDataFn.GetProMas(TxtPc.Text, ProData)
