@@ -94,7 +94,6 @@ Partial Public Class SalesReturn
         ' Errors are ignored, so a missing or busy port does not raise.
         On Error Resume Next
 
-        NoPoleDisp = False
         If NoPoleDisp = True Then Exit Sub
 
         OpenUSBpd()
@@ -112,7 +111,7 @@ Partial Public Class SalesReturn
         Dim mdata() As Byte
         ReDim mdata(0)
         mdata(0) = mdataArr
-        Mscomm1.Write(mdata(0))
+        Mscomm1.Write(mdata, 0, 1)
         Return 0
     End Function
 
