@@ -147,6 +147,7 @@ Line5:
             If Rt <> rnull(NewRow("st_srt")) Then Multirate = True
             Rt = rnull(NewRow("ST_SRT"))
             TUstock = TUstock + rnull(NewRow("ST_QTY"))
+            Tstock = Tstock + rnull(NewRow("ST_QTY"))
             Stock.Rows.Add(RnullS(NewRow("ST_BN")), RnullS(NewRow("ST_EXP")), _
                            TransformN(rnull(NewRow("ST_QTY")), 10, 3), _
                            TransformN(rnull(NewRow("ST_SRT")), 10, m_IDecpos), _
@@ -303,6 +304,8 @@ Line5:
         ' Direct print sends one copy of pages 1 to 999. Otherwise the note opens in the viewer.
         If ChkPrint.Checked = True Then
             rptDoc.PrintToPrinter(1, False, 1, 999)
+            rptDoc.Close()
+            rptView.Dispose()
         Else
             rptView.CrptV.ReportSource = rptDoc
             rptView.Show()
@@ -323,6 +326,7 @@ Line5:
         rptDoc.Subreports(0).SetDataSource(Pay)
         rptDoc.SetParameterValue("cpy", Trim(Opt))
         rptDoc.PrintToPrinter(1, False, 1, 999)
+        rptDoc.Close()
     End Sub
     Private Sub View_sales()
         Dim rptView As New Rpt_Viewer
