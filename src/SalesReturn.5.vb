@@ -399,8 +399,8 @@ Partial Public Class SalesReturn
                     End Try
 
                     ' TRD_PC, PM_NM, TRD_QTY, TRD_STID and TRD_TAXAMT are not guarded. If one is
-                    ' missing, the outer Catch ends the load quietly, and the rows added before it
-                    ' stay in the grid without a total.
+                    ' missing, the outer Catch ends the load with a message, and the rows added
+                    ' before it stay in the grid and are totalled.
                     STX = rnull(Node.SelectSingleNode("TRD_TAXAMT").InnerText)
                     PMrp = 0
                     Try
@@ -434,6 +434,8 @@ Partial Public Class SalesReturn
                 Calc_Total()
                 TxtMob.Focus()
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly)
+                Calc_Total()
             End Try
         End If
     End Sub
