@@ -78,7 +78,7 @@ Partial Public Class ClassServer
             sTexists = New SqlParameter("@trnexists", SqlDbType.Int)
             sTexists.Direction = ParameterDirection.Output
             oComm.Parameters.Add(sTexists)
-            oComm.ExecuteReader()
+            oComm.ExecuteNonQuery()
             oComm.Parameters.Clear()
             Return Convert.ToInt16(sTexists.Value)
         Catch ex As Exception
@@ -133,6 +133,7 @@ Partial Public Class ClassServer
                 oDa.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return oDs
 
@@ -173,7 +174,7 @@ Partial Public Class ClassServer
             sTexists = New SqlParameter("@trnexist", SqlDbType.Int)
             sTexists.Direction = ParameterDirection.Output
             oComm.Parameters.Add(sTexists)
-            oComm.ExecuteReader()
+            oComm.ExecuteNonQuery()
             oComm.Parameters.Clear()
             Return Convert.ToInt16(sTexists.Value)
         Catch ex As Exception
@@ -195,7 +196,7 @@ Partial Public Class ClassServer
             sTexist = New SqlParameter("@txexist", SqlDbType.Int)
             sTexist.Direction = ParameterDirection.Output
             oComm.Parameters.Add(sTexist)
-            oComm.ExecuteReader()
+            oComm.ExecuteNonQuery()
             oComm.Parameters.Clear()
             Return Convert.ToInt16(sTexist.Value)
         Catch ex As Exception
@@ -354,7 +355,7 @@ Partial Public Class ClassServer
             oComm.Parameters.Add(Coptid)
 
 
-            oComm.ExecuteReader()
+            oComm.ExecuteNonQuery()
             oComm.Parameters.Clear()
             sName = Convert.ToString(sbcode.Value)
             Stid = Convert.ToDouble(Stpid.Value)
@@ -382,7 +383,7 @@ Partial Public Class ClassServer
             sNewcod = New SqlParameter("@RCODE", SqlDbType.VarChar, 15)
             sNewcod.Direction = ParameterDirection.Output
             oComm.Parameters.Add(sNewcod)
-            oComm.ExecuteReader()
+            oComm.ExecuteNonQuery()
             oComm.Parameters.Clear()
             sName = Convert.ToString(sNewcod.Value)
             Return sName
@@ -409,7 +410,7 @@ Partial Public Class ClassServer
             sTexists = New SqlParameter("@trnexist", SqlDbType.Int)
             sTexists.Direction = ParameterDirection.Output
             oComm.Parameters.Add(sTexists)
-            oComm.ExecuteReader()
+            oComm.ExecuteNonQuery()
             oComm.Parameters.Clear()
             Return Convert.ToInt16(sTexists.Value)
         Catch ex As Exception
@@ -509,6 +510,7 @@ Partial Public Class ClassServer
                 oDa.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return oDs
     End Function
@@ -552,6 +554,7 @@ Partial Public Class ClassServer
                 oDa.Dispose()
             End If
         Catch ex As Exception
+            Throw
         End Try
         Return oDs
     End Function
