@@ -98,8 +98,8 @@ Public Class SpStksta
                         M_Dt.Rows.Add(slno, scod, snm, TransformN(qtyt, 10, m_IQtypos, False, ""), TransformN(amt, 18, m_IDecpos, True, "Y"), "")
                         amtt = amtt + amt
                         dif = dif + amt
-                        amt = 0.0 : qtyt = 0.0
                     End If
+                    amt = 0.0 : qtyt = 0.0
                 End If
                 scod = Trim(RnullS(dr.Item("pm_cod")))
                 snm = Trim(RnullS(dr.Item("pm_nm")))
@@ -270,6 +270,7 @@ Public Class SpStksta
                 .Cells(1, 1).Select()
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             ' This only drops the reference. Excel stays open and visible for the user.
             xlApp = Nothing
