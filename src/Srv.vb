@@ -200,13 +200,13 @@ Public Class Srv
             Lblslno.Tag = Code
             RtcColDt.Clear()
             RctDataFn.GetHashcolgrid(Val(TxtVou.Text), Slno, "07", Pbilldt, DbService1)
-            ' Saved allocations for this voucher line come first, with Billamt and Adjamt both set
-            ' to the stored amount. OAC rows are left out because Fill_BillBack recreates them
-            ' from the balance.
+            ' Saved allocations for this voucher line come first, with Adjamt set to the stored
+            ' amount and Billamt to the stored amount plus the stored discount. OAC rows are left
+            ' out because Fill_BillBack recreates them from the balance.
             For Each DRow In Pbilldt.Rows
                 If Trim(RnullS(DRow("hc_bno"))) <> "OAC" Then
                     RtcColDt.Rows.Add(RnullS(DRow("hc_bno")), _
-                        Format(DRow("hc_bdt"), "dd/MM/yyyy"), rnull(DRow("hc_amt")), _
+                        Format(DRow("hc_bdt"), "dd/MM/yyyy"), rnull(DRow("hc_amt")) + rnull(DRow("hc_dis")), _
                         rnull(DRow("hc_amt")), rnull(DRow("hc_dis")), Tc)
                 End If
             Next
@@ -607,6 +607,9 @@ line1:
         On Error Resume Next
         ' Mono raises no RowValidating, so the totals are kept here as each cell is left.
         Calc_Total()
+        ' An edit that leaves Ref.No. empty is committed after validating has set the Cr.No
+        ' default, so the default is set again here.
+        If e.ColumnIndex = 3 And Len(Trim(RnullS(DgvVehicle.Item(3, e.RowIndex).Value))) = 0 Then DgvVehicle.Item(3, e.RowIndex).Value = Trim(TxtBillno.Text)
 
         ' A line holds one side only. A nonzero Dr blanks Cr; otherwise Dr is blanked. If both
         ' hold amounts, the debit is kept.
@@ -784,6 +787,7 @@ line1:
                 If DgvVehicle.CurrentCell.ColumnIndex = 5 Then
                     If m_Sysc.Boutstanding = True Then
                         If Trim(RnullS(DgvVehicle.Item(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SD" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(5, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos)
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, Trim(RnullS(DgvVehicle.Item(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "1")
                             Exit Sub
@@ -793,6 +797,7 @@ line1:
                 If DgvVehicle.CurrentCell.ColumnIndex = 4 Then
                     If m_Sysc.BPayment = True Then
                         If Trim(RnullS(DgvVehicle.Item(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SC" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(4, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos)
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, Trim(RnullS(DgvVehicle.Item(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "2")
                             Exit Sub
@@ -878,6 +883,7 @@ line1:
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 Then
                 If TypeOf e.Control Is TextBox Then
                     sSrchFlg = "A"
