@@ -239,6 +239,8 @@ Public Class StockSum
     End Sub
     Private Sub DgOrd_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DgOrd.MouseClick
         If DgOrd.CurrentRow Is Nothing Then Exit Sub
+        Dim hit As DataGridView.HitTestInfo = DgOrd.HitTest(e.X, e.Y)
+        If hit.Type <> DataGridViewHitTestType.Cell OrElse hit.RowIndex <> DgOrd.CurrentRow.Index Then Exit Sub
         If DgOrd.Rows(DgOrd.CurrentRow.Index).Cells("Sel").Value = True Then
             DgOrd.Rows(DgOrd.CurrentRow.Index).Cells("Sel").Value = False
         Else
