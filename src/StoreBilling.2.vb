@@ -205,7 +205,7 @@ Partial Public Class StoreBilling
 
     Private Sub GetDetails(ByVal Slno As Integer)
         TxtPc.Text = Trim(RnullS(DgvItem.Item(1, Slno).Value))
-        PmUn = rnull(DgvItem.Item(12, Slno).Value)
+        PmUn = rnull(DgvItem.Item(9, Slno).Value)
         PackId = rnull(DgvItem.Item(13, Slno).Value)
         ' Sets the one-shot flag that stops TxtPc_GotFocus from clearing the fields this lookup
         ' fills.
@@ -356,17 +356,24 @@ Partial Public Class StoreBilling
 
     Public Sub PoleDisplay(ByVal PolText As String, ByVal PolVal As Double)
         ' Any error is swallowed, so a missing or failing pole display never stops billing.
+        Dim PdOpen As Boolean = False
         On Error GoTo L0
-        NoPoleDisp = False
         If NoPoleDisp Then
             Exit Sub
         End If
         ' The device is opened and closed for every message.
         OpenUSBpd()
+        PdOpen = True
         WritePD(PolText, 40)
         CloseUSBpd()
         Exit Sub
 L0:
+        If PdOpen Then ClosePoleQuiet()
+    End Sub
+
+    Private Sub ClosePoleQuiet()
+        On Error Resume Next
+        CloseUSBpd()
     End Sub
 
     Private Sub DgvItem_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DgvItem.RowEnter
@@ -381,7 +388,7 @@ L0:
         If e.KeyCode = Keys.Delete Then
             ' DefaultButton2 makes Cancel the default, so a stray Enter does not delete the row.
             If MsgBox("Delete Row", MsgBoxStyle.OkCancel Or MsgBoxStyle.Information Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok Then
-                DgvItem.Rows.Remove(DgvItem.CurrentRow)
+                If Not DgvItem.CurrentRow.IsNewRow Then DgvItem.Rows.Remove(DgvItem.CurrentRow)
                 Calc_Total()
                 TxtPc.Focus()
             End If
