@@ -11,6 +11,7 @@ Partial Public Class StoreBilling
     Public Function Get_Weight() As Double
 
         Dim I As Integer = 0
+        Dim Tries As Integer = 0
         Try
 L1:
             If Mscomm1.IsOpen Then Mscomm1.Close()
@@ -25,6 +26,7 @@ L1:
             Mscomm1.RtsEnable = True
             Mscomm1.DtrEnable = True
             Mscomm1.BreakState = True 'rtseable dtr enable  company - Digiweigh 
+            Mscomm1.ReadTimeout = 2000
             Mscomm1.DiscardInBuffer()
             Mscomm1.DiscardNull = False
             Mscomm1.DiscardOutBuffer()
@@ -50,11 +52,16 @@ L1:
             ' A frame is accepted only if its CR survived the filtering.
             I = InStr(1, Tmp, vbCr)
 
-            ' Each retry closes, reopens and reads the port again. There is no retry limit, so
-            ' this repeats until a frame passes both checks.
-            If I = 0 Then GoTo L1
-
-            If Len(Tmp) < 7 Then GoTo L1
+            ' Each retry closes, reopens and reads the port again. After five failed frames the
+            ' port is closed and 0 is returned.
+            If I = 0 Or Len(Tmp) < 7 Then
+                Tries = Tries + 1
+                If Tries >= 5 Then
+                    Mscomm1.Close()
+                    Exit Function
+                End If
+                GoTo L1
+            End If
             ' This takes the six characters before the last one, which is expected to be the CR.
             ' For example, "012.345" & vbCr has length 8, so Mid(Tmp, 2, 6) gives "12.345".
             Tmp = Mid(Tmp, Len(Tmp) - 6, 6)
