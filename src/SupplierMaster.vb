@@ -215,6 +215,8 @@ Public Class SupplierMaster
                 Acdata.Acuntyp = "SC"
                 AcdataFn.AddAcmas(Acdata)
             End If
+        Else
+            Exit Sub
         End If
         ADD_COMSUP()
         supdatafn.ADD_COMSUP2(supdata)
