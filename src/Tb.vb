@@ -17,6 +17,7 @@ Public Class Tb
     Dim Pdat As Date
     Dim Clb As Double
     Dim Zflg As Double
+    Dim Zcode As String = ""
 
     Private Sub SpRct_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Validation is turned off so that closing is not held up by a control that fails
@@ -25,14 +26,19 @@ Public Class Tb
         Me.Dispose()
     End Sub
     Private Sub SpRct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
-        ' Zflg holds the row whose ledger was opened with Enter. Because KeyPreview is on, the
-        ' next key pressed anywhere on this form rebuilds the report and reselects that row.
-        If Zflg <> 0 Then
+        ' Zflg holds the row whose ledger was opened with Enter, or -1 when none is pending, and
+        ' Zcode holds its account code. Because KeyPreview is on, the next key pressed anywhere
+        ' on this form rebuilds the report and reselects that account.
+        If Zflg >= 0 Then
             CmdDown_Click(Me, e)
-            ' Cells(1) is Ac_Head. This assumes the rebuilt rows come back in the same order, so
-            ' the index still points at the same account.
-            RptView.CurrentCell = RptView.Rows(CInt(Zflg)).Cells(1)
-            Zflg = 0
+            ' Cells(1) is Ac_Head. The account is found again by its code, skipping header rows.
+            For zi As Integer = 0 To RptView.Rows.Count - 1
+                If RnullS(RptView.Rows(zi).Cells("code").Value) = Zcode AndAlso RnullS(RptView.Rows(zi).Cells("s_flg").Value) = "" Then
+                    RptView.CurrentCell = RptView.Rows(zi).Cells(1)
+                    Exit For
+                End If
+            Next
+            Zflg = -1
         End If
         If e.KeyCode = Keys.Escape Then
             RptView.DataSource = Nothing
@@ -73,7 +79,7 @@ Public Class Tb
     End Sub
     Private Sub SpRct_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LblBc.Text = ""
-        Zflg = 0
+        Zflg = -1
         txtBc.Text = m_Sysc.DefaultBranch
         If m_Sysc.BranchAccounting Then
             LblBc.Visible = True
@@ -254,7 +260,7 @@ Public Class Tb
     End Sub
 
     Private Sub RptView_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles RptView.KeyDown
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso RptView.CurrentRow IsNot Nothing Then
             ' The zero-amount test and the blank-head test keep Enter from opening a ledger for
             ' group header rows, which have empty amounts, and for the total row, which has a
             ' blank head.
@@ -266,6 +272,7 @@ Public Class Tb
                     Ledger.TxtCode.Text = RnullS(RptView.Rows(RptView.CurrentRow.Index).Cells("code").Value)
                     Ledger.LblAcnm.Text = Trim(RnullS(RptView.Rows(RptView.CurrentRow.Index).Cells("ac_head").Value))
                     Zflg = RptView.CurrentRow.Index
+                    Zcode = RnullS(RptView.Rows(RptView.CurrentRow.Index).Cells("code").Value)
                     Ledger.Show()
                     ' The ledger form is shown before it is built so that its grid exists when
                     ' focus moves to it.
