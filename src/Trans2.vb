@@ -33,8 +33,11 @@ Public Class Trans2
 
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         BtnPrint.Enabled = False
-        View_SalesManWise()
-        BtnPrint.Enabled = True
+        Try
+            View_SalesManWise()
+        Finally
+            BtnPrint.Enabled = True
+        End Try
     End Sub
     Private Sub Get_Rpt(ByRef Ctl As System.Windows.Forms.ComboBox, ByVal Fl As String)
         Dim FName As String
