@@ -372,7 +372,7 @@ Public Class UnAdjPay
         If e.KeyCode = 13 Then
             ' Only rows with a voucher number open a screen. The D codes share the screen of the
             ' matching numbered type, and unknown types do nothing.
-            If rnull(RptView.Rows(RptView.CurrentRow.Index).Cells("s_vou").Value) <> 0 Then
+            If RptView.CurrentRow IsNot Nothing AndAlso rnull(RptView.Rows(RptView.CurrentRow.Index).Cells("s_vou").Value) <> 0 Then
                 Dim Vtyp As String = RnullS(RptView.Rows(RptView.CurrentRow.Index).Cells("s_vtyp").Value)
                 Select Case Vtyp
                     Case "01"
