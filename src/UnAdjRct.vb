@@ -50,15 +50,16 @@ Public Class UnAdjRct
 
     End Sub
     ''' <summary>
-    ''' KeyPreview is on, so this runs before the focused control sees the key. A non-zero Zflg
+    ''' KeyPreview is on, so this runs before the focused control sees the key. A Zflg of zero or more
     ''' means a voucher was opened from the grid. The next key press reloads the report and puts the
     ''' cursor back on that row.
     ''' </summary>
     Private Sub SpRct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If Zflg <> 0 Then
+        If Zflg >= 0 Then
             CmdDown_Click(Me, e)
-            RptView.CurrentCell = RptView.Rows(Zflg).Cells(1)
-            Zflg = 0
+            ' An adjusted receipt leaves the rebuilt report, so the row may be gone.
+            If Zflg < RptView.Rows.Count Then RptView.CurrentCell = RptView.Rows(Zflg).Cells(1)
+            Zflg = -1
         End If
         ' Escape empties the grid and the account code and returns focus to code entry. It does
         ' not close the form.
@@ -100,7 +101,7 @@ Public Class UnAdjRct
     ''' </summary>
     Private Sub SpRct_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LblBc.Text = ""
-        Zflg = 0
+        Zflg = -1
         txtBc.Text = m_Sysc.DefaultBranch
         If m_Sysc.BranchAccounting Then
             LblBc.Visible = True : txtBc.Visible = True : lblbr.Visible = True
