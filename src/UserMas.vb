@@ -71,7 +71,7 @@ Public Class UserMas
             UserdataFn.GetUserRights(Trim(txtName.Text), "File", Trim(lstRights.Items(i).ToString), Userdata)
 
             If Userdata.UsrRightsExists Then
-                lstRights.SetItemChecked(i, False)
+                lstRights.SetItemChecked(i, True)
             Else
 
                 lstRights.SetItemChecked(i, False)
@@ -82,7 +82,7 @@ Public Class UserMas
             UserdataFn.GetUserRights(Trim(txtName.Text), "Trn", Trim(Trnrights.Items(i).ToString), Userdata)
 
             If Userdata.UsrRightsExists Then
-                Trnrights.SetItemChecked(i, False)
+                Trnrights.SetItemChecked(i, True)
             Else
 
                 Trnrights.SetItemChecked(i, False)
@@ -92,7 +92,7 @@ Public Class UserMas
             UserdataFn.GetUserRights(Trim(txtName.Text), "SalRpt", Trim(SalReprights.Items(i).ToString), Userdata)
 
             If Userdata.UsrRightsExists Then
-                SalReprights.SetItemChecked(i, False)
+                SalReprights.SetItemChecked(i, True)
             Else
 
                 SalReprights.SetItemChecked(i, False)
@@ -103,7 +103,7 @@ Public Class UserMas
             UserdataFn.GetUserRights(Trim(txtName.Text), "PurRpt", Trim(PurRepRights.Items(i).ToString), Userdata)
 
             If Userdata.UsrRightsExists Then
-                PurRepRights.SetItemChecked(i, False)
+                PurRepRights.SetItemChecked(i, True)
             Else
 
                 PurRepRights.SetItemChecked(i, False)
@@ -114,7 +114,7 @@ Public Class UserMas
             UserdataFn.GetUserRights(Trim(txtName.Text), "Tools", Trim(ToolsRights.Items(i).ToString), Userdata)
 
             If Userdata.UsrRightsExists Then
-                ToolsRights.SetItemChecked(i, False)
+                ToolsRights.SetItemChecked(i, True)
             Else
 
                 ToolsRights.SetItemChecked(i, False)
@@ -125,7 +125,7 @@ Public Class UserMas
             UserdataFn.GetUserRights(Trim(txtName.Text), "VehRpt", Trim(VehRptrights.Items(i).ToString), Userdata)
 
             If Userdata.UsrRightsExists Then
-                VehRptrights.SetItemChecked(i, False)
+                VehRptrights.SetItemChecked(i, True)
             Else
 
                 VehRptrights.SetItemChecked(i, False)
@@ -135,7 +135,7 @@ Public Class UserMas
             UserdataFn.GetUserRights(Trim(txtName.Text), "SpRpt", Trim(Sprptrights.Items(i).ToString), Userdata)
 
             If Userdata.UsrRightsExists Then
-                Sprptrights.SetItemChecked(i, False)
+                Sprptrights.SetItemChecked(i, True)
             Else
 
                 Sprptrights.SetItemChecked(i, False)
@@ -146,7 +146,7 @@ Public Class UserMas
             UserdataFn.GetUserRights(Trim(txtName.Text), "SerRpt", Trim(SerRptrights.Items(i).ToString), Userdata)
 
             If Userdata.UsrRightsExists Then
-                SerRptrights.SetItemChecked(i, False)
+                SerRptrights.SetItemChecked(i, True)
             Else
 
                 SerRptrights.SetItemChecked(i, False)
@@ -365,6 +365,8 @@ Public Class UserMas
             Next
 
 
+        Else
+            Exit Sub
         End If
 
         ClearAll()
