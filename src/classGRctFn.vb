@@ -207,7 +207,7 @@ Public Class ClassGRctFn
         Dim Ds1 As New DataSet
 
         Try
-            Ds1 = Srv.fvGetRctAdj(m_Constring, Vn, m_mthbase)
+            Ds1 = Srv.fvGetRctAdj(m_Constring, Vn, Acbase)
             Dt = Ds1.Tables(0)
         Catch ex As Exception
             MessageBox.Show(ex.Message & Environment.NewLine)
