@@ -47,6 +47,7 @@ Public Class ClassCompanyFn
                 CMldata.CCM_EXIST = False
             End If
         Catch ex As Exception
+            CMldata.CCM_EXIST = False
             MessageBox.Show(ex.Message & Environment.NewLine)
         End Try
     End Sub
