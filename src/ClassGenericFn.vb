@@ -56,6 +56,7 @@ Public Class ClassGenericFn
             End If
             
         Catch ex As Exception
+            gendata.cge_exist = False
             MessageBox.Show(ex.Message & Environment.NewLine)
         End Try
     End Sub
