@@ -20,7 +20,7 @@ Public Class ClassSalesManFn
         End If
     End Sub
     ''' <summary>
-    ''' Only the first row is read. If the call throws, CRM_EXIST keeps its previous value.
+    ''' Only the first row is read. If the call throws, CRM_EXIST is set to False.
     ''' </summary>
     Public Sub GetRepMas(ByRef Cucod As String, ByVal RMldata As ClassSalesMan)
         Dim Dst As New DataSet
@@ -35,6 +35,7 @@ Public Class ClassSalesManFn
                 RMldata.CRM_EXIST = False
             End If
         Catch ex As Exception
+            RMldata.CRM_EXIST = False
             MessageBox.Show(ex.Message + Environment.NewLine)
         End Try
     End Sub
