@@ -37,6 +37,7 @@ Public Class ClassStateMasFn
 				gendata.Exist = False
 			End If
 		Catch ex As Exception
+			gendata.Exist = False
 			Windows.Forms.MessageBox.Show(ex.Message() & System.Environment.NewLine)
 		End Try
 	End Sub
