@@ -359,6 +359,24 @@ Public Class AccountsTests
         F.Close()
     End Sub
 
+    ''' <summary>Sales return: a Ref.No. left empty takes the Cr.No. box.</summary>
+    <Fact>
+    Public Sub SalesReturnEmptyRefNoTakesTheCrNo()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim F As Srv = Open(Of Srv)(Main.Sales_Return_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        F.TxtBillno.Text = "CR" & Br
+        AddLine(F.DgvVehicle, "SAL", "le_rn", "", "le_dramt", "80")
+        AddLine(F.DgvVehicle, "CASH", "le_cramt", "80")
+        Assert.Equal("CR" & Br, RnullS(F.DgvVehicle(3, 0).Value))
+        F.CmdSave.PerformClick()
+        Assert.Equal("CR" & Br, RnullS(Sql("SELECT LE_RN FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No & " AND LE_COD='SAL'")).Trim())
+        F.Close()
+    End Sub
+
     ''' <summary>Opening balances: two lines typed into the grid's cells reach the voucher.</summary>
     <Fact>
     Public Sub OpeningBalanceLinesAreTypedIntoTheGrid()
