@@ -377,6 +377,23 @@ Public Class AccountsTests
         F.Close()
     End Sub
 
+    ''' <summary>Payment: a voucher with no clearing date loads, and saved over takes its voucher date as the clearing date.</summary>
+    <Fact>
+    Public Sub PaymentWithoutAClearingDateLoadsAndIsSavedOver()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Pv As Double = SavePayment(Main, Br, "SAL", 300)
+        Sql("UPDATE LEDGER SET LE_CDT=NULL WHERE LE_VTYP='03' AND LE_VN=" & Pv)
+        Dim F As PayVou = Open(Of PayVou)(Main.Payment_Voucher)
+        LoadVoucher(F, F.TxtVou, Pv)
+        TypeCell(F.DgvVehicle, F.DgvVehicle.Columns("le_amt").Index, 0, "350")
+        F.CmdSave.PerformClick()
+        Assert.Equal(350.0, Posted("03", Pv, "SAL"))
+        Assert.Equal(-350.0, Posted("03", Pv, "CASH"))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='03' AND LE_VN=" & Pv & " AND (LE_CDT IS NULL OR LE_CDT<>LE_DT)")))
+        F.Close()
+    End Sub
+
     ''' <summary>Opening balances: two lines typed into the grid's cells reach the voucher.</summary>
     <Fact>
     Public Sub OpeningBalanceLinesAreTypedIntoTheGrid()
