@@ -28,7 +28,7 @@ End Class
 
 Public Class ItmDet2
     Public Property samt As Double
-    Public Property csamt As Integer
+    Public Property csamt As Double
     Public Property rt As Integer
     Public Property txval As Double
     Public Property camt As Double
