@@ -1,9 +1,9 @@
 ''' <summary>
-''' csamt and rt hold whole numbers only, while the other amounts are Double.
+''' rt holds whole numbers only, while the other amounts are Double.
 ''' </summary>
 Public Class ItmDet
     Private m_samt As Double
-    Private m_csamt As Integer
+    Private m_csamt As Double
     Private m_rt As Integer
     Private m_txval As Double
     Private m_camt As Double
@@ -16,11 +16,11 @@ Public Class ItmDet
             m_samt = value
         End Set
     End Property
-    Public Property csamt As Integer
+    Public Property csamt As Double
         Get
             Return m_csamt
         End Get
-        Set(ByVal value As Integer)
+        Set(ByVal value As Double)
             m_csamt = value
         End Set
     End Property
