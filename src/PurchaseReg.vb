@@ -420,7 +420,7 @@ Public Class PurchaseReg
 
     Private Sub RptView_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RptView.KeyDown
         ' 13 is the Enter key code.
-        If e.KeyCode = 13 AndAlso RptView.CurrentRow IsNot Nothing Then
+        If e.KeyCode = 13 AndAlso RptView.CurrentRow IsNot Nothing AndAlso RnullS(RptView.CurrentRow.Cells("s_flg").Value) <> "*" Then
             ' The item grid is made visible before it is filled, so it covers the register while
             ' the lines load.
             DgvItem.Visible = True
