@@ -75,7 +75,6 @@ Public Class PretGstReg
 
     Public Sub Load_Details()
         Dim Tbl, Tbl1 As New DataTable
-        Totcols = 0
         Dim Slcol As Integer = 0
 
         Dim Dt, Ino, Cust, Ccode, Ccd, Pino, Hdstr, tincode As String
@@ -103,6 +102,7 @@ Public Class PretGstReg
             Exit Sub
 
         End If
+        Totcols = 0
         Dim arr, rno, tarr, iarr As Double()
         Dim hstr As String()
         Dim hstr1 As String()
