@@ -29,7 +29,6 @@ Public Class SalesRetReg
         Dim Gstsid As String
         Dim NetAmt As Double
         Dim cnt As Double
-        Totcols = 0
         Dim m_sBilldt As String = ""
         Dim m_sBillNo As String = ""
         Dim m_bgotData As Boolean
@@ -54,6 +53,7 @@ Public Class SalesRetReg
             MsgBox("No records found")
             Exit Sub
         End If
+        Totcols = 0
         ' Rate arrays are used from index 1 to m_LoopNo and index 0 stays unused. The header row
         ' count bounds m_LoopNo.
         ReDim m_lPer(dtab.Rows.Count)
