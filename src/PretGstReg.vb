@@ -374,7 +374,7 @@ Public Class PretGstReg
         RptView.Columns.Item("Date").Width = 80
         RptView.Columns.Item("GST").Width = 115
         With RptView.Columns
-            For i = 5 To Totcols - 1
+            For i = 6 To Totcols - 1
                 .Item(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(i).DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
