@@ -288,9 +288,9 @@ Public Class PurchaseGstRega2
         RptView.Columns("Cess").Width = 120
 
         RptView.Columns("Date").Width = 80
-        ' Columns 5 to 12 include Date and s_flg. This loop runs after the width lines above, so
-        ' its width of 90 replaces the 120 and 80 set there.
-        For C As Integer = 5 To Totcols - 1
+        ' Columns 6 to 12 include s_flg. This loop runs after the width lines above, so its width
+        ' of 90 replaces the 120 set there.
+        For C As Integer = 6 To Totcols - 1
             RptView.Columns(C).HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
             RptView.Columns(C).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
             RptView.Columns(C).DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
