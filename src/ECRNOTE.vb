@@ -58,6 +58,8 @@ Public Class ECRNOTE
             If ChkPrint.Checked Then
                 Rpt.PrintToPrinter(1, False, 1, 999)
                 Za.fsUpdateCRNPRINTFLAG(m_Constring, rnull(r("qr_id")), 1)
+                Rpt.Close()
+                Rpt.Dispose()
             Else
                 Dim F As New Rpt_Viewer
                 F.CrptV.ReportSource = Rpt
