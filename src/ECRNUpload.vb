@@ -137,6 +137,7 @@ Public Class ECRNUpload
         Catch ex As WebException
             If ex.Status = WebExceptionStatus.ProtocolError Then
                 s = "Some error occured: " & DirectCast(ex.Response, HttpWebResponse).StatusCode.ToString()
+                ex.Response.Close()
             Else
                 s = "Some error occured: " & ex.Status.ToString()
             End If
