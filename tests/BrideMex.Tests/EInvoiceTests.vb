@@ -143,10 +143,18 @@ Public Class EInvoiceTests
     Public Sub EInvoiceCancelMarksItCancelled()
         Dim Main As Mainform = Login()
         Dim No As String = NewBill("SALHEAD", "SALDET", "32AAACD5678E1Z2")
+        Dim No2 As String = NewBill("SALHEAD", "SALDET", "32AAACD5678E1Z2")
         Assert.Equal("Uploaded", New EINVUpload().UploadEinvoice(Doc("INV", No), m_Eurl & "/e2e_gsp_generate", No, Format(Today, "yyyy-MM-dd")))
+        Assert.Equal("Uploaded", New EINVUpload().UploadEinvoice(Doc("INV", No2), m_Eurl & "/e2e_gsp_generate", No2, Format(Today, "yyyy-MM-dd")))
         Main.EInvoiceCancelToolStripMenuItem.PerformClick()
         Dim F As EINVCancel = Main.MdiChildren.OfType(Of EINVCancel)().Last()
         F.BtnRefresh.PerformClick()
+        ' Search goes to the bill whose number is typed.
+        For Each N As String In {No, No2}
+            F.Txtsrch.Text = N
+            F.Button1.PerformClick()
+            Assert.Equal(N, Trim(CStr(F.DgBarcode.CurrentRow.Cells("CrNo").Value)))
+        Next
         Assert.True(Tick(F.DgBarcode, "CrNo", No))
         F.BtnPrint.PerformClick()
         Assert.Equal(9, CInt(Sql("SELECT FLG FROM EINVQRC WHERE QR_BILLNO='" & No & "'")))
