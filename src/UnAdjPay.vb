@@ -59,12 +59,12 @@ Public Class UnAdjPay
     End Sub
 
     Private Sub SpRct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        ' Zflg is nonzero only after a voucher screen was opened from that row. The next key press
-        ' rebuilds the report and puts the cursor back on that row.
-        If Zflg <> 0 Then
+        ' Zflg is zero or more only after a voucher screen was opened from that row. The next key
+        ' press rebuilds the report and puts the cursor back on that row, if it is still there.
+        If Zflg >= 0 Then
             Call CmdDown_Click(Me, e)
-            RptView.CurrentCell = RptView.Rows(Zflg).Cells(1)
-            Zflg = 0
+            If Zflg < RptView.Rows.Count Then RptView.CurrentCell = RptView.Rows(Zflg).Cells(1)
+            Zflg = -1
         End If
         ' Escape clears the grid and the account code, leaving the dates and branch as they are.
         If e.KeyCode = Keys.Escape Then
@@ -103,7 +103,7 @@ Public Class UnAdjPay
 
     Private Sub SpRct_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         LblBc.Text = ""
-        Zflg = 0
+        Zflg = -1
         txtBc.Text = m_Sysc.DefaultBranch
         ' When branch accounting is off, the branch controls stay hidden, but the query still gets
         ' the default branch.
