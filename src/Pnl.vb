@@ -17,13 +17,13 @@ Public Class Pnl
     Private Sub SpRct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Zflg holds the grid row whose ledger was opened with Enter. Because KeyPreview is on,
         ' the next key pressed on this form rebuilds the report first, so the row index refers to
-        ' the fresh grid, and then puts the cursor back on that row. A value of 0 means no row is
-        ' pending.
-        If Zflg <> 0 Then
+        ' the fresh grid, and then puts the cursor back on that row if it is still there. A value
+        ' of -1 means no row is pending.
+        If Zflg >= 0 Then
             Call CmdDown_Click(Me, e)
             ' Cell 1 is the Expenditure column.
-            Me.RptView.CurrentCell = Me.RptView.Rows(CInt(Zflg)).Cells(1)
-            Zflg = 0
+            If Zflg < Me.RptView.Rows.Count Then Me.RptView.CurrentCell = Me.RptView.Rows(CInt(Zflg)).Cells(1)
+            Zflg = -1
         End If
         If e.KeyCode = Keys.Escape Then
             ' Escape unbinds the grid and clears the display. m_Dt is kept.
@@ -56,7 +56,7 @@ Public Class Pnl
     End Sub
     Private Sub SpRct_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LblBc.Text = ""
-        Zflg = 0
+        Zflg = -1
         txtBc.Text = m_Sysc.DefaultBranch
         ' When branch accounting is off, the branch controls stay hidden, but the default branch
         ' in txtBc is still sent with the query.
