@@ -21,12 +21,12 @@ Public Class Bsheet
    
     Private Sub SpRct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Zflg holds the grid row saved before a ledger was opened. The next key press on this
-        ' form reruns the report, puts the cursor back on that row and clears it. Zero means
-        ' nothing is pending, so a saved row 0 is not restored.
-        If Zflg <> 0 Then
+        ' form reruns the report, puts the cursor back on that row if it is still there and clears
+        ' it. -1 means nothing is pending.
+        If Zflg >= 0 Then
             CmdDown_Click(Me, e)
-            Me.RptView.CurrentCell = Me.RptView.Rows(Zflg).Cells(1)
-            Zflg = 0
+            If Zflg < Me.RptView.Rows.Count Then Me.RptView.CurrentCell = Me.RptView.Rows(Zflg).Cells(1)
+            Zflg = -1
         End If
         ' Escape only unbinds the grid. m_Dt is left as it is.
         If e.KeyCode = Keys.Escape Then
@@ -75,7 +75,7 @@ Public Class Bsheet
 
     Private Sub SpRct_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         lblBc.Text = ""
-        Zflg = 0
+        Zflg = -1
         ' The default branch is filled in even when the branch controls stay hidden, and it is
         ' still passed to the query.
         Me.txtBc.Text = m_Sysc.DefaultBranch
