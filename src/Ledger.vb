@@ -57,7 +57,7 @@ Public Class Ledger
     Private Sub SpRct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If Zflg <> 0 Then
             CmdDown_Click(Me, e)
-            RptView.CurrentCell = RptView.Rows(CInt(Zflg)).Cells(1)
+            If Zflg < RptView.Rows.Count Then RptView.CurrentCell = RptView.Rows(CInt(Zflg)).Cells(1)
             Zflg = 0
         End If
         If e.KeyCode = Keys.Escape Then
