@@ -873,6 +873,7 @@ nextpbill:
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 AndAlso TypeOf e.Control Is TextBox Then
                 sSrchFlg = "A"
                 ' The editing TextBox is reused between cells. Removing before adding keeps one
