@@ -720,6 +720,7 @@ Br1:
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 AndAlso TypeOf e.Control Is TextBox Then
                 sSrchFlg = "A"
                 ' The editing TextBox is reused across cells, so each handler is removed before it
