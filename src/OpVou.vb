@@ -121,6 +121,8 @@ Public Class OpVou
             ' skips "OAC" rows on reload, so this figure is rebuilt from LblBal each time.
             If Val(LblBal.Text) > 0.001 Then RctDataFn.AddHashcol("Op", Val(TxtVou.Text), ComputerName, slno, "OAC", Dtpdt.Value, Val(LblBal.Text), 0, 0, 0, Code, Stype, DbService1)
         Catch
+            ColGrid.Tag = ""
+            MessageBox.Show(Err.Description)
         End Try
     End Sub
     Private Sub ClearColgrid()
@@ -575,6 +577,7 @@ NextBill:
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 And TypeOf e.Control Is TextBox Then
                 ' DataGridView reuses its editing TextBox between cells, so each handler is
                 ' removed before it is added to keep a single subscription.
