@@ -211,7 +211,8 @@ Public Class RctVou
             End If
             ColGrid.Tag = ""
         Catch
-
+            ColGrid.Tag = ""
+            MessageBox.Show(Err.Description)
         End Try
 
     End Sub
@@ -870,6 +871,7 @@ L1:
                     ' F12 on the amount opens the same bill panel that CellEndEdit opens.
                     If m_Sysc.Boutstanding Then
                         If Trim(RnullS(DgvVehicle.Item(10, DgvVehicle.CurrentCell.RowIndex).Value)) = "SD" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(4, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos, False, "")
                             Call Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, Trim(RnullS(DgvVehicle.Item(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text))
 
@@ -971,6 +973,7 @@ L1:
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 AndAlso TypeOf e.Control Is TextBox Then
                 sSrchFlg = "A"
                 ' The grid reuses its editing control, so each handler is removed before it is
