@@ -578,6 +578,7 @@ Public Class CLVou
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 AndAlso TypeOf e.Control Is TextBox Then
                 sSrchFlg = "A"
                 RemoveHandler DirectCast(e.Control, TextBox).KeyPress, AddressOf CellKeyPress
