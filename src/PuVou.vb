@@ -452,9 +452,8 @@ Public Class PuVou
     Private Sub DgvVehicle_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DgvVehicle.CellValidating
         Try
             LblError.Text = ""
-            If e.ColumnIndex = 4 Then ''''Cledt
-                ' The hidden column 4 may hold a non-zero value only when the row has an account
-                ' code.
+            If e.ColumnIndex = 3 Then
+                ' An amount is refused on a line that has no account code.
                 If Len(Trim(RnullS(DgvVehicle.Item(1, e.RowIndex).Value))) = 0 And rnull(e.FormattedValue) <> 0 Then
                     e.Cancel = True
                     Exit Sub
