@@ -578,6 +578,7 @@ nextpbill:
             End If
             scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
     Private Sub Dtpdt_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Dtpdt.Validating
