@@ -90,6 +90,7 @@ Public Class PayVou
             LblCabank.Text = Acdata.Acnm
 
         Catch
+            eventArgs.Cancel = True
         End Try
 
     End Sub
@@ -578,6 +579,7 @@ Skip:
             End If
             Call scatter()
         Catch
+            eventArgs.Cancel = True
         End Try
     End Sub
 
