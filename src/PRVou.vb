@@ -92,6 +92,7 @@ Public Class PRVou
                 LblCabank.Text = Acdata.Acnm
             End If
         Catch
+            e.Cancel = True
         End Try
     End Sub
 
@@ -509,6 +510,7 @@ Br1:
             If Not RctData.VouExists Then Editing = False Else Editing = True
             Call scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
 
