@@ -95,6 +95,7 @@ Public Class RctVou
             LblCabank.Text = Acdata.Acnm
 
         Catch
+            e.Cancel = True
         End Try
 
     End Sub
@@ -649,6 +650,7 @@ L1:
             End If
             Call scatter()
         Catch
+            e.Cancel = True
         End Try
 
     End Sub
