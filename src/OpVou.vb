@@ -354,6 +354,7 @@ NextBill:
             If Not RctData.VouExists Then Editing = False Else Editing = True
             scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
     Private Sub Dtpdt_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Dtpdt.Validating
