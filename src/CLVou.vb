@@ -323,6 +323,7 @@ Public Class CLVou
             End If
             scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
 
