@@ -310,6 +310,30 @@ Public Class AccountsTests
         B.Close()
     End Sub
 
+    ''' <summary>
+    ''' A ledger opened from the trial balance; meanwhile a payment above it goes, so the rebuilt
+    ''' report is shorter. The next key comes back to the account that was opened.
+    ''' </summary>
+    <Fact>
+    Public Sub TrialBalanceComesBackToTheAccountOpened()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Rent As String = NewAccount(Main, "RENT " & Br, "009", 2)
+        Dim Tel As String = NewAccount(Main, "TELEPHONE " & Br, "009", 2)
+        Dim Pv As Double = SavePayment(Main, Br, Rent, 300)
+        SavePayment(Main, Br, Tel, 50)
+        Dim T As Tb = Open(Of Tb)(Main.Trial_Balance)
+        T.txtBc.Text = Br
+        T.CmdDown.PerformClick()
+        T.RptView.CurrentCell = Row(T.RptView, "Code", Tel).Cells("ac_head")
+        Raise(T.RptView, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Application.OpenForms.OfType(Of Ledger)().Last().Close()
+        Sql("DELETE FROM LEDGER WHERE LE_VTYP='03' AND LE_VN=" & Pv)
+        Raise(T, "KeyDown", New KeyEventArgs(Keys.Down))
+        Assert.Equal(Tel, Trim(RnullS(T.RptView.CurrentRow.Cells("Code").Value)))
+        T.Close()
+    End Sub
+
     ''' <summary>Purchase return: two lines typed into the grid's cells reach the voucher; the blank line does not; loaded again, it is deleted.</summary>
     <Fact>
     Public Sub PurchaseReturnLinesAreTypedIntoTheGridAndDeleted()
