@@ -251,6 +251,25 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' Two lines taking 2 each from one batch of 3 take more than it holds.
+    <Fact>
+    Public Sub StockAdjustmentOfTwoLinesOnOneBatchIsRefused()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        NewBatch(A, NewSupplier(), 3)
+        Dim F As SPAdj = Open(Of SPAdj)(Main.Stock_Adjustment)
+        For Row As Integer = 0 To 1
+            TypeCell(F.DgvVehicle, 1, Row, A)
+            Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, Row))
+            Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
+            TypeCell(F.DgvVehicle, 6, Row, "2")
+        Next
+        F.CmdUpdate.PerformClick()
+        Assert.Contains(Messages, Function(M) M.StartsWith("Insufficient Stock for item"))
+        Assert.Equal(3.0, Stock(A))
+        F.Dispose()
+    End Sub
+
     <Fact>
     Public Sub RateUpdateSetsTheSellingRateFromTheMrp()
         Dim Main As Mainform = Login()
@@ -347,6 +366,18 @@ Public Class PurchasesTests
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM STOMAS WHERE ST_TC='OP' AND ST_VN=" & Vn)))
         Assert.Equal(17.0, CDbl(Sql("SELECT PM_SRT FROM PROMAS WHERE PM_COD='" & A & "'")))
         F.Dispose()
+    End Sub
+
+    ' One line typed and the screen left with Escape: the line is kept in the opening voucher.
+    <Fact>
+    Public Sub OpeningEntryOfOneLineIsKeptOnEscape()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As OpEntry = Open(Of OpEntry)(Main.Opening_Entry)
+        AddItem(F.DgvItem, A, 6)
+        Raise(F, "KeyDown", New KeyEventArgs(Keys.Escape))
+        Assert.Contains("Do You Want to Exit", Messages)
+        Assert.Equal(6.0, CDbl(Sql("SELECT TRD_QTY FROM TOPDET WHERE TRD_PC='" & A & "'")))
     End Sub
 
     ' STOREGRct, which nothing opens, posts its GRN without the account posting grid.
