@@ -282,11 +282,11 @@ Public Class Bsheet
     End Sub
 
     Private Sub RptView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RptView.KeyDown
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso Me.RptView.CurrentRow IsNot Nothing Then
             If rnull(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("lamt").Value) + rnull(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("aamt").Value) <> 0 Then
                 ' Columns before index 3 belong to the left side and the rest to the right.
                 If Me.RptView.CurrentCell.ColumnIndex < 3 Then
-                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("ldes").Value))) <> 0 Then
+                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("ldes").Value))) <> 0 AndAlso Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("lCode").Value))) <> 0 Then
 
                         ' Dates and branch are copied into Ledger before Create_Ledger, so the
                         ' ledger matches this report's filter.
@@ -303,7 +303,7 @@ Public Class Bsheet
                         Ledger.RptView.Focus()
                     End If
                 Else
-                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("ades").Value))) <> 0 Then
+                    If Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("ades").Value))) <> 0 AndAlso Len(Trim(RnullS(Me.RptView.Rows(Me.RptView.CurrentRow.Index).Cells("aCode").Value))) <> 0 Then
 
                         Ledger.MskDtf.Text = Me.MskDtf.Text
                         Ledger.MskDtt.Text = Me.MskDtt.Text
