@@ -379,7 +379,7 @@ Public Class UnAdjRct
     ''' and Zflg records the row so the form's KeyDown can refresh and reselect it.
     ''' </summary>
     Private Sub RptView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RptView.KeyDown
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso RptView.CurrentRow IsNot Nothing Then
             ' Rows with a zero voucher number open nothing.
             If rnull(RptView.Rows(RptView.CurrentRow.Index).Cells("s_vou").Value) = 0 Then Exit Sub
 
