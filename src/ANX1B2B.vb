@@ -142,7 +142,7 @@ Public Class ANX1B2B
         DS.Columns.Add(New DataColumn("DFT", GetType(String)))
         DS.Columns.Add(New DataColumn("IACT", GetType(String)))
         DS.Columns.Add(New DataColumn("HSN", GetType(String)))
-        DS.Columns.Add(New DataColumn("RATE", GetType(String)))
+        DS.Columns.Add(New DataColumn("RATE", GetType(Double)))
         DS.Columns.Add(New DataColumn("TXBLE", GetType(String)))
         DS.Columns.Add(New DataColumn("IGST", GetType(String)))
         DS.Columns.Add(New DataColumn("CGST", GetType(String)))
