@@ -23,6 +23,7 @@ Partial Public Class StoreBilling
             Stock.Columns.Add(New DataColumn(C, GetType(String)))
         Next
         For Each R As DataRow In Tmp.Rows
+            Tstock = Tstock + rnull(R("ST_QTY"))
             TUstock = TUstock + rnull(R("ST_QTY"))
             Stock.Rows.Add(RnullS(R("ST_BN")), RnullS(R("ST_EXP")), TransformN(rnull(R("ST_QTY")), 10, 3), _
                            TransformN(rnull(R("ST_SRT")), 10, m_IDecpos), TransformN(rnull(R("ST_MRP")), 10, m_IDecpos), _
