@@ -361,6 +361,8 @@ Public Class Exchange
             AddHandler CType(e.Control, TextBox).KeyPress, New KeyPressEventHandler(AddressOf CellKeyPress)
             RemoveHandler CType(e.Control, TextBox).KeyDown, New KeyEventHandler(AddressOf CellKeyDown)
             AddHandler CType(e.Control, TextBox).KeyDown, New KeyEventHandler(AddressOf CellKeyDown)
+        Else
+            sSrchFlg = ""
         End If
         If DgvItem.CurrentCell.ColumnIndex = 0 AndAlso TypeOf e.Control Is TextBox Then
             RemoveHandler CType(e.Control, TextBox).GotFocus, New EventHandler(AddressOf SkipSlno)
