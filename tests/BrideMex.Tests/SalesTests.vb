@@ -161,6 +161,13 @@ Public Class SalesTests
         Assert.Contains("Do You Want to Exit", Messages)
         Assert.DoesNotContain("Invalid User", Messages)
         Assert.DoesNotContain("No pending", Messages)
+        ' Escape asks once too.
+        F = OpenBilling(Main)
+        Messages.Clear()
+        Raise(F, "KeyDown", New KeyEventArgs(Keys.Escape))
+        Application.DoEvents()
+        Assert.Equal(1, Messages.Where(Function(M) M = "Do You Want to Exit").Count())
+        Assert.True(F.IsDisposed)
     End Sub
 
     ''' <summary>Under Mono a grid reached by Tab, or clicked below its lines, has no current cell: Enter there is
@@ -290,6 +297,8 @@ Public Class SalesTests
         Dim Old As String = Sql("SELECT ST_ID FROM STOMAS WHERE ST_COD='" & A & "' AND ST_SRT=50").ToString()
         Dim F As Billing = OpenBilling(Main)
         TypeCell(F.DgvItem, 1, 0, A)
+        ' The picker's label shows the stock of both batches.
+        Assert.Equal(200, Val(F.LblStock.Text))
         F.DgStock.CurrentCell = F.DgStock(0, 1)
         Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.F12))
         TypeCell(F.DgvItem, 3, 0, "2")
@@ -394,6 +403,31 @@ Public Class SalesTests
         C.BtnCashOk.PerformClick()
         Assert.Equal(0.0, CDbl(Sql("SELECT SH_BAL FROM SALHEAD WHERE SH_ID=" & Id.ToString())))
         Assert.Equal(30.0, CDbl(Sql("SELECT CR_AMT FROM CREDIT WHERE CR_COD='CASH' AND CR_SHID=" & Id.ToString())))
+        C.Dispose()
+    End Sub
+
+    ''' <summary>A bill opened with Enter is the one paid, though the list is moved to another bill before OK.</summary>
+    <Fact>
+    Public Sub CashierPaysTheBillOpenedWithEnter()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10), B As String = NewProduct(20)
+        StoreBill(Main, A, 3).Dispose()
+        StoreBill(Main, B, 1).Dispose()
+        Dim IdA As String = Sql("SELECT SD_SHID FROM SALDET WHERE SD_PC='" & A & "'").ToString()
+        Dim IdB As String = Sql("SELECT SD_SHID FROM SALDET WHERE SD_PC='" & B & "'").ToString()
+        Main.Cashier.PerformClick()
+        Dim C As Cashier = Application.OpenForms.OfType(Of Cashier)().Last()
+        C.OptNot.Checked = True
+        C.BtnGenerate.PerformClick()
+        Application.DoEvents()
+        Dim Rs = C.DgvSalesjournal.Rows.Cast(Of DataGridViewRow)()
+        C.DgvSalesjournal.CurrentCell = Rs.Single(Function(X) X.Cells("Sh_id").Value.ToString() = IdA).Cells("NAME")
+        Raise(C.DgvSalesjournal, "KeyDown", New KeyEventArgs(Keys.Enter))
+        C.DgvSalesjournal.CurrentCell = Rs.Single(Function(X) X.Cells("Sh_id").Value.ToString() = IdB).Cells("NAME")
+        C.TxtCashPaid.Text = "30"
+        C.BtnCashOk.PerformClick()
+        Assert.Equal(0.0, CDbl(Sql("SELECT SH_BAL FROM SALHEAD WHERE SH_ID=" & IdA)))
+        Assert.Equal(20.0, CDbl(Sql("SELECT SH_BAL FROM SALHEAD WHERE SH_ID=" & IdB)))
         C.Dispose()
     End Sub
 End Class
