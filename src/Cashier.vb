@@ -232,16 +232,17 @@ Public Class Cashier
         Clearall()
     End Sub
     ''' <summary>
-    ''' Every column is text that holds formatted numbers. Totals convert them back with rnull.
+    ''' Rate, quantity and amount are held as numbers, the other columns as text. Totals read them
+    ''' with rnull.
     ''' </summary>
     Private Sub ClearPayFlex()
         Paydt = New DataTable
         Paydt.Clear()
         Paydt.Columns.Add(New Data.DataColumn("PAY_COD", GetType(String)))
         Paydt.Columns.Add(New Data.DataColumn("PAY_NM", GetType(String)))
-        Paydt.Columns.Add(New Data.DataColumn("PAY_RATE", GetType(String)))
-        Paydt.Columns.Add(New Data.DataColumn("PAY_QTY", GetType(String)))
-        Paydt.Columns.Add(New Data.DataColumn("PAY_AMT", GetType(String)))
+        Paydt.Columns.Add(New Data.DataColumn("PAY_RATE", GetType(Decimal)))
+        Paydt.Columns.Add(New Data.DataColumn("PAY_QTY", GetType(Decimal)))
+        Paydt.Columns.Add(New Data.DataColumn("PAY_AMT", GetType(Decimal)))
         Paydt.Columns.Add(New Data.DataColumn("PAY_CARDNO", GetType(String)))
         DgvPay.DataSource = Paydt
         DgvPay.EnableHeadersVisualStyles = False
