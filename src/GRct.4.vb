@@ -169,9 +169,11 @@ Partial Public Class GRct
             End If
         ElseIf e.KeyCode = Keys.F1 Then
             ' F1 turns a discount amount into a percentage of LblTot. For example, 50 on a total
-            ' of 2000 gives 2.5. A zero total divides by 1. A blank or non-numeric entry fails the
-            ' conversion, Disamt stays 0, and the percentage becomes 0.
-            Dim Disamt As Double = InputBox("Enter Discount Amount", , "")
+            ' of 2000 gives 2.5. A zero total divides by 1. A blank or non-numeric entry leaves the
+            ' percentage as it was.
+            Dim DiscText As String = InputBox("Enter Discount Amount", , "")
+            If Not IsNumeric(DiscText) Then Exit Sub
+            Dim Disamt As Double = CDbl(DiscText)
             Txtdisper.Text = (Disamt / IIf(Val(LblTot.Text) = 0, 1, Val(LblTot.Text))) * 100
             Call Calc_Total()
         End If
@@ -411,14 +413,15 @@ Partial Public Class GRct
     End Sub
 
     ''' <summary>
-    ''' On F3 with search flag "I", the editor text is copied into the code column. The flag is
-    ''' cleared on every F3.
+    ''' On F3 with search flag "I", the product search opens with the editor text, and the code
+    ''' chosen goes into the code column. The flag is cleared on every F3.
     ''' </summary>
     Private Sub CellKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         On Error Resume Next
         If e.KeyCode = Keys.F3 Then
             If sSrchFlg = "I" Then
                 LblError.Text = sender.text
+                m_srchpromas(LblError)
                 DgvItem(1, DgvItem.CurrentRow.Index).Value = LblError.Text
                 sender.text = LblError.Text
                 LblError.Text = ""
