@@ -621,7 +621,9 @@ Public Class PurchaseReturn
             Exit Sub
         ElseIf e.KeyCode = Keys.F1 Then
 
-            Dim FDisamt As Double = InputBox("Enter Discount Amount")
+            Dim DiscText As String = InputBox("Enter Discount Amount")
+            If Not IsNumeric(DiscText) Then Exit Sub
+            Dim FDisamt As Double = CDbl(DiscText)
             ' F1 turns a discount amount into a header percentage of the current total. Example:
             ' 50 on a total of 500 gives 10. A zero total divides by 1 instead.
             Txtdisper.Text = (FDisamt / IIf(Val(LblTot.Text) = 0, 1, Val(LblTot.Text))) * 100
