@@ -439,7 +439,9 @@ Partial Public Class STOREGRct
             End If
             ' The saved code is written back to TxtPc and to column 1 of the grid row that started
             ' the new product.
-            TxtPc.Text = ProDataFn.AddProMasGRCT(ProData)
+            Dim NewCode As String = ProDataFn.AddProMasGRCT(ProData)
+            If Len(Trim(NewCode)) = 0 Then MsgBox("Product not saved") : Exit Sub
+            TxtPc.Text = NewCode
             ProData.CPM_COD = TxtPc.Text
             DgvItem.Item(1, NewProdRow).Value = ProData.CPM_COD
             NewProd = False
