@@ -225,6 +225,7 @@ Partial Public Class STOREGRct
         TxtDis.Text = ""
         TxtAmt.Text = ""
         TxtDis2.Text = ""
+        TxtSho.Text = ""
 
     End Sub
     Private Sub SaveData()
