@@ -84,6 +84,7 @@ Partial Public Class GRct
         Me.TxtDis.Text = ""
         Me.TxtAmt.Text = ""
         Me.TxtDis2.Text = ""
+        Me.TxtSho.Text = ""
     End Sub
     Private Sub SaveData()
         On Error Resume Next
@@ -91,13 +92,13 @@ Partial Public Class GRct
         ' loading.
         DgvItem.Tag = "Y"
         Calc_Total()
-        ' Setdata always returns True, so Insertdata runs on every save.
+        ' Setdata returns False when a step fails, and nothing is inserted.
         If Setdata() Then RctdataFn.Insertdata(RctData)
         ' The voucher saved is the one on screen from here on, so a second save (Update) replaces it.
         txtVouNo.Text = RctData.Trhvn : RctData.TrhExists = (RctData.Trhvn <> 0)
     End Sub
     Private Function Setdata() As Boolean
-        On Error Resume Next
+        On Error GoTo SetdataErr
         Dim M_spWRDt, M_adjWDt As StringWriter
         M_spWRDt = New StringWriter
         M_adjWDt = New StringWriter
@@ -131,9 +132,9 @@ Partial Public Class GRct
             .TrhExp = (Val(TxtExp.Text))
             .Coi = (Val(LblCoin.Text))
         End With
-        ' This returns True on every path. Under On Error Resume Next, a failed conversion skips
-        ' only that assignment, so the field keeps its earlier value.
         Return True
+SetdataErr:
+        Return False
     End Function
     Private Sub ClearAll()
         On Error Resume Next
@@ -175,22 +176,22 @@ Partial Public Class GRct
         ' loads into each box.
         Me.TxtSlno.Text = rnull(Me.DgvItem.Item(0, Slno).Value)
         Me.TxtPc.Text = Trim(RnullS(Me.DgvItem.Item(1, Slno).Value))
-        Me.TxtPtax.Text = TransformN(rnull(Me.DgvItem.Item(3, Slno).Value), 5, 0)
-        Me.TxtTps.Text = TransformN(rnull(Me.DgvItem.Item(4, Slno).Value), 9, m_IDecpos)
-        Me.TxtSrt.Text = TransformN(rnull(Me.DgvItem.Item(7, Slno).Value), 9, m_IDecpos)
-        Me.TxtMrp.Text = TransformN(rnull(Me.DgvItem.Item(6, Slno).Value), 9, m_IDecpos)
-        Me.TxtPrt.Text = TransformN(rnull(Me.DgvItem.Item(5, Slno).Value), 9, m_IDecpos)
-        Me.TxtEqty.Text = TransformN(rnull(Me.DgvItem.Item(8, Slno).Value), 6, 0)
+        Me.TxtPtax.Text = TransformN(rnull(Me.DgvItem.Item(5, Slno).Value), 5, 0)
+        Me.TxtTps.Text = TransformN(rnull(Me.DgvItem.Item(6, Slno).Value), 9, m_IDecpos)
+        Me.TxtSrt.Text = TransformN(rnull(Me.DgvItem.Item(9, Slno).Value), 9, m_IDecpos)
+        Me.TxtMrp.Text = TransformN(rnull(Me.DgvItem.Item(8, Slno).Value), 9, m_IDecpos)
+        Me.TxtPrt.Text = TransformN(rnull(Me.DgvItem.Item(7, Slno).Value), 9, m_IDecpos)
+        Me.TxtEqty.Text = TransformN(rnull(Me.DgvItem.Item(3, Slno).Value), 6, 0)
         ' The tag keeps the unformatted quantity alongside the formatted text.
-        Me.TxtEqty.Tag = Trim(rnull(Me.DgvItem.Item(8, Slno).Value))
-        Me.TxtFrq.Text = TransformN(rnull(Me.DgvItem.Item(10, Slno).Value), 6, 0)
-        Me.TxtRepl.Text = Trim(RnullS(Me.DgvItem.Item(11, Slno).Value))
-        Me.TxtSho.Text = Trim(RnullS(Me.DgvItem.Item(14, Slno).Value))
-        Me.TxtDis.Text = TransformN(rnull(Me.DgvItem.Item(12, Slno).Value), 6, 2)
-        Me.TxtDis2.Text = TransformN(rnull(Me.DgvItem.Item(13, Slno).Value), 6, 2)
-        Me.TxtAmt.Text = TransformN(rnull(Me.DgvItem.Item(15, Slno).Value), 12, m_IDecpos)
-        Me.TxtDis.Tag = TransformN(rnull(Me.DgvItem.Item(17, Slno).Value), 12, m_IDecpos)
-        Me.TxtPtax.Tag = TransformN(rnull(Me.DgvItem.Item(18, Slno).Value), 12, m_IDecpos)
+        Me.TxtEqty.Tag = Trim(rnull(Me.DgvItem.Item(3, Slno).Value))
+        Me.TxtFrq.Text = TransformN(rnull(Me.DgvItem.Item(11, Slno).Value), 6, 0)
+        Me.TxtRepl.Text = Trim(RnullS(Me.DgvItem.Item(12, Slno).Value))
+        Me.TxtSho.Text = Trim(RnullS(Me.DgvItem.Item(15, Slno).Value))
+        Me.TxtDis.Text = TransformN(rnull(Me.DgvItem.Item(13, Slno).Value), 6, 2)
+        Me.TxtDis2.Text = TransformN(rnull(Me.DgvItem.Item(14, Slno).Value), 6, 2)
+        Me.TxtAmt.Text = TransformN(rnull(Me.DgvItem.Item(16, Slno).Value), 12, m_IDecpos)
+        Me.TxtDis.Tag = TransformN(rnull(Me.DgvItem.Item(18, Slno).Value), 12, m_IDecpos)
+        Me.TxtPtax.Tag = TransformN(rnull(Me.DgvItem.Item(19, Slno).Value), 12, m_IDecpos)
         Me.TxtPc.Tag = "Y"
         ProDataFn.GetProMas(TxtPc.Text, ProData)
         Proediting = True
