@@ -31,14 +31,15 @@ GO
 CREATE Procedure Add_TRct
 @vn float,@billno char(25),@billdt datetime,@sucod varchar(15),@typ smallint,@bc varchar(3),@Addamt float,@Lessamt float,
 @billtot float,@Disamt float,@Fri float,@Taxamt float,@editflag int,@nvn float output,@Ordno varchar(10),@crp int,@RctXML XML,@EXPENCE FLOAT,@coi float,@ODISPER FLOAT,@adjxml xml As
+set xact_abort on
 set @nvn=@vn
 begin tran 
 Begin
 if @editflag=0
 begin
  set @nvn=1
- if (select count(*) from trcthead) >0
-    select @nvn = max(isnull(TRH_vn,0))+1 from Trcthead with (nolock)
+ if (select count(*) from trcthead with (updlock, holdlock)) >0
+    select @nvn = max(isnull(TRH_vn,0))+1 from Trcthead with (updlock, holdlock)
 End
 	DECLARE @handle INT
 if exists (select * from dbo.sysobjects where id = object_id(N'dbo.#TempSpRct') and OBJECTPROPERTY(id, N'IsUserTable') = 1)
@@ -63,6 +64,7 @@ DROP TABLE dbo.#Tempadj
 EXEC sp_xml_preparedocument @handle OUTPUT, @adjXML
 SELECT * Into #Tempadj FROM OPENXML (@handle, 'DocumentElement/Table', 2) WITH 
 (ac_cod varchar(15),ac_amt FLOAT,ac_rem  varchar(25))
+EXEC sp_xml_removedocument @handle
 Delete From Trctadj Where ra_vn = @nvn 
 insert into TRCTADJ(RA_VN,RA_ACCOD,RA_AMT,RA_REM) select @nvn,ac_cod,ac_amt,ac_rem from #tempadj
 DROP TABLE dbo.#Tempadj
