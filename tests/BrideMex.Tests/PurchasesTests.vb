@@ -129,6 +129,23 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' A line of no quantity is left out of the selling-rate list; a rate typed there goes to the
+    ' line it was listed for.
+    <Fact>
+    Public Sub SellingRateListSkipsALineOfNoQuantity()
+        Dim Main As Mainform = Login()
+        Dim Codes As String() = {NewProduct(10), NewProduct(20), NewProduct(30)}
+        Dim F As GRct = Open(Of GRct)(Main.Purchase)
+        EnterPurchase(F, NewSupplier(), NewCode("B"), Codes, {0, 6, 7})
+        F.BtnSeRate.PerformClick()
+        Assert.Equal(Codes(1), Trim(Convert.ToString(F.DgBarcode(1, 0).Value)))
+        F.DgBarcode(7, 0).Value = "77"
+        F.BtnPrint.PerformClick()
+        Assert.Equal(40.0, Val(F.DgvItem(9, 0).Value))
+        Assert.Equal(77.0, Val(F.DgvItem(9, 1).Value))
+        F.Dispose()
+    End Sub
+
     <Fact>
     Public Sub SameSupplierBillIsRefusedTheSecondTime()
         Dim Main As Mainform = Login()
@@ -340,6 +357,10 @@ Public Class PurchasesTests
         Enter(F.txtSupCode, Cus)
         AddItem(F.DgvItem, A, 9)
         AddItem(F.DgvItem, B, 4)
+        ' Leaving the line totals the items; the net follows that total and the addition typed.
+        Raise(F.DgvItem, "RowValidating", New DataGridViewCellCancelEventArgs(1, 1))
+        F.TxtAdd.Text = "5"
+        Assert.Equal(175.0, Val(F.LblNet.Text))
         F.Btnsave.PerformClick()
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM ORDDET,ORDHEAD WHERE OD_VN=OH_VN AND OH_CUCOD='" & Cus & "'")))
         Assert.Equal(9.0, CDbl(Sql("SELECT OD_QTY FROM ORDDET,ORDHEAD WHERE OD_VN=OH_VN AND OH_CUCOD='" & Cus & "' AND OD_PC='" & A & "'")))
