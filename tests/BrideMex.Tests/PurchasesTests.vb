@@ -434,6 +434,9 @@ Public Class PurchasesTests
         AddItem(F.DgvItem, A, 3)
         AddItem(F.DgvItem, B, 4)
         Assert.Equal(110.0, Val(F.LblTot.Text))
+        ' Serial 2 loads the second line into the entry boxes.
+        Enter(F.TxtSlno, "2")
+        Assert.Equal({4.0, 20.0, 40.0}, {Val(F.TxtEqty.Text), Val(F.TxtPrt.Text), Val(F.TxtMrp.Text)})
         F.BtnUpdate.PerformClick()
         Assert.Contains(Messages, Function(M) M.StartsWith("Updation Over.  Grn No is "))
         Assert.Equal(3.0, CDbl(Sql("SELECT RD_QTY FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "' AND RD_PC='" & A & "'")))
