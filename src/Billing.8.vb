@@ -48,7 +48,7 @@ Partial Public Class Billing
 
     ' Reads one weight from the scale on COM<m_WsPort>; a failed read shows the error and gives 0.
     Public Function Get_Weight() As Double
-        Dim I As Integer
+        Dim I As Integer, Tries As Integer
         Dim Tmp As String
         Try
 L1:
@@ -62,6 +62,7 @@ L1:
             Mscomm1.RtsEnable = True
             Mscomm1.DtrEnable = True
             Mscomm1.BreakState = True
+            Mscomm1.ReadTimeout = 2000
             Mscomm1.DiscardInBuffer()
             Mscomm1.DiscardNull = False
             Mscomm1.DiscardOutBuffer()
@@ -75,8 +76,12 @@ L1:
             For I = 58 To 255
                 Tmp = Replace(Tmp, Chr(I), "")
             Next
-            If InStr(1, Tmp, vbCr) = 0 Then GoTo L1
-            If Len(Tmp) < 7 Then GoTo L1
+            ' After five failed frames the port is closed and 0 is returned.
+            If InStr(1, Tmp, vbCr) = 0 Or Len(Tmp) < 7 Then
+                Tries = Tries + 1
+                If Tries >= 5 Then Mscomm1.Close() : Exit Function
+                GoTo L1
+            End If
             Tmp = Mid(Tmp, Len(Tmp) - 6, 6)
             If Val(Tmp) = 0 Then Tmp = "1"
             Get_Weight = Val(TransformN(Val(Tmp), 10, 3))
