@@ -350,9 +350,10 @@ Partial Public Class ProductMaster
         ' The button is disabled before saving, so a second click cannot start another save while
         ' this one runs.
         Btnsave.Enabled = False
-        ' The product is written only when SetData returns True. The form is cleared and a new
-        ' code is fetched either way.
-        If SetData() = True Then prodatafn.AddProMas(prodata)
+        ' The product is written only when SetData returns True; otherwise the entries stay on
+        ' screen.
+        If SetData() = False Then Btnsave.Enabled = True : Exit Sub
+        prodatafn.AddProMas(prodata)
 
         clearall()
         Newcode = False
