@@ -123,6 +123,7 @@ Public Class MastersTests
         Type(Name, "")
         Click(F, "Btnsave")
         Assert.Contains("Name Cannot be blank", Messages)
+        Assert.Equal(Saved(0) & "X", Code.Text)
         Assert.Equal("", Db(Row & Saved(0) & "X'"))
     End Sub
 
@@ -300,6 +301,7 @@ Public Class MastersTests
         Type(F.txtPswd, "Q1") : Type(F.txtRetypePswd, "Q1")
         Press(F.cmdSave)
         Assert.Equal("Q1", Db("SELECT usr_sPassword FROM TBLUSER WHERE usr_sUsername='U1" & U & "'"))
+        Assert.Equal("1", Db("SELECT COUNT(*) FROM USERRIGHTS WHERE UR_NM='U1" & U & "'"))
         Type(F.txtName, "U0" & U) : F.txtPswd.Focus()
         Press(F.cmdDelete)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM TBLUSER WHERE usr_sUsername='U0" & U & "'"))
@@ -307,6 +309,7 @@ Public Class MastersTests
         Type(F.txtName, "U2" & U) : Type(F.txtPswd, "A") : Type(F.txtRetypePswd, "B")
         Press(F.cmdSave)
         Assert.Contains("Password Mismatch", Messages)
+        Assert.Equal("A", F.txtPswd.Text)
         Assert.Equal("0", Db("SELECT COUNT(*) FROM TBLUSER WHERE usr_sUsername='U2" & U & "'"))
     End Sub
 
