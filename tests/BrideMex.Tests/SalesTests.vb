@@ -202,6 +202,7 @@ Public Class SalesTests
         Dim R As SalesReturn = Application.OpenForms.OfType(Of SalesReturn)().Last()
         R.ChkPrint.Checked = True
         AddItem(R.DgvItem, A, 1)
+        Assert.Equal(98, Val(R.LblStock.Text))
         R.TxtCrCode.Text = A
         R.TxtBillno.Text = First
         R.BtnPrint.PerformClick()
