@@ -220,6 +220,20 @@ Public Class PurchaseReportsTests
         Assert.Equal(5, Csv(F).Length)
     End Sub
 
+    ' A product whose batches net to no stock adds nothing to the next product's value or the total.
+    <Fact>
+    Public Sub StockStatementLeavesOutAProductWithNoStockLeft()
+        Dim M = Main(), G As String = "ZG" & Format(Now, "HHmmssfff")
+        Sql("INSERT INTO PROMAS(PM_COD,PM_NM,PM_IG) VALUES('" & G & "A','ZA','" & G & "'),('" & G & "B','ZB','" & G & "');" &
+            "INSERT INTO STOMAS(ST_COD,ST_BRCOD,ST_QTY,ST_NRT,ST_DT) VALUES('" & G & "A','001',5,10,'2017-11-05'),('" & G & "A','001',-5,12,'2017-11-05'),('" & G & "B','001',2,10,'2017-11-05')")
+        Dim F = Run(Of SpStksta)(M.Stock_Statement)
+        F.DtpDtf.Value = Tt
+        F.OptGrp.Checked = True
+        F.TxtLoc.Text = G
+        Click(F, "cmdSave")
+        Assert.Equal({20.0, 20}, {Nums(Row(Grid(F), "s_pc", G & "B"), "s_amt")(0), Nums(Row(Grid(F), "s_pc", "Total"), "s_amt")(0)})
+    End Sub
+
     <Fact>
     Public Sub StockStatementShowsTheStockLeftAndWritesItsPdf()
         Dim M = Main()
