@@ -259,8 +259,11 @@ Public Class GSTProdSale
         ' The button stays disabled while the report loads, so a second click cannot start another
         ' run.
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
 
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
