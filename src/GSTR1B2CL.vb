@@ -205,8 +205,11 @@ Public Class GSTR1B2CL
 #Region "Button Click"
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
         BtnGenerate.Enabled = False
-        Call Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Call Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
         Me.Dispose()
