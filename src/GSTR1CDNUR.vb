@@ -342,11 +342,13 @@ Public Class GSTR1CDNUR
     End Sub
 
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
-        ' The button is disabled while loading so a second click cannot start another load. An
-        ' exception in Load_Details leaves it disabled, as there is no Finally.
+        ' The button is disabled while loading so a second click cannot start another load.
         BtnGenerate.Enabled = False
-        Call Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Call Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
 
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
