@@ -246,11 +246,13 @@ Partial Public Class GSTR1HSN
     End Sub
 
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
-        ' The button is disabled during the run to block a second click. An exception in
-        ' Load_Details leaves it disabled.
+        ' The button is disabled during the run to block a second click.
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
 
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
