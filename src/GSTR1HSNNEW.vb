@@ -233,8 +233,11 @@ Public Class GSTR1HSNNEW
     Private Sub BtnGenerate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnGenerate.Click
         ' The button stays disabled while loading so a second click cannot start another load.
         Me.BtnGenerate.Enabled = False
-        Call Load_Details()
-        Me.BtnGenerate.Enabled = True
+        Try
+            Call Load_Details()
+        Finally
+            Me.BtnGenerate.Enabled = True
+        End Try
 
     End Sub
     Private Sub btnexit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnexit.Click
