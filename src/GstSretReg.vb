@@ -93,8 +93,11 @@ Public Class GstSretReg
     End Sub
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         BtnPrint.Enabled = False
-        View_SalesManWise()
-        BtnPrint.Enabled = True
+        Try
+            View_SalesManWise()
+        Finally
+            BtnPrint.Enabled = True
+        End Try
     End Sub
     Public Sub Load_Details()
         Dim mtadd As Double
@@ -440,8 +443,11 @@ Public Class GstSretReg
     End Sub
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
         Me.Dispose()
