@@ -415,6 +415,7 @@ Public Class PurchaseReportsTests
         Assert.Equal(0, CType(Report().DataSource, DataTable).Rows.Count)
         Dim B = Range(Run(Of PURCHASEB2B)(M.PurchaseFromRegisterdSuppliersToolStripMenuItem), Empty, Empty)
         Click(B, "BtnGenerate")
+        Click(B, "BtnNextSrch")
         Assert.Equal(0, Grid(B).Rows.Count)
         Dim A2 = Range(Run(Of PurchaseGstRega2)(M.Purchase_Register_Annexure_II), Empty, Empty)
         Click(A2, "BtnGenerate")

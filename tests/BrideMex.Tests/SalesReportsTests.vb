@@ -408,6 +408,7 @@ Public Class SalesReportsTests
         Dim B = Range(Run(Of GSTR1B2B)("GSTR1_B2B"), Jun, Jun30)
         Click(B, "BtnGenerate")
         Assert.Equal(0, Grid(B).Rows.Count)
+        Click(B, "BtnNextSrch")
         Dim H = Range(Run(Of GSTR1HSNNEW)("GSTR1_HSN"), Jun, Jun30)
         Click(H, "BtnGenerate")
         Assert.Equal(0, Grid(H).Rows.Count)
