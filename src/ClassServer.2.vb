@@ -283,7 +283,7 @@ Partial Public Class ClassServer
             Dim trnexist As New SqlParameter("@trnexist", SqlDbType.Int)
             trnexist.Direction = ParameterDirection.Output
             cmd.Parameters.Add(trnexist)
-            cmd.ExecuteReader()
+            cmd.ExecuteNonQuery()
             cmd.Parameters.Clear()
             fiDeleteDocMas = Convert.ToInt16(trnexist.Value)
         Catch ex As Exception
@@ -362,7 +362,7 @@ Partial Public Class ClassServer
             vsj.Direction = ParameterDirection.Output
             Cmd.CommandTimeout = 0
             Cmd.Parameters.Add(vsj)
-            Cmd.ExecuteReader()
+            Cmd.ExecuteNonQuery()
             Cmd.Parameters.Clear()
             Ldbmpos = Convert.ToDouble(vsj.Value)
         Catch ex As Exception
@@ -543,7 +543,7 @@ Partial Public Class ClassServer
             vsj.Direction = ParameterDirection.Output
             Cmd.CommandTimeout = 0
             Cmd.Parameters.Add(vsj)
-            Cmd.ExecuteReader()
+            Cmd.ExecuteNonQuery()
             Cmd.Parameters.Clear()
             Ldbmpos = Convert.ToDouble(vsj.Value)
         Catch ex As Exception
