@@ -53,7 +53,7 @@ Partial Public Class ClassServer
             oParam.Direction = ParameterDirection.Output
             Cmd1.Parameters.Add(oParam)
 
-            Cmd1.ExecuteReader()
+            Cmd1.ExecuteNonQuery()
 
             Cmd1.Parameters.Clear()
             fiDel_PROFIT = Convert.ToInt16(oParam.Value)
@@ -208,7 +208,7 @@ Partial Public Class ClassServer
             oParam.Direction = ParameterDirection.Output
             Cmd1.Parameters.Add(oParam)
 
-            Cmd1.ExecuteReader()
+            Cmd1.ExecuteNonQuery()
             ' Return Value 
             Cmd1.Parameters.Clear()
             fiDeleteSupMas = Convert.ToInt16(oParam.Value)
@@ -428,7 +428,7 @@ Partial Public Class ClassServer
             oParam.Direction = ParameterDirection.Output
             Cmd1.Parameters.Add(oParam)
 
-            Cmd1.ExecuteReader()
+            Cmd1.ExecuteNonQuery()
             ' Return Value 
             Cmd1.Parameters.Clear()
             fiDeleteSalesManMas = Convert.ToInt16(oParam.Value)
