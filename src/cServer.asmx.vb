@@ -78,7 +78,7 @@ Partial Public Class ClassServer
                 Dim return_value As SqlParameter = New SqlParameter("@trnexists", SqlDbType.Int)
                 return_value.Direction = ParameterDirection.Output
                 .Parameters.Add(return_value)
-                .ExecuteReader()
+                .ExecuteNonQuery()
                 .Parameters.Clear()
                 Return Convert.ToInt16(return_value.Value)
             End With
@@ -307,7 +307,7 @@ Partial Public Class ClassServer
                 Dim return_value As SqlParameter = New SqlParameter("@trnexists", SqlDbType.Int)
                 return_value.Direction = ParameterDirection.Output
                 .Parameters.Add(return_value)
-                .ExecuteReader()
+                .ExecuteNonQuery()
                 .Parameters.Clear()
                 Return Convert.ToInt16(return_value.Value)
             End With
@@ -354,7 +354,7 @@ Partial Public Class ClassServer
                 spara.Direction = ParameterDirection.Output
                 .CommandTimeout = 0
                 .Parameters.Add(spara)
-                .ExecuteReader()
+                .ExecuteNonQuery()
                 .Parameters.Clear()
                 Return Convert.ToDouble(spara.Value)
             End With
