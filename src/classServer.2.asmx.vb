@@ -106,7 +106,7 @@ Partial Public Class ClassServer
             vnoOp.Direction = ParameterDirection.Output
             lvCmd.CommandTimeout = 0
             lvCmd.Parameters.Add(vnoOp)
-            lvCmd.ExecuteReader()
+            lvCmd.ExecuteNonQuery()
             lvCmd.Parameters.Clear()
             Return Convert.ToDouble(vnoOp.Value)
         Catch ex As Exception
@@ -368,7 +368,7 @@ Partial Public Class ClassServer
             vnoOp.Direction = ParameterDirection.Output
             lvCmd.CommandTimeout = 0
             lvCmd.Parameters.Add(vnoOp)
-            lvCmd.ExecuteReader()
+            lvCmd.ExecuteNonQuery()
             lvCmd.Parameters.Clear()
             Return Convert.ToDouble(vnoOp.Value)
         Catch ex As Exception
