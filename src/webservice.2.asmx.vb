@@ -221,7 +221,7 @@ Partial Public Class ClassServer
             Dim my_param As New SqlParameter("@vouno", SqlDbType.Float)
             my_param.Direction = ParameterDirection.Output
             CMD.Parameters.Add(my_param)
-            CMD.ExecuteReader()
+            CMD.ExecuteNonQuery()
             CMD.Parameters.Clear()
 
             Return Convert.ToDouble(my_param.Value)
