@@ -459,6 +459,7 @@ Partial Public Class ClassServer
                 End If
                 oDS_Out = oDs
             Catch ex As Exception
+                Throw
             End Try
             Return oDS_Out
         End If
