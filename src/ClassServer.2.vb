@@ -422,6 +422,8 @@ Partial Public Class ClassServer
             cmd.ExecuteNonQuery()
             cmd.Parameters.Clear()
         Catch ex As Exception
+        Finally
+            fvCloseConn_Main()
         End Try
 
         fvGetPayVou = Rs
