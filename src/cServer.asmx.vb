@@ -397,6 +397,8 @@ Partial Public Class ClassServer
             End With
         Catch ex As Exception
 
+        Finally
+            fvCloseConn_Main()
         End Try
         Return Ds
     End Function
@@ -462,6 +464,8 @@ Partial Public Class ClassServer
             End With
         Catch ex As Exception
 
+        Finally
+            fvCloseConn_Main()
         End Try
         Return Ds
     End Function
