@@ -91,6 +91,8 @@ Partial Public Class ClassServer
             lvCmd.Parameters.Clear()
         Catch ex As Exception
 
+        Finally
+            fvCloseConn_Main()
         End Try
         Return Ds
     End Function
