@@ -116,6 +116,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            fvCloseConn_Main()
         End Try
 
     End Function
@@ -138,6 +140,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            fvCloseConn_Main()
         End Try
 
     End Function
@@ -160,6 +164,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            fvCloseConn_Main()
         End Try
 
     End Function
@@ -182,6 +188,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            fvCloseConn_Main()
         End Try
 
     End Function
@@ -204,6 +212,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            fvCloseConn_Main()
         End Try
 
     End Function
@@ -227,6 +237,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            fvCloseConn_Main()
         End Try
 
     End Function
@@ -255,6 +267,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            fvCloseConn_Main()
         End Try
 
     End Function
@@ -279,6 +293,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            fvCloseConn_Main()
         End Try
 
     End Function
@@ -300,6 +316,8 @@ Partial Public Class ClassServer
 
         Catch ex As Exception
             MsgBox(Err.Description)
+        Finally
+            fvCloseConn_Main()
         End Try
 
     End Function
