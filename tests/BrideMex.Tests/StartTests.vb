@@ -49,4 +49,19 @@ Public Class StartTests
         Assert.Equal(Lines, Again.LinesPerPage)
         Assert.Empty(Messages)
     End Sub
+
+    ''' <summary>Code in bill, typed as 0 or 1 in File > Settings, is saved as that flag in the one-letter column.</summary>
+    <Fact>
+    Public Sub SettingsSavesCodeInBillAsItsFlag()
+        Dim Main As Mainform = Login()
+        Main.Settings.PerformClick()
+        Dim F As Settings = Main.MdiChildren.OfType(Of Settings)().Single()
+        Dim Shown As ClassSettings = F.PropertyGrid1.SelectedObject
+        For Each Flag As String In {"0", "1"}
+            Shown.CodInBill = Flag
+            F.Btnsave.PerformClick()
+            Assert.Equal(Flag, Sql("SELECT SY_CODINBIL FROM SYSC"))
+        Next
+        Assert.Empty(Messages)
+    End Sub
 End Class
