@@ -385,7 +385,7 @@ Partial Public Class Mainform
             End If
         End If
         If e.ClickedItem.Name = "Stock_Adjustment" Then
-            If Not ChkForm_Loaded("SPadj") Then
+            If Not ChkForm_Loaded("SPAdj") Then
                 Dim F As New SPAdj
                 F.MdiParent = Me
                 F.Show()
@@ -399,7 +399,7 @@ Partial Public Class Mainform
             End If
         End If
         If e.ClickedItem.Name = "Purchase" Then
-            If Not ChkForm_Loaded("Grct") Then
+            If Not ChkForm_Loaded("GRct") Then
                 Dim F As New GRct
                 F.MdiParent = Me
                 F.Show()
