@@ -24,8 +24,8 @@ Public Class Groupmaster
             FraAra.Visible = True
             FraEng.Visible = False
             cmdExit.Text = "خروج"
-            CmdSave.Text = "المدينون"
-            cmdDelete.Text = "المتحصلات"
+            CmdSave.Text = "حفظ"
+            cmdDelete.Text = "حذف"
             lblaccountmaster.Text = "مجموعة ماستر"
             Cmbtyp.Items.Clear()
             Cmbtyp.Items.Add("الأصول")
