@@ -304,7 +304,7 @@ Public Class ANX1B2CS
 
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
 
-        ' With no current row, CurrentRow is Nothing and this throws.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Call Search(Me.RptView.CurrentRow.Index + 1)
     End Sub
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
