@@ -167,7 +167,8 @@ Public Class Srv
                            0, 0, Code, Det, DbService1)
             End If
         Catch
-
+            ColGrid.Tag = ""
+            MessageBox.Show(Err.Description)
         End Try
     End Sub
     Private Sub ClearColgrid()
@@ -589,7 +590,7 @@ line1:
             Call scatter()
 
         Catch
-
+            e.Cancel = True
         End Try
     End Sub
 
