@@ -135,7 +135,7 @@ Public Class ANX1B2CS
         DtT.Columns.Add(New DataColumn("PLACE", GetType(String)))
         DtT.Columns.Add(New DataColumn("DFT", GetType(String)))
         DtT.Columns.Add(New DataColumn("IACT", GetType(String)))
-        DtT.Columns.Add(New DataColumn("RATE", GetType(String)))
+        DtT.Columns.Add(New DataColumn("RATE", GetType(Double)))
         DtT.Columns.Add(New DataColumn("TXBLE", GetType(String)))
         DtT.Columns.Add(New DataColumn("IGST", GetType(String)))
         DtT.Columns.Add(New DataColumn("CGST", GetType(String)))
@@ -304,7 +304,7 @@ Public Class ANX1B2CS
 
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
 
-        ' With no current row, CurrentRow is Nothing and this throws.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Call Search(Me.RptView.CurrentRow.Index + 1)
     End Sub
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to

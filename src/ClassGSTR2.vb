@@ -28,9 +28,9 @@ End Class
 
 Public Class ItmDet2
     Public Property samt As Double
-    Public Property csamt As Integer
+    Public Property csamt As Double
     Public Property rt As Integer
-    Public Property txval As Integer
+    Public Property txval As Double
     Public Property camt As Double
 End Class
 

@@ -169,9 +169,11 @@ Partial Public Class GRct
             End If
         ElseIf e.KeyCode = Keys.F1 Then
             ' F1 turns a discount amount into a percentage of LblTot. For example, 50 on a total
-            ' of 2000 gives 2.5. A zero total divides by 1. A blank or non-numeric entry fails the
-            ' conversion, Disamt stays 0, and the percentage becomes 0.
-            Dim Disamt As Double = InputBox("Enter Discount Amount", , "")
+            ' of 2000 gives 2.5. A zero total divides by 1. A blank or non-numeric entry leaves the
+            ' percentage as it was.
+            Dim DiscText As String = InputBox("Enter Discount Amount", , "")
+            If Not IsNumeric(DiscText) Then Exit Sub
+            Dim Disamt As Double = CDbl(DiscText)
             Txtdisper.Text = (Disamt / IIf(Val(LblTot.Text) = 0, 1, Val(LblTot.Text))) * 100
             Call Calc_Total()
         End If
@@ -246,6 +248,7 @@ Partial Public Class GRct
         sqlstr = "ALTER Procedure Add_TRct" & vbCrLf
         sqlstr = sqlstr & "@vn float,@billno char(25),@billdt datetime,@sucod varchar(15),@typ smallint,@bc varchar(3),@Addamt float,@Lessamt float," & vbCrLf
         sqlstr = sqlstr & "@billtot float,@Disamt float,@Fri float,@Taxamt float,@editflag int,@nvn float output,@Ordno varchar(10),@crp int,@RctXML XML,@EXPENCE FLOAT,@coi float,@ODISPER FLOAT,@adjxml xml As" & vbCrLf
+        sqlstr = sqlstr & "set xact_abort on" & vbCrLf
         sqlstr = sqlstr & "set @nvn=@vn" & vbCrLf
         sqlstr = sqlstr & "begin tran " & vbCrLf
         sqlstr = sqlstr & "Begin" & vbCrLf
@@ -254,8 +257,8 @@ Partial Public Class GRct
         sqlstr = sqlstr & "if @editflag=0" & vbCrLf
         sqlstr = sqlstr & "begin" & vbCrLf
         sqlstr = sqlstr & " set @nvn=1" & vbCrLf
-        sqlstr = sqlstr & " if (select count(*) from trcthead) >0" & vbCrLf
-        sqlstr = sqlstr & "    select @nvn = max(isnull(TRH_vn,0))+1 from Trcthead with (nolock)" & vbCrLf
+        sqlstr = sqlstr & " if (select count(*) from trcthead with (updlock, holdlock)) >0" & vbCrLf
+        sqlstr = sqlstr & "    select @nvn = max(isnull(TRH_vn,0))+1 from Trcthead with (updlock, holdlock)" & vbCrLf
         sqlstr = sqlstr & "End" & vbCrLf
         sqlstr = sqlstr & vbTab & "DECLARE @handle INT" & vbCrLf
         sqlstr = sqlstr & "if exists (select * from dbo.sysobjects where id = object_id(N'dbo.#TempSpRct') and OBJECTPROPERTY(id, N'IsUserTable') = 1)" & vbCrLf
@@ -285,6 +288,7 @@ Partial Public Class GRct
         sqlstr = sqlstr & "EXEC sp_xml_preparedocument @handle OUTPUT, @adjXML" & vbCrLf
         sqlstr = sqlstr & "SELECT * Into #Tempadj FROM OPENXML (@handle, 'DocumentElement/Table', 2) WITH " & vbCrLf
         sqlstr = sqlstr & "(ac_cod varchar(15),ac_amt FLOAT,ac_rem  varchar(25))" & vbCrLf
+        sqlstr = sqlstr & "EXEC sp_xml_removedocument @handle" & vbCrLf
         ' Adjustments for the voucher are replaced in full from @adjxml. An empty document leaves
         ' the voucher with no adjustments.
         sqlstr = sqlstr & "Delete From Trctadj Where ra_vn = @nvn " & vbCrLf
@@ -409,14 +413,15 @@ Partial Public Class GRct
     End Sub
 
     ''' <summary>
-    ''' On F3 with search flag "I", the editor text is copied into the code column. The flag is
-    ''' cleared on every F3.
+    ''' On F3 with search flag "I", the product search opens with the editor text, and the code
+    ''' chosen goes into the code column. The flag is cleared on every F3.
     ''' </summary>
     Private Sub CellKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         On Error Resume Next
         If e.KeyCode = Keys.F3 Then
             If sSrchFlg = "I" Then
                 LblError.Text = sender.text
+                m_srchpromas(LblError)
                 DgvItem(1, DgvItem.CurrentRow.Index).Value = LblError.Text
                 sender.text = LblError.Text
                 LblError.Text = ""

@@ -259,8 +259,11 @@ Public Class GSTProdSale
         ' The button stays disabled while the report loads, so a second click cannot start another
         ' run.
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
 
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
@@ -341,7 +344,9 @@ Public Class GSTProdSale
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' The search resumes on the row after the current one, so a second match in the same row
         ' is skipped.
-        Search(RptView.CurrentRow.Index + 1)
+        If RptView.CurrentRow IsNot Nothing Then
+            Search(RptView.CurrentRow.Index + 1)
+        End If
     End Sub
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
     ' StartupPath/CSV/<form class>.csv.

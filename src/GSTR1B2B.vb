@@ -257,8 +257,11 @@ Public Class GSTR1B2B
 
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
 
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
@@ -355,6 +358,7 @@ Public Class GSTR1B2B
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Find Next starts on the row after the current one, so further matches in the current row
         ' are skipped.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Search(RptView.CurrentRow.Index + 1)
     End Sub
 

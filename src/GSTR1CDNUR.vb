@@ -342,11 +342,13 @@ Public Class GSTR1CDNUR
     End Sub
 
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
-        ' The button is disabled while loading so a second click cannot start another load. An
-        ' exception in Load_Details leaves it disabled, as there is no Finally.
+        ' The button is disabled while loading so a second click cannot start another load.
         BtnGenerate.Enabled = False
-        Call Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Call Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
 
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
@@ -519,7 +521,7 @@ Public Class GSTR1CDNUR
     Private Sub BtnNextSrch_Click(sender As System.Object, e As System.EventArgs) Handles BtnNextSrch.Click
         ' The next search starts one row below the current one, so further matches later in the
         ' same row are passed over.
-        Call Search(Me.RptView.CurrentRow.Index + 1)
+        If Me.RptView.CurrentRow IsNot Nothing Then Call Search(Me.RptView.CurrentRow.Index + 1)
     End Sub
     ' CSV of the grid with the Excel export's columns (0 to Totcols - 1), written to
     ' StartupPath/CSV/<form class>.csv.

@@ -233,8 +233,11 @@ Public Class GSTR1HSNNEW
     Private Sub BtnGenerate_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnGenerate.Click
         ' The button stays disabled while loading so a second click cannot start another load.
         Me.BtnGenerate.Enabled = False
-        Call Load_Details()
-        Me.BtnGenerate.Enabled = True
+        Try
+            Call Load_Details()
+        Finally
+            Me.BtnGenerate.Enabled = True
+        End Try
 
     End Sub
     Private Sub btnexit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnexit.Click
@@ -329,6 +332,7 @@ Public Class GSTR1HSNNEW
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' The search resumes at the row after the current one, so any further match in the current
         ' row is never visited.
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         Call Search(RptView.CurrentRow.Index + 1)
     End Sub
 

@@ -153,6 +153,8 @@ Public Class JV
                      0.0, 0.0, Code, dbtcr, DbService1)
             End If
         Catch
+            ColGrid.Tag = ""
+            MessageBox.Show(Err.Description)
         End Try
     End Sub
     Private Sub ClearColgrid()
@@ -576,6 +578,7 @@ nextpbill:
             End If
             scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
     Private Sub Dtpdt_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Dtpdt.Validating
@@ -768,6 +771,7 @@ nextpbill:
                 If DgvVehicle.CurrentCell.ColumnIndex = 5 Then
                     If m_Sysc.Boutstanding Then
                         If Trim(RnullS(DgvVehicle(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SD" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(5, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos, False, "")
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, _
                                     Trim(RnullS(DgvVehicle(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "1")
@@ -778,6 +782,7 @@ nextpbill:
                 If DgvVehicle.CurrentCell.ColumnIndex = 4 Then
                     If m_Sysc.BPayment Then
                         If Trim(RnullS(DgvVehicle(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SC" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(4, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos, False, "")
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, _
                                       Trim(RnullS(DgvVehicle(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "2")
@@ -869,6 +874,7 @@ nextpbill:
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 AndAlso TypeOf e.Control Is TextBox Then
                 sSrchFlg = "A"
                 ' The editing TextBox is reused between cells. Removing before adding keeps one

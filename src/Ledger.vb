@@ -57,7 +57,7 @@ Public Class Ledger
     Private Sub SpRct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If Zflg <> 0 Then
             CmdDown_Click(Me, e)
-            RptView.CurrentCell = RptView.Rows(CInt(Zflg)).Cells(1)
+            If Zflg < RptView.Rows.Count Then RptView.CurrentCell = RptView.Rows(CInt(Zflg)).Cells(1)
             Zflg = 0
         End If
         If e.KeyCode = Keys.Escape Then
@@ -282,6 +282,7 @@ Public Class Ledger
     End Sub
     Private Sub RptView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RptView.KeyDown
         If e.KeyCode <> Keys.Enter Then Exit Sub
+        If RptView.CurrentRow Is Nothing Then Exit Sub
         If rnull(RptView.Rows(RptView.CurrentRow.Index).Cells("s_vou").Value) <> 0 Then
             Select Case RnullS(RptView.Rows(RptView.CurrentRow.Index).Cells("s_vtyp").Value)
                 Case "01"

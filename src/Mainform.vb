@@ -385,21 +385,21 @@ Partial Public Class Mainform
             End If
         End If
         If e.ClickedItem.Name = "Stock_Adjustment" Then
-            If Not ChkForm_Loaded("SPadj") Then
+            If Not ChkForm_Loaded("SPAdj") Then
                 Dim F As New SPAdj
                 F.MdiParent = Me
                 F.Show()
             End If
         End If
         If e.ClickedItem.Name = "Opening_Entry" Then
-            If Not ChkForm_Loaded("Grct") Then
+            If Not ChkForm_Loaded("OpEntry") Then
                 Dim F As New OpEntry
                 F.MdiParent = Me
                 F.Show()
             End If
         End If
         If e.ClickedItem.Name = "Purchase" Then
-            If Not ChkForm_Loaded("Grct") Then
+            If Not ChkForm_Loaded("GRct") Then
                 Dim F As New GRct
                 F.MdiParent = Me
                 F.Show()

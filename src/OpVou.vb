@@ -121,6 +121,8 @@ Public Class OpVou
             ' skips "OAC" rows on reload, so this figure is rebuilt from LblBal each time.
             If Val(LblBal.Text) > 0.001 Then RctDataFn.AddHashcol("Op", Val(TxtVou.Text), ComputerName, slno, "OAC", Dtpdt.Value, Val(LblBal.Text), 0, 0, 0, Code, Stype, DbService1)
         Catch
+            ColGrid.Tag = ""
+            MessageBox.Show(Err.Description)
         End Try
     End Sub
     Private Sub ClearColgrid()
@@ -352,6 +354,7 @@ NextBill:
             If Not RctData.VouExists Then Editing = False Else Editing = True
             scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
     Private Sub Dtpdt_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Dtpdt.Validating
@@ -493,6 +496,7 @@ NextBill:
                 If DgvVehicle.CurrentCell.ColumnIndex = 5 Then
                     If m_Sysc.Boutstanding Then
                         If Trim(RnullS(DgvVehicle.Item(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SD" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(5, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos)
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, Trim(RnullS(DgvVehicle.Item(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "1")
                             Exit Sub
@@ -500,8 +504,9 @@ NextBill:
                     End If
                 End If
                 If DgvVehicle.CurrentCell.ColumnIndex = 4 Then
-                    If m_Sysc.Boutstanding Then
+                    If m_Sysc.BPayment Then
                         If Trim(RnullS(DgvVehicle.Item(11, DgvVehicle.CurrentCell.RowIndex).Value)) = "SC" Then
+                            Billrow = DgvVehicle.CurrentRow.Index
                             LblCol.Text = TransformN(rnull(DgvVehicle.Item(4, DgvVehicle.CurrentCell.RowIndex).Value), 13, m_IDecpos)
                             Get_Bills(DgvVehicle.CurrentCell.RowIndex + 1, Trim(RnullS(DgvVehicle.Item(1, DgvVehicle.CurrentCell.RowIndex).Value)), Trim(txtBc.Text), "2")
                             Exit Sub
@@ -573,6 +578,7 @@ NextBill:
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 And TypeOf e.Control Is TextBox Then
                 ' DataGridView reuses its editing TextBox between cells, so each handler is
                 ' removed before it is added to keep a single subscription.

@@ -92,6 +92,7 @@ Public Class PRVou
                 LblCabank.Text = Acdata.Acnm
             End If
         Catch
+            e.Cancel = True
         End Try
     End Sub
 
@@ -509,6 +510,7 @@ Br1:
             If Not RctData.VouExists Then Editing = False Else Editing = True
             Call scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
 
@@ -565,7 +567,7 @@ Br1:
 
         Try
             LblError.Text = ""
-            If e.ColumnIndex = 4 Then
+            If e.ColumnIndex = 3 Then
                 If Len(Trim(RnullS(DgvVehicle.Item(1, e.RowIndex).Value))) = 0 And rnull(e.FormattedValue) <> 0 Then
                     e.Cancel = True
                     Exit Sub
@@ -720,6 +722,7 @@ Br1:
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 AndAlso TypeOf e.Control Is TextBox Then
                 sSrchFlg = "A"
                 ' The editing TextBox is reused across cells, so each handler is removed before it
@@ -923,7 +926,9 @@ Br1:
                 RctDataFn.AddHashcol("06", Val(TxtVou.Text), ComputerName(), slno, "OAC", Dtpdt.Value, Val(LblBal.Text), 0.0, 0.0, 0.0, Code, DbService1)
             End If
             ColGrid.Tag = ""
-        Catch
+        Catch ex As Exception
+            ColGrid.Tag = ""
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

@@ -75,7 +75,6 @@ Public Class PretGstReg
 
     Public Sub Load_Details()
         Dim Tbl, Tbl1 As New DataTable
-        Totcols = 0
         Dim Slcol As Integer = 0
 
         Dim Dt, Ino, Cust, Ccode, Ccd, Pino, Hdstr, tincode As String
@@ -103,6 +102,7 @@ Public Class PretGstReg
             Exit Sub
 
         End If
+        Totcols = 0
         Dim arr, rno, tarr, iarr As Double()
         Dim hstr As String()
         Dim hstr1 As String()
@@ -374,7 +374,7 @@ Public Class PretGstReg
         RptView.Columns.Item("Date").Width = 80
         RptView.Columns.Item("GST").Width = 115
         With RptView.Columns
-            For i = 5 To Totcols - 1
+            For i = 6 To Totcols - 1
                 .Item(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(i).DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
@@ -468,19 +468,19 @@ Public Class PretGstReg
                 .Cells(3, 1).value = "Taxwise Purchase Return Register From " & Format(DtpFr.Value, "dd-MM-yyyy") & " To " & Format(DtpTo.Value, "dd-MM-yyyy")
 
                 For j = 0 To Tcols
-                    If Not j = Totcols - 1 Then
+                    If Not j = Totcols Then
                         .Cells(4, j + 1).Value = RptView.Columns(j).HeaderText
                     End If
                 Next
                 For i = 0 To RC
                     For j = 0 To Tcols
-                        If Not j = Totcols - 1 Then
+                        If Not j = Totcols Then
                             ' The leading apostrophe keeps column 3, Code, as text in Excel so
                             ' leading zeros survive.
                             .Cells(i + 5, j + 1).value = IIf(j = 3, "'" & Trim(RnullS(RptView.Rows(i).Cells(j).Value)), Trim(RnullS(RptView.Rows(i).Cells(j).Value)))
                         End If
                     Next j
-                    If RnullS(RptView.Rows(i).Cells(Totcols - 1).Value) = "*" Then
+                    If RnullS(RptView.Rows(i).Cells(Totcols).Value) = "*" Then
                         .Rows(i + 5).Font.FontStyle = "Bold"
                     End If
                 Next
@@ -539,6 +539,8 @@ Public Class PretGstReg
     Private Sub BtnNextSrch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNextSrch.Click
         ' Starts at the row after the current one, so further matches in the current row are
         ' skipped.
-        Search(RptView.CurrentRow.Index + 1)
+        If RptView.CurrentRow IsNot Nothing Then
+            Search(RptView.CurrentRow.Index + 1)
+        End If
     End Sub
 End Class

@@ -85,6 +85,7 @@ Public Class PuVou
             End If
             LblCabank.Text = Acdata.Acnm
         Catch
+            e.Cancel = True
         End Try
     End Sub
 
@@ -396,6 +397,7 @@ Public Class PuVou
             End If
             Call scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
 
@@ -450,9 +452,8 @@ Public Class PuVou
     Private Sub DgvVehicle_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DgvVehicle.CellValidating
         Try
             LblError.Text = ""
-            If e.ColumnIndex = 4 Then ''''Cledt
-                ' The hidden column 4 may hold a non-zero value only when the row has an account
-                ' code.
+            If e.ColumnIndex = 3 Then
+                ' An amount is refused on a line that has no account code.
                 If Len(Trim(RnullS(DgvVehicle.Item(1, e.RowIndex).Value))) = 0 And rnull(e.FormattedValue) <> 0 Then
                     e.Cancel = True
                     Exit Sub
@@ -634,6 +635,7 @@ Public Class PuVou
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
             If DgvVehicle.CurrentCell.ColumnIndex = 1 AndAlso TypeOf e.Control Is TextBox Then
                 sSrchFlg = "A"
                 ' The grid reuses one editing TextBox across cells, so each handler is removed

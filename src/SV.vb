@@ -401,6 +401,7 @@ Public Class SV
             End If
             scatter()
         Catch
+            e.Cancel = True
         End Try
     End Sub
     Private Sub Dtpdt_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Dtpdt.Validating
@@ -653,6 +654,7 @@ Public Class SV
         Try
             m_EditingRow = DgvVehicle.CurrentRow.Index
             m_EditCol = DgvVehicle.CurrentCell.ColumnIndex
+            sSrchFlg = ""
 
             If DgvVehicle.CurrentCell.ColumnIndex = 1 Then
                 If TypeOf e.Control Is TextBox Then

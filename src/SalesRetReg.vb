@@ -29,7 +29,6 @@ Public Class SalesRetReg
         Dim Gstsid As String
         Dim NetAmt As Double
         Dim cnt As Double
-        Totcols = 0
         Dim m_sBilldt As String = ""
         Dim m_sBillNo As String = ""
         Dim m_bgotData As Boolean
@@ -54,6 +53,7 @@ Public Class SalesRetReg
             MsgBox("No records found")
             Exit Sub
         End If
+        Totcols = 0
         ' Rate arrays are used from index 1 to m_LoopNo and index 0 stays unused. The header row
         ' count bounds m_LoopNo.
         ReDim m_lPer(dtab.Rows.Count)
@@ -209,7 +209,7 @@ Public Class SalesRetReg
         RptView.ColumnHeadersDefaultCellStyle.ForeColor = Color.White
         RptView.Columns("s_flg").Visible = False
         With RptView.Columns
-            For i = Totcols - 7 To Totcols - 2
+            For i = 5 To Totcols - 2
                 .Item(i).HeaderCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.BottomRight
                 .Item(i).DefaultCellStyle.Format = "N" & Trim(Str(m_IDecpos))
@@ -217,7 +217,7 @@ Public Class SalesRetReg
         End With
 
         For rowscount As Integer = 1 To 1
-            For cellcount As Integer = 1 To 7 + m_LoopNo
+            For cellcount As Integer = 1 To Totcols - 2
                 ' Slno - 1 is the total row here.
                 RptView.Rows(Slno - 1).Cells(cellcount).Style.BackColor = Color.SteelBlue
                 RptView.Rows(Slno - 1).Cells(cellcount).Style.ForeColor = Color.White

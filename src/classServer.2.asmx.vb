@@ -91,6 +91,8 @@ Partial Public Class ClassServer
             lvCmd.Parameters.Clear()
         Catch ex As Exception
 
+        Finally
+            fvCloseConn_Main()
         End Try
         Return Ds
     End Function
@@ -106,7 +108,7 @@ Partial Public Class ClassServer
             vnoOp.Direction = ParameterDirection.Output
             lvCmd.CommandTimeout = 0
             lvCmd.Parameters.Add(vnoOp)
-            lvCmd.ExecuteReader()
+            lvCmd.ExecuteNonQuery()
             lvCmd.Parameters.Clear()
             Return Convert.ToDouble(vnoOp.Value)
         Catch ex As Exception
@@ -368,7 +370,7 @@ Partial Public Class ClassServer
             vnoOp.Direction = ParameterDirection.Output
             lvCmd.CommandTimeout = 0
             lvCmd.Parameters.Add(vnoOp)
-            lvCmd.ExecuteReader()
+            lvCmd.ExecuteNonQuery()
             lvCmd.Parameters.Clear()
             Return Convert.ToDouble(vnoOp.Value)
         Catch ex As Exception

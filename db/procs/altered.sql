@@ -31,14 +31,15 @@ GO
 CREATE Procedure Add_TRct
 @vn float,@billno char(25),@billdt datetime,@sucod varchar(15),@typ smallint,@bc varchar(3),@Addamt float,@Lessamt float,
 @billtot float,@Disamt float,@Fri float,@Taxamt float,@editflag int,@nvn float output,@Ordno varchar(10),@crp int,@RctXML XML,@EXPENCE FLOAT,@coi float,@ODISPER FLOAT,@adjxml xml As
+set xact_abort on
 set @nvn=@vn
 begin tran 
 Begin
 if @editflag=0
 begin
  set @nvn=1
- if (select count(*) from trcthead) >0
-    select @nvn = max(isnull(TRH_vn,0))+1 from Trcthead with (nolock)
+ if (select count(*) from trcthead with (updlock, holdlock)) >0
+    select @nvn = max(isnull(TRH_vn,0))+1 from Trcthead with (updlock, holdlock)
 End
 	DECLARE @handle INT
 if exists (select * from dbo.sysobjects where id = object_id(N'dbo.#TempSpRct') and OBJECTPROPERTY(id, N'IsUserTable') = 1)
@@ -63,6 +64,7 @@ DROP TABLE dbo.#Tempadj
 EXEC sp_xml_preparedocument @handle OUTPUT, @adjXML
 SELECT * Into #Tempadj FROM OPENXML (@handle, 'DocumentElement/Table', 2) WITH 
 (ac_cod varchar(15),ac_amt FLOAT,ac_rem  varchar(25))
+EXEC sp_xml_removedocument @handle
 Delete From Trctadj Where ra_vn = @nvn 
 insert into TRCTADJ(RA_VN,RA_ACCOD,RA_AMT,RA_REM) select @nvn,ac_cod,ac_amt,ac_rem from #tempadj
 DROP TABLE dbo.#Tempadj
@@ -81,10 +83,10 @@ GO
 -- src/Redeem.vb:292, 311, 317, CREATEd on each load (the CREATE fails once they exist).
 CREATE PROCEDURE UPDATE_REDEEM @OPT INT,@POINT INT,@AMT FLOAT,@CODE VARCHAR(15) ,@USR VARCHAR(15),@NO FLOAT OUTPUT WITH ENCRYPTION AS
 BEGIN TRAN
-SELECT @NO=ISNULL(SY_JV,0)+1 FROM SYSC
+SELECT @NO=ISNULL(SY_JV,0)+1 FROM SYSC WITH (UPDLOCK)
 UPDATE SYSC SET SY_JV=ISNULL(SY_JV,0)+1
 INSERT INTO POINTREDEEM(PR_DT,PR_ACCOD,PR_AMT,PR_RN,PR_REM,PR_USR,PR_TC)
-VALUES(CONVERT(CHAR,GETDATE(),111),@CODE,@AMT,@NO,'',@USR,@OPT)
+VALUES(CONVERT(CHAR,GETDATE(),111),@CODE,@AMT,CONVERT(VARCHAR(15),CONVERT(BIGINT,@NO)),'',@USR,@OPT)
 IF @OPT=1
 BEGIN
  UPDATE CUSMAS SET CU_POINT=CU_POINT-@POINT  WHERE CU_CODE=@CODE

@@ -310,6 +310,30 @@ Public Class AccountsTests
         B.Close()
     End Sub
 
+    ''' <summary>
+    ''' A ledger opened from the trial balance; meanwhile a payment above it goes, so the rebuilt
+    ''' report is shorter. The next key comes back to the account that was opened.
+    ''' </summary>
+    <Fact>
+    Public Sub TrialBalanceComesBackToTheAccountOpened()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Rent As String = NewAccount(Main, "RENT " & Br, "009", 2)
+        Dim Tel As String = NewAccount(Main, "TELEPHONE " & Br, "009", 2)
+        Dim Pv As Double = SavePayment(Main, Br, Rent, 300)
+        SavePayment(Main, Br, Tel, 50)
+        Dim T As Tb = Open(Of Tb)(Main.Trial_Balance)
+        T.txtBc.Text = Br
+        T.CmdDown.PerformClick()
+        T.RptView.CurrentCell = Row(T.RptView, "Code", Tel).Cells("ac_head")
+        Raise(T.RptView, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Application.OpenForms.OfType(Of Ledger)().Last().Close()
+        Sql("DELETE FROM LEDGER WHERE LE_VTYP='03' AND LE_VN=" & Pv)
+        Raise(T, "KeyDown", New KeyEventArgs(Keys.Down))
+        Assert.Equal(Tel, Trim(RnullS(T.RptView.CurrentRow.Cells("Code").Value)))
+        T.Close()
+    End Sub
+
     ''' <summary>Purchase return: two lines typed into the grid's cells reach the voucher; the blank line does not; loaded again, it is deleted.</summary>
     <Fact>
     Public Sub PurchaseReturnLinesAreTypedIntoTheGridAndDeleted()
@@ -356,6 +380,41 @@ Public Class AccountsTests
         Assert.Equal(80.0, Posted("07", No, "SAL"))
         Assert.Equal(-80.0, Posted("07", No, "CASH"))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No)))
+        F.Close()
+    End Sub
+
+    ''' <summary>Sales return: a Ref.No. left empty takes the Cr.No. box.</summary>
+    <Fact>
+    Public Sub SalesReturnEmptyRefNoTakesTheCrNo()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim F As Srv = Open(Of Srv)(Main.Sales_Return_Voucher)
+        LoadVoucher(F, F.TxtVou)
+        Dim No As Double = Val(F.TxtVou.Text)
+        F.txtBc.Text = Br
+        F.TxtBillno.Text = "CR" & Br
+        AddLine(F.DgvVehicle, "SAL", "le_rn", "", "le_dramt", "80")
+        AddLine(F.DgvVehicle, "CASH", "le_cramt", "80")
+        Assert.Equal("CR" & Br, RnullS(F.DgvVehicle(3, 0).Value))
+        F.CmdSave.PerformClick()
+        Assert.Equal("CR" & Br, RnullS(Sql("SELECT LE_RN FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No & " AND LE_COD='SAL'")).Trim())
+        F.Close()
+    End Sub
+
+    ''' <summary>Payment: a voucher with no clearing date loads, and saved over takes its voucher date as the clearing date.</summary>
+    <Fact>
+    Public Sub PaymentWithoutAClearingDateLoadsAndIsSavedOver()
+        Dim Main As Mainform = Login()
+        Dim Br As String = NewBranch()
+        Dim Pv As Double = SavePayment(Main, Br, "SAL", 300)
+        Sql("UPDATE LEDGER SET LE_CDT=NULL WHERE LE_VTYP='03' AND LE_VN=" & Pv)
+        Dim F As PayVou = Open(Of PayVou)(Main.Payment_Voucher)
+        LoadVoucher(F, F.TxtVou, Pv)
+        TypeCell(F.DgvVehicle, F.DgvVehicle.Columns("le_amt").Index, 0, "350")
+        F.CmdSave.PerformClick()
+        Assert.Equal(350.0, Posted("03", Pv, "SAL"))
+        Assert.Equal(-350.0, Posted("03", Pv, "CASH"))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='03' AND LE_VN=" & Pv & " AND (LE_CDT IS NULL OR LE_CDT<>LE_DT)")))
         F.Close()
     End Sub
 

@@ -168,7 +168,8 @@ Public Class PurchaseReportsTests
         Assert.Equal("ACME AGENCIES", CStr(A("Party")))
         Assert.Equal({400.0, 24, 24, 448}, Nums(A, "Taxable_12", "Sgst_6", "Cgst_6", "Net"))
         Assert.Equal(448, Nums(D.Rows(1), "Net")(0))
-        Assert.Equal("A-101", Cell(Excel(F), 5, 3))
+        Dim Ws = Excel(F)
+        Assert.Equal({"A-101", "Net", "448"}, {Cell(Ws, 5, 3), Cell(Ws, 4, D.Columns.IndexOf("Net") + 1), Cell(Ws, 5, D.Columns.IndexOf("Net") + 1)})
         Click(F, "BtnPrint")
         Assert.Equal({400.0, 2}, {Total(Report().DataSource, "sd_amt"), Total(Report().DataSource, "sd_qty")})
     End Sub
@@ -217,6 +218,20 @@ Public Class PurchaseReportsTests
         Dim Ws = Excel(F)
         Assert.Equal({"InvoiceNo", "3220"}, {Cell(Ws, 4, 3), Cell(Ws, 8, 21)})
         Assert.Equal(5, Csv(F).Length)
+    End Sub
+
+    ' A product whose batches net to no stock adds nothing to the next product's value or the total.
+    <Fact>
+    Public Sub StockStatementLeavesOutAProductWithNoStockLeft()
+        Dim M = Main(), G As String = "ZG" & Format(Now, "HHmmssfff")
+        Sql("INSERT INTO PROMAS(PM_COD,PM_NM,PM_IG) VALUES('" & G & "A','ZA','" & G & "'),('" & G & "B','ZB','" & G & "');" &
+            "INSERT INTO STOMAS(ST_COD,ST_BRCOD,ST_QTY,ST_NRT,ST_DT) VALUES('" & G & "A','001',5,10,'2017-11-05'),('" & G & "A','001',-5,12,'2017-11-05'),('" & G & "B','001',2,10,'2017-11-05')")
+        Dim F = Run(Of SpStksta)(M.Stock_Statement)
+        F.DtpDtf.Value = Tt
+        F.OptGrp.Checked = True
+        F.TxtLoc.Text = G
+        Click(F, "cmdSave")
+        Assert.Equal({20.0, 20}, {Nums(Row(Grid(F), "s_pc", G & "B"), "s_amt")(0), Nums(Row(Grid(F), "s_pc", "Total"), "s_amt")(0)})
     End Sub
 
     <Fact>
@@ -350,6 +365,10 @@ Public Class PurchaseReportsTests
         Assert.Equal(2, D.Rows.Count)
         Assert.Equal({"20/11/2017", "ACME AGENCIES"}, {CStr(D.Rows(0)("s_dt")), CStr(D.Rows(0)("s_sunm"))})
         Assert.Equal({400.0, 48, 448}, Nums(D.Rows(0), "s_amt", "s_tax", "s_net"))
+        ' Enter on the total row opens no item lines.
+        F.RptView.CurrentCell = F.RptView.Rows(1).Cells("s_dt")
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.RptView, {New KeyEventArgs(Keys.Enter)})
+        Assert.False(F.DgvItem.Visible)
         F.RptView.CurrentCell = F.RptView.Rows(0).Cells("s_dt")
         F.Load_ItemDetails()
         Assert.Equal({2.0, 400, 48}, Nums(Grid(F, "DgvItem").Rows(0), "s_qty", "s_amt", "s_tax"))
@@ -396,7 +415,11 @@ Public Class PurchaseReportsTests
         Assert.Equal(0, CType(Report().DataSource, DataTable).Rows.Count)
         Dim B = Range(Run(Of PURCHASEB2B)(M.PurchaseFromRegisterdSuppliersToolStripMenuItem), Empty, Empty)
         Click(B, "BtnGenerate")
+        Click(B, "BtnNextSrch")
         Assert.Equal(0, Grid(B).Rows.Count)
+        Dim A2 = Range(Run(Of PurchaseGstRega2)(M.Purchase_Register_Annexure_II), Empty, Empty)
+        Click(A2, "BtnGenerate")
+        Assert.Equal(0, Grid(A2).Rows.Count)
         Dim R = Range(Open(Of PurchaseReg)(M), Empty, Empty)
         Click(R, "BtnGenerate")
         Assert.Equal({"Total", "0"}, {CStr(Grid(R).Rows.Cast(Of DataRow).Single()("s_dt")), CStr(Nums(Grid(R).Rows(0), "s_net")(0))})

@@ -129,6 +129,23 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' A line of no quantity is left out of the selling-rate list; a rate typed there goes to the
+    ' line it was listed for.
+    <Fact>
+    Public Sub SellingRateListSkipsALineOfNoQuantity()
+        Dim Main As Mainform = Login()
+        Dim Codes As String() = {NewProduct(10), NewProduct(20), NewProduct(30)}
+        Dim F As GRct = Open(Of GRct)(Main.Purchase)
+        EnterPurchase(F, NewSupplier(), NewCode("B"), Codes, {0, 6, 7})
+        F.BtnSeRate.PerformClick()
+        Assert.Equal(Codes(1), Trim(Convert.ToString(F.DgBarcode(1, 0).Value)))
+        F.DgBarcode(7, 0).Value = "77"
+        F.BtnPrint.PerformClick()
+        Assert.Equal(40.0, Val(F.DgvItem(9, 0).Value))
+        Assert.Equal(77.0, Val(F.DgvItem(9, 1).Value))
+        F.Dispose()
+    End Sub
+
     <Fact>
     Public Sub SameSupplierBillIsRefusedTheSecondTime()
         Dim Main As Mainform = Login()
@@ -251,6 +268,25 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' Two lines taking 2 each from one batch of 3 take more than it holds.
+    <Fact>
+    Public Sub StockAdjustmentOfTwoLinesOnOneBatchIsRefused()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        NewBatch(A, NewSupplier(), 3)
+        Dim F As SPAdj = Open(Of SPAdj)(Main.Stock_Adjustment)
+        For Row As Integer = 0 To 1
+            TypeCell(F.DgvVehicle, 1, Row, A)
+            Raise(F.DgvVehicle, "CellDoubleClick", New DataGridViewCellEventArgs(10, Row))
+            Raise(F.DgStock, "KeyDown", New KeyEventArgs(Keys.Enter))
+            TypeCell(F.DgvVehicle, 6, Row, "2")
+        Next
+        F.CmdUpdate.PerformClick()
+        Assert.Contains(Messages, Function(M) M.StartsWith("Insufficient Stock for item"))
+        Assert.Equal(3.0, Stock(A))
+        F.Dispose()
+    End Sub
+
     <Fact>
     Public Sub RateUpdateSetsTheSellingRateFromTheMrp()
         Dim Main As Mainform = Login()
@@ -321,6 +357,10 @@ Public Class PurchasesTests
         Enter(F.txtSupCode, Cus)
         AddItem(F.DgvItem, A, 9)
         AddItem(F.DgvItem, B, 4)
+        ' Leaving the line totals the items; the net follows that total and the addition typed.
+        Raise(F.DgvItem, "RowValidating", New DataGridViewCellCancelEventArgs(1, 1))
+        F.TxtAdd.Text = "5"
+        Assert.Equal(175.0, Val(F.LblNet.Text))
         F.Btnsave.PerformClick()
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM ORDDET,ORDHEAD WHERE OD_VN=OH_VN AND OH_CUCOD='" & Cus & "'")))
         Assert.Equal(9.0, CDbl(Sql("SELECT OD_QTY FROM ORDDET,ORDHEAD WHERE OD_VN=OH_VN AND OH_CUCOD='" & Cus & "' AND OD_PC='" & A & "'")))
@@ -347,6 +387,18 @@ Public Class PurchasesTests
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM STOMAS WHERE ST_TC='OP' AND ST_VN=" & Vn)))
         Assert.Equal(17.0, CDbl(Sql("SELECT PM_SRT FROM PROMAS WHERE PM_COD='" & A & "'")))
         F.Dispose()
+    End Sub
+
+    ' One line typed and the screen left with Escape: the line is kept in the opening voucher.
+    <Fact>
+    Public Sub OpeningEntryOfOneLineIsKeptOnEscape()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As OpEntry = Open(Of OpEntry)(Main.Opening_Entry)
+        AddItem(F.DgvItem, A, 6)
+        Raise(F, "KeyDown", New KeyEventArgs(Keys.Escape))
+        Assert.Contains("Do You Want to Exit", Messages)
+        Assert.Equal(6.0, CDbl(Sql("SELECT TRD_QTY FROM TOPDET WHERE TRD_PC='" & A & "'")))
     End Sub
 
     ' STOREGRct, which nothing opens, posts its GRN without the account posting grid.
@@ -382,6 +434,9 @@ Public Class PurchasesTests
         AddItem(F.DgvItem, A, 3)
         AddItem(F.DgvItem, B, 4)
         Assert.Equal(110.0, Val(F.LblTot.Text))
+        ' Serial 2 loads the second line into the entry boxes.
+        Enter(F.TxtSlno, "2")
+        Assert.Equal({4.0, 20.0, 40.0}, {Val(F.TxtEqty.Text), Val(F.TxtPrt.Text), Val(F.TxtMrp.Text)})
         F.BtnUpdate.PerformClick()
         Assert.Contains(Messages, Function(M) M.StartsWith("Updation Over.  Grn No is "))
         Assert.Equal(3.0, CDbl(Sql("SELECT RD_QTY FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "' AND RD_PC='" & A & "'")))
