@@ -416,17 +416,14 @@ Partial Public Class GRct
     End Sub
     Private Sub BtnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPrint.Click
         On Error Resume Next
-        Dim i As Integer, k As Integer = -1
+        Dim i As Integer, j As Integer
 
-        For i = 0 To DgBarcode.Rows.Count - 1
-            ' Each nonzero selling rate is copied into column 9 of the item row it was built
-            ' from. A zero rate leaves the item's rate untouched.
-            k = k + 1
-            Do While k < DgvItem.Rows.Count AndAlso rnull(DgvItem(3, k).Value) + rnull(DgvItem(11, k).Value) = 0
-                k = k + 1
-            Loop
-            If rnull(DgBarcode(7, i).Value) = 0 Then Continue For
-            DgvItem(9, k).Value = rnull(DgBarcode(7, i).Value)
+        For i = 0 To DgvItem.Rows.Count - 1
+            ' Item rows left out of the rate list are skipped the same way here, so rate row j
+            ' belongs to item row i. A zero rate leaves the item's rate untouched.
+            If rnull(DgvItem(3, i).Value) + rnull(DgvItem(11, i).Value) = 0 Then Continue For
+            If rnull(DgBarcode(7, j).Value) <> 0 Then DgvItem(9, i).Value = rnull(DgBarcode(7, j).Value)
+            j = j + 1
         Next
         FraBarcode.Visible = False
         DgvItem.Focus()
