@@ -297,12 +297,12 @@ Partial Public Class OpEntry
             End If
 
             ' The saved code comes back from AddProMasGRCT and replaces what was typed in TxtPc.
+            ' fbAddProMasGrct shows a database error itself and returns "", so an empty code
+            ' counts as a failed save too, as in GRct.
             Err.Clear()
-            TxtPc.Text = ProDataFn.AddProMasGRCT(ProData)
-            If Err.Number <> 0 Then
-                MsgBox(Err.Description)
-                Exit Sub
-            End If
+            Dim NewCode As String = ProDataFn.AddProMasGRCT(ProData)
+            If Err.Number <> 0 Or Len(Trim(NewCode)) = 0 Then MsgBox("Product not saved: " & Err.Description) : Exit Sub
+            TxtPc.Text = NewCode
             ProData.CPM_COD = TxtPc.Text
 
             DgvItem(1, NewProdRow).Value = ProData.CPM_COD
