@@ -360,7 +360,10 @@ Public Class AccountsTests
         F.Close()
     End Sub
 
-    ''' <summary>Sales return: a debit and a credit line typed into the grid's cells reach the voucher once they tally.</summary>
+    ''' <summary>
+    ''' Sales return: a debit and a credit line typed into the grid's cells reach the voucher once
+    ''' they tally; a Ref.No. left empty takes the Cr.No. box.
+    ''' </summary>
     <Fact>
     Public Sub SalesReturnLinesAreTypedIntoTheGrid()
         Dim Main As Mainform = Login()
@@ -369,7 +372,9 @@ Public Class AccountsTests
         LoadVoucher(F, F.TxtVou)
         Dim No As Double = Val(F.TxtVou.Text)
         F.txtBc.Text = Br
-        AddLine(F.DgvVehicle, "SAL", "le_dramt", "80")
+        F.TxtBillno.Text = "CR" & Br
+        AddLine(F.DgvVehicle, "SAL", "le_rn", "", "le_dramt", "80")
+        Assert.Equal("CR" & Br, RnullS(F.DgvVehicle(3, 0).Value))
         AddLine(F.DgvVehicle, "CASH", "le_cramt", "70")
         F.CmdSave.PerformClick()
         Assert.Contains("Debit/Credit Not tallied ! Cannot Save", Messages)
@@ -380,23 +385,6 @@ Public Class AccountsTests
         Assert.Equal(80.0, Posted("07", No, "SAL"))
         Assert.Equal(-80.0, Posted("07", No, "CASH"))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No)))
-        F.Close()
-    End Sub
-
-    ''' <summary>Sales return: a Ref.No. left empty takes the Cr.No. box.</summary>
-    <Fact>
-    Public Sub SalesReturnEmptyRefNoTakesTheCrNo()
-        Dim Main As Mainform = Login()
-        Dim Br As String = NewBranch()
-        Dim F As Srv = Open(Of Srv)(Main.Sales_Return_Voucher)
-        LoadVoucher(F, F.TxtVou)
-        Dim No As Double = Val(F.TxtVou.Text)
-        F.txtBc.Text = Br
-        F.TxtBillno.Text = "CR" & Br
-        AddLine(F.DgvVehicle, "SAL", "le_rn", "", "le_dramt", "80")
-        AddLine(F.DgvVehicle, "CASH", "le_cramt", "80")
-        Assert.Equal("CR" & Br, RnullS(F.DgvVehicle(3, 0).Value))
-        F.CmdSave.PerformClick()
         Assert.Equal("CR" & Br, RnullS(Sql("SELECT LE_RN FROM LEDGER WHERE LE_VTYP='07' AND LE_VN=" & No & " AND LE_COD='SAL'")).Trim())
         F.Close()
     End Sub

@@ -34,7 +34,10 @@ Public Class StartTests
         Assert.False(Login().Timer1.Enabled)
     End Sub
 
-    ''' <summary>File > Settings saves the settings row, and a new read of it gives the changed value.</summary>
+    ''' <summary>
+    ''' File > Settings saves the settings row, and a new read of it gives the changed value; code in
+    ''' bill, typed as 0 or 1, is saved as that flag in the one-letter column.
+    ''' </summary>
     <Fact>
     Public Sub SettingsSavesAValueThatIsReadBack()
         Dim Main As Mainform = Login()
@@ -47,16 +50,6 @@ Public Class StartTests
         Dim Again As New ClassSettings
         Call New ClassSettingFn().GetSysc(Again)
         Assert.Equal(Lines, Again.LinesPerPage)
-        Assert.Empty(Messages)
-    End Sub
-
-    ''' <summary>Code in bill, typed as 0 or 1 in File > Settings, is saved as that flag in the one-letter column.</summary>
-    <Fact>
-    Public Sub SettingsSavesCodeInBillAsItsFlag()
-        Dim Main As Mainform = Login()
-        Main.Settings.PerformClick()
-        Dim F As Settings = Main.MdiChildren.OfType(Of Settings)().Single()
-        Dim Shown As ClassSettings = F.PropertyGrid1.SelectedObject
         For Each Flag As String In {"0", "1"}
             Shown.CodInBill = Flag
             F.Btnsave.PerformClick()
