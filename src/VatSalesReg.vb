@@ -241,7 +241,7 @@ Public Class VatSalesReg
         RptView.Columns("s_flg").Visible = False
 
         For k = 1 To 1
-            For j As Integer = 1 To 6 + SNI
+            For j As Integer = 1 To Totcols - 2
                 RptView.Rows(Slno - 1).Cells(j).Style.BackColor = Color.SteelBlue
                 RptView.Rows(Slno - 1).Cells(j).Style.ForeColor = Color.White
                 RptView.Rows(Slno - 1).Cells(j).Style.Font = New Font(RptView.Font, FontStyle.Bold)
@@ -252,8 +252,11 @@ Public Class VatSalesReg
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
         ' Disabled while building, so a second click cannot start another build.
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
     End Sub
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
         Me.Dispose()
