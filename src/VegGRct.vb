@@ -428,8 +428,8 @@ Public Class VegGRct
         If e.KeyCode = Keys.Escape Then
             If MsgBox("Do You Want to Exit", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = vbYes Then
                 ' Rows.Count includes the blank entry row at the bottom, so saving on exit needs
-                ' at least two item lines.
-                If DgvItem.Rows.Count > 2 Then
+                ' at least one item line.
+                If DgvItem.Rows.Count > 1 Then
                     Call SaveData()
                 End If
                 Me.Close()
@@ -918,8 +918,8 @@ Public Class VegGRct
     End Sub
     Private Sub TxtExp_TextChanged(sender As System.Object, e As System.EventArgs) Handles TxtExp.TextChanged
         On Error Resume Next
-        ' This net leaves out Add and Less and counts only the expense and the item total.
-        LblNet.Text = TransformN(Val(TxtExp.Text) + Val(LblTot.Text), 12, m_IDecpos, False)
+        ' This net counts Add, Less, the expense and the item total.
+        LblNet.Text = TransformN(Val(TxtAdd.Text) - Val(TxtLess.Text) + Val(TxtExp.Text) + Val(LblTot.Text), 12, m_IDecpos, False)
         LblNet.Text = TransformN(Math.Round(Val(LblNet.Text), 0), 12, m_IDecpos, False)
     End Sub
     Private Sub View_Print()
