@@ -9,7 +9,7 @@ Imports System.Xml.Serialization
 Public Class ClassStockFn
     Private Srv As New ClassServer
 
-    Public Sub Updatedata(ByVal RMlDataObj As ClassStock)
+    Public Function Updatedata(ByVal RMlDataObj As ClassStock) As Boolean
         ' There is no Try here, so exceptions from serialization or fbUpdStock reach the caller.
         Dim Serializer As New XmlSerializer(GetType(ClassStock))
         Dim myWriter As New StringWriter()
@@ -19,7 +19,8 @@ Public Class ClassStockFn
         result = Srv.fbUpdStock(myWriter.ToString, m_Constring)
         ' The only caller, Stock's save, swallows exceptions, so a failure is shown here.
         If Not result Then MessageBox.Show("Stock update failed.")
-    End Sub
+        Return result
+    End Function
 
     Public Sub GetTotStoQtyoneproduct(ByRef Cucod As String, ByVal stodata As ClassStock)
         Dim dsStodata As New DataSet

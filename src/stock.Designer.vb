@@ -150,10 +150,12 @@ Partial Class Stock
         '
         'dgvstock
         '
+        Me.dgvstock.AllowUserToAddRows = False
         Me.dgvstock.BackgroundColor = System.Drawing.Color.White
         Me.dgvstock.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgvstock.Location = New System.Drawing.Point(5, 12)
         Me.dgvstock.Name = "dgvstock"
+        Me.dgvstock.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
         Me.dgvstock.Size = New System.Drawing.Size(926, 188)
         Me.dgvstock.TabIndex = 0
         '

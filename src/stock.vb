@@ -48,7 +48,7 @@ Public Class Stock
         col("st_qty").ReadOnly = True
         col("st_qty").DisplayIndex = 4
         col("st_sup").Width = 70
-        col("st_sup").HeaderText = "Ex.Dt"
+        col("st_sup").HeaderText = "Supp"
         col("st_sup").ReadOnly = True
         col("st_sup").DisplayIndex = 5
         col("st_mar").Width = 70
@@ -160,9 +160,10 @@ Public Class Stock
         If e.KeyCode = Keys.Delete Then
             ' DefaultButton2 makes Cancel the default, so pressing Enter on the prompt does not
             ' delete.
-            If MsgBox("Delete Row", MsgBoxStyle.OkCancel Or MsgBoxStyle.Information Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok Then
-                ' A removed row is no longer in dgvstock.Rows, so Save does not send it.
-                dgvstock.Rows.Remove(dgvstock.CurrentRow)
+            If MsgBox("Delete Row", MsgBoxStyle.OkCancel Or MsgBoxStyle.Information Or MsgBoxStyle.DefaultButton2) = MsgBoxResult.Ok AndAlso dgvstock.CurrentRow IsNot Nothing Then
+                ' The row is deleted from m_stock, as Mono's Rows.Remove on a bound grid drops another
+                ' line; it is then no longer in dgvstock.Rows, so Save does not send it.
+                CType(dgvstock.CurrentRow.DataBoundItem, DataRowView).Delete()
             End If
 
         End If
@@ -204,6 +205,7 @@ Public Class Stock
 
     Private Sub Btnsave_Click(sender As Object, e As EventArgs) Handles Btnsave.Click
         Dim row As DataGridViewRow
+        Dim failed As Boolean = False
         ' One stodata object is reused and overwritten for each row; only the id and the five
         ' editable values are sent, so read-only columns are never written back.
         For Each row In dgvstock.Rows
@@ -214,12 +216,16 @@ Public Class Stock
             stodata.cst_ptax = rnull(row.Cells("st_ptax").Value)
             stodata.cst_tps = rnull(row.Cells("st_tps").Value)
             Try
-                ' A row whose update throws is skipped and the loop goes on with the remaining
+                ' A row whose update fails is skipped and the loop goes on with the remaining
                 ' rows.
-                stodatafn.Updatedata(stodata)
+                If Not stodatafn.Updatedata(stodata) Then failed = True
             Catch ex As Exception
+                failed = True
             End Try
         Next
+
+        ' Updatedata has shown "Stock update failed." for each row the database refused.
+        If failed Then Exit Sub
 
 
         MessageBox.Show("Update Successfully...")
