@@ -603,9 +603,9 @@ Public Class PurchaseReturn
         On Error Resume Next
         If e.KeyCode = Keys.Escape Then
             If MsgBox("Do You Want to Exit", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
-                ' Rows.Count includes the grid's empty new row, so this saves only when at least
-                ' two item rows exist.
-                If DgvItem.Rows.Count > 2 Then SaveData()
+                ' Rows.Count includes the grid's empty new row, so this saves when at least
+                ' one item row exists.
+                If DgvItem.Rows.Count > 1 Then SaveData()
                 Me.Close()
                 Exit Sub
             Else
