@@ -342,9 +342,9 @@ Public Class Reord
         If e.KeyCode = Keys.Escape Then
             If MsgBox("Do You Want to Exit", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2) _
                 = MsgBoxResult.Yes Then
-                ' Rows.Count includes the blank new row, so Escape saves only when at least two
-                ' lines have been entered.
-                If DgvItem.Rows.Count > 2 Then
+                ' Rows.Count includes the blank new row, so Escape saves when at least one
+                ' line has been entered.
+                If DgvItem.Rows.Count > 1 Then
                     SaveData()
                 End If
                 Me.Close()
