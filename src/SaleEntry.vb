@@ -340,9 +340,9 @@ Line1:
         On Error Resume Next
         If e.KeyCode = Keys.Escape Then
             If MsgBox("Do You Want to Exit", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question) = vbYes Then
-                ' Rows.Count includes the blank entry row, so Escape saves only when at least two
-                ' item lines exist.
-                If DgvItem.Rows.Count > 2 Then
+                ' Rows.Count includes the blank entry row, so Escape saves when at least one
+                ' item line exists.
+                If DgvItem.Rows.Count > 1 Then
                     SaveData()
                 End If
                 Me.Close()
