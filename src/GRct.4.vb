@@ -158,7 +158,7 @@ Partial Public Class GRct
         On Error Resume Next
         If e.KeyCode = Keys.Escape Then
             If MsgBox("Do You Want to Exit", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
-                If DgvItem.Rows.Count > 2 Then SaveData()
+                If DgvItem.Rows.Count > 1 Then SaveData()
                 Call Me.Close()
             End If
         ElseIf e.KeyCode = Keys.Enter Then
