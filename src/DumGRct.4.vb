@@ -140,8 +140,8 @@ Partial Public Class DumGRct
         On Error Resume Next
         If e.KeyCode = Keys.Escape Then
             If MsgBox("Do You Want to Exit", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = vbYes Then
-                ' On exit, the receipt is saved only when the grid has more than two rows.
-                If DgvItem.Rows.Count > 2 Then Call SaveData()
+                ' On exit, the receipt is saved when the grid has an item line besides its blank one.
+                If DgvItem.Rows.Count > 1 Then Call SaveData()
                 Me.Close() : Exit Sub
             End If
         ElseIf e.KeyCode = Keys.Enter Then
