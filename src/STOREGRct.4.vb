@@ -117,9 +117,9 @@ Partial Public Class STOREGRct
     Private Sub SpRct_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Escape Then
             If MsgBox("Do You Want to Exit", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
-                ' The data is saved on exit only when the grid holds more than two rows. The
-                ' count includes any blank new-entry row.
-                If DgvItem.Rows.Count > 2 Then
+                ' The data is saved on exit when the grid holds an item line. The count includes
+                ' the blank new-entry row.
+                If DgvItem.Rows.Count > 1 Then
                     Call SaveData()
                 End If
                 Me.Close()
