@@ -327,6 +327,18 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' One line typed and the screen left with Escape: the line is kept in the store purchase voucher.
+    <Fact>
+    Public Sub StorePurchaseOfOneLineIsKeptOnEscape()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As VegGRct = Open(Of VegGRct)(Main.Purchase_Entry)
+        AddItem(F.DgvItem, A, 6)
+        Raise(F, "KeyDown", New KeyEventArgs(Keys.Escape))
+        Assert.Contains("Do You Want to Exit", Messages)
+        Assert.Equal(6.0, CDbl(Sql("SELECT TRD_QTY FROM TVEGRCTDET WHERE TRD_PC='" & A & "'")))
+    End Sub
+
     <Fact>
     Public Sub TransferIsSavedAndListedInTheTransferReport()
         Dim Main As Mainform = Login()
