@@ -36,6 +36,7 @@ Partial Public Class ClassServer
             End If
 
         Catch ex As Exception
+            Throw
         End Try
         Return DtSet
     End Function
@@ -354,6 +355,7 @@ Partial Public Class ClassServer
             End If
 
         Catch ex As Exception
+            Throw
         End Try
         Return DtSet
     End Function
@@ -379,6 +381,7 @@ Partial Public Class ClassServer
             End If
 
         Catch ex As Exception
+            Throw
         End Try
         Return DtSet
     End Function
@@ -489,6 +492,7 @@ Partial Public Class ClassServer
             End If
 
         Catch ex As Exception
+            Throw
         End Try
         Return DtSet
     End Function
