@@ -62,7 +62,7 @@ Partial Public Class ClassServer
                 lvDA.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Try
             oConn_Main = New SqlConnection(sCons)
@@ -90,7 +90,7 @@ Partial Public Class ClassServer
             lvCmd.ExecuteNonQuery()
             lvCmd.Parameters.Clear()
         Catch ex As Exception
-
+            MsgBox(Err.Description)
         Finally
             fvCloseConn_Main()
         End Try
@@ -136,7 +136,7 @@ Partial Public Class ClassServer
                 lvDA.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Try
             oConn_Main = New SqlConnection(sCons)
@@ -260,7 +260,7 @@ Partial Public Class ClassServer
                 lvDA.Dispose()
             End If
         Catch ex As Exception
-
+            Throw
         End Try
         Return Ds
 
