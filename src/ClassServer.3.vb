@@ -67,7 +67,7 @@ Partial Public Class ClassServer
             cmd.Parameters.Clear()
 
         Catch ex As Exception
-
+            MsgBox(Err.Description)
         Finally
             fvCloseConn_Main()
         End Try
@@ -266,7 +266,7 @@ Partial Public Class ClassServer
             cmd.Parameters.Clear()
 
         Catch ex As Exception
-
+            MsgBox(Err.Description)
         Finally
             fvCloseConn_Main()
         End Try
