@@ -422,6 +422,7 @@ Partial Public Class ClassServer
             cmd.ExecuteNonQuery()
             cmd.Parameters.Clear()
         Catch ex As Exception
+            MsgBox(Err.Description)
         Finally
             fvCloseConn_Main()
         End Try
