@@ -396,7 +396,7 @@ Partial Public Class ClassServer
                 .Parameters.Clear()
             End With
         Catch ex As Exception
-
+            MsgBox(Err.Description)
         Finally
             fvCloseConn_Main()
         End Try
@@ -463,7 +463,7 @@ Partial Public Class ClassServer
                 .Parameters.Clear()
             End With
         Catch ex As Exception
-
+            MsgBox(Err.Description)
         Finally
             fvCloseConn_Main()
         End Try
