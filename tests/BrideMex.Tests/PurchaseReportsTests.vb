@@ -392,9 +392,14 @@ Public Class PurchaseReportsTests
         Dim F As New Stock With {.MdiParent = Login()}
         F.Show()
         F.dgvstock.Rows(0).Cells("st_bn").Value = "OIL-7"
-        F.dgvstock.Rows(0).Cells("st_exp").Value = "1219"
+        F.dgvstock.Rows(0).Cells("st_exp").Value = "12/19"
         F.dgvstock.Rows(0).Cells("st_srt").Value = 275
         F.dgvstock.Rows(0).Cells("st_tps").Value = 18
+        ' An expiry the database refuses is told once, and the screen stays with the edits.
+        F.Btnsave.PerformClick()
+        Assert.Equal({"Stock update failed."}, Messages.ToArray())
+        Assert.True(F.Visible)
+        F.dgvstock.Rows(0).Cells("st_exp").Value = "1219"
         F.Btnsave.PerformClick()
         Using Cn As New SqlConnection(m_Constring)
             Cn.Open()
