@@ -238,7 +238,7 @@ Public Class VatSalesRegBillwise
         End With
 
         For Trow = 1 To 1
-            For Tcol = 1 To (7 + Trno)
+            For Tcol = 1 To Totcols - 2
                 RptView.Rows(Slno - 1).Cells(Tcol).Style.BackColor = Color.SteelBlue
                 RptView.Rows(Slno - 1).Cells(Tcol).Style.ForeColor = Color.White
                 RptView.Rows(Slno - 1).Cells(Tcol).Style.Font = New Font(RptView.Font, FontStyle.Bold)
@@ -248,8 +248,11 @@ Public Class VatSalesRegBillwise
     End Sub
     Private Sub BtnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnGenerate.Click
         BtnGenerate.Enabled = False
-        Load_Details()
-        BtnGenerate.Enabled = True
+        Try
+            Load_Details()
+        Finally
+            BtnGenerate.Enabled = True
+        End Try
 
     End Sub
     Private Sub btnexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexit.Click
