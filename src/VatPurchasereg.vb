@@ -267,7 +267,7 @@ Public Class VatPurchaseReg
         RptView.Columns.Item("s_flg").Visible = False
         RptView.Columns.Item("s_id").Visible = False
         For i1 = 1 To 1
-            For I = 1 To 12 + vX
+            For I = 1 To Totcols - 2
                 RptView.Rows(Slno - 1).Cells(I).Style.BackColor = Color.SteelBlue
                 RptView.Rows(Slno - 1).Cells(I).Style.ForeColor = Color.White
                 RptView.Rows(Slno - 1).Cells(I).Style.Font = New Font(RptView.Font, FontStyle.Bold)
