@@ -10,6 +10,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' INV-1 from SIGMA FOODS (29AAAAS1234B1Z1): 100 rice, 5000 at 5%, net 5250, and a GSTR-2B upload
 ''' with INV-1 and INV-2 (1000 at 18%, net 1180). Each test runs its screens the program's way for
 ''' that month and checks the figures worked out by hand in the grid, its workbook or the report.
+''' Bill SR904 of 1 March 2021, 3 milk x 100 at 0%, makes a day of zero-rate sales only.
 ''' </summary>
 Public Class SalesReportsTests
     Private Shared Seeded As Boolean
@@ -37,6 +38,8 @@ Public Class SalesReportsTests
                 Det & "1,'SRP5','RICE 5','GROCERY',4,50,40,0,5,10,200,210,1,5,5,0 FROM SALHEAD WHERE SH_NO='SR902'",
                 Head & "'SR903','1','001','2021-02-15','','RAVI','27-MAHARASHTRA',300000,0,54000,0,354000,354000,0,'',1,'ADMIN','')",
                 Det & "1,'SRP18','PHONE 18','MOBILE',2,150000,120000,0,18,54000,300000,354000,0,0,0,54000 FROM SALHEAD WHERE SH_NO='SR903'",
+                Head & "'SR904','1','001','2021-03-01','','CASH','',300,0,0,0,300,300,0,'',0,'ADMIN','')",
+                Det & "1,'SRP0','MILK 0','DAIRY',3,100,80,0,0,0,300,300,0,0,0,0 FROM SALHEAD WHERE SH_NO='SR904'",
                 RHead & "'SRR1','1','001','2021-02-20','SRB2B','ALPHA TRADERS','',500,0,90,590,0,'SR901','2021-02-03','ADMIN','')",
                 Ret & "1,'SRP18','PHONE 18','MOBILE',1,500,0,18,90,500,590,45,45,0 FROM SRETHEAD WHERE SH_NO='SRR1'",
                 RHead & "'SRR2','1','001','2021-02-25','','RAVI','27-MAHARASHTRA',150000,0,27000,177000,0,'SR903','2021-02-15','ADMIN','')",
@@ -354,6 +357,14 @@ Public Class SalesReportsTests
         Assert.Equal("SR902", Enumerable.Range(5, 4).Select(Function(N) Cell(Ws, N, 3)).First(Function(V) V = "SR902"))
         Click(B, "BtnPrint")
         Assert.Equal(4, CType(Report().DataSource, DataTable).Rows.Count)
+
+        ' A day of zero-rate sales only: the total row is styled up to Net.
+        Dim ZeroRate = Sub(Z As Form)
+                           Click(Range(Z, New Date(2021, 3, 1), New Date(2021, 3, 1)), "BtnGenerate")
+                           Assert.Equal(Drawing.Color.SteelBlue, Ctl(Of DataGridView)(Z, "RptView").Rows(1).Cells("Net").Style.BackColor)
+                       End Sub
+        ZeroRate(Open(Of VatSalesReg)())
+        ZeroRate(Run(Of VatSalesRegBillwise)("Sales_Register_Billwise"))
 
         Dim R2 = Open(Of SalesRetReg)()
         Click(R2, "BtnGenerate")
