@@ -50,11 +50,10 @@ Public Class PURCHASEB2B
         Dim Files() As String = IO.Directory.GetFiles(Application.StartupPath & "/Reports", Fl)
         Ctl.Items.Clear()
         For Each filename As String In Files
-            Dim qsdfsdf = filename
             If System.IO.File.Exists(filename) Then
-                Dim i As Integer = Len(qsdfsdf)
+                Dim i As Integer = Len(filename)
                 Dim j As Integer = Len(Application.StartupPath & "/Reports/")
-                Ctl.Items.Add(Mid(qsdfsdf, j + 1, i - j))
+                Ctl.Items.Add(Mid(filename, j + 1, i - j))
             End If
         Next
     End Sub
