@@ -1,4 +1,4 @@
--- Purchases and stock (issue 11): goods receipt (GRct, STOREGRct, DumGRct), purchase return, opening
+-- Purchases and stock: goods receipt (GRct, STOREGRct, DumGRct), purchase return, opening
 -- entry, repack, stock adjustment, rate update, and the store screens (VegGRct, Transfer, Reord,
 -- VegOrderform, Tfrreport). A voucher is first kept in its temporary tables (T...HEAD/T...DET), where
 -- it can be loaded and edited; its update procedure posts it to the stock (STOMAS) and clears it.

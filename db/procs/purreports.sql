@@ -1,4 +1,4 @@
--- Purchase and stock reports (issue 14): the Purchase Reports menu's GST registers, summaries,
+-- Purchase and stock reports: the Purchase Reports menu's GST registers, summaries,
 -- B2B and productwise purchases (they read the GST journal GSTJOU that rpt_CREATEGSTpurjou and
 -- rpt_CREATEGSTpretjou of salesreports.sql build: JT 'P' receipts, 'Q' purchase returns), the
 -- purchase registers (RCTHEAD/RCTDET, PRETHEAD/PRETDET of branch @brcod), the stock reports and

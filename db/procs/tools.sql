@@ -1,4 +1,4 @@
--- Tools (issue 16): the GSTR-2 imports (Tools > GSTR2) and the marketplace task import (Tools > Task,
+-- Tools: the GSTR-2 imports (Tools > GSTR2) and the marketplace task import (Tools > Task,
 -- DownloadFlip). GSTR2B (db/tables.sql) holds the supplier invoices GSTR2 Matching compares with the
 -- purchases (GET_GSTR2HEAD, db/procs/salesreports.sql).
 
