@@ -84,7 +84,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Friend ReadOnly Book As IWorkbook
         Friend Path As String
         Public ReadOnly Property Worksheets As Sheets
-        Private Shared Made As Integer
+        Private Shared Saved As Integer
 
         Friend Sub New(book As IWorkbook, path As String)
             Me.Book = book : Me.Path = path : Worksheets = New Sheets(book)
@@ -94,8 +94,8 @@ Namespace Global.Microsoft.Office.Interop.Excel
             Dim folder As String = System.Configuration.ConfigurationManager.AppSettings("ExcelFolder")
             If String.IsNullOrEmpty(folder) Then folder = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel")
             System.IO.Directory.CreateDirectory(folder)
-            Made += 1
-            Path = System.IO.Path.Combine(folder, "Book_" & Now.ToString("yyyyMMdd_HHmmss") & "_" & Made & ".xlsx")
+            Saved += 1
+            Path = System.IO.Path.Combine(folder, "Book_" & Now.ToString("yyyyMMdd_HHmmss") & "_" & Saved & ".xlsx")
             For Each ws In Worksheets.Made.Values
                 ws.Format()
             Next
