@@ -33,8 +33,7 @@ Module Program
             Do
                 Dim line = r.ReadLine()
                 If line Is Nothing Then Exit Do
-                Dim cmd = line.Split(" "c)(0).ToUpperInvariant()
-                Select Case cmd
+                Select Case line.Split(" "c)(0).ToUpperInvariant()
                     Case "EHLO" : w.WriteLine("250-127.0.0.1") : w.WriteLine("250 AUTH LOGIN PLAIN")
                     Case "HELO", "MAIL", "RCPT", "RSET", "NOOP" : w.WriteLine("250 OK")
                     Case "AUTH"
