@@ -874,9 +874,8 @@ Public Class Tx
                 End If
                 Dim ix = T(k).T
                 k += 2
-                Dim tblRaw = T(k).T
                 Dim tbl = NameAt(k)
-                tblRaw = T(k - 1).T
+                Dim tblRaw = T(k - 1).T
                 Dim j = Match(k)
                 R.Sql = $"create {If(uniq, "unique ", "")}index {Id(tblRaw & "_" & ix)} on {tbl} ({DdlEx(k + 1, j)})"
             Case Else
