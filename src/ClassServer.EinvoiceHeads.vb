@@ -207,19 +207,19 @@ Partial Public Class ClassServer
 
     <WebMethod()> _
     Public Function fbAddExchange(ByVal Ts As String, ByVal sCons As String, ByVal Usr As String) As String
-        Dim oHelate As ClassExchange
+        Dim oExchange As ClassExchange
         Dim errstr As String
-        Dim cmd As New SqlClient.SqlCommand : Dim pBarcode As SqlParameter : Dim xs As New System.Xml.Serialization.XmlSerializer(GetType(ClassExchange)) : Dim rdr As New System.IO.StringReader(Ts) : oHelate = DirectCast(xs.Deserialize(rdr), ClassExchange) : rdr.Close()
+        Dim cmd As New SqlClient.SqlCommand : Dim pBarcode As SqlParameter : Dim xs As New System.Xml.Serialization.XmlSerializer(GetType(ClassExchange)) : Dim rdr As New System.IO.StringReader(Ts) : oExchange = DirectCast(xs.Deserialize(rdr), ClassExchange) : rdr.Close()
         Try
             cmd.Connection = fvOpenConn_Main(sCons) : cmd.CommandType = CommandType.StoredProcedure : cmd.CommandText = "Add_exchange"
-            cmd.Parameters.Add("@pmcod", SqlDbType.VarChar, 15).Value = oHelate.TrhPmcod
-            cmd.Parameters.Add("@DT", SqlDbType.VarChar, 10).Value = Format(oHelate.TrhDt, "yyyy-MM-dd")
-            cmd.Parameters.Add("@RATE", SqlDbType.Float, 13).Value = oHelate.TrhSrt
+            cmd.Parameters.Add("@pmcod", SqlDbType.VarChar, 15).Value = oExchange.TrhPmcod
+            cmd.Parameters.Add("@DT", SqlDbType.VarChar, 10).Value = Format(oExchange.TrhDt, "yyyy-MM-dd")
+            cmd.Parameters.Add("@RATE", SqlDbType.Float, 13).Value = oExchange.TrhSrt
             cmd.Parameters.Add("@USR", SqlDbType.VarChar, 15).Value = Usr
-            cmd.Parameters.Add("@RAMT", SqlDbType.Float, 13).Value = oHelate.TrhRamt
-            cmd.Parameters.Add("@nrt", SqlDbType.Float, 13).Value = oHelate.TrhNrt
-            cmd.Parameters.Add("@mrp", SqlDbType.Float, 13).Value = oHelate.TrhMrp
-            cmd.Parameters.Add("@RctXML", SqlDbType.Xml).Value = oHelate.Tdet
+            cmd.Parameters.Add("@RAMT", SqlDbType.Float, 13).Value = oExchange.TrhRamt
+            cmd.Parameters.Add("@nrt", SqlDbType.Float, 13).Value = oExchange.TrhNrt
+            cmd.Parameters.Add("@mrp", SqlDbType.Float, 13).Value = oExchange.TrhMrp
+            cmd.Parameters.Add("@RctXML", SqlDbType.Xml).Value = oExchange.Tdet
             pBarcode = New SqlParameter("@barcode", SqlDbType.VarChar, 10) : pBarcode.Direction = ParameterDirection.Output : cmd.Parameters.Add(pBarcode)
             cmd.ExecuteNonQuery() : cmd.Parameters.Clear() : errstr = Convert.ToString(pBarcode.Value)
         Catch ex As Exception
