@@ -94,7 +94,7 @@ Public Class PurchaseReportsTests
 
     ' Figures of a row as numbers (a grid holds formatted text).
     Private Shared Function Nums(R As DataRow, ParamArray Cols() As String) As Double()
-        Return Cols.Select(Function(C) CDbl(Val(Replace(RnullS(R(C)), ",", "")))).ToArray()
+        Return Cols.Select(Function(C) Val(Replace(RnullS(R(C)), ",", ""))).ToArray()
     End Function
 
     ' The workbook CmdExcel writes (the stand-in saves it when the program goes idle).
