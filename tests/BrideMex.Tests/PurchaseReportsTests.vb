@@ -128,8 +128,7 @@ Public Class PurchaseReportsTests
 
     <Fact>
     Public Sub GstPurchaseRegisterShowsEachBillByRateExportsAndPrints()
-        Dim M = Main()
-        Dim F = Run(Of PurchaseGstReg)(M.Purchase_Register)
+        Dim F = Run(Of PurchaseGstReg)(Main().Purchase_Register)
         Click(F, "BtnGenerate")
         Dim D = Grid(F)
         Assert.Equal({"Slno", "Date", "BillNo", "Code", "Party", "GST", "Purch_5", "Sgst_2.5", "Cgst_2.5", "Purch_12", "Sgst_6", "Cgst_6", "Net", "s_flg"}, D.Columns.Cast(Of DataColumn).Select(Function(C) C.ColumnName).ToArray())
@@ -236,8 +235,7 @@ Public Class PurchaseReportsTests
 
     <Fact>
     Public Sub StockStatementShowsTheStockLeftAndWritesItsPdf()
-        Dim M = Main()
-        Dim F = Run(Of SpStksta)(M.Stock_Statement)
+        Dim F = Run(Of SpStksta)(Main().Stock_Statement)
         F.DtpDtf.Value = Tt
         F.OptGrp.Checked = True
         F.TxtLoc.Text = "PR14G"
