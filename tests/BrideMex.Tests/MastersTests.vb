@@ -41,7 +41,7 @@ Public Class MastersTests
         C.Text = Txt
     End Sub
 
-    Private Function T(F As Form, Name As String) As Control
+    Private Function Ctl(F As Form, Name As String) As Control
         Return F.Controls.Find(Name, True).First()
     End Function
 
@@ -52,7 +52,7 @@ Public Class MastersTests
     End Sub
 
     Private Sub Click(F As Form, Name As String)
-        Press(DirectCast(T(F, Name), Button))
+        Press(DirectCast(Ctl(F, Name), Button))
     End Sub
 
     ' Raises the box's Validating as leaving it does; False when the screen refused to let it go.
@@ -94,7 +94,7 @@ Public Class MastersTests
     ''' </summary>
     Private Sub CodeNameJob(Item As ToolStripItem, Tbl As String, Cod As String, Nm As String, Codes As String(), CanDelete As Boolean)
         Dim F As Form = Open(Item)
-        Dim Code = T(F, "txtcode"), Name = T(F, "txtname")
+        Dim Code = Ctl(F, "txtcode"), Name = Ctl(F, "txtname")
         Dim Saved As New List(Of String)
         For I As Integer = 0 To 1
             Type(Code, If(Codes Is Nothing, Code.Text, Codes(I)))
@@ -103,8 +103,8 @@ Public Class MastersTests
             Click(F, "Btnsave")
         Next
         Assert.NotEqual(Saved(0), Saved(1))
-        Dim Row = "SELECT " & Nm & " FROM " & Tbl & " WHERE " & Cod & "='"
-        Assert.Equal("NM0" & U, Db(Row & Saved(0) & "'"))
+        Dim NameQuery = "SELECT " & Nm & " FROM " & Tbl & " WHERE " & Cod & "='"
+        Assert.Equal("NM0" & U, Db(NameQuery & Saved(0) & "'"))
         Type(Code, Saved(0)) : Name.Focus()
         Assert.Equal("NM0" & U, Name.Text)
         Search("NM1" & U, Sub() Click(F, "BtnSearch"))
@@ -113,18 +113,18 @@ Public Class MastersTests
         Assert.Equal("NM1" & U, Name.Text)
         Name.Text = "ED" & U
         Click(F, "Btnsave")
-        Assert.Equal("ED" & U, Db(Row & Saved(1) & "'"))
+        Assert.Equal("ED" & U, Db(NameQuery & Saved(1) & "'"))
         If CanDelete Then
             Type(Code, Saved(0)) : Name.Focus()
             Click(F, "btndelete")
-            Assert.Equal("", Db(Row & Saved(0) & "'"))
+            Assert.Equal("", Db(NameQuery & Saved(0) & "'"))
         End If
         Type(Code, Saved(0) & "X")
         Type(Name, "")
         Click(F, "Btnsave")
         Assert.Contains("Name Cannot be blank", Messages)
         Assert.Equal(Saved(0) & "X", Code.Text)
-        Assert.Equal("", Db(Row & Saved(0) & "X'"))
+        Assert.Equal("", Db(NameQuery & Saved(0) & "X'"))
     End Sub
 
     <Fact>
