@@ -2,7 +2,7 @@
 -- the procedure exists). They are created here first, with the program's own text, so that the
 -- ALTER finds them and callers find them before the form that sends the text has been opened.
 
--- src/Billing.4.vb:17 and src/SalesReturn.3.vb:59 (the same text), ALTERed on each load.
+-- src/Billing.LoadAndTotals.vb:17 and src/SalesReturn.CodeEntry.vb:59 (the same text), ALTERed on each load.
 CREATE PROCEDURE GET_STOCKFORBILLING @CODE VARCHAR(15),@OPT INT,@STID FLOAT with encryption AS 
 IF @OPT=1 AND @STID=0
 BEGIN
@@ -21,13 +21,13 @@ ST_COD=@CODE AND ST_ID=@STID
 End
 GO
 
--- src/GRct.4.vb:239, ALTERed on each load.
+-- src/GRct.FormAndHeader.vb:239, ALTERed on each load.
 CREATE PROCEDURE GET_TRCTDET @Vouno float as
 SELECT TRD_SNO, TRD_PC,PM_NM,TRD_PTAX,TRD_TPS,TRD_PRT,TRD_MRP,TRD_SRT,TRD_QTY,TRD_GOD,TRD_FRQ,TRD_REPL,TRD_DIS,TRD_DIS2,TRD_SHO,TRD_TOT,TRD_PC TRD_OCOD,TRD_DISAMT ,TRD_TAXAMT,TRD_BATCH,TRD_MBARCODE,TRD_ADDDISAMT,ISNULL(TRD_CESS,0) TRD_CESS,ISNULL(TRD_CESS2,0) TRD_CESS2,TRD_HSN,TRD_CESSAMT,TRD_CESSAMT2
 FROM TRCTDET WITH (NOLOCK),PROMAS WITH (NOLOCK) WHERE TRD_VN=@VOUNO AND TRD_PC=PM_COD ORDER BY TRD_SNO
 GO
 
--- src/GRct.4.vb:246, ALTERed on each load.
+-- src/GRct.FormAndHeader.vb:246, ALTERed on each load.
 CREATE Procedure Add_TRct
 @vn float,@billno char(25),@billdt datetime,@sucod varchar(15),@typ smallint,@bc varchar(3),@Addamt float,@Lessamt float,
 @billtot float,@Disamt float,@Fri float,@Taxamt float,@editflag int,@nvn float output,@Ordno varchar(10),@crp int,@RctXML XML,@EXPENCE FLOAT,@coi float,@ODISPER FLOAT,@adjxml xml As
@@ -103,7 +103,7 @@ SELECT ISNULL(PR_AMT,0) SH_AMT FROM POINTREDEEM WITH (NOLOCK) WHERE
 PR_RN=@NO AND ISNULL(PR_FLG,0)=0 and pr_tc=@opt
 GO
 
--- src/DumGRct.5.vb:13, CREATEd on each load (the CREATE fails once it exists).
+-- src/DumGRct.ItemEntry.vb:13, CREATEd on each load (the CREATE fails once it exists).
 create  procedure [dbo].[upd_dumpurchase] @vn as float,@brcod varchar(3),@Usr varchar(15),@decpos integer,@Dt varchar(10),@Err varchar(1000) output with encryption as  
 declare @Uvouno as float  
 declare @Lmar as float
