@@ -22,27 +22,27 @@ Public Class PurchaseReportsTests
         Dim Head As String = "(TRH_VN,TRH_DT,TRH_RN,TRH_BDT,TRH_SUP,TRH_TYP,TRH_BRCOD,TRH_ADD,TRH_LESS,TRH_TOT,TRH_DISAMT,TRH_TAXAMT,TRH_FRI,TRH_EXP,TRH_COI) VALUES("
         Using Cn As New SqlConnection(m_Constring)
             Cn.Open()
-            If New SqlCommand("SELECT COUNT(*) FROM SUPMAS WHERE SU_COD='PR14A'", Cn).ExecuteScalar() > 0 Then Exit Sub
+            If New SqlCommand("SELECT COUNT(*) FROM SUPMAS WHERE SU_COD='PRPTA'", Cn).ExecuteScalar() > 0 Then Exit Sub
             For Each S As String In {
-                "INSERT INTO GENMAS(GE_COD,GE_NM) VALUES('PR14G','PR14 GROUP')",
-                "INSERT INTO SGROUP(SG_COD,SG_NM) VALUES('PR14T','PR14 SUBGROUP')",
-                "INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('PR14C','PR14 COMPANY')",
-                "INSERT INTO SUPMAS(SU_COD,SU_NM,SU_PL,SU_GST,SU_FTYP) VALUES('PR14A','ACME AGENCIES','KOCHI','32AAACA1414A1Z5','0')",
-                "INSERT INTO SUPMAS(SU_COD,SU_NM,SU_PL,SU_GST,SU_FTYP) VALUES('PR14B','BETA STORES','KOCHI','','0')",
-                "INSERT INTO PROMAS(PM_COD,PM_NM,PM_CC,PM_IG,PM_SG,PM_HSN,PM_UOM,PM_UN,PM_PTAX) VALUES('PR14P1','PR14 SOAP','PR14C','PR14G','PR14T','3401','NOS',1,5)",
-                "INSERT INTO PROMAS(PM_COD,PM_NM,PM_CC,PM_IG,PM_SG,PM_HSN,PM_UOM,PM_UN,PM_PTAX) VALUES('PR14P2','PR14 OIL','PR14C','PR14G','PR14T','1512','LTR',1,12)",
-                "INSERT INTO TRCTHEAD" & Head & "901401,'2017-11-05','A-101','2017-11-04','PR14A',0,'" & Br & "',0,0,2000,0,170,0,0,0)",
-                Rct & "901401,1,'PR14P1',10,0,100,120,130,1000,0,50,5,5,'B1')",
-                Rct & "901401,2,'PR14P2',5,0,200,250,260,1000,0,120,12,12,'B2')",
+                "INSERT INTO GENMAS(GE_COD,GE_NM) VALUES('PRPTG','PRPT GROUP')",
+                "INSERT INTO SGROUP(SG_COD,SG_NM) VALUES('PRPTT','PRPT SUBGROUP')",
+                "INSERT INTO COMMAS(CM_COD,CM_NM) VALUES('PRPTC','PRPT COMPANY')",
+                "INSERT INTO SUPMAS(SU_COD,SU_NM,SU_PL,SU_GST,SU_FTYP) VALUES('PRPTA','ACME AGENCIES','KOCHI','32AAACA1414A1Z5','0')",
+                "INSERT INTO SUPMAS(SU_COD,SU_NM,SU_PL,SU_GST,SU_FTYP) VALUES('PRPTB','BETA STORES','KOCHI','','0')",
+                "INSERT INTO PROMAS(PM_COD,PM_NM,PM_CC,PM_IG,PM_SG,PM_HSN,PM_UOM,PM_UN,PM_PTAX) VALUES('PRPTP1','PRPT SOAP','PRPTC','PRPTG','PRPTT','3401','NOS',1,5)",
+                "INSERT INTO PROMAS(PM_COD,PM_NM,PM_CC,PM_IG,PM_SG,PM_HSN,PM_UOM,PM_UN,PM_PTAX) VALUES('PRPTP2','PRPT OIL','PRPTC','PRPTG','PRPTT','1512','LTR',1,12)",
+                "INSERT INTO TRCTHEAD" & Head & "901401,'2017-11-05','A-101','2017-11-04','PRPTA',0,'" & Br & "',0,0,2000,0,170,0,0,0)",
+                Rct & "901401,1,'PRPTP1',10,0,100,120,130,1000,0,50,5,5,'B1')",
+                Rct & "901401,2,'PRPTP2',5,0,200,250,260,1000,0,120,12,12,'B2')",
                 "DECLARE @E VARCHAR(1000) EXEC upd_purchase 901401,'" & Br & "','ADMIN',2,'2017-11-05',NULL,'','',@E OUTPUT",
-                "INSERT INTO TRCTHEAD" & Head & "901402,'2017-11-12','B-201','2017-11-12','PR14B',0,'" & Br & "',0,0,1000,0,50,0,0,0)",
-                Rct & "901402,1,'PR14P1',20,0,50,120,130,1000,0,50,5,5,'B3')",
+                "INSERT INTO TRCTHEAD" & Head & "901402,'2017-11-12','B-201','2017-11-12','PRPTB',0,'" & Br & "',0,0,1000,0,50,0,0,0)",
+                Rct & "901402,1,'PRPTP1',20,0,50,120,130,1000,0,50,5,5,'B3')",
                 "DECLARE @E VARCHAR(1000) EXEC upd_purchase 901402,'" & Br & "','ADMIN',2,'2017-11-12',NULL,'','',@E OUTPUT",
-                "INSERT INTO TPRETHEAD" & Head & "901403,'2017-11-20','A-101','2017-11-04','PR14A',0,'" & Br & "',0,0,400,0,48,0,0,0)",
-                Rct.Replace("TRCTDET", "TPRETDET").Replace("TRD_BATCH)", "TRD_STID)") & "901403,1,'PR14P2',2,0,200,250,260,400,0,48,12,12,(SELECT MAX(ST_ID) FROM STOMAS WHERE ST_COD='PR14P2'))",
+                "INSERT INTO TPRETHEAD" & Head & "901403,'2017-11-20','A-101','2017-11-04','PRPTA',0,'" & Br & "',0,0,400,0,48,0,0,0)",
+                Rct.Replace("TRCTDET", "TPRETDET").Replace("TRD_BATCH)", "TRD_STID)") & "901403,1,'PRPTP2',2,0,200,250,260,400,0,48,12,12,(SELECT MAX(ST_ID) FROM STOMAS WHERE ST_COD='PRPTP2'))",
                 "DECLARE @E VARCHAR(1000) EXEC upd_purchasereturn 901403,'" & Br & "','ADMIN',2,'2017-11-20',@E OUTPUT",
-                "DECLARE @S FLOAT,@B VARCHAR(25),@E VARCHAR(1000) SELECT @S=MIN(ST_ID) FROM STOMAS WHERE ST_COD='PR14P1' " &
-                "DECLARE @X VARCHAR(1000) SET @X='<DocumentElement><Table><TRD_SNO>1</TRD_SNO><TRD_PC>PR14P1</TRD_PC><TRD_QTY>3</TRD_QTY><TRD_SRT>120</TRD_SRT><TRD_TAX>5</TRD_TAX><TRD_TOT>360</TRD_TOT><TRD_UN>1</TRD_UN><TRD_STID>'+LTRIM(STR(@S))+'</TRD_STID><TRD_INV>0</TRD_INV><TRD_DISAMT>0</TRD_DISAMT><TRD_TAXAMT>18</TRD_TAXAMT></Table></DocumentElement>' " &
+                "DECLARE @S FLOAT,@B VARCHAR(25),@E VARCHAR(1000) SELECT @S=MIN(ST_ID) FROM STOMAS WHERE ST_COD='PRPTP1' " &
+                "DECLARE @X VARCHAR(1000) SET @X='<DocumentElement><Table><TRD_SNO>1</TRD_SNO><TRD_PC>PRPTP1</TRD_PC><TRD_QTY>3</TRD_QTY><TRD_SRT>120</TRD_SRT><TRD_TAX>5</TRD_TAX><TRD_TOT>360</TRD_TOT><TRD_UN>1</TRD_UN><TRD_STID>'+LTRIM(STR(@S))+'</TRD_STID><TRD_INV>0</TRD_INV><TRD_DISAMT>0</TRD_DISAMT><TRD_TAXAMT>18</TRD_TAXAMT></Table></DocumentElement>' " &
                 "EXEC UPD_BILLING '2017-11-25','" & Br & "',0,0,18,378,360,378,0,0,'','',0,'',0,'CASH',@X,2,0,'<DocumentElement/>','ADMIN','','','','','','','',0,0,0,@B OUTPUT,@E OUTPUT"}
                 Call New SqlCommand(S, Cn).ExecuteNonQuery()
             Next
@@ -210,7 +210,7 @@ Public Class PurchaseReportsTests
         Dim D = Grid(F)
         Assert.Equal(4, D.Rows.Count)
         Dim B = Row(D, "InvoiceNo", "B-201")
-        Assert.Equal({"BETA STORES", "PR14 SOAP", "3401", "2.50"}, {CStr(B("Supplier")), CStr(B("ItemName")), CStr(B("HSN")), Trim(B("SGSTPER"))})
+        Assert.Equal({"BETA STORES", "PRPT SOAP", "3401", "2.50"}, {CStr(B("Supplier")), CStr(B("ItemName")), CStr(B("HSN")), Trim(B("SGSTPER"))})
         Assert.Equal({20.0, 1000, 25, 25, 1050}, Nums(B, "QTY", "Amount", "SGST", "CGST", "Total"))
         Assert.Equal("KERALA", CStr(D.Rows(0)("State")))
         Assert.Equal({35.0, 3000, 110, 110, 3220}, Nums(D.Rows(3), "QTY", "Amount", "SGST", "CGST", "Total"))
@@ -238,15 +238,15 @@ Public Class PurchaseReportsTests
         Dim F = Run(Of SpStksta)(Main().Stock_Statement)
         F.DtpDtf.Value = Tt
         F.OptGrp.Checked = True
-        F.TxtLoc.Text = "PR14G"
+        F.TxtLoc.Text = "PRPTG"
         Click(F, "cmdSave")
         Dim D = Grid(F)
-        Assert.Equal({"*", "PR14G", "PR14 GROUP"}, {CStr(D.Rows(0)("s_flg")), CStr(D.Rows(0)("s_pc")), CStr(D.Rows(0)("s_nm"))})
-        Assert.Equal({27.0, 1785}, Nums(Row(D, "s_pc", "PR14P1"), "s_qty", "s_amt"))
-        Assert.Equal({3.0, 672}, Nums(Row(D, "s_pc", "PR14P2"), "s_qty", "s_amt"))
+        Assert.Equal({"*", "PRPTG", "PRPT GROUP"}, {CStr(D.Rows(0)("s_flg")), CStr(D.Rows(0)("s_pc")), CStr(D.Rows(0)("s_nm"))})
+        Assert.Equal({27.0, 1785}, Nums(Row(D, "s_pc", "PRPTP1"), "s_qty", "s_amt"))
+        Assert.Equal({3.0, 672}, Nums(Row(D, "s_pc", "PRPTP2"), "s_qty", "s_amt"))
         Assert.Equal(2457, Nums(Row(D, "s_pc", "Total"), "s_amt")(0))
         Dim Ws = Excel(F)
-        Assert.Equal({"PR14P1", "27", "1785"}, {Cell(Ws, 3, 2), Cell(Ws, 3, 4), Cell(Ws, 3, 5)})
+        Assert.Equal({"PRPTP1", "27", "1785"}, {Cell(Ws, 3, 2), Cell(Ws, 3, 4), Cell(Ws, 3, 5)})
         Dim Pdf As String = IO.Path.Combine(Application.StartupPath, "PDF", "spstk.pdf")
         IO.File.Delete(Pdf)
         Click(F, "CmdPrint")
@@ -255,8 +255,8 @@ Public Class PurchaseReportsTests
         Dim Text As String = P.StandardOutput.ReadToEnd()
         P.WaitForExit()
         Assert.Contains("Stock Statement as on 30-11-2017", Text)
-        Assert.Matches("PR14P1\s+PR14 SOAP\s+27\.000\s+1,785\.00", Text)
-        Assert.Matches("PR14P2\s+PR14 OIL\s+3\.000\s+672\.00", Text)
+        Assert.Matches("PRPTP1\s+PRPT SOAP\s+27\.000\s+1,785\.00", Text)
+        Assert.Matches("PRPTP2\s+PRPT OIL\s+3\.000\s+672\.00", Text)
         Assert.Matches("Total\s+2,457\.00", Text)
     End Sub
 
@@ -276,19 +276,19 @@ Public Class PurchaseReportsTests
     Public Sub StockSummaryValuesTheTickedCompanyAtBuyingAndSellingRates()
         Dim F = Run(Of StockSum)(Main().Stock_Summary)
         F.DtpFr.Value = Tt
-        Tick(F.DgOrd, "PR14C")
+        Tick(F.DgOrd, "PRPTC")
         F.BtnGenerate.Focus()
         Click(F, "BtnGenerate")
         Dim D = Grid(F, "DgvRpt")
         Assert.Equal(2, D.Rows.Count)
-        Assert.Equal("PR14 COMPANY", CStr(D.Rows(0)("Description")))
+        Assert.Equal("PRPT COMPANY", CStr(D.Rows(0)("Description")))
         Assert.Equal(2300, Nums(D.Rows(0), "Amount")(0))
         F.CmbVal.SelectedIndex = 1
         Click(F, "BtnGenerate")
         Assert.Equal(3990, Nums(Grid(F, "DgvRpt").Rows(1), "Amount")(0))
         Click(F, "BtnPrint")
         Dim R = CType(Report().DataSource, DataTable).Rows.Cast(Of DataRow).Single()
-        Assert.Equal({"PR14C", "2300", "3990"}, {CStr(R("code")), CStr(R("stprtval")), CStr(R("pmsrtval"))})
+        Assert.Equal({"PRPTC", "2300", "3990"}, {CStr(R("code")), CStr(R("stprtval")), CStr(R("pmsrtval"))})
         Assert.Equal("Stock Summary as on 30/11/2017", Report().ParameterValues("Hdg"))
     End Sub
 
@@ -297,7 +297,7 @@ Public Class PurchaseReportsTests
         Dim F = Run(Of StockStatement)(Main().Stock_And_Sales_Statement)
         F.DtpDt.Value = Fr
         F.ChkSel.Checked = False
-        Tick(F.DgOrd, "PR14C")
+        Tick(F.DgOrd, "PRPTC")
         Click(F, "BtnGenerate")
         Dim R = Grid(F, "DgvRpt").Rows.Cast(Of DataRow).Single()
         Assert.Equal({0.0, 33, 2600, 3, 360, 30, 2457}, Nums(R, "op_qty", "pur_qty", "pur_val", "sal_qty", "sal_val", "cl_qty", "cl_val"))
@@ -308,9 +308,9 @@ Public Class PurchaseReportsTests
         Assert.Equal(30, Total(Report().DataSource, "cl_qty"))
         Click(F, "BtnPrint")
         Dim Printed = {IO.Path.GetFullPath("Print"), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print")}.Where(AddressOf IO.Directory.Exists).SelectMany(Function(D) IO.Directory.GetFiles(D, "STOCKSTATEMENT_*")).OrderBy(AddressOf IO.File.GetLastWriteTime).Last()
-        Assert.Contains("PR14C | PR14 COMPANY | 33 | 2772", IO.File.ReadAllText(Printed))
+        Assert.Contains("PRPTC | PRPT COMPANY | 33 | 2772", IO.File.ReadAllText(Printed))
         Dim Ws = Excel(F)
-        Assert.Equal("PR14 COMPANY", Enumerable.Range(1, 6).Select(Function(N) Cell(Ws, N, 2)).First(Function(V) V = "PR14 COMPANY"))
+        Assert.Equal("PRPT COMPANY", Enumerable.Range(1, 6).Select(Function(N) Cell(Ws, N, 2)).First(Function(V) V = "PRPT COMPANY"))
     End Sub
 
     <Fact>
@@ -328,7 +328,7 @@ Public Class PurchaseReportsTests
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.RptView, {New KeyEventArgs(Keys.Enter)})
         Assert.True(F.DgvItem.Visible)
         Dim I = Grid(F, "DgvItem").Rows.Cast(Of DataRow).Single()
-        Assert.Equal("PR14P1", CStr(I("s_code")))
+        Assert.Equal("PRPTP1", CStr(I("s_code")))
         Assert.Equal({20.0, 50, 1000, 50}, Nums(I, "s_qty", "s_prt", "s_amt", "s_tax"))
         Dim Ws = Excel(F)
         Assert.Equal({"A-101", "3220"}, {Cell(Ws, 5, 4), Cell(Ws, 7, D.Columns.IndexOf("Net") + 1)})
@@ -349,7 +349,7 @@ Public Class PurchaseReportsTests
         F.RptView.CurrentCell = F.RptView.Rows(0).Cells("s_dt")
         F.Load_ItemDetails()
         Dim I = Grid(F, "DgvItem")
-        Assert.Equal({"PR14P1", "PR14 SOAP", "PR14P2"}, {CStr(I.Rows(0)("s_code")), CStr(I.Rows(0)("s_pmnm")), CStr(I.Rows(1)("s_code"))})
+        Assert.Equal({"PRPTP1", "PRPT SOAP", "PRPTP2"}, {CStr(I.Rows(0)("s_code")), CStr(I.Rows(0)("s_pmnm")), CStr(I.Rows(1)("s_code"))})
         Assert.Equal({10.0, 1000, 50, 105}, Nums(I.Rows(0), "s_qty", "s_amt", "s_tax", "s_nrt"))
         Click(F, "BtnPrint")
         Assert.Equal({"A-101", "B-201"}, CType(Report().DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(R) CStr(R("rh_rn"))).ToArray())
@@ -380,13 +380,13 @@ Public Class PurchaseReportsTests
         Dim Id As Double
         Using Cn As New SqlConnection(m_Constring)
             Cn.Open()
-            Id = New SqlCommand("SELECT MAX(ST_ID) FROM STOMAS WHERE ST_COD='PR14P2'", Cn).ExecuteScalar()
+            Id = New SqlCommand("SELECT MAX(ST_ID) FROM STOMAS WHERE ST_COD='PRPTP2'", Cn).ExecuteScalar()
         End Using
         m_stock = New DataTable
         For Each C In "st_id st_bn st_un st_exp st_qty st_sup st_mar st_prt st_srt st_cst st_ptax st_tps st_repl st_fq st_rn st_bdt st_dt st_rqty st_hsrt st_incl st_Dis su_nm".Split(" "c)
             m_stock.Columns.Add(C)
         Next
-        m_stock.Rows.Add(Id, "B2", 1, "", 3, "PR14A", 0, 200, 260, 0, 12, 12)
+        m_stock.Rows.Add(Id, "B2", 1, "", 3, "PRPTA", 0, 200, 260, 0, 12, 12)
         Dim F As New Stock With {.MdiParent = Login()}
         F.Show()
         F.dgvstock.Rows(0).Cells("st_bn").Value = "OIL-7"
@@ -429,7 +429,7 @@ Public Class PurchaseReportsTests
         Dim S = Run(Of SpStksta)(M.Stock_Statement)
         S.DtpDtf.Value = New Date(2017, 11, 4)
         S.OptGrp.Checked = True
-        S.TxtLoc.Text = "PR14G"
+        S.TxtLoc.Text = "PRPTG"
         Click(S, "cmdSave")
         Assert.Equal("Total", CStr(Grid(S).Rows.Cast(Of DataRow).Single()("s_pc")))
     End Sub
