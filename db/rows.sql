@@ -17,8 +17,9 @@ VALUES('ADMIN',60,66,'1','1','0','0','0','0','','','N','1',
 'Rs.',0,1,10,'P','N','Y',1)
 GO
 
--- ADMIN, who frmLogin signs in: user type 0 (Admin), branch 001, all rights, with a rights row
--- for every item of the menus Mainform builds from rights (File, Trn, SalRpt, PurRpt, Tools).
+-- ADMIN, password ADMIN, the first user to sign in at frmLogin: user type 0 (Admin), branch 001,
+-- all rights, with a rights row for every item of the menus Mainform builds from rights (File, Trn,
+-- SalRpt, PurRpt, Tools).
 INSERT INTO TBLUSER(usr_sUsername,usr_sPassword,usr_sBrCode,usr_cCancelRights,usr_cCopyRights,usr_cEditRights,
 usr_sMenuRights,usr_typ,usr_cardno,usr_cardname,usr_cardpwd)
 VALUES('ADMIN','ADMIN','001','1','1','1','0000000',0,'','','')

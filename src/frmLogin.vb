@@ -23,12 +23,16 @@ Public Class frmLogin
     Private Sub cmdLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLogin.Click
 
         txtUserID.Text = UCase(txtUserID.Text)
+        UserdataFn.GetUser(Trim(txtUserID.Text), Userdata)
+        If Not Userdata.UsrExists Or Trim(txtPassword.Text) <> Trim(RnullS(Userdata.UsrPwd)) Then
+            MessageBox.Show("Invalid Password")
+            Exit Sub
+        End If
 
         If m_BranchAccounting = False Then
             m_BranchCode = "001"
         End If
         m_UserTyp = 0
-        txtUserID.Text = "ADMIN"
         m_LogedinUser = Trim(txtUserID.Text)
 
         On Error Resume Next

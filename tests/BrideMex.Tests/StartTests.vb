@@ -10,6 +10,22 @@ Public Class StartTests
         Assert.False(Application.OpenForms.OfType(Of frmLogin)().Any())
     End Sub
 
+    ''' <summary>A wrong password is refused: frmLogin stays and no Mainform opens.</summary>
+    <Fact>
+    Public Sub LoginRefusesAWrongPassword()
+        Login().Close()
+        Dim F As New frmLogin
+        F.Show()
+        F.txtUserID.Text = "ADMIN"
+        F.txtPassword.Text = "WRONG"
+        Messages.Clear()
+        F.cmdLogin.PerformClick()
+        Application.DoEvents()
+        Assert.Equal({"Invalid Password"}, Messages)
+        Assert.False(Application.OpenForms.OfType(Of Mainform)().Any())
+        Assert.True(F.Visible)
+    End Sub
+
     ''' <summary>The login gives the working date, so Stock Adjustment opens first after it on today's date.</summary>
     <Fact>
     Public Sub LoginGivesTheWorkingDateToTheFirstScreen()

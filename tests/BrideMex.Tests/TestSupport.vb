@@ -4,7 +4,7 @@
 ''' What the tests share. The program reads its settings file and Reports folder beside
 ''' Application.StartupPath, which under vstest is the test host's folder, so the run files are
 ''' copied there, and its AppSettings into the test host's configuration. Login runs frmLogin as
-''' the program does, which sets Module1's connection strings and signs ADMIN in. While a test runs, a timer answers the program's message boxes
+''' the program does, which sets Module1's connection strings and signs in as ADMIN with password ADMIN. While a test runs, a timer answers the program's message boxes
 ''' with Answer and keeps their texts in Messages.
 ''' </summary>
 Public Module TestSupport
@@ -40,6 +40,8 @@ Public Module TestSupport
         Messages.Clear()
         Dim LoginForm As New frmLogin
         LoginForm.Show()
+        LoginForm.txtUserID.Text = "ADMIN"
+        LoginForm.txtPassword.Text = "ADMIN"
         LoginForm.cmdLogin.PerformClick()
         Application.DoEvents()
         Return Application.OpenForms.OfType(Of Mainform)().Last()
