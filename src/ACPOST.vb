@@ -48,9 +48,7 @@ Public Class AcPost
         End Try
     End Sub
     Private Sub cmdExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExit.Click
-        ' End stops the whole application, not just this window.
         Me.Close()
-        End
     End Sub
 
     Private Sub CmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAdd.Click

@@ -471,7 +471,7 @@ Public Class AccountsTests
 
     ''' <summary>
     ''' A cash bill of the trading database posted by A/c Posting as a sales voucher, once only;
-    ''' a second bill posted by Mainform's timer.
+    ''' a second bill posted by Mainform's timer. Its Close button closes only the window.
     ''' </summary>
     <Fact>
     Public Sub AcPostingPostsTheBills()
@@ -486,7 +486,8 @@ Public Class AccountsTests
         Assert.Contains("OVER", Messages)
         Assert.Equal(250.0, CDbl(Sql("SELECT SUM(LE_AMT) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No1 & "' AND LE_COD='CASH'")))
         Assert.Equal(-250.0, CDbl(Sql("SELECT SUM(LE_AMT) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No1 & "' AND LE_COD='SAL'")))
-        F.Close()
+        F.cmdExit.PerformClick()
+        Assert.True(F.IsDisposed AndAlso Application.OpenForms.OfType(Of Mainform)().Contains(Main))
         Sql("INSERT INTO SALHEAD(SH_NO,SH_TYP,SH_BRCOD,SH_DT,SH_NET,SH_FLG) VALUES('" & No2 & "','1','001',CONVERT(VARCHAR(10),GETDATE(),120),80,'')", m_Constring)
         Raise(Main.Timer1, "Tick", EventArgs.Empty)
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM LEDGER WHERE LE_VTYP='02' AND LE_RN='" & No2 & "' AND ABS(LE_AMT)=80")))
