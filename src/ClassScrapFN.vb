@@ -37,8 +37,8 @@ Public Class ClassScrapFn
     End Sub
 
     Public Function DeleteData(ByVal Cucod As String) As Boolean
-        Dim Ss As Integer = Srv.fiDeleteSalesManMas(m_Constring, Cucod)
-        ' Any count but exactly 1, including 0, reports failure.
+        Dim Ss As Integer = Srv.fiDeleteScrapMas(m_Constring, Cucod)
+        ' True (1) means the scrap is on an exchange and was kept, as the other masters' DeleteData.
         If Ss = 1 Then
             Return True
         Else

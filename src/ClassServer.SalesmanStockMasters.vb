@@ -385,6 +385,35 @@ Partial Public Class ClassServer
         End Try
         Return DtSet
     End Function
+
+    ' Returns 0 when the scrap was deleted, 1 when it is on an exchange and was kept, 3 on an error.
+    <WebMethod()> _
+    Public Function fiDeleteScrapMas(ByVal sCons As String, ByVal sCode As String) As Int16
+
+        Dim Cmd1 As New SqlClient.SqlCommand
+
+        Try
+            Cmd1.Connection = fvOpenConn_Main(sCons)
+
+            Cmd1.CommandType = CommandType.StoredProcedure
+            Cmd1.CommandText = "DEL_SCRAPMAS"
+            Cmd1.Parameters.Add("@sm_cod", SqlDbType.VarChar, 15).Value = sCode
+
+            Dim oParam As New SqlClient.SqlParameter("@trnexist", SqlDbType.Int)
+            oParam.Direction = ParameterDirection.Output
+            Cmd1.Parameters.Add(oParam)
+
+            Cmd1.ExecuteNonQuery()
+            Cmd1.Parameters.Clear()
+            fiDeleteScrapMas = Convert.ToInt16(oParam.Value)
+
+        Catch ex As Exception
+            fiDeleteScrapMas = 3
+            Exit Function
+        Finally
+            fvCloseConn_Main()
+        End Try
+    End Function
 #End Region
 
 #Region "INSPAYERS"

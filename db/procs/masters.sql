@@ -482,6 +482,18 @@ SELECT SM_COD,SM_NM,SM_DES,SM_RATE FROM SCRAPMAS WITH (NOLOCK) WHERE SM_COD=@SM_
 END
 GO
 
+-- A scrap on an exchange (EI_SMCOD) is not deleted.
+CREATE PROCEDURE DEL_SCRAPMAS @sm_cod VARCHAR(15),@trnexist INT OUTPUT AS
+BEGIN
+SET NOCOUNT ON
+SET @trnexist=0
+IF EXISTS(SELECT * FROM EXCITEM WHERE EI_SMCOD=@sm_cod)
+ SET @trnexist=1
+ELSE
+ DELETE FROM SCRAPMAS WHERE SM_COD=@sm_cod
+END
+GO
+
 -- A transporter is known by its name: a name saved again keeps one row with the new GSTIN.
 CREATE PROCEDURE ADD_TRANSPORT @NM VARCHAR(25),@gstn VARCHAR(15) AS
 BEGIN

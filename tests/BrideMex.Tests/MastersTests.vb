@@ -160,6 +160,15 @@ Public Class MastersTests
         CodeNameJob(M.Scrap_Master, "SCRAPMAS", "SM_COD", "SM_NM", {"X1" & U, "X2" & U}, False)
     End Sub
 
+    ' The screen has no Delete button: ClassScrapFn.DeleteData removes the scrap, not a sales man of that code.
+    <Fact>
+    Public Sub ScrapDeleteDataDeletesTheScrapOnly()
+        Db("INSERT INTO SCRAPMAS(SM_COD,SM_NM) VALUES('XD" & U & "','XD');INSERT INTO REPMAS(RM_COD,RM_NM) VALUES('XD" & U & "','XD')")
+        Assert.False(New ClassScrapFn().DeleteData("XD" & U))
+        Assert.Equal("0", Db("SELECT COUNT(*) FROM SCRAPMAS WHERE SM_COD='XD" & U & "'"))
+        Assert.Equal("1", Db("SELECT COUNT(*) FROM REPMAS WHERE RM_COD='XD" & U & "'"))
+    End Sub
+
     <Fact>
     Public Sub PtaxMaster_Job()
         Dim C1 = NewCode(2), C2 = NewCode(2), Per = 50 + Rnd.Next(1, 400) / 100
