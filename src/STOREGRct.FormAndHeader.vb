@@ -65,7 +65,9 @@ Partial Public Class STOREGRct
                 DgvItem.Item(17, e.RowIndex).Value = Trim(RnullS(e.FormattedValue))
             End If
         Else
-
+            ' A new amount typed over a worked-out line is the whole amount entered, so the tax
+            ' that Calc_Total adds back to the amount is cleared.
+            If e.ColumnIndex = 16 And Val(e.FormattedValue) <> rnull(DgvItem.Item(16, e.RowIndex).Value) Then DgvItem.Item(19, e.RowIndex).Value = 0
         End If
 
     End Sub
@@ -302,6 +304,11 @@ Partial Public Class STOREGRct
                     DgvItem.Item(16, I).Value = TransformN(Sntot, 12, m_IDecpos)
                 Else
                     Sntot = rnull(DgvItem.Item(16, I).Value)
+                    ' With inclusive rates an earlier pass has left the amount less its tax, and
+                    ' that tax in column 19, so adding them gives the amount entered again (1000 +
+                    ' 180 gives 1180). A line not yet worked out has no tax there. The sum is
+                    ' rounded as the amount is shown.
+                    If ChkIncl.Checked = True Then Sntot = Math.Round(Sntot + rnull(DgvItem.Item(19, I).Value), m_IDecpos)
                     ' In amount mode the rate is derived from the amount. A zero quantity
                     ' divides by 1, so the rate equals the amount.
                     DgvItem.Item(7, I).Value = TransformN(Sntot / IIf(rnull(DgvItem.Item(3, I).Value) = 0, 1, rnull(DgvItem.Item(3, I).Value)), 9, m_IDecpos)

@@ -433,6 +433,30 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' STOREGRct by amount with inclusive tax: a line of 210 at 5% is 200 and 10 tax, and working
+    ' the totals out again, as leaving Disc% does, leaves the amount, rate and totals as they were.
+    <Fact>
+    Public Sub StoreGrnInclusiveAmountStaysOnRecalculation()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As New STOREGRct With {.MdiParent = Main}
+        F.Show()
+        F.CmbRtyp.SelectedIndex = 1
+        F.ChkIncl.Checked = True
+        Raise(F.txtVouNo, "Validating", New CancelEventArgs)
+        AddItem(F.DgvItem, A, 2)
+        TypeCell(F.DgvItem, 16, 0, "210")
+        For Pass As Integer = 1 To 2
+            Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
+            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(F.DgvItem(16, 0).Value), Val(F.DgvItem(7, 0).Value), Val(F.LblTot.Text), Val(F.LblTax.Text), Val(F.LblNet.Text)})
+        Next
+        ' A new amount typed over the line is taken whole: 420 is 400 and 20 tax.
+        TypeCell(F.DgvItem, 16, 0, "420")
+        Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
+        Assert.Equal({400.0, 20.0}, {Val(F.DgvItem(16, 0).Value), Val(F.LblTax.Text)})
+        F.Dispose()
+    End Sub
+
     ' DumGRct, which only Mainform2 opens, posts the receipt without stock (upd_dumpurchase).
     <Fact>
     Public Sub DummyPurchaseIsPostedAsAReceipt()
