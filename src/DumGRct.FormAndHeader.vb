@@ -103,6 +103,10 @@ Partial Public Class DumGRct
             ' Tax cells only accept a percent found by Gettaxper.
             TxdataFn.Gettaxper(Val(e.FormattedValue), Txdata)
             If Txdata.CExist = False Then e.Cancel = True : Exit Sub
+        ElseIf e.ColumnIndex = 16 And Val(e.FormattedValue) <> rnull(DgvItem.Item(16, e.RowIndex).Value) Then
+            ' A new amount typed over a worked-out line is the whole amount entered, so the tax
+            ' that Calc_Total adds back to the amount is cleared.
+            DgvItem.Item(19, e.RowIndex).Value = 0
         End If
     End Sub
 
@@ -324,6 +328,11 @@ Partial Public Class DumGRct
                     DgvItem.Item(16, ir).Value = TransformN(Amt, 12, m_IDecpos, False, "")
                 Else
                     Amt = rnull(DgvItem.Item(16, ir).Value)
+                    ' With inclusive tax an earlier pass has left the amount less its tax, and that
+                    ' tax in column 19, so adding them gives the amount entered again (1000 + 180
+                    ' gives 1180). A line not yet worked out has no tax there. The sum is rounded
+                    ' as the amount is shown.
+                    If ChkIncl.Checked Then Amt = Math.Round(Amt + rnull(DgvItem.Item(19, ir).Value), m_IDecpos)
                     DgvItem.Item(7, ir).Value = TransformN(Amt / IIf(rnull(DgvItem.Item(3, ir).Value) = 0, 1, rnull(DgvItem.Item(3, ir).Value)), 9, m_IDecpos, False, "")
                     DgvItem.Item(16, ir).Value = TransformN(Amt, 12, m_IDecpos, False, "")
                 End If

@@ -481,4 +481,24 @@ Public Class PurchasesTests
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'")))
         F.Dispose()
     End Sub
+
+    ' DumGRct by amount with inclusive tax: 210 at 5% stays 200 and 10 tax however often the
+    ' totals are worked out again.
+    <Fact>
+    Public Sub DummyPurchaseInclusiveAmountStaysOnRecalculation()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As New DumGRct With {.MdiParent = Main}
+        F.Show()
+        F.CmbRtyp.SelectedIndex = 1
+        F.ChkIncl.Checked = True
+        Raise(F.txtVouNo, "Validating", New CancelEventArgs)
+        AddItem(F.DgvItem, A, 2)
+        TypeCell(F.DgvItem, 16, 0, "210")
+        For Pass As Integer = 1 To 2
+            Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
+            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(F.DgvItem(16, 0).Value), Val(F.DgvItem(7, 0).Value), Val(F.LblTot.Text), Val(F.LblTax.Text), Val(F.LblNet.Text)})
+        Next
+        F.Dispose()
+    End Sub
 End Class
