@@ -105,6 +105,10 @@ Partial Public Class GRct
             If Txdata.CExist = False Then
                 e.Cancel = True
             End If
+        ElseIf e.ColumnIndex = 16 And Val(e.FormattedValue) <> rnull(DgvItem(16, e.RowIndex).Value) Then
+            ' A new amount typed over a worked-out line is the whole amount entered, so the
+            ' taxable value whose tax Calc_Total adds back to the amount is cleared.
+            DgvItem.Rows(e.RowIndex).Cells("TRD_TXBLE").Value = 0
         End If
     End Sub
     Private Sub txtVouNo_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtVouNo.GotFocus

@@ -67,6 +67,12 @@ Partial Public Class GRct
                 Else
                     If rnull(DgvItem(16, i).Value) <> 0 Then
                         Netamt = rnull(DgvItem(16, i).Value)
+                        ' For inclusive prices an earlier pass has left the amount less its tax,
+                        ' and in TRD_TXBLE the taxable value whose tax at the column 5 rate is what
+                        ' was taken out, so adding that tax gives the amount entered again (1000 +
+                        ' 1000 * 18 / 100 gives 1180). A line not yet worked out has no taxable
+                        ' value there. The sum is rounded as the amount is shown.
+                        If ChkIncl.Checked = True Then Netamt = Math.Round(Netamt + rnull(DgvItem.Rows(i).Cells("TRD_TXBLE").Value) * rnull(DgvItem(5, i).Value) / 100, m_IDecpos)
                         DgvItem(7, i).Value = TransformN(Netamt / IIf(rnull(DgvItem(3, i).Value) = 0, 1, rnull(DgvItem(3, i).Value)), 9, m_IDecpos)
                         DgvItem(16, i).Value = TransformN(Netamt, 12, m_IDecpos)
                     Else

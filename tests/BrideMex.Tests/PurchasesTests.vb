@@ -129,6 +129,25 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' Purchase by amount with inclusive tax: 210 at 5% stays 200 and 10 tax however often the
+    ' totals are worked out again.
+    <Fact>
+    Public Sub PurchaseInclusiveAmountStaysOnRecalculation()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As GRct = Open(Of GRct)(Main.Purchase)
+        F.CmbRtyp.SelectedIndex = 1
+        Raise(F.CmbRtyp, "LostFocus", EventArgs.Empty)
+        F.ChkIncl.Checked = True
+        AddItem(F.DgvItem, A, 2)
+        TypeCell(F.DgvItem, 16, 0, "210")
+        For Pass As Integer = 1 To 2
+            Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
+            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(F.DgvItem(16, 0).Value), Val(F.DgvItem(7, 0).Value), Val(F.LblTot.Text), Val(F.LblTax.Text), Val(F.LblNet.Text)})
+        Next
+        F.Dispose()
+    End Sub
+
     ' A line of no quantity is left out of the selling-rate list; a rate typed there goes to the
     ' line it was listed for.
     <Fact>
