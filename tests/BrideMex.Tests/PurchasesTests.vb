@@ -129,6 +129,25 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' Purchase by amount with inclusive tax: 210 at 5% stays 200 and 10 tax however often the
+    ' totals are worked out again.
+    <Fact>
+    Public Sub PurchaseInclusiveAmountStaysOnRecalculation()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As GRct = Open(Of GRct)(Main.Purchase)
+        F.CmbRtyp.SelectedIndex = 1
+        Raise(F.CmbRtyp, "LostFocus", EventArgs.Empty)
+        F.ChkIncl.Checked = True
+        AddItem(F.DgvItem, A, 2)
+        TypeCell(F.DgvItem, 16, 0, "210")
+        For Pass As Integer = 1 To 2
+            Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
+            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(F.DgvItem(16, 0).Value), Val(F.DgvItem(7, 0).Value), Val(F.LblTot.Text), Val(F.LblTax.Text), Val(F.LblNet.Text)})
+        Next
+        F.Dispose()
+    End Sub
+
     ' A line of no quantity is left out of the selling-rate list; a rate typed there goes to the
     ' line it was listed for.
     <Fact>
@@ -433,6 +452,30 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
+    ' STOREGRct by amount with inclusive tax: a line of 210 at 5% is 200 and 10 tax, and working
+    ' the totals out again, as leaving Disc% does, leaves the amount, rate and totals as they were.
+    <Fact>
+    Public Sub StoreGrnInclusiveAmountStaysOnRecalculation()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As New STOREGRct With {.MdiParent = Main}
+        F.Show()
+        F.CmbRtyp.SelectedIndex = 1
+        F.ChkIncl.Checked = True
+        Raise(F.txtVouNo, "Validating", New CancelEventArgs)
+        AddItem(F.DgvItem, A, 2)
+        TypeCell(F.DgvItem, 16, 0, "210")
+        For Pass As Integer = 1 To 2
+            Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
+            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(F.DgvItem(16, 0).Value), Val(F.DgvItem(7, 0).Value), Val(F.LblTot.Text), Val(F.LblTax.Text), Val(F.LblNet.Text)})
+        Next
+        ' A new amount typed over the line is taken whole: 420 is 400 and 20 tax.
+        TypeCell(F.DgvItem, 16, 0, "420")
+        Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
+        Assert.Equal({400.0, 20.0}, {Val(F.DgvItem(16, 0).Value), Val(F.LblTax.Text)})
+        F.Dispose()
+    End Sub
+
     ' DumGRct, which only Mainform2 opens, posts the receipt without stock (upd_dumpurchase).
     <Fact>
     Public Sub DummyPurchaseIsPostedAsAReceipt()
@@ -455,6 +498,26 @@ Public Class PurchasesTests
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM RCTDET,RCTHEAD WHERE RD_RHID=RH_ID AND RH_RN='" & Bill & "'")))
         Assert.Equal(110.0, CDbl(Sql("SELECT RH_TOT FROM RCTHEAD WHERE RH_RN='" & Bill & "'")))
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM TRCTHEAD WHERE TRH_RN='" & Bill & "'")))
+        F.Dispose()
+    End Sub
+
+    ' DumGRct by amount with inclusive tax: 210 at 5% stays 200 and 10 tax however often the
+    ' totals are worked out again.
+    <Fact>
+    Public Sub DummyPurchaseInclusiveAmountStaysOnRecalculation()
+        Dim Main As Mainform = Login()
+        Dim A As String = NewProduct(10)
+        Dim F As New DumGRct With {.MdiParent = Main}
+        F.Show()
+        F.CmbRtyp.SelectedIndex = 1
+        F.ChkIncl.Checked = True
+        Raise(F.txtVouNo, "Validating", New CancelEventArgs)
+        AddItem(F.DgvItem, A, 2)
+        TypeCell(F.DgvItem, 16, 0, "210")
+        For Pass As Integer = 1 To 2
+            Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
+            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(F.DgvItem(16, 0).Value), Val(F.DgvItem(7, 0).Value), Val(F.LblTot.Text), Val(F.LblTax.Text), Val(F.LblNet.Text)})
+        Next
         F.Dispose()
     End Sub
 End Class
