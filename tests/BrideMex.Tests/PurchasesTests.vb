@@ -129,8 +129,22 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
-    ' Purchase by amount with inclusive tax: 210 at 5% stays 200 and 10 tax however often the
-    ' totals are worked out again.
+    ' By amount with inclusive tax, a line of 210 at 5% is 200 and 10 tax, and working the totals out
+    ' again, as leaving Disc% does, leaves the amount, rate and totals as they were; a new amount
+    ' typed over the line is taken whole: 420 is 400 and 20 tax.
+    Private Shared Sub InclusiveAmountStays(Grid As DataGridView, Code As String, Disper As Control, Tot As Control, Tax As Control, Net As Control)
+        AddItem(Grid, Code, 2)
+        TypeCell(Grid, 16, 0, "210")
+        For Pass As Integer = 1 To 2
+            Raise(Disper, "LostFocus", EventArgs.Empty)
+            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(Grid(16, 0).Value), Val(Grid(7, 0).Value), Val(Tot.Text), Val(Tax.Text), Val(Net.Text)})
+        Next
+        TypeCell(Grid, 16, 0, "420")
+        Raise(Disper, "LostFocus", EventArgs.Empty)
+        Assert.Equal({400.0, 20.0}, {Val(Grid(16, 0).Value), Val(Tax.Text)})
+    End Sub
+
+    ' Purchase by amount with inclusive tax, as InclusiveAmountStays checks.
     <Fact>
     Public Sub PurchaseInclusiveAmountStaysOnRecalculation()
         Dim Main As Mainform = Login()
@@ -139,12 +153,7 @@ Public Class PurchasesTests
         F.CmbRtyp.SelectedIndex = 1
         Raise(F.CmbRtyp, "LostFocus", EventArgs.Empty)
         F.ChkIncl.Checked = True
-        AddItem(F.DgvItem, A, 2)
-        TypeCell(F.DgvItem, 16, 0, "210")
-        For Pass As Integer = 1 To 2
-            Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
-            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(F.DgvItem(16, 0).Value), Val(F.DgvItem(7, 0).Value), Val(F.LblTot.Text), Val(F.LblTax.Text), Val(F.LblNet.Text)})
-        Next
+        InclusiveAmountStays(F.DgvItem, A, F.Txtdisper, F.LblTot, F.LblTax, F.LblNet)
         F.Dispose()
     End Sub
 
@@ -452,8 +461,7 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
-    ' STOREGRct by amount with inclusive tax: a line of 210 at 5% is 200 and 10 tax, and working
-    ' the totals out again, as leaving Disc% does, leaves the amount, rate and totals as they were.
+    ' STOREGRct by amount with inclusive tax, as InclusiveAmountStays checks.
     <Fact>
     Public Sub StoreGrnInclusiveAmountStaysOnRecalculation()
         Dim Main As Mainform = Login()
@@ -463,16 +471,7 @@ Public Class PurchasesTests
         F.CmbRtyp.SelectedIndex = 1
         F.ChkIncl.Checked = True
         Raise(F.txtVouNo, "Validating", New CancelEventArgs)
-        AddItem(F.DgvItem, A, 2)
-        TypeCell(F.DgvItem, 16, 0, "210")
-        For Pass As Integer = 1 To 2
-            Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
-            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(F.DgvItem(16, 0).Value), Val(F.DgvItem(7, 0).Value), Val(F.LblTot.Text), Val(F.LblTax.Text), Val(F.LblNet.Text)})
-        Next
-        ' A new amount typed over the line is taken whole: 420 is 400 and 20 tax.
-        TypeCell(F.DgvItem, 16, 0, "420")
-        Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
-        Assert.Equal({400.0, 20.0}, {Val(F.DgvItem(16, 0).Value), Val(F.LblTax.Text)})
+        InclusiveAmountStays(F.DgvItem, A, F.Txtdisper, F.LblTot, F.LblTax, F.LblNet)
         F.Dispose()
     End Sub
 
@@ -501,8 +500,7 @@ Public Class PurchasesTests
         F.Dispose()
     End Sub
 
-    ' DumGRct by amount with inclusive tax: 210 at 5% stays 200 and 10 tax however often the
-    ' totals are worked out again.
+    ' DumGRct by amount with inclusive tax, as InclusiveAmountStays checks.
     <Fact>
     Public Sub DummyPurchaseInclusiveAmountStaysOnRecalculation()
         Dim Main As Mainform = Login()
@@ -512,12 +510,7 @@ Public Class PurchasesTests
         F.CmbRtyp.SelectedIndex = 1
         F.ChkIncl.Checked = True
         Raise(F.txtVouNo, "Validating", New CancelEventArgs)
-        AddItem(F.DgvItem, A, 2)
-        TypeCell(F.DgvItem, 16, 0, "210")
-        For Pass As Integer = 1 To 2
-            Raise(F.Txtdisper, "LostFocus", EventArgs.Empty)
-            Assert.Equal({200.0, 105.0, 200.0, 10.0, 210.0}, {Val(F.DgvItem(16, 0).Value), Val(F.DgvItem(7, 0).Value), Val(F.LblTot.Text), Val(F.LblTax.Text), Val(F.LblNet.Text)})
-        Next
+        InclusiveAmountStays(F.DgvItem, A, F.Txtdisper, F.LblTot, F.LblTax, F.LblNet)
         F.Dispose()
     End Sub
 End Class
