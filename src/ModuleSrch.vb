@@ -157,7 +157,7 @@ Module ModuleSrch
     Public Sub m_srchDxbCode(ByVal Pctrl As Control)
         Dim SrchItem(6) As String, SrchHead As String, Frm_Obj As Search_Frm
 
-        Dim SqlStr$ = "select DDC_TRADENAME,DDC_CODE ,DDC_INGREDIENTSTRENGTH,DDC_DOSAGEFORMPACKAGE,str(DDC_PACKAGEPRICE,2) Price,DDC_STATUS from DDCMAS with (nolock) "
+        Dim SqlStr$ = "select DDC_TRADENAME,DDC_CODE ,DDC_INGREDIENTSTRENGTH,DDC_DOSAGEFORMPACKAGE,str(DDC_PACKAGEPRICE,9,2) Price,DDC_STATUS from DDCMAS with (nolock) "
         SrchHead = "Name                                 |Code        |Strength            |<Dosage       |Price     |Status              "
         SrchItem(0) = "ddc_tradename" : SrchItem(1) = "ddc_code" : SrchItem(2) = "ddc_ingredientstrength" : SrchItem(3) = "ddc_dosageformpackage" : SrchItem(4) = "price" : SrchItem(5) = "ddc_status"
         Frm_Obj = New Search_Frm() : Frm_Obj.RtnControl = Pctrl

@@ -549,4 +549,22 @@ Public Class MastersTests
         Assert.Contains("not added", Messages)
         Assert.Equal("ONE", Db("SELECT CM_NM FROM COMMAS WHERE CM_COD='" & Cd & "'"))
     End Sub
+
+    <Fact>
+    Public Sub DrugCodeSearchShowsThePackagePriceWhole()
+        Db("INSERT INTO DDCMAS(DDC_CODE,DDC_TRADENAME,DDC_PACKAGEPRICE) VALUES('D" & U & "','DRUG " & U & "',125.5)")
+        Dim Price As String = ""
+        Dim Tm As New Timer With {.Interval = 100}
+        AddHandler Tm.Tick, Sub()
+                                For Each S As Search_Frm In Application.OpenForms.OfType(Of Search_Frm)().ToList()
+                                    Tm.Stop()
+                                    S.TxtSearch.Text = "DRUG " & U
+                                    Price = Trim(RnullS(S.DgvSearch.Rows(0).Cells("Price").Value))
+                                    S.Close()
+                                Next
+                            End Sub
+        Tm.Start()
+        m_srchDxbCode(New TextBox)
+        Assert.Equal("125.50", Price)
+    End Sub
 End Class
