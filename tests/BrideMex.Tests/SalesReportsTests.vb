@@ -40,6 +40,9 @@ Public Class SalesReportsTests
                 Det & "1,'SRP18','PHONE 18','MOBILE',2,150000,120000,0,18,54000,300000,354000,0,0,0,54000 FROM SALHEAD WHERE SH_NO='SR903'",
                 Head & "'SR904','1','001','2021-03-01','','CASH','',300,0,0,0,300,300,0,'',0,'ADMIN','')",
                 Det & "1,'SRP0','MILK 0','DAIRY',3,100,80,0,0,0,300,300,0,0,0,0 FROM SALHEAD WHERE SH_NO='SR904'",
+                Head & "'99','1','001','2021-03-02','','CASH','',100,0,0,0,100,100,0,'',0,'ADMIN','')",
+                Head & "'100','1','001','2021-03-02','','CASH','',100,0,0,0,100,100,0,'',0,'ADMIN','')",
+                Det & "1,'SRP0','MILK 0','DAIRY',1,100,80,0,0,0,100,100,0,0,0,0 FROM SALHEAD WHERE SH_DT='2021-03-02'",
                 RHead & "'SRR1','1','001','2021-02-20','SRB2B','ALPHA TRADERS','',500,0,90,590,0,'SR901','2021-02-03','ADMIN','')",
                 Ret & "1,'SRP18','PHONE 18','MOBILE',1,500,0,18,90,500,590,45,45,0 FROM SRETHEAD WHERE SH_NO='SRR1'",
                 RHead & "'SRR2','1','001','2021-02-25','','RAVI','27-MAHARASHTRA',150000,0,27000,177000,0,'SR903','2021-02-15','ADMIN','')",
@@ -365,6 +368,10 @@ Public Class SalesReportsTests
                        End Sub
         ZeroRate(Open(Of VatSalesReg)())
         ZeroRate(Run(Of VatSalesRegBillwise)("Sales_Register_Billwise"))
+        ' Bills 99 and 100 of one day: the day runs from 99 to 100.
+        Dim Day = Range(Open(Of VatSalesReg)(), New Date(2021, 3, 2), New Date(2021, 3, 2))
+        Click(Day, "BtnGenerate")
+        Assert.Equal({"99", "100"}, {Trim(Grid(Day).Rows(0)("BillNo_From")), Trim(Grid(Day).Rows(0)("BillNo_To"))})
 
         Dim R2 = Open(Of SalesRetReg)()
         Click(R2, "BtnGenerate")
