@@ -239,12 +239,14 @@ WHERE HC_COMP=@COMP AND HC_VTYP=@VTYP AND HC_VN=@vn AND HC_SN=@COSN
 END
 GO
 -- The bills of an account still to be received (debit lines with a bill number) or paid (credit
--- lines), less what other vouchers adjusted against them.
+-- lines), less what other vouchers adjusted against them and what this voucher's lines adjust in
+-- HASHCOL; the screen adds a line's own adjustment back.
 CREATE PROCEDURE GET_pbillshow @cod VARCHAR(15),@bc VARCHAR(3),@vtyp VARCHAR(2),@vn FLOAT AS
 BEGIN
 SET NOCOUNT ON
 SELECT L.LE_RN billno,L.LE_DT bdate,L.LE_AMT-ISNULL((SELECT SUM(CO_AMT+ISNULL(CO_DIS,0)) FROM COLLECTION
-WHERE CO_COD=L.LE_COD AND CO_BNO=L.LE_RN AND NOT (CO_VTYP=@vtyp AND CO_VN=@vn)),0) AMOUNT
+WHERE CO_COD=L.LE_COD AND CO_BNO=L.LE_RN AND NOT (CO_VTYP=@vtyp AND CO_VN=@vn)),0)-ISNULL((SELECT SUM(HC_AMT) FROM HASHCOL
+WHERE HC_COD=L.LE_COD AND HC_BNO=L.LE_RN AND HC_VTYP=@vtyp AND HC_VN=@vn),0) AMOUNT
 FROM LEDGER L WHERE L.LE_COD=@cod AND L.LE_AMT>0 AND ISNULL(L.LE_RN,'')<>'' AND L.LE_VTYP<>'CL'
 AND (ISNULL(@bc,'')='' OR L.LE_BC=@bc) AND NOT (L.LE_VTYP=@vtyp AND L.LE_VN=@vn) ORDER BY L.LE_DT
 END
@@ -253,7 +255,8 @@ CREATE PROCEDURE GET_ppayshow @cod VARCHAR(15),@bc VARCHAR(3),@vtyp VARCHAR(2),@
 BEGIN
 SET NOCOUNT ON
 SELECT L.LE_RN billno,L.LE_DT bdate,-L.LE_AMT-ISNULL((SELECT SUM(CO_AMT+ISNULL(CO_DIS,0)) FROM COLLECTION
-WHERE CO_COD=L.LE_COD AND CO_BNO=L.LE_RN AND NOT (CO_VTYP=@vtyp AND CO_VN=@vn)),0) AMOUNT
+WHERE CO_COD=L.LE_COD AND CO_BNO=L.LE_RN AND NOT (CO_VTYP=@vtyp AND CO_VN=@vn)),0)-ISNULL((SELECT SUM(HC_AMT) FROM HASHCOL
+WHERE HC_COD=L.LE_COD AND HC_BNO=L.LE_RN AND HC_VTYP=@vtyp AND HC_VN=@vn),0) AMOUNT
 FROM LEDGER L WHERE L.LE_COD=@cod AND L.LE_AMT<0 AND ISNULL(L.LE_RN,'')<>'' AND L.LE_VTYP<>'CL'
 AND (ISNULL(@bc,'')='' OR L.LE_BC=@bc) AND NOT (L.LE_VTYP=@vtyp AND L.LE_VN=@vn) ORDER BY L.LE_DT
 END

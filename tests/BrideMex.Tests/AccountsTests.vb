@@ -524,6 +524,12 @@ Public Class AccountsTests
             Assert.True(F.FraCol.Visible)
             Raise(F.ColGrid, "KeyDown", New KeyEventArgs(Keys.Escape))
             Assert.False(F.FraCol.Visible)
+            ' Opened again by F12, the bill shows its own 800 with the line's 500 on it, not the two added.
+            F.DgvVehicle.CurrentCell = F.DgvVehicle(4, 0)
+            Raise(F.DgvVehicle, "KeyDown", New KeyEventArgs(Keys.F12))
+            Assert.Equal(800.0, CDbl(Lines(F.ColGrid).Rows(0)("Billamt")))
+            Assert.Equal(500.0, CDbl(Lines(F.ColGrid).Rows(0)("Adjamt")))
+            Raise(F.ColGrid, "KeyDown", New KeyEventArgs(Keys.Escape))
             F.CmdSave.PerformClick()
             Assert.Equal(500.0, CDbl(Sql("SELECT CO_AMT FROM COLLECTION WHERE CO_VTYP='01' AND CO_VN=" & Rv & " AND CO_COD='" & Cust & "' AND CO_BNO='" & Bill & "' AND CO_TC='1'")))
             F.Close()
