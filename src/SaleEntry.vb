@@ -176,7 +176,7 @@ Public Class SaleEntry
             .Trhbilldt = DtpBdt.Text
             .Trhsucod = txtSupCode.Text
             .Trhbc = txtBranch.Text
-            .Trhvn = txtVouNo.Text
+            .Trhvn = Val(txtVouNo.Text)
             .Tdet = swriter.ToString
             .TrhAdd = Val(TxtAdd.Text)
             .Trhless = Val(TxtLess.Text)
