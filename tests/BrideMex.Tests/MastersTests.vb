@@ -66,13 +66,15 @@ Public Class MastersTests
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C, {New KeyEventArgs(K)})
     End Sub
 
-    ' Runs Act, which opens Search_Frm; the dialog is filtered with Txt and its first row chosen.
-    Private Sub Search(Txt As String, Act As Action)
+    ' Runs Act, which opens Search_Frm; the dialog is filtered with Txt, shown to Seen, and its first
+    ' row chosen.
+    Private Sub Search(Txt As String, Act As Action, Optional Seen As Action(Of Search_Frm) = Nothing)
         Dim Tm As New Timer With {.Interval = 100}
         AddHandler Tm.Tick, Sub()
                                 For Each S As Search_Frm In Application.OpenForms.OfType(Of Search_Frm)().ToList()
                                     Tm.Stop()
                                     S.TxtSearch.Text = Txt
+                                    If Seen IsNot Nothing Then Seen(S)
                                     GetType(Search_Frm).GetMethod("ReturnRow", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(S, Nothing)
                                 Next
                             End Sub
@@ -554,17 +556,7 @@ Public Class MastersTests
     Public Sub DrugCodeSearchShowsThePackagePriceWhole()
         Db("INSERT INTO DDCMAS(DDC_CODE,DDC_TRADENAME,DDC_PACKAGEPRICE) VALUES('D" & U & "','DRUG " & U & "',125.5)")
         Dim Price As String = ""
-        Dim Tm As New Timer With {.Interval = 100}
-        AddHandler Tm.Tick, Sub()
-                                For Each S As Search_Frm In Application.OpenForms.OfType(Of Search_Frm)().ToList()
-                                    Tm.Stop()
-                                    S.TxtSearch.Text = "DRUG " & U
-                                    Price = Trim(RnullS(S.DgvSearch.Rows(0).Cells("Price").Value))
-                                    S.Close()
-                                Next
-                            End Sub
-        Tm.Start()
-        m_srchDxbCode(New TextBox)
+        Search("DRUG " & U, Sub() m_srchDxbCode(New TextBox), Sub(S) Price = Trim(RnullS(S.DgvSearch.Rows(0).Cells("Price").Value)))
         Assert.Equal("125.50", Price)
     End Sub
 End Class
